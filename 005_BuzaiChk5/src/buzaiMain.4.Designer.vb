@@ -1,0 +1,4 @@
+Partial Class BuzaiMain
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,56 @@
+Partial Class maincad
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents GroupBox1 As GroupBox
+    Friend WithEvents RadioButton床剛性 As RadioButton
+    Friend WithEvents RadioButtonバルコニー As RadioButton
+    Friend WithEvents RadioButton準耐力壁 As RadioButton
+    Friend WithEvents RadioButton耐力壁線 As RadioButton
+    Friend WithEvents RadioButton部屋線消去 As RadioButton
+    Friend WithEvents RadioButton小屋裏物置 As RadioButton
+    Friend WithEvents RadioButton床面積入力 As RadioButton
+    Friend WithEvents RadioButton梁入力 As RadioButton
+    Friend WithEvents RadioButton柱入力 As RadioButton
+    Friend WithEvents RadioButton通り芯入力 As RadioButton
+    Friend WithEvents RadioButton壁入力 As RadioButton
+    Friend WithEvents RadioButton床入力 As RadioButton
+    Friend WithEvents GroupBox2 As GroupBox
+    Friend WithEvents RadioButton特殊H As RadioButton
+    Friend WithEvents RadioButton特殊G As RadioButton
+    Friend WithEvents RadioButton特殊F As RadioButton
+    Friend WithEvents RadioButton特殊E As RadioButton
+    Friend WithEvents RadioButton特殊D As RadioButton
+    Friend WithEvents RadioButton特殊C As RadioButton
+    Friend WithEvents RadioButton特殊B As RadioButton
+    Friend WithEvents RadioButton特殊A As RadioButton
+    Friend WithEvents RadioButton制震金具 As RadioButton
+    Friend WithEvents RadioButton数値入力 As RadioButton
+    Friend WithEvents RadioButton特殊壁 As RadioButton
+    Friend WithEvents RadioButton耐壁線 As RadioButton
+    Friend WithEvents RadioButton火打 As RadioButton
+    Friend WithEvents RadioButton多角入力 As RadioButton
+    Friend WithEvents RadioButton準壁6 As RadioButton
+    Friend WithEvents RadioButton準壁5 As RadioButton
+    Friend WithEvents RadioButton準壁4 As RadioButton
+    Friend WithEvents RadioButton準壁3 As RadioButton
+    Friend WithEvents RadioButton準壁2 As RadioButton
+    Friend WithEvents RadioButton出隅柱 As RadioButton
+    Friend WithEvents RadioButton準壁1 As RadioButton
+    Friend WithEvents RadioButton通し柱 As RadioButton
+    Friend WithEvents RadioButtonＹ方向 As RadioButton
+    Friend WithEvents RadioButtonＸ方向 As RadioButton
+    Friend WithEvents RadioButton梁配置 As RadioButton
+    Friend WithEvents RadioButton単柱 As RadioButton
+    Friend WithEvents RadioButton平行複写 As RadioButton
+    Friend WithEvents RadioButton壁50 As RadioButton
+    Friend WithEvents RadioButton壁45 As RadioButton
+    Friend WithEvents RadioButton壁40 As RadioButton
+    Friend WithEvents RadioButton壁35 As RadioButton
+    Friend WithEvents RadioButton壁30 As RadioButton
+    Friend WithEvents RadioButton壁25 As RadioButton
+    Friend WithEvents RadioButton壁20 As RadioButton
+    Friend WithEvents RadioButton壁15 As RadioButton
+End Class

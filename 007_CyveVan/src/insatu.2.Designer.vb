@@ -1,0 +1,65 @@
+Partial Class insatu
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+    Friend WithEvents Check壁直下率 As System.Windows.Forms.CheckBox
+    Friend WithEvents Check隅角部 As System.Windows.Forms.CheckBox
+    Friend WithEvents Check筋かい表示 As System.Windows.Forms.CheckBox
+    Friend WithEvents Check14床面積 As System.Windows.Forms.CheckBox
+    Friend WithEvents Check特殊壁仕様一覧 As System.Windows.Forms.CheckBox
+    Friend WithEvents Check耐力壁仕様一覧 As System.Windows.Forms.CheckBox
+    Friend WithEvents Check床面積内訳 As System.Windows.Forms.CheckBox
+    Friend WithEvents Check補足説明 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckＮ値一覧 As System.Windows.Forms.CheckBox
+    Friend WithEvents Check軸組斜め方向 As System.Windows.Forms.CheckBox
+    Friend WithEvents Check軸組Ｙ方向 As System.Windows.Forms.CheckBox
+    Friend WithEvents Check軸組Ｘ方向 As System.Windows.Forms.CheckBox
+    Friend WithEvents Check壁量計算 As System.Windows.Forms.CheckBox
+    Friend WithEvents Check立面図 As System.Windows.Forms.CheckBox
+    Friend WithEvents Check平面図 As System.Windows.Forms.CheckBox
+    Friend WithEvents Check設計概要 As System.Windows.Forms.CheckBox
+    Friend WithEvents Check表紙 As System.Windows.Forms.CheckBox
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents Check平面図金物 As System.Windows.Forms.CheckBox
+    Friend WithEvents GroupBox5 As System.Windows.Forms.GroupBox
+    Friend WithEvents CheckＮ値表示 As System.Windows.Forms.CheckBox
+    Friend WithEvents Check壁倍率表示 As System.Windows.Forms.CheckBox
+    Friend WithEvents Check金物数量 As System.Windows.Forms.CheckBox
+    Friend WithEvents Check金物一覧表 As System.Windows.Forms.CheckBox
+    Friend WithEvents Text軸組斜め軸 As System.Windows.Forms.TextBox
+    Friend WithEvents Text軸組Ｙ方向Ｘ名 As System.Windows.Forms.TextBox
+    Friend WithEvents Text軸組Ｘ方向Ｙ名 As System.Windows.Forms.TextBox
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Check壁率比 As System.Windows.Forms.CheckBox
+    Friend WithEvents Check偏心率 As System.Windows.Forms.CheckBox
+    Friend WithEvents Radio原点右下 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio原点左下 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio原点右上 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio原点左上 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio原点ＤＦ As System.Windows.Forms.RadioButton
+    Friend WithEvents Check性能室名表示 As System.Windows.Forms.CheckBox
+    Friend WithEvents Check性能階高表示 As System.Windows.Forms.CheckBox
+    Friend WithEvents Check性能床倍率 As System.Windows.Forms.CheckBox
+    Friend WithEvents Check性能火打構面 As System.Windows.Forms.CheckBox
+    Friend WithEvents Check性能耐力壁線 As System.Windows.Forms.CheckBox
+    Friend WithEvents Check性能水平構面仕様 As System.Windows.Forms.CheckBox
+    Friend WithEvents Check性能壁量計算 As System.Windows.Forms.CheckBox
+    Friend WithEvents Check性能壁仕様 As System.Windows.Forms.CheckBox
+    Friend WithEvents Check性能床区画 As System.Windows.Forms.CheckBox
+    Friend WithEvents Check性能水平構面 As System.Windows.Forms.CheckBox
+    Friend WithEvents Check性能平面図 As System.Windows.Forms.CheckBox
+    Friend WithEvents Check性能概要 As System.Windows.Forms.CheckBox
+    Friend WithEvents GroupBox6 As System.Windows.Forms.GroupBox
+    Friend WithEvents Text印刷開始番号 As System.Windows.Forms.TextBox
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Text印刷部数 As System.Windows.Forms.TextBox
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+
+End Class

@@ -1,0 +1,56 @@
+Partial Class kankyo
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Radio仕様２ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio仕様１ As System.Windows.Forms.RadioButton
+    Friend WithEvents Text仕様１金物１ As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox42 As System.Windows.Forms.GroupBox
+    Friend WithEvents Text仕様２金符11 As System.Windows.Forms.TextBox
+    Friend WithEvents Text仕様２金符10 As System.Windows.Forms.TextBox
+    Friend WithEvents Text仕様２金符9 As System.Windows.Forms.TextBox
+    Friend WithEvents Text仕様２金符8 As System.Windows.Forms.TextBox
+    Friend WithEvents Text仕様２金符7 As System.Windows.Forms.TextBox
+    Friend WithEvents Text仕様２金符6 As System.Windows.Forms.TextBox
+    Friend WithEvents Text仕様２金符5 As System.Windows.Forms.TextBox
+    Friend WithEvents Text仕様２金符4 As System.Windows.Forms.TextBox
+    Friend WithEvents Text仕様２金符3 As System.Windows.Forms.TextBox
+    Friend WithEvents Text仕様２金符2 As System.Windows.Forms.TextBox
+    Friend WithEvents Text仕様２金符1 As System.Windows.Forms.TextBox
+    Friend WithEvents Label79 As System.Windows.Forms.Label
+    Friend WithEvents Label80 As System.Windows.Forms.Label
+    Friend WithEvents Check仕様２有56超 As System.Windows.Forms.CheckBox
+    Friend WithEvents Check仕様２有56 As System.Windows.Forms.CheckBox
+    Friend WithEvents Check仕様２有47 As System.Windows.Forms.CheckBox
+    Friend WithEvents Check仕様２有37 As System.Windows.Forms.CheckBox
+    Friend WithEvents Check仕様２有28 As System.Windows.Forms.CheckBox
+    Friend WithEvents Check仕様２有18 As System.Windows.Forms.CheckBox
+    Friend WithEvents Label81 As System.Windows.Forms.Label
+    Friend WithEvents Label82 As System.Windows.Forms.Label
+    Friend WithEvents Label83 As System.Windows.Forms.Label
+    Friend WithEvents Label84 As System.Windows.Forms.Label
+    Friend WithEvents Label85 As System.Windows.Forms.Label
+    Friend WithEvents Label86 As System.Windows.Forms.Label
+    Friend WithEvents Label87 As System.Windows.Forms.Label
+    Friend WithEvents Label88 As System.Windows.Forms.Label
+    Friend WithEvents Label89 As System.Windows.Forms.Label
+    Friend WithEvents Label90 As System.Windows.Forms.Label
+    Friend WithEvents Label91 As System.Windows.Forms.Label
+    Friend WithEvents Label92 As System.Windows.Forms.Label
+    Friend WithEvents Label104 As System.Windows.Forms.Label
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents Radio仕様２Ｎ56 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio仕様２Ｎ47 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio仕様２Ｎ37 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio仕様２Ｎ28 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio仕様２Ｎ18 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio仕様２Ｎ16 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio仕様２Ｎ14 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio仕様２Ｎ10 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio仕様２Ｎ065 As System.Windows.Forms.RadioButton
+    Friend WithEvents Text仕様２金物１１ As System.Windows.Forms.TextBox
+    Friend WithEvents Text仕様２金物１０ As System.Windows.Forms.TextBox
+    Friend WithEvents Text仕様２金物９ As System.Windows.Forms.TextBox
+    Friend WithEvents Text仕様２金物８ As System.Windows.Forms.TextBox
+    Friend WithEvents Text仕様２金物７ As System.Windows.Forms.TextBox
+    Friend WithEvents Text仕様２金物６ As System.Windows.Forms.TextBox
+End Class

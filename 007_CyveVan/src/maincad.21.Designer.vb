@@ -1,0 +1,59 @@
+Partial Class maincad
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents RadioButton壁10 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton壁05 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton三角床 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton複写 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton選択 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton移動 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton四角床 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButtonエリア削除 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton単線削除 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton補助線 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton入接金物 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton特殊T As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton特殊S As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton特殊R As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton特殊Q As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton特殊P As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton特殊O As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton特殊N As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton特殊M As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton特殊L As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton特殊K As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton特殊J As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton特殊I As System.Windows.Forms.RadioButton
+    Friend WithEvents ToolStrip新規作成 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStrip開く As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStrip保存 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStrip印刷 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStrip再表示 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStrip戻る As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStrip標準 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStrip拡大１ As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStrip縮小 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStrip拡大２ As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStrip上移動 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStrip下移動 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStrip左移動 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStrip右移動 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripＹ方向軸組 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripヘルプ As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ファイルToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 編集ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 表示ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 印刷ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ツールToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 環境設定ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ヘルプToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 新規作成ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 開くToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+
+End Class

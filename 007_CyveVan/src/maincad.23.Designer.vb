@@ -1,0 +1,50 @@
+Partial Class maincad 'メインフォーム
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents 単柱全削除ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 通し柱全削除ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 出隅柱全削除ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 入力接合金物削除ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 梁全削除ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator18 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 表示座標範囲外削除ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 表示座標範囲線削除ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 室名リストの修正ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Ｌ１１階中柱２階出隅柱ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Ｌ１１０ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Ｌ１１２ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 土塗壁倍率を１０以上ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 入力内容一覧ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator26 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 通り芯表示ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 補助線表示ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 部屋名表示ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator27 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 標準壁表示ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 斜め壁表示ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator28 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 筋かい方向表示ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 耐力壁仕様一覧ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 耐力壁配置確認ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 制震金具箇所数ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator29 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 金物平面表示ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 金物Ｎ値平面表示ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 金物い平面表示無ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 金物数量一覧ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator30 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 一般表示ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 一般バックデータ表示ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents バックデータ表示ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator31 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 床小屋裏床剛性入力時柱壁表示ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 床入力時塗床表示ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator32 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 床区画床剛性表示ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator33 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 許容偏心距離表示ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 重心剛心の基点距離ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator34 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 表示座標範囲線表示ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 建物外周３ｍ線表示ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+End Class

@@ -1,0 +1,67 @@
+Partial Class maincad
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents RadioButton当階 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton下階 As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents Button軸組次 As System.Windows.Forms.Button
+    Friend WithEvents Button軸組前 As System.Windows.Forms.Button
+    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
+    Friend WithEvents Panel設計概要 As System.Windows.Forms.Panel
+    Friend WithEvents TabPage3 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage4 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage5 As System.Windows.Forms.TabPage
+    Friend WithEvents Panel性能表示 As System.Windows.Forms.Panel
+    Friend WithEvents Panel床面積 As System.Windows.Forms.Panel
+    Friend WithEvents Panel特殊壁 As System.Windows.Forms.Panel
+    Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox6 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox5 As System.Windows.Forms.GroupBox
+    Friend WithEvents Button概要設定 As System.Windows.Forms.Button
+    Friend WithEvents GroupBox7 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox12 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox11 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox10 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox9 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox8 As System.Windows.Forms.GroupBox
+    Friend WithEvents Radio３種地盤 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio２種地盤 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio１種地盤 As System.Windows.Forms.RadioButton
+    Friend WithEvents Panel簡易見付面積 As System.Windows.Forms.Panel
+    Friend WithEvents Text工事場所 As System.Windows.Forms.TextBox
+    Friend WithEvents Radio精算面積 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio簡易計算 As System.Windows.Forms.RadioButton
+    Friend WithEvents Text提出年月日 As System.Windows.Forms.TextBox
+    Friend WithEvents Text工事名称 As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox18 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox17 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox16 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox15 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox14 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox13 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label最深積雪 As System.Windows.Forms.Label
+    Friend WithEvents Radio多雪区域建物 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio重い屋根建物 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio軽い屋根建物 As System.Windows.Forms.RadioButton
+    Friend WithEvents List風圧 As System.Windows.Forms.ListBox
+    Friend WithEvents Label地壁係１階 As System.Windows.Forms.Label
+    Friend WithEvents Label地壁係２階 As System.Windows.Forms.Label
+    Friend WithEvents Label地壁係３階 As System.Windows.Forms.Label
+    Friend WithEvents Label地震１階 As System.Windows.Forms.Label
+    Friend WithEvents Label地震２階 As System.Windows.Forms.Label
+    Friend WithEvents Label地震３階 As System.Windows.Forms.Label
+    Friend WithEvents Textばらつき As System.Windows.Forms.TextBox
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+
+    Friend WithEvents Text地震地域係数 As System.Windows.Forms.TextBox
+    Friend WithEvents Text３種地盤 As System.Windows.Forms.TextBox
+    Friend WithEvents Text２種地盤 As System.Windows.Forms.TextBox
+    Friend WithEvents Text１種地盤 As System.Windows.Forms.TextBox
+    Friend WithEvents Check枠組壁工法 As System.Windows.Forms.CheckBox
+    Friend WithEvents Check９００未満算定 As System.Windows.Forms.CheckBox
+    Friend WithEvents Check小屋裏利用 As System.Windows.Forms.CheckBox
+    Friend WithEvents Radio３階建 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio２階建 As System.Windows.Forms.RadioButton
+End Class

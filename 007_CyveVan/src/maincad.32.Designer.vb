@@ -1,0 +1,52 @@
+Partial Class maincad
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Button壁番号複写 As System.Windows.Forms.Button
+    Friend WithEvents Button壁番号戻る As System.Windows.Forms.Button
+    Friend WithEvents Panel壁仕様設定 As System.Windows.Forms.Panel
+    Friend WithEvents Button壁仕メモ As System.Windows.Forms.Button
+    Friend WithEvents Button壁仕様戻る As System.Windows.Forms.Button
+    Friend WithEvents Button壁仕様クリア As System.Windows.Forms.Button
+    Friend WithEvents Button壁仕様設定 As System.Windows.Forms.Button
+    Friend WithEvents Label95 As System.Windows.Forms.Label
+    Friend WithEvents Label94 As System.Windows.Forms.Label
+    Friend WithEvents Label93 As System.Windows.Forms.Label
+    Friend WithEvents Label92 As System.Windows.Forms.Label
+    Friend WithEvents Label91 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox55 As System.Windows.Forms.GroupBox
+    Friend WithEvents Radio壁仕筋902 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio壁仕筋452 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio壁仕筋302 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio壁仕筋90 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio壁仕筋45 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio壁仕筋30 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio壁仕筋なし As System.Windows.Forms.RadioButton
+    Friend WithEvents Text壁仕メモ As System.Windows.Forms.TextBox
+    Friend WithEvents Text壁仕倍率３ As System.Windows.Forms.TextBox
+    Friend WithEvents Text壁仕倍率２ As System.Windows.Forms.TextBox
+    Friend WithEvents Text壁仕倍率１ As System.Windows.Forms.TextBox
+    Friend WithEvents Text壁仕要素３ As System.Windows.Forms.TextBox
+    Friend WithEvents Text壁仕要素２ As System.Windows.Forms.TextBox
+    Friend WithEvents Text壁仕要素１ As System.Windows.Forms.TextBox
+    Friend WithEvents Panel属性移動 As System.Windows.Forms.Panel
+    Friend WithEvents Button属性移動設定 As System.Windows.Forms.Button
+    Friend WithEvents Label98 As System.Windows.Forms.Label
+    Friend WithEvents Label97 As System.Windows.Forms.Label
+    Friend WithEvents Text属性移動Ｙ As System.Windows.Forms.TextBox
+    Friend WithEvents Text属性移動Ｘ As System.Windows.Forms.TextBox
+    Friend WithEvents Panel部屋名編集 As System.Windows.Forms.Panel
+    Friend WithEvents Button部屋名編集戻る As System.Windows.Forms.Button
+    Friend WithEvents Button部屋名編集設定 As System.Windows.Forms.Button
+    Friend WithEvents Text部屋名編集 As System.Windows.Forms.TextBox
+    Friend WithEvents Label99 As System.Windows.Forms.Label
+    Friend WithEvents Panel進捗 As System.Windows.Forms.Panel
+    Friend WithEvents ProgressBar進捗 As System.Windows.Forms.ProgressBar
+    Friend WithEvents Label進捗 As System.Windows.Forms.Label
+    Friend WithEvents Group特壁倍率 As System.Windows.Forms.GroupBox
+    Friend WithEvents Text特壁倍率 As System.Windows.Forms.TextBox
+    Friend WithEvents Group特筋かい As System.Windows.Forms.GroupBox
+    Friend WithEvents Radio特壁筋902 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio特壁筋452 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio特壁筋302 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio特壁筋90 As System.Windows.Forms.RadioButton
+End Class

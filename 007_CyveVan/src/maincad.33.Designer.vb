@@ -1,0 +1,60 @@
+Partial Class maincad
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Radio特壁筋45 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio特壁筋30 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio特壁筋なし As System.Windows.Forms.RadioButton
+    Friend WithEvents 床剛性認識番号表示ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 環境設定内容ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 任意軸名ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents デフォルトToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Timer1 As System.Windows.Forms.Timer
+    Friend WithEvents Label壁仕倍率４ As System.Windows.Forms.Label
+    Friend WithEvents Check筋かい切替 As System.Windows.Forms.CheckBox
+    Friend WithEvents Timer2 As System.Windows.Forms.Timer
+    Friend WithEvents Label準２材質 As System.Windows.Forms.Label
+    Friend WithEvents Group性能屋根 As System.Windows.Forms.GroupBox
+    Friend WithEvents Radio性能重い屋根 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio性能軽い屋根 As System.Windows.Forms.RadioButton
+    Friend WithEvents CheckＤＦ床面積 As System.Windows.Forms.CheckBox
+    Friend WithEvents ListBox3 As System.Windows.Forms.ListBox
+    Friend WithEvents ListBox2 As System.Windows.Forms.ListBox
+    Friend WithEvents ListBox4 As System.Windows.Forms.ListBox
+    Friend WithEvents 金物平面表示無ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents main_bord As System.Windows.Forms.PictureBox
+    Friend WithEvents sub_bord As System.Windows.Forms.PictureBox
+    Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents Label水平垂直 As System.Windows.Forms.Label
+    Friend WithEvents 原点中央ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 原点左上ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 原点右上ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 原点左下ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 原点右下ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents サブパネルToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents サブパネルButton As System.Windows.Forms.Button
+    Friend WithEvents 環境設定削除ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ListBox5 As System.Windows.Forms.ListBox
+    Friend WithEvents ListBox6 As System.Windows.Forms.ListBox
+    Friend WithEvents ritumen_bord As System.Windows.Forms.PictureBox
+    Friend WithEvents ToolStripSeparator39 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents RadioButton三角編集 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton計測 As System.Windows.Forms.RadioButton
+    Friend WithEvents Panel計測 As System.Windows.Forms.Panel
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label計測表示 As System.Windows.Forms.Label
+    Friend WithEvents Group壁種類 As System.Windows.Forms.GroupBox
+    Friend WithEvents Radio性能壁小窓 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio性能壁腰中 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio性能壁腰大 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio性能壁掃出 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio性能壁準耐 As System.Windows.Forms.RadioButton
+    Friend WithEvents フォルダ変更ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents デフォルトフォルダToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 退避フォルダToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RadioButton選択2 As System.Windows.Forms.RadioButton
+    Friend WithEvents AUTO開くToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+
+End Class

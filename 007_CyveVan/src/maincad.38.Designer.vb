@@ -1,0 +1,52 @@
+Partial Class maincad
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Text内壁開口率3 As System.Windows.Forms.TextBox
+    Friend WithEvents Text内壁長3 As System.Windows.Forms.TextBox
+    Friend WithEvents Button内壁重量計算3 As System.Windows.Forms.Button
+    Friend WithEvents Button内壁面積計算3 As System.Windows.Forms.Button
+    Friend WithEvents Text内壁重量3 As System.Windows.Forms.TextBox
+    Friend WithEvents Text内壁面積3 As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox24 As System.Windows.Forms.GroupBox
+    Friend WithEvents Radio内壁仕上32 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio内壁仕上31 As System.Windows.Forms.RadioButton
+    Friend WithEvents Label195 As System.Windows.Forms.Label
+    Friend WithEvents Label196 As System.Windows.Forms.Label
+    Friend WithEvents Check内壁開口面積率3 As System.Windows.Forms.CheckBox
+    Friend WithEvents Group外壁重量3 As System.Windows.Forms.GroupBox
+    Friend WithEvents Text外壁開口面積3 As System.Windows.Forms.TextBox
+    Friend WithEvents Button外壁長計算3 As System.Windows.Forms.Button
+    Friend WithEvents Text外壁採用重量3 As System.Windows.Forms.TextBox
+    Friend WithEvents Label179 As System.Windows.Forms.Label
+    Friend WithEvents Label180 As System.Windows.Forms.Label
+    Friend WithEvents Label181 As System.Windows.Forms.Label
+    Friend WithEvents Label182 As System.Windows.Forms.Label
+    Friend WithEvents Label183 As System.Windows.Forms.Label
+    Friend WithEvents Text外壁仕上重量33 As System.Windows.Forms.TextBox
+    Friend WithEvents Text外壁仕上重量32 As System.Windows.Forms.TextBox
+    Friend WithEvents Label184 As System.Windows.Forms.Label
+    Friend WithEvents Text外壁仕上重量31 As System.Windows.Forms.TextBox
+    Friend WithEvents Text外壁開口率3 As System.Windows.Forms.TextBox
+    Friend WithEvents Text外壁長3 As System.Windows.Forms.TextBox
+    Friend WithEvents Button外壁重量計算3 As System.Windows.Forms.Button
+    Friend WithEvents Button外壁面積計算3 As System.Windows.Forms.Button
+    Friend WithEvents Text外壁重量3 As System.Windows.Forms.TextBox
+    Friend WithEvents Text外壁面積3 As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox25 As System.Windows.Forms.GroupBox
+    Friend WithEvents Radio外壁仕上33 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio外壁仕上32 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio外壁仕上31 As System.Windows.Forms.RadioButton
+    Friend WithEvents Label186 As System.Windows.Forms.Label
+    Friend WithEvents Label187 As System.Windows.Forms.Label
+    Friend WithEvents Check外壁開口面積率3 As System.Windows.Forms.CheckBox
+    Friend WithEvents Group屋根重量3 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox26 As System.Windows.Forms.GroupBox
+    Friend WithEvents Button小屋裏面積計算3 As System.Windows.Forms.Button
+    Friend WithEvents Button小屋裏重量計算3 As System.Windows.Forms.Button
+    Friend WithEvents Text小屋裏面積3 As System.Windows.Forms.TextBox
+    Friend WithEvents Label164 As System.Windows.Forms.Label
+    Friend WithEvents Text小屋裏積載3 As System.Windows.Forms.TextBox
+    Friend WithEvents Label165 As System.Windows.Forms.Label
+    Friend WithEvents Text小屋裏荷重3 As System.Windows.Forms.TextBox
+End Class

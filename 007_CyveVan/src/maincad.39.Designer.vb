@@ -1,0 +1,55 @@
+Partial Class maincad
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Text小屋裏重量3 As System.Windows.Forms.TextBox
+    Friend WithEvents Label166 As System.Windows.Forms.Label
+    Friend WithEvents Label167 As System.Windows.Forms.Label
+    Friend WithEvents Label168 As System.Windows.Forms.Label
+    Friend WithEvents Text屋根採用重量3 As System.Windows.Forms.TextBox
+    Friend WithEvents Text屋根仕上重量31 As System.Windows.Forms.TextBox
+    Friend WithEvents Text屋根勾配係数3 As System.Windows.Forms.TextBox
+    Friend WithEvents Label169 As System.Windows.Forms.Label
+    Friend WithEvents Label170 As System.Windows.Forms.Label
+    Friend WithEvents Label171 As System.Windows.Forms.Label
+    Friend WithEvents Label172 As System.Windows.Forms.Label
+    Friend WithEvents Text屋根仕上重量33 As System.Windows.Forms.TextBox
+    Friend WithEvents Text屋根仕上重量32 As System.Windows.Forms.TextBox
+    Friend WithEvents Label173 As System.Windows.Forms.Label
+    Friend WithEvents Label174 As System.Windows.Forms.Label
+    Friend WithEvents Label175 As System.Windows.Forms.Label
+    Friend WithEvents Label176 As System.Windows.Forms.Label
+    Friend WithEvents Text軒の出係数3 As System.Windows.Forms.TextBox
+    Friend WithEvents Text屋根単位重量3 As System.Windows.Forms.TextBox
+    Friend WithEvents Button屋根単位重量計算3 As System.Windows.Forms.Button
+    Friend WithEvents Button屋根重量計算3 As System.Windows.Forms.Button
+    Friend WithEvents Button屋根面積計算3 As System.Windows.Forms.Button
+    Friend WithEvents Text屋根重量3 As System.Windows.Forms.TextBox
+    Friend WithEvents Text屋根面積3 As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox27 As System.Windows.Forms.GroupBox
+    Friend WithEvents Radio屋根勾配34 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio屋根勾配33 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio屋根勾配32 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio屋根勾配31 As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBox28 As System.Windows.Forms.GroupBox
+    Friend WithEvents Radio軒の出30 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio軒の出34 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio軒の出33 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio軒の出32 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio軒の出31 As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBox29 As System.Windows.Forms.GroupBox
+    Friend WithEvents Radio屋根仕上34 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio屋根仕上33 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio屋根仕上32 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio屋根仕上31 As System.Windows.Forms.RadioButton
+    Friend WithEvents Label177 As System.Windows.Forms.Label
+    Friend WithEvents Label178 As System.Windows.Forms.Label
+    Friend WithEvents Groupバルコニー重量2 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label158 As System.Windows.Forms.Label
+    Friend WithEvents Textバル採用重量2 As System.Windows.Forms.TextBox
+    Friend WithEvents Label159 As System.Windows.Forms.Label
+    Friend WithEvents Label160 As System.Windows.Forms.Label
+    Friend WithEvents Textバル積載2 As System.Windows.Forms.TextBox
+    Friend WithEvents Textバル荷重2 As System.Windows.Forms.TextBox
+    Friend WithEvents Buttonバル床重量計算2 As System.Windows.Forms.Button
+    Friend WithEvents Buttonバル床面積計算2 As System.Windows.Forms.Button
+End Class

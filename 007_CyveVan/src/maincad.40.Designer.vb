@@ -1,0 +1,55 @@
+Partial Class maincad
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Textバル重量2 As System.Windows.Forms.TextBox
+    Friend WithEvents Textバル面積2 As System.Windows.Forms.TextBox
+    Friend WithEvents Label161 As System.Windows.Forms.Label
+    Friend WithEvents Label162 As System.Windows.Forms.Label
+    Friend WithEvents Group床重量2 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox30 As System.Windows.Forms.GroupBox
+    Friend WithEvents Radio床仕上22 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio床仕上21 As System.Windows.Forms.RadioButton
+    Friend WithEvents Label33 As System.Windows.Forms.Label
+    Friend WithEvents Label151 As System.Windows.Forms.Label
+    Friend WithEvents Label152 As System.Windows.Forms.Label
+    Friend WithEvents Label153 As System.Windows.Forms.Label
+    Friend WithEvents Text床仕上重量23 As System.Windows.Forms.TextBox
+    Friend WithEvents Text床仕上重量22 As System.Windows.Forms.TextBox
+    Friend WithEvents Text床仕上重量21 As System.Windows.Forms.TextBox
+    Friend WithEvents Label154 As System.Windows.Forms.Label
+    Friend WithEvents Text床採用重量2 As System.Windows.Forms.TextBox
+    Friend WithEvents Label155 As System.Windows.Forms.Label
+    Friend WithEvents Text床積載荷重2 As System.Windows.Forms.TextBox
+    Friend WithEvents Button床重量計算2 As System.Windows.Forms.Button
+    Friend WithEvents Button床面積計算2 As System.Windows.Forms.Button
+    Friend WithEvents Text床重量2 As System.Windows.Forms.TextBox
+    Friend WithEvents Text床面積2 As System.Windows.Forms.TextBox
+    Friend WithEvents Label156 As System.Windows.Forms.Label
+    Friend WithEvents Label157 As System.Windows.Forms.Label
+    Friend WithEvents Group内壁重量2 As System.Windows.Forms.GroupBox
+    Friend WithEvents Text内壁開口面積2 As System.Windows.Forms.TextBox
+    Friend WithEvents Button内壁長計算2 As System.Windows.Forms.Button
+    Friend WithEvents Text内壁採用重量2 As System.Windows.Forms.TextBox
+    Friend WithEvents Label40 As System.Windows.Forms.Label
+    Friend WithEvents Label41 As System.Windows.Forms.Label
+    Friend WithEvents Label78 As System.Windows.Forms.Label
+    Friend WithEvents Label79 As System.Windows.Forms.Label
+    Friend WithEvents Label88 As System.Windows.Forms.Label
+    Friend WithEvents Text内壁仕上重量23 As System.Windows.Forms.TextBox
+    Friend WithEvents Text内壁仕上重量22 As System.Windows.Forms.TextBox
+    Friend WithEvents Label110 As System.Windows.Forms.Label
+    Friend WithEvents Text内壁仕上重量21 As System.Windows.Forms.TextBox
+    Friend WithEvents Text内壁開口率2 As System.Windows.Forms.TextBox
+    Friend WithEvents Text内壁長2 As System.Windows.Forms.TextBox
+    Friend WithEvents Button内壁重量計算2 As System.Windows.Forms.Button
+    Friend WithEvents Button内壁面積計算2 As System.Windows.Forms.Button
+    Friend WithEvents Text内壁重量2 As System.Windows.Forms.TextBox
+    Friend WithEvents Text内壁面積2 As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox31 As System.Windows.Forms.GroupBox
+    Friend WithEvents Radio内壁仕上22 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio内壁仕上21 As System.Windows.Forms.RadioButton
+    Friend WithEvents Label89 As System.Windows.Forms.Label
+    Friend WithEvents Label111 As System.Windows.Forms.Label
+    Friend WithEvents Check内壁開口面積率2 As System.Windows.Forms.CheckBox
+    Friend WithEvents Group外壁重量2 As System.Windows.Forms.GroupBox
+End Class

@@ -1,0 +1,53 @@
+Partial Class maincad
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Text外壁開口面積2 As System.Windows.Forms.TextBox
+    Friend WithEvents Button外壁長計算2 As System.Windows.Forms.Button
+    Friend WithEvents Text外壁採用重量2 As System.Windows.Forms.TextBox
+    Friend WithEvents Label115 As System.Windows.Forms.Label
+    Friend WithEvents Label116 As System.Windows.Forms.Label
+    Friend WithEvents Label118 As System.Windows.Forms.Label
+    Friend WithEvents Label121 As System.Windows.Forms.Label
+    Friend WithEvents Label122 As System.Windows.Forms.Label
+    Friend WithEvents Text外壁仕上重量23 As System.Windows.Forms.TextBox
+    Friend WithEvents Text外壁仕上重量22 As System.Windows.Forms.TextBox
+    Friend WithEvents Label123 As System.Windows.Forms.Label
+    Friend WithEvents Text外壁仕上重量21 As System.Windows.Forms.TextBox
+    Friend WithEvents Text外壁開口率2 As System.Windows.Forms.TextBox
+    Friend WithEvents Text外壁長2 As System.Windows.Forms.TextBox
+    Friend WithEvents Button外壁重量計算2 As System.Windows.Forms.Button
+    Friend WithEvents Button外壁面積計算2 As System.Windows.Forms.Button
+    Friend WithEvents Text外壁重量2 As System.Windows.Forms.TextBox
+    Friend WithEvents Text外壁面積2 As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox32 As System.Windows.Forms.GroupBox
+    Friend WithEvents Radio外壁仕上23 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio外壁仕上22 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio外壁仕上21 As System.Windows.Forms.RadioButton
+    Friend WithEvents Label124 As System.Windows.Forms.Label
+    Friend WithEvents Label125 As System.Windows.Forms.Label
+    Friend WithEvents Check外壁開口面積率2 As System.Windows.Forms.CheckBox
+    Friend WithEvents Group屋根重量2 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label135 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox53 As System.Windows.Forms.GroupBox
+    Friend WithEvents Button小屋裏面積計算2 As System.Windows.Forms.Button
+    Friend WithEvents Button小屋裏重量計算2 As System.Windows.Forms.Button
+    Friend WithEvents Text小屋裏面積2 As System.Windows.Forms.TextBox
+    Friend WithEvents Label136 As System.Windows.Forms.Label
+    Friend WithEvents Text小屋裏積載2 As System.Windows.Forms.TextBox
+    Friend WithEvents Label137 As System.Windows.Forms.Label
+    Friend WithEvents Text小屋裏荷重2 As System.Windows.Forms.TextBox
+    Friend WithEvents Text小屋裏重量2 As System.Windows.Forms.TextBox
+    Friend WithEvents Label138 As System.Windows.Forms.Label
+    Friend WithEvents Label139 As System.Windows.Forms.Label
+    Friend WithEvents Label140 As System.Windows.Forms.Label
+    Friend WithEvents Text屋根採用重量2 As System.Windows.Forms.TextBox
+    Friend WithEvents Text屋根仕上重量21 As System.Windows.Forms.TextBox
+    Friend WithEvents Text屋根勾配係数2 As System.Windows.Forms.TextBox
+    Friend WithEvents Label141 As System.Windows.Forms.Label
+    Friend WithEvents Label142 As System.Windows.Forms.Label
+    Friend WithEvents Label143 As System.Windows.Forms.Label
+    Friend WithEvents Label144 As System.Windows.Forms.Label
+    Friend WithEvents Text屋根仕上重量23 As System.Windows.Forms.TextBox
+    Friend WithEvents Text屋根仕上重量22 As System.Windows.Forms.TextBox
+    Friend WithEvents Label145 As System.Windows.Forms.Label
+End Class

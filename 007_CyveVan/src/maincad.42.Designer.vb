@@ -1,0 +1,57 @@
+Partial Class maincad
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Label146 As System.Windows.Forms.Label
+    Friend WithEvents Label147 As System.Windows.Forms.Label
+    Friend WithEvents Label148 As System.Windows.Forms.Label
+    Friend WithEvents Text軒の出係数2 As System.Windows.Forms.TextBox
+    Friend WithEvents Text屋根単位重量2 As System.Windows.Forms.TextBox
+    Friend WithEvents Button屋根単位重量計算2 As System.Windows.Forms.Button
+    Friend WithEvents Button屋根重量計算2 As System.Windows.Forms.Button
+    Friend WithEvents Button屋根面積計算2 As System.Windows.Forms.Button
+    Friend WithEvents Text屋根重量2 As System.Windows.Forms.TextBox
+    Friend WithEvents Text屋根面積2 As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox56 As System.Windows.Forms.GroupBox
+    Friend WithEvents Radio屋根勾配24 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio屋根勾配23 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio屋根勾配22 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio屋根勾配21 As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBox57 As System.Windows.Forms.GroupBox
+    Friend WithEvents Radio軒の出20 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio軒の出24 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio軒の出23 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio軒の出22 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio軒の出21 As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBox58 As System.Windows.Forms.GroupBox
+    Friend WithEvents Radio屋根仕上24 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio屋根仕上23 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio屋根仕上22 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio屋根仕上21 As System.Windows.Forms.RadioButton
+    Friend WithEvents Label149 As System.Windows.Forms.Label
+    Friend WithEvents Label150 As System.Windows.Forms.Label
+    Friend WithEvents Groupバルコニー重量1 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label163 As System.Windows.Forms.Label
+    Friend WithEvents Textバル採用重量1 As System.Windows.Forms.TextBox
+    Friend WithEvents Label216 As System.Windows.Forms.Label
+    Friend WithEvents Label217 As System.Windows.Forms.Label
+    Friend WithEvents Textバル積載1 As System.Windows.Forms.TextBox
+    Friend WithEvents Textバル荷重1 As System.Windows.Forms.TextBox
+    Friend WithEvents Buttonバル床重量計算1 As System.Windows.Forms.Button
+    Friend WithEvents Buttonバル床面積計算1 As System.Windows.Forms.Button
+    Friend WithEvents Textバル重量1 As System.Windows.Forms.TextBox
+    Friend WithEvents Textバル面積1 As System.Windows.Forms.TextBox
+    Friend WithEvents Label223 As System.Windows.Forms.Label
+    Friend WithEvents Label224 As System.Windows.Forms.Label
+    Friend WithEvents Group床重量1 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox59 As System.Windows.Forms.GroupBox
+    Friend WithEvents Radio床仕上12 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio床仕上11 As System.Windows.Forms.RadioButton
+    Friend WithEvents Label227 As System.Windows.Forms.Label
+    Friend WithEvents Label228 As System.Windows.Forms.Label
+    Friend WithEvents Label229 As System.Windows.Forms.Label
+    Friend WithEvents Label230 As System.Windows.Forms.Label
+    Friend WithEvents Text床仕上重量13 As System.Windows.Forms.TextBox
+    Friend WithEvents Text床仕上重量12 As System.Windows.Forms.TextBox
+    Friend WithEvents Text床仕上重量11 As System.Windows.Forms.TextBox
+    Friend WithEvents Label231 As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,53 @@
+Partial Class maincad
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Text外壁長1 As System.Windows.Forms.TextBox
+    Friend WithEvents Button外壁重量計算1 As System.Windows.Forms.Button
+    Friend WithEvents Button外壁面積計算1 As System.Windows.Forms.Button
+    Friend WithEvents Text外壁重量1 As System.Windows.Forms.TextBox
+    Friend WithEvents Text外壁面積1 As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox61 As System.Windows.Forms.GroupBox
+    Friend WithEvents Radio外壁仕上13 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio外壁仕上12 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio外壁仕上11 As System.Windows.Forms.RadioButton
+    Friend WithEvents Label265 As System.Windows.Forms.Label
+    Friend WithEvents Label266 As System.Windows.Forms.Label
+    Friend WithEvents Check外壁開口面積率1 As System.Windows.Forms.CheckBox
+    Friend WithEvents Group屋根重量1 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label267 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox62 As System.Windows.Forms.GroupBox
+    Friend WithEvents Button小屋裏面積計算1 As System.Windows.Forms.Button
+    Friend WithEvents Button小屋裏重量計算1 As System.Windows.Forms.Button
+    Friend WithEvents Text小屋裏面積1 As System.Windows.Forms.TextBox
+    Friend WithEvents Label268 As System.Windows.Forms.Label
+    Friend WithEvents Text小屋裏積載1 As System.Windows.Forms.TextBox
+    Friend WithEvents Label269 As System.Windows.Forms.Label
+    Friend WithEvents Text小屋裏荷重1 As System.Windows.Forms.TextBox
+    Friend WithEvents Text小屋裏重量1 As System.Windows.Forms.TextBox
+    Friend WithEvents Label270 As System.Windows.Forms.Label
+    Friend WithEvents Label271 As System.Windows.Forms.Label
+    Friend WithEvents Label272 As System.Windows.Forms.Label
+    Friend WithEvents Text屋根採用重量1 As System.Windows.Forms.TextBox
+    Friend WithEvents Text屋根仕上重量11 As System.Windows.Forms.TextBox
+    Friend WithEvents Text屋根勾配係数1 As System.Windows.Forms.TextBox
+    Friend WithEvents Label273 As System.Windows.Forms.Label
+    Friend WithEvents Label274 As System.Windows.Forms.Label
+    Friend WithEvents Label275 As System.Windows.Forms.Label
+    Friend WithEvents Label276 As System.Windows.Forms.Label
+    Friend WithEvents Text屋根仕上重量13 As System.Windows.Forms.TextBox
+    Friend WithEvents Text屋根仕上重量12 As System.Windows.Forms.TextBox
+    Friend WithEvents Label277 As System.Windows.Forms.Label
+    Friend WithEvents Label278 As System.Windows.Forms.Label
+    Friend WithEvents Label279 As System.Windows.Forms.Label
+    Friend WithEvents Label280 As System.Windows.Forms.Label
+    Friend WithEvents Text軒の出係数1 As System.Windows.Forms.TextBox
+    Friend WithEvents Text屋根単位重量1 As System.Windows.Forms.TextBox
+    Friend WithEvents Button屋根単位重量計算1 As System.Windows.Forms.Button
+    Friend WithEvents Button屋根重量計算1 As System.Windows.Forms.Button
+    Friend WithEvents Button屋根面積計算1 As System.Windows.Forms.Button
+    Friend WithEvents Text屋根重量1 As System.Windows.Forms.TextBox
+    Friend WithEvents Text屋根面積1 As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox63 As System.Windows.Forms.GroupBox
+    Friend WithEvents Radio屋根勾配14 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio屋根勾配13 As System.Windows.Forms.RadioButton
+End Class

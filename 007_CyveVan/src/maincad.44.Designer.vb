@@ -1,0 +1,51 @@
+Partial Class maincad
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Radio屋根勾配12 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio屋根勾配11 As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBox64 As System.Windows.Forms.GroupBox
+    Friend WithEvents Radio軒の出10 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio軒の出14 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio軒の出13 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio軒の出12 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio軒の出11 As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBox65 As System.Windows.Forms.GroupBox
+    Friend WithEvents Radio屋根仕上14 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio屋根仕上13 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio屋根仕上12 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio屋根仕上11 As System.Windows.Forms.RadioButton
+    Friend WithEvents Label281 As System.Windows.Forms.Label
+    Friend WithEvents Label282 As System.Windows.Forms.Label
+    Friend WithEvents Group制震金具 As System.Windows.Forms.GroupBox
+    Friend WithEvents Button制震読込 As System.Windows.Forms.Button
+    Friend WithEvents Button制震登録 As System.Windows.Forms.Button
+    Friend WithEvents Label制震02 As System.Windows.Forms.Label
+    Friend WithEvents Label制震05 As System.Windows.Forms.Label
+    Friend WithEvents Label制震04 As System.Windows.Forms.Label
+    Friend WithEvents Label制震03 As System.Windows.Forms.Label
+    Friend WithEvents Label制震01 As System.Windows.Forms.Label
+    Friend WithEvents Text制震壁量２ As System.Windows.Forms.TextBox
+    Friend WithEvents Text制震壁量１ As System.Windows.Forms.TextBox
+    Friend WithEvents Text制震金具名 As System.Windows.Forms.TextBox
+    Friend WithEvents Check制震使用 As System.Windows.Forms.CheckBox
+    Friend WithEvents Groupベタ基礎概算必要地耐力 As System.Windows.Forms.GroupBox
+    Friend WithEvents Group布基礎概算 As System.Windows.Forms.GroupBox
+    Friend WithEvents Text布必要地耐力その他 As System.Windows.Forms.TextBox
+    Friend WithEvents Label283 As System.Windows.Forms.Label
+    Friend WithEvents Text布必要地耐力平家 As System.Windows.Forms.TextBox
+    Friend WithEvents Text布地耐力その他長 As System.Windows.Forms.TextBox
+    Friend WithEvents Label284 As System.Windows.Forms.Label
+    Friend WithEvents Text布地耐力平家長 As System.Windows.Forms.TextBox
+    Friend WithEvents Label285 As System.Windows.Forms.Label
+    Friend WithEvents Text布地耐力その他重 As System.Windows.Forms.TextBox
+    Friend WithEvents Label286 As System.Windows.Forms.Label
+    Friend WithEvents Text布地耐力平家重 As System.Windows.Forms.TextBox
+    Friend WithEvents Check布基礎概算 As System.Windows.Forms.CheckBox
+    Friend WithEvents Button布地耐力算定 As System.Windows.Forms.Button
+    Friend WithEvents Text布地耐力その他均 As System.Windows.Forms.TextBox
+    Friend WithEvents Label287 As System.Windows.Forms.Label
+    Friend WithEvents Label288 As System.Windows.Forms.Label
+    Friend WithEvents Text布地耐力平家均 As System.Windows.Forms.TextBox
+    Friend WithEvents Groupベタ基礎概算 As System.Windows.Forms.GroupBox
+    Friend WithEvents Button地耐力算定 As System.Windows.Forms.Button
+End Class

@@ -1,0 +1,50 @@
+Partial Class zokuseihensyu
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Text合成ゾーン３床倍 As System.Windows.Forms.TextBox
+    Friend WithEvents Text合成ゾーン３種類 As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox26 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label38 As System.Windows.Forms.Label
+    Friend WithEvents Label39 As System.Windows.Forms.Label
+    Friend WithEvents Label40 As System.Windows.Forms.Label
+    Friend WithEvents Label41 As System.Windows.Forms.Label
+    Friend WithEvents Text合成ゾーン２床量 As System.Windows.Forms.TextBox
+    Friend WithEvents Text合成ゾーン２距離 As System.Windows.Forms.TextBox
+    Friend WithEvents Text合成ゾーン２床倍 As System.Windows.Forms.TextBox
+    Friend WithEvents Text合成ゾーン２種類 As System.Windows.Forms.TextBox
+    Friend WithEvents Label37 As System.Windows.Forms.Label
+    Friend WithEvents Label36 As System.Windows.Forms.Label
+    Friend WithEvents Label35 As System.Windows.Forms.Label
+    Friend WithEvents Label34 As System.Windows.Forms.Label
+    Friend WithEvents Text合成ゾーン１床量 As System.Windows.Forms.TextBox
+    Friend WithEvents Text合成ゾーン１距離 As System.Windows.Forms.TextBox
+    Friend WithEvents Text合成ゾーン１床倍 As System.Windows.Forms.TextBox
+    Friend WithEvents Text合成ゾーン１種類 As System.Windows.Forms.TextBox
+    Friend WithEvents Button設定 As System.Windows.Forms.Button
+    Friend WithEvents Button終了 As System.Windows.Forms.Button
+    Friend WithEvents Button呼出 As System.Windows.Forms.Button
+    Friend WithEvents Button合成 As System.Windows.Forms.Button
+    Friend WithEvents Button転写 As System.Windows.Forms.Button
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents Timer1 As System.Windows.Forms.Timer
+    Friend WithEvents Text区画名称 As System.Windows.Forms.TextBox
+    Friend WithEvents Radio面材４５ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio面材４４ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio面材４３ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio面材４２ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio面材４１ As System.Windows.Forms.RadioButton
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Group胴差し柱接合 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents Label出隅１ As System.Windows.Forms.Label
+    Friend WithEvents Label出隅２ As System.Windows.Forms.Label
+    Friend WithEvents RadioT3 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioT2 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioT1 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radioなし As System.Windows.Forms.RadioButton
+    Friend WithEvents Group布基礎仕様 As System.Windows.Forms.GroupBox
+    Friend WithEvents Radio布２階建以上 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio布平家部 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio布算定無し As System.Windows.Forms.RadioButton
+End Class

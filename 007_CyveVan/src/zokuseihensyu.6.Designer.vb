@@ -1,0 +1,57 @@
+Partial Class zokuseihensyu
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Group壁倍率 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
+    Friend WithEvents RadioButton特殊T As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton特殊S As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton特殊R As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton特殊Q As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton特殊P As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton特殊O As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton特殊N As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton特殊M As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton特殊L As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton特殊K As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton特殊J As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton特殊I As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton特殊H As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton特殊G As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton特殊F As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton特殊E As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton特殊D As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton特殊C As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton特殊B As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton特殊A As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton特殊壁 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton壁50 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton壁45 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton壁40 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton壁35 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton壁30 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton壁25 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton壁20 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton壁15 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton壁10 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton壁05 As System.Windows.Forms.RadioButton
+    Friend WithEvents Group基準点 As System.Windows.Forms.GroupBox
+    Friend WithEvents Group大きさ As System.Windows.Forms.GroupBox
+    Friend WithEvents Group基準座標 As System.Windows.Forms.GroupBox
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents Radio基準ＲＤ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio基準ＣＤ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio基準ＬＤ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio基準ＲＭ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio基準ＣＭ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio基準ＬＭ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio基準ＲＵ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio基準ＣＵ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio基準ＬＵ As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButtonＸ方向 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButtonＹ方向 As System.Windows.Forms.RadioButton
+    Friend WithEvents Button6 As System.Windows.Forms.Button
+    Friend WithEvents Button3 As System.Windows.Forms.Button
+    Friend WithEvents Button5 As System.Windows.Forms.Button
+    Friend WithEvents Button2 As System.Windows.Forms.Button
+End Class

@@ -1,0 +1,62 @@
+Partial Class zokuseihensyu
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Label金符16 As System.Windows.Forms.Label
+    Friend WithEvents Label金符14 As System.Windows.Forms.Label
+    Friend WithEvents Label金符10 As System.Windows.Forms.Label
+    Friend WithEvents Label金符065 As System.Windows.Forms.Label
+    Friend WithEvents Label金符00 As System.Windows.Forms.Label
+    Friend WithEvents Label92 As System.Windows.Forms.Label
+    Friend WithEvents Radio火打木３ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio火打木２ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio火打木１ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio火打金３ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio火打金２ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio火打金１ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio面材０ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio面材２０ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio面材１９ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio面材１８ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio面材１７ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio面材１６ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio面材１５ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio面材１４ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio面材１３ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio面材１２ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio面材１１ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio面材１０ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio面材９ As System.Windows.Forms.RadioButton
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents Radio面材７ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio面材６ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio面材５ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio面材４ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio面材３ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio面材２ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio面材８ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio面材１ As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBox25 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents Label33 As System.Windows.Forms.Label
+    Friend WithEvents Text火打Ｙオフセット As System.Windows.Forms.TextBox
+    Friend WithEvents Text火打Ｘオフセット As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox31 As System.Windows.Forms.GroupBox
+    Friend WithEvents CheckBox3 As System.Windows.Forms.CheckBox
+    Friend WithEvents Label67 As System.Windows.Forms.Label
+    Friend WithEvents Label71 As System.Windows.Forms.Label
+    Friend WithEvents Label72 As System.Windows.Forms.Label
+    Friend WithEvents Textゾーン２補正距離 As System.Windows.Forms.TextBox
+    Friend WithEvents Textゾーン２補正床倍 As System.Windows.Forms.TextBox
+    Friend WithEvents Textゾーン２補正種類 As System.Windows.Forms.TextBox
+    Friend WithEvents Label最短距離 As System.Windows.Forms.Label
+    Friend WithEvents Label区画線間距離 As System.Windows.Forms.Label
+    Friend WithEvents Label63 As System.Windows.Forms.Label
+    Friend WithEvents Label62 As System.Windows.Forms.Label
+    Friend WithEvents Label61 As System.Windows.Forms.Label
+    Friend WithEvents Label60 As System.Windows.Forms.Label
+    Friend WithEvents Label59 As System.Windows.Forms.Label
+    Friend WithEvents Label58 As System.Windows.Forms.Label
+    Friend WithEvents Text最短距離２ As System.Windows.Forms.TextBox
+
+End Class

@@ -1,0 +1,4 @@
+Partial Class KukiMain
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,4 @@
+Partial Class NetuMain
+    Inherits System.Windows.Forms.Form
+
+End Class

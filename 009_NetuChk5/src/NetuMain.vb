@@ -1,0 +1,4 @@
+Partial Public Class NetuMain
+    Inherits System.Windows.Forms.Form
+
+End Class
