@@ -450,7 +450,9 @@ Public Class KoreiMain
         Else
             ' This drops the extension so the dialog suggests the base name, so "house.ekbn"
             ' becomes "house".
-            FileName = Microsoft.VisualBasic.Left(FileName, InStr(FileName, ".") - 1)
+            If InStr(FileName, ".") > 0 Then
+                FileName = Microsoft.VisualBasic.Left(FileName, InStr(FileName, ".") - 1)
+            End If
             SaveFileDialog1.FileName = FileName
         End If
 

@@ -377,13 +377,18 @@ Partial Public Class insatu
 
     Private Sub PrintPreviewDialog1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles PrintPreviewDialog1.Load
         ' In the trial version, the preview's own print button is found by its control names and
-        ' disabled. If the tool strip is not found under that name, nothing is disabled.
+        ' disabled. Where the dialog has no tool strip of that name (Mono), the first button of its
+        ' tool bar, the print button, is disabled.
         If YukoKigenChk2 = True Then
         Else
 
             Dim previewToolStrip As ToolStrip = TryCast(Me.PrintPreviewDialog1.Controls("toolStrip1"), ToolStrip)
             If previewToolStrip IsNot Nothing Then
                 previewToolStrip.Items("printToolStripButton").Enabled = False
+            Else
+                For Each previewToolBar As ToolBar In Me.PrintPreviewDialog1.Controls.OfType(Of ToolBar)()
+                    previewToolBar.Buttons(0).Enabled = False
+                Next
             End If
         End If
     End Sub
