@@ -86,7 +86,8 @@ Partial Public Class insatu
 
     End Sub
 
-    Private Sub プリンター選択_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Comboプリンター.TextChanged
+    ' Mono raises no TextChanged when a drop-down list's choice changes, so SelectedIndexChanged runs it too.
+    Private Sub プリンター選択_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Comboプリンター.TextChanged, Comboプリンター.SelectedIndexChanged
         Dim i As Integer
         Dim X As System.Drawing.Printing.PaperSource
         Dim PrinterName As String

@@ -184,9 +184,9 @@ Public Class KasaiMain
         ff(8) = Komoku(10)
         ff(9) = Komoku(11)
 
-        KantiTokyu = Val(ff(21))
-        KaikoTokyu = Val(ff(22))
-        GaihekiTokyu = Val(ff(23))
+        ff(21) = KantiTokyu
+        ff(22) = KaikoTokyu
+        ff(23) = GaihekiTokyu
 
         ff(60) = Radio感知等級１.Checked
         ff(61) = Radio感知等級２.Checked

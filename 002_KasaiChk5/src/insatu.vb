@@ -51,10 +51,11 @@ Public Class insatu
         End If
 
         If DATEinsatuCHK = 1 Then
+            Dim 記録日付 As Integer = DATEinsatu
             Check日付印刷.Checked = True
-            If DATEinsatu = 0 Then
+            If 記録日付 = 0 Then
                 Radio日時.Checked = True
-            ElseIf DATEinsatu = 1 Then
+            ElseIf 記録日付 = 1 Then
                 Radio日付.Checked = True
             End If
         Else
@@ -630,12 +631,16 @@ Public Class insatu
         If YukoKigenChk2 Then Exit Sub
 
         Dim ToolStrip As System.Windows.Forms.ToolStrip
-        ' The lookup relies on the internal control names of PrintPreviewDialog's toolbar. If
-        ' "toolStrip1" is not found, TryCast gives Nothing and nothing is disabled.
+        ' The lookup relies on the internal control names of PrintPreviewDialog's toolbar. Where
+        ' "toolStrip1" is not found (Mono), the first button of its tool bar, the print button, is disabled.
         ToolStrip = TryCast(Me.PrintPreviewDialog1.Controls.Item("toolStrip1"), System.Windows.Forms.ToolStrip)
         If Not ToolStrip Is Nothing Then
             '印刷ボタンを無効にします
             ToolStrip.Items.Item("printToolStripButton").Enabled = False
+        Else
+            For Each previewToolBar As ToolBar In Me.PrintPreviewDialog1.Controls.OfType(Of ToolBar)()
+                previewToolBar.Buttons(0).Enabled = False
+            Next
         End If
 
 
@@ -1116,19 +1121,31 @@ Public Class insatu
     End Sub
 
     Private Sub KeisanBordHyoKaikoTokyu2(ByVal g As Graphics)
+        Dim p As New Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))
+        p.Width = 0.1
+        Dim fnt As New Font(InsatuFont, 9, FontStyle.Regular)
+        Dim sizef = g.MeasureString("*", fnt, 1000, New StringFormat)
 
         InjiTop = InjiTop + 5
         W = "耐火等級（開口部）　等級２"
+        g.DrawString(W, fnt, Brushes.Black, PLeft + 10, InjiTop - (sizef.Height / 2))
         InjiTop = InjiTop + 4
 
         InjiWW1 = InjiTop
+        g.DrawLine(p, PLeft, InjiTop, PLeft + 180, InjiTop)
         InjiTop = InjiTop + 3.5
 
         W = "・等級２とするには、延焼のおそれのある部分にある外壁の開口部全てに耐火時間２０分以上のもの（乙種防火戸）を使"
+        g.DrawString(W, fnt, Brushes.Black, PLeft + 2, InjiTop - (sizef.Height / 2))
         InjiTop = InjiTop + 4
 
         W = "　用すること。"
+        g.DrawString(W, fnt, Brushes.Black, PLeft + 2, InjiTop - (sizef.Height / 2))
         InjiTop = InjiTop + 3.5
+        g.DrawLine(p, PLeft, InjiTop, PLeft + 180, InjiTop)
+
+        g.DrawLine(p, PLeft, InjiWW1, PLeft, InjiTop)
+        g.DrawLine(p, PLeft + 180, InjiWW1, PLeft + 180, InjiTop)
 
     End Sub
 

@@ -49,12 +49,13 @@ Partial Public Class insatu
 
         '日付印刷スイッチの読込み
         If DATEinsatuCHK = 1 Then
+            Dim 記録日付 As Integer = DATEinsatu
             Check日付印刷.Checked = True
             ' 0 selects date and time and 1 selects date only. Any other value leaves both radios
             ' unchecked.
-            If DATEinsatu = 0 Then
+            If 記録日付 = 0 Then
                 Radio日時.Checked = True
-            ElseIf DATEinsatu = 1 Then
+            ElseIf 記録日付 = 1 Then
                 Radio日付.Checked = True
             End If
         Else

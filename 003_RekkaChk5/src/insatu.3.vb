@@ -171,11 +171,15 @@ Partial Public Class insatu
         If YukoKigenChk2 = True Then
         Else
             ' Trial copy: the preview's own print button is found by its internal control names
-            ' and disabled. TryCast gives Nothing if the toolbar is not found, and then the step
-            ' is skipped.
+            ' and disabled. Where the dialog has no tool strip of that name (Mono), the first
+            ' button of its tool bar, the print button, is disabled.
             Dim PreviewToolStrip As ToolStrip = TryCast(PrintPreviewDialog1.Controls("toolStrip1"), ToolStrip)
             If PreviewToolStrip IsNot Nothing Then
                 PreviewToolStrip.Items("printToolStripButton").Enabled = False
+            Else
+                For Each previewToolBar As ToolBar In Me.PrintPreviewDialog1.Controls.OfType(Of ToolBar)()
+                    previewToolBar.Buttons(0).Enabled = False
+                Next
             End If
         End If
     End Sub

@@ -509,7 +509,9 @@ Public Class OtoMain
         Else
             ' This keeps the text before the first ".". For example, "plan.v2.okbn" becomes
             ' "plan".
-            FileName = Strings.Left(FileName, InStr(FileName, ".") - 1)
+            If InStr(FileName, ".") > 0 Then
+                FileName = Strings.Left(FileName, InStr(FileName, ".") - 1)
+            End If
             SaveFileDialog1.FileName = FileName
         End If
         Answer = SaveFileDialog1.ShowDialog

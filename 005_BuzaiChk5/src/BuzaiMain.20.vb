@@ -190,9 +190,9 @@ Partial Public Class BuzaiMain
         KoyahariKikaku = Komokui(41) : NokigetaKikaku = Komokui(42)
         DosasiKikaku = Komokui(43)
         '-------------  選択肢データ ----------------------------------
+        Radio建物立地一般.Checked = Komokui(85) : Radio建物立地多雪.Checked = Komokui(86)
         Radio建物立地平家.Checked = Komokui(80) : Radio建物立地２階.Checked = Komokui(81)
 
-        Radio建物立地一般.Checked = Komokui(85) : Radio建物立地多雪.Checked = Komokui(86)
         Radio建物立地重建物.Checked = Komokui(90) : Radio建物立地軽建物.Checked = Komokui(91)
         Radio建物立地等級１.Checked = Komokui(95) : Radio建物立地等級２.Checked = Komokui(96)
 
@@ -270,9 +270,7 @@ Partial Public Class BuzaiMain
 
             Check床大梁２７３０.Text = "2.730 m" : Check床大梁３６４０.Text = "3.640 m"
             Check床大梁４５５０.Text = "4.550 m"
-            ' KisoKankaku is set to the first spacing option's value, whichever spacing button is
-            ' selected.
-            KihonSunpo = 91 : KisoKankaku = "2.73m"
+            KihonSunpo = 91 : Radio基礎間隔_CheckedChanged(sender, e)
 
         ElseIf RadioＭ１００.Checked Then
             Radio基礎間隔２７３.Text = "３．００ｍ以内" : Radio基礎間隔３６４.Text = "４．００ｍ以内"
@@ -283,7 +281,7 @@ Partial Public Class BuzaiMain
 
             Check床大梁２７３０.Text = "3.000 m" : Check床大梁３６４０.Text = "4.000 m"
             Check床大梁４５５０.Text = "5.000 m"
-            KihonSunpo = 100 : KisoKankaku = "3.00m"
+            KihonSunpo = 100 : Radio基礎間隔_CheckedChanged(sender, e)
         End If
 
 

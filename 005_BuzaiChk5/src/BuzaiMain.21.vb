@@ -264,8 +264,7 @@ Partial Public Class BuzaiMain
 
     Private Sub Radio基礎間隔_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Radio基礎間隔２７３.CheckedChanged, Radio基礎間隔３６４.CheckedChanged, Radio基礎間隔４５５.CheckedChanged
         ' With KihonSunpo 91 the spans are 3, 4 or 5 modules of 0.91m (3 × 0.91 = 2.73). Otherwise
-        ' 1.00m modules are used: 3.00, 4.00 or 5.00. Changing KihonSunpo alone does not recompute
-        ' this.
+        ' 1.00m modules are used: 3.00, 4.00 or 5.00. The module handler calls this as well.
         If Radio基礎間隔２７３.Checked = True Then
             If KihonSunpo = 91 Then
                 KisoKankaku = "2.73m"

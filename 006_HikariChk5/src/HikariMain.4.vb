@@ -88,7 +88,7 @@ Partial Public Class HikariMain
                 ' aaa needs at least 1001 elements, since the clear loop writes up to index 1000.
                 ix = 0
                 For i = 0 To 1000
-                    aaa(i) = ""
+                    aaa(i) = Nothing
                 Next i
                 ' A row counts as empty only when all five fields are blank or zero. Kept rows are
                 ' packed in order into aaa with a stride of 10, row n at n*10 to n*10+4, and then

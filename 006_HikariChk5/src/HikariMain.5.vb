@@ -100,7 +100,7 @@ Partial Public Class HikariMain
                 ' Clearing the whole buffer first means every row after the last kept row comes
                 ' back blank.
                 For row = 0 To 1000
-                    aaa(row) = ""
+                    aaa(row) = Nothing
                 Next
                 'データーをaaaへ
                 For row = 1 To 99

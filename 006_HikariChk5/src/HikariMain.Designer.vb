@@ -591,6 +591,7 @@ Partial Class HikariMain
         Me.Button床面積削除.Name = "Button床面積削除"
         Me.Button床面積削除.Size = New System.Drawing.Size(69, 46)
         Me.Button床面積削除.TabIndex = 44
+        Me.Button床面積削除.Tag = "2"
         Me.Button床面積削除.Text = "削　除"
         Me.Button床面積削除.UseVisualStyleBackColor = True
         '

@@ -86,10 +86,11 @@ Public Class insatu
 
         ' DATEinsatu is 0 for date and time, 1 for date only, 99 for no stamp.
         If DATEinsatuCHK = 1 Then
+            Dim 記録日付 As Integer = DATEinsatu
             Check日付印刷.Checked = True
-            If DATEinsatu = 0 Then
+            If 記録日付 = 0 Then
                 Radio日時.Checked = True
-            ElseIf DATEinsatu = 1 Then
+            ElseIf 記録日付 = 1 Then
                 Radio日付.Checked = True
             End If
         Else
@@ -664,18 +665,23 @@ Public Class insatu
     Private Sub PrintPreviewDialog1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintPreviewDialog1.Load
 
         ' When YukoKigenChk2 is True nothing is changed. Otherwise the preview's print button is
-        ' disabled, so trial copies can only be viewed.
+        ' disabled, so trial copies can only be viewed. Where the dialog has no tool strip of that
+        ' name (Mono), the first button of its tool bar, the print button, is disabled.
         If YukoKigenChk2 = True Then
             Exit Sub
         End If
         Dim pCtrl As ToolStrip
 
         ' The controls are looked up by name inside PrintPreviewDialog. TryCast gives Nothing when
-        ' no ToolStrip has that name, and the disabling step is then skipped.
+        ' no ToolStrip has that name.
         pCtrl = TryCast(PrintPreviewDialog1.Controls.Item("toolStrip1"), ToolStrip)
 
         If Not (pCtrl Is Nothing) Then
             pCtrl.Items.Item("printToolStripButton").Enabled = False
+        Else
+            For Each previewToolBar As ToolBar In Me.PrintPreviewDialog1.Controls.OfType(Of ToolBar)()
+                previewToolBar.Buttons(0).Enabled = False
+            Next
         End If
     End Sub
 

@@ -399,7 +399,7 @@ Partial Public Class maincad
                     moji1 = "□ Bal"
                 ElseIf YukaSyuturyokuData2(i, 5) = 2 And moji2 <> "Bal" Then
                     If Len(moji2) > 3 Then
-                        moji1 = "□ " & Left(moji2, 3)
+                        moji1 = "□ " & Strings.Left(moji2, 3)
                     Else
                         moji1 = "□ " & moji2
                     End If
@@ -413,7 +413,7 @@ Partial Public Class maincad
                     End If
                 Else
                     If Len(moji2) > 3 Then
-                        moji1 = "⊿ " & Left(moji2, 3)
+                        moji1 = "⊿ " & Strings.Left(moji2, 3)
                     Else
                         moji1 = "⊿ " & moji2
                     End If
@@ -424,7 +424,7 @@ Partial Public Class maincad
                     moji1 = "□ Bal"
                 ElseIf YukaSyuturyokuData3(i, 5) = 2 And moji2 <> "Bal" Then
                     If Len(moji2) > 3 Then
-                        moji1 = "□ " & Left(moji2, 3)
+                        moji1 = "□ " & Strings.Left(moji2, 3)
                     Else
                         moji1 = "□ " & moji2
                     End If
@@ -436,7 +436,7 @@ Partial Public Class maincad
                     End If
                 Else
                     If Len(moji2) > 3 Then
-                        moji1 = "⊿ " & Left(moji2, 3)
+                        moji1 = "⊿ " & Strings.Left(moji2, 3)
                     Else
                         moji1 = "⊿ " & moji2
                     End If

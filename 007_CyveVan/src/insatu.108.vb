@@ -239,11 +239,11 @@ Partial Public Class insatu
 
                 ' The "*" and "@" prefixes are removed from the printed symbol unless the matching
                 ' print option is on.
-                If FugoPrn1Chk = 0 And Left(W, 1) = "*" Then
+                If FugoPrn1Chk = 0 And Strings.Left(W, 1) = "*" Then
                     W = Mid(W, 2)
                 End If
 
-                If FugoPrn2Chk = 0 And Left(W, 1) = "@" Then
+                If FugoPrn2Chk = 0 And Strings.Left(W, 1) = "@" Then
                     W = Mid(W, 2)
                 End If
 
@@ -276,7 +276,7 @@ Partial Public Class insatu
 
                             W = ""
 
-                        ElseIf Left(Hyo3Kekka1(I + 2, J + 2), 1) = "*" Then
+                        ElseIf Strings.Left(Hyo3Kekka1(I + 2, J + 2), 1) = "*" Then
                             W = ""
 
                         Else
@@ -288,7 +288,7 @@ Partial Public Class insatu
 
                             W = ""
 
-                        ElseIf Left(Hyo3Kekka2(I + 2, J + 2), 1) = "*" Then
+                        ElseIf Strings.Left(Hyo3Kekka2(I + 2, J + 2), 1) = "*" Then
                             W = ""
 
                         Else

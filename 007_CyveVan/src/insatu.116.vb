@@ -38,9 +38,9 @@ Partial Public Class insatu
         If PTypeChk <> 1 Then
             ' If any of the three helper programs sits beside the application, the work-file route
             ' is used. Otherwise the registry route is used.
-            If Dir(My.Application.StartupPath & "\Ka5HspCk2.exe", FileAttribute.Normal) <> "" Or
-                    Dir(My.Application.StartupPath & "\Ka5HspCk1.exe", FileAttribute.Normal) <> "" Or
-                    Dir(My.Application.StartupPath & "\Ka5HspCk3.exe", FileAttribute.Normal) <> "" Then
+            If Dir(Application.StartupPath & "\Ka5HspCk2.exe", FileAttribute.Normal) <> "" Or
+                    Dir(Application.StartupPath & "\Ka5HspCk1.exe", FileAttribute.Normal) <> "" Or
+                    Dir(Application.StartupPath & "\Ka5HspCk3.exe", FileAttribute.Normal) <> "" Then
 
                 ' The work file is read as three lines in fixed order: product name, USBID, date.
                 ' Reading fewer lines would shift the fields.
@@ -168,9 +168,9 @@ ChkEnd3:
             ' The first code group is checked a second time by the same route as above, but the
             ' registry path ends in PasswordCHK38 instead of PasswordCHK28.
             If PTypeChk = 3780268 Or PTypeChk = 1681963370 Then
-                If Dir(My.Application.StartupPath & "\Ka5HspCk2.exe", FileAttribute.Normal) <> "" Or
-                Dir(My.Application.StartupPath & "\Ka5HspCk1.exe", FileAttribute.Normal) <> "" Or
-                Dir(My.Application.StartupPath & "\Ka5HspCk3.exe", FileAttribute.Normal) <> "" Then
+                If Dir(Application.StartupPath & "\Ka5HspCk2.exe", FileAttribute.Normal) <> "" Or
+                Dir(Application.StartupPath & "\Ka5HspCk1.exe", FileAttribute.Normal) <> "" Or
+                Dir(Application.StartupPath & "\Ka5HspCk3.exe", FileAttribute.Normal) <> "" Then
 
                     If Dir(TempPath & "ka5work.DAT", FileAttribute.Normal) <> "" Then
 

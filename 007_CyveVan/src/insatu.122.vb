@@ -591,7 +591,7 @@ Partial Public Class insatu
             ' text cut at the first "*". The drawn text therefore sits left of the column centre
             ' by half the asterisks' width.
             If InStr(W, "*") > 0 Then
-                W = Left(W, InStr(W, "*") - 1)
+                W = Strings.Left(W, InStr(W, "*") - 1)
             End If
             g.DrawString(W, fnt9, Brushes.Black, X, Y)
         Next I
@@ -1042,9 +1042,9 @@ Partial Public Class insatu
                     ' The first 5 and last 3 characters of the decoded setting are compared
                     ' against the stored constants. An empty setting skips this and closes the
                     ' form.
-                    If Left(W, 5) = abcKbPw Or Left(W, 5) = RbcKbPw Then
-                        If Right(W, 3) = abdKbPw Or Right(W, 3) = RbdKbPw Or _
-                            Right(W, 3) = abeKbPw Then
+                    If Strings.Left(W, 5) = abcKbPw Or Strings.Left(W, 5) = RbcKbPw Then
+                        If Strings.Right(W, 3) = abdKbPw Or Strings.Right(W, 3) = RbdKbPw Or _
+                            Strings.Right(W, 3) = abeKbPw Then
                             '印刷可能
                             Exit Sub
                         End If

@@ -661,8 +661,8 @@ goSkipSEINOY:
                 If W <> "" Then
                     Dim base64DecodedBytes34 As Byte() = System.Convert.FromBase64String(W)
                     W = System.Text.Encoding.UTF8.GetString(base64DecodedBytes34)
-                    If Left(W, 5) = abcKbPw Or Left(W, 5) = RbcKbPw Then
-                        If Right(W, 3) = abdKbPw Or Right(W, 3) = RbdKbPw Or Right(W, 3) = abeKbPw Then
+                    If Strings.Left(W, 5) = abcKbPw Or Strings.Left(W, 5) = RbcKbPw Then
+                        If Strings.Right(W, 3) = abdKbPw Or Strings.Right(W, 3) = RbdKbPw Or Strings.Right(W, 3) = abeKbPw Then
                             Exit Sub
                         End If
                     End If

@@ -2065,8 +2065,8 @@ Hensin1:
                     'デコード
                     W = System.Text.Encoding.UTF8.GetString(bin_data_utf8)
 
-                    If Left(W, 5) = abcKbPw Or Left(W, 5) = RbcKbPw Then
-                        If Right(W, 3) = abdKbPw Or Right(W, 3) = RbdKbPw Or Right(W, 3) = abeKbPw Then
+                    If Strings.Left(W, 5) = abcKbPw Or Strings.Left(W, 5) = RbcKbPw Then
+                        If Strings.Right(W, 3) = abdKbPw Or Strings.Right(W, 3) = RbdKbPw Or Strings.Right(W, 3) = abeKbPw Then
                             Exit Sub
                         End If
                     End If

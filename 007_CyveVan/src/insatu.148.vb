@@ -512,8 +512,8 @@ Partial Public Class insatu
                     W = System.Text.Encoding.UTF8.GetString(arrBinary)
                     ' The decoded setting passes only if its first 5 and last 3 characters match
                     ' the stored constants.
-                    If Left(W, 5) = abcKbPw Or Left(W, 5) = RbcKbPw Then
-                        If Right(W, 3) = abdKbPw Or Right(W, 3) = RbdKbPw Or Right(W, 3) = abeKbPw Then Exit Sub
+                    If Strings.Left(W, 5) = abcKbPw Or Strings.Left(W, 5) = RbcKbPw Then
+                        If Strings.Right(W, 3) = abdKbPw Or Strings.Right(W, 3) = RbdKbPw Or Strings.Right(W, 3) = abeKbPw Then Exit Sub
                     End If
                 End If
             End If

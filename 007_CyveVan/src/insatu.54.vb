@@ -761,8 +761,8 @@ TENBO_NAKUTEMO2:
                     Dim Buffer As Byte()
                     Buffer = Convert.FromBase64String(W)
                     W = Encoding.UTF8.GetString(Buffer)
-                    If Left(W, 5) = abcKbPw Or Left(W, 5) = RbcKbPw Then
-                        If Right(W, 3) = abdKbPw Or Right(W, 3) = RbdKbPw Or Right(W, 3) = abeKbPw Then
+                    If Strings.Left(W, 5) = abcKbPw Or Strings.Left(W, 5) = RbcKbPw Then
+                        If Strings.Right(W, 3) = abdKbPw Or Strings.Right(W, 3) = RbdKbPw Or Strings.Right(W, 3) = abeKbPw Then
                             Exit Sub
                         End If
                     End If

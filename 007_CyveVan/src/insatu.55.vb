@@ -18,32 +18,32 @@ Partial Public Class insatu
         Dim Wa, Wb, Wc As String
         Wa = "" : Wb = "" : Wc = ""
         ' Any other prefix leaves PTypeChk unchanged.
-        If Left(PASSWORD1, 5) = abcKbPw Or Left(PASSWORD1, 5) = RbcKbPw Then
+        If Strings.Left(PASSWORD1, 5) = abcKbPw Or Strings.Left(PASSWORD1, 5) = RbcKbPw Then
             '_CHK11:[壁構造計算基準解説]の許容できない接合方法等で建築確認を受けた場合
-            If Right(PASSWORD1, 3) = abdKbPw Or Right(PASSWORD1, 3) = RbdKbPw Or Right(PASSWORD1, 3) = abeKbPw Then
+            If Strings.Right(PASSWORD1, 3) = abdKbPw Or Strings.Right(PASSWORD1, 3) = RbdKbPw Or Strings.Right(PASSWORD1, 3) = abeKbPw Then
                 ' The abe suffix goes on only when Time_PASSWORD1(2) ends in abfKbPw; otherwise
                 ' this exits without touching PTypeChk.
-                If Right(PASSWORD1, 3) = abdKbPw Or Right(PASSWORD1, 3) = RbdKbPw Then
-                ElseIf Not (Right(PASSWORD1, 3) = abeKbPw And Right(Time_PASSWORD1(2), 3) = abfKbPw) Then
+                If Strings.Right(PASSWORD1, 3) = abdKbPw Or Strings.Right(PASSWORD1, 3) = RbdKbPw Then
+                ElseIf Not (Strings.Right(PASSWORD1, 3) = abeKbPw And Strings.Right(Time_PASSWORD1(2), 3) = abfKbPw) Then
                     Exit Sub
                 End If
 
                 Wb = Mid(PASSWORD1, 6)
 
-                If Right(Wb, 3) = abdKbPw Then
+                If Strings.Right(Wb, 3) = abdKbPw Then
                     ' Cuts at the first occurrence of the suffix, so the suffix text appearing
                     ' earlier would shorten Wb.
-                    Wc = Left(Wb, InStr(Wb, abdKbPw) - 1)
+                    Wc = Strings.Left(Wb, InStr(Wb, abdKbPw) - 1)
                     Wb = Wc
                     Wc = ""
 
-                ElseIf Right(Wb, 3) = RbdKbPw Then
-                    Wc = Left(Wb, InStr(Wb, RbdKbPw) - 1)
+                ElseIf Strings.Right(Wb, 3) = RbdKbPw Then
+                    Wc = Strings.Left(Wb, InStr(Wb, RbdKbPw) - 1)
                     Wb = Wc
                     Wc = ""
 
-                ElseIf Right(Wb, 3) = abeKbPw Then
-                    Wc = Left(Wb, InStr(Wb, abeKbPw) - 1)
+                ElseIf Strings.Right(Wb, 3) = abeKbPw Then
+                    Wc = Strings.Left(Wb, InStr(Wb, abeKbPw) - 1)
                     Wb = Wc
                     Wc = ""
                     'obPW(3)--(2)   [-2006-12-31--abe詳細時間]  [abf-2006-12-30-04--abf詳細時間2]       [abfKbPw]
@@ -52,9 +52,9 @@ Partial Public Class insatu
                     ' Skips 8 characters and moves the part before the first hyphen to the end,
                     ' e.g. "P-Q-R" becomes "Q-R-P".
                     ddd_test1 = Mid(Time_PASSWORD1(2), 9)
-                    bbb_time1 = Left(ddd_test1, InStr(ddd_test1, abfKbPw) - 1)
+                    bbb_time1 = Strings.Left(ddd_test1, InStr(ddd_test1, abfKbPw) - 1)
                     ccc_time1 = Mid(bbb_time1, InStr(bbb_time1, "-") + 1)
-                    aaa_time1 = ccc_time1 & "-" & Left(bbb_time1, InStr(bbb_time1, "-") - 1)
+                    aaa_time1 = ccc_time1 & "-" & Strings.Left(bbb_time1, InStr(bbb_time1, "-") - 1)
                     bbb_time1 = "" : ccc_time1 = ""
 
                     If Wb <> aaa_time1 Then
@@ -87,11 +87,11 @@ Partial Public Class insatu
                 Wc = Wc & Mid(Wb, 5, 2)
                 Wc = Wc & Mid(Wb, 7, 2)
                 Wc = Wc & Mid(Wb, 3, 2)
-                If Right(PASSWORD1, 3) = abdKbPw Then
+                If Strings.Right(PASSWORD1, 3) = abdKbPw Then
                     Wa = Trim(Str(Val(Wc) - SaTpmA))
-                ElseIf Right(PASSWORD1, 3) = RbdKbPw Then
+                ElseIf Strings.Right(PASSWORD1, 3) = RbdKbPw Then
                     Wa = Trim(Str(Val(Wc) - RaTpmA))
-                ElseIf Right(PASSWORD1, 3) = abeKbPw Then
+                ElseIf Strings.Right(PASSWORD1, 3) = abeKbPw Then
                     Wa = Trim(Str(Val(Wc) - GtcMeW))
                 End If
                 ' Padding to 8 digits keeps the pair positions below fixed, e.g. "1234567" becomes
@@ -117,11 +117,11 @@ Partial Public Class insatu
                 End If
                 ' Both stored codes must equal the result.
                 If Wb = Time_PASSWORD1(0) And Wb = Time_PASSWORD1(3) Then
-                    If Right(PASSWORD1, 3) = abdKbPw Then
+                    If Strings.Right(PASSWORD1, 3) = abdKbPw Then
                         PTypeChk = 1986250000
-                    ElseIf Right(PASSWORD1, 3) = RbdKbPw Then
+                    ElseIf Strings.Right(PASSWORD1, 3) = RbdKbPw Then
                         PTypeChk = 1986350000
-                    ElseIf Right(PASSWORD1, 3) = abeKbPw And Left(Time_PASSWORD1(2), 8) = abgKbPw Then
+                    ElseIf Strings.Right(PASSWORD1, 3) = abeKbPw And Strings.Left(Time_PASSWORD1(2), 8) = abgKbPw Then
                         PTypeChk = 1681963370
                     Else
                         PTypeChk = 1 '無効

@@ -17,10 +17,10 @@ Partial Public Class insatu
         A3 = ""
         ' If the prefix or suffix does not match, the method returns without setting PTypeChk, so
         ' the caller's earlier value stands.
-        If Left(PASSWORD1, 5) = abcKbPw Or Left(PASSWORD1, 5) = RbcKbPw Then
-            If (Right(PASSWORD1, 3) = abdKbPw Or Right(PASSWORD1, 3) = RbdKbPw Or Right(PASSWORD1, 3) = abeKbPw) Then
-                If (Right(PASSWORD1, 3) = abdKbPw Or Right(PASSWORD1, 3) = RbdKbPw) Then
-                ElseIf (Right(PASSWORD1, 3) = abeKbPw And Right(Time_PASSWORD1(2), 3) = abfKbPw) Then
+        If Strings.Left(PASSWORD1, 5) = abcKbPw Or Strings.Left(PASSWORD1, 5) = RbcKbPw Then
+            If (Strings.Right(PASSWORD1, 3) = abdKbPw Or Strings.Right(PASSWORD1, 3) = RbdKbPw Or Strings.Right(PASSWORD1, 3) = abeKbPw) Then
+                If (Strings.Right(PASSWORD1, 3) = abdKbPw Or Strings.Right(PASSWORD1, 3) = RbdKbPw) Then
+                ElseIf (Strings.Right(PASSWORD1, 3) = abeKbPw And Strings.Right(Time_PASSWORD1(2), 3) = abfKbPw) Then
                 Else
                     Exit Sub
                 End If
@@ -28,24 +28,24 @@ Partial Public Class insatu
                 Dim MItaKabe As String
                 Dim MItaKabe2 As String
                 Dim MItaKabe1 As String
-                If Right(A2, 3) = abdKbPw Then
-                    A1 = Left(A2, InStr(A2, abdKbPw) - 1)
+                If Strings.Right(A2, 3) = abdKbPw Then
+                    A1 = Strings.Left(A2, InStr(A2, abdKbPw) - 1)
                     A2 = A1
                     A1 = ""
-                ElseIf Right(A2, 3) = RbdKbPw Then
-                    A1 = Left(A2, InStr(A2, RbdKbPw) - 1)
+                ElseIf Strings.Right(A2, 3) = RbdKbPw Then
+                    A1 = Strings.Left(A2, InStr(A2, RbdKbPw) - 1)
                     A2 = A1
                     A1 = ""
-                ElseIf Right(A2, 3) = abeKbPw Then
-                    A1 = Left(A2, InStr(A2, abeKbPw) - 1)
+                ElseIf Strings.Right(A2, 3) = abeKbPw Then
+                    A1 = Strings.Left(A2, InStr(A2, abeKbPw) - 1)
                     A2 = A1
                     A1 = ""
                     MItaKabe2 = Mid(Time_PASSWORD1(2), 9)
-                    MItaKabe = Left(MItaKabe2, InStr(MItaKabe2, abfKbPw) - 1)
+                    MItaKabe = Strings.Left(MItaKabe2, InStr(MItaKabe2, abfKbPw) - 1)
 
                     MItaKabe1 = Mid(MItaKabe, InStr(MItaKabe, "-") + 1)
                     ' Swaps the parts around the first "-", so "ab-cd" becomes "cd-ab".
-                    MItaKabe2 = MItaKabe1 & "-" & Left(MItaKabe, InStr(MItaKabe, "-") - 1)
+                    MItaKabe2 = MItaKabe1 & "-" & Strings.Left(MItaKabe, InStr(MItaKabe, "-") - 1)
                     MItaKabe = ""
                     MItaKabe1 = ""
                     If A2 <> MItaKabe2 Then
@@ -72,11 +72,11 @@ Partial Public Class insatu
                 A3 = A3 & Mid(A2, 5, 2)
                 A3 = A3 & Mid(A2, 7, 2)
                 A3 = A3 & Mid(A2, 3, 2)
-                If Right(PASSWORD1, 3) = abdKbPw Then
+                If Strings.Right(PASSWORD1, 3) = abdKbPw Then
                     A1 = Trim(Str(Val(A3) - SaTpmA))
-                ElseIf Right(PASSWORD1, 3) = RbdKbPw Then
+                ElseIf Strings.Right(PASSWORD1, 3) = RbdKbPw Then
                     A1 = Trim(Str(Val(A3) - RaTpmA))
-                ElseIf Right(PASSWORD1, 3) = abeKbPw Then
+                ElseIf Strings.Right(PASSWORD1, 3) = abeKbPw Then
                     A1 = Trim(Str(Val(A3) - GtcMeW))
                 End If
                 ' Pads to 8 digits, so "1234" becomes "00001234".
@@ -98,12 +98,12 @@ Partial Public Class insatu
                     Next
                 End If
                 If A2 = Time_PASSWORD1(0) And A2 = Time_PASSWORD1(3) Then
-                    If Right(PASSWORD1, 3) = abdKbPw Then
+                    If Strings.Right(PASSWORD1, 3) = abdKbPw Then
                         PTypeChk = 1986250000
-                    ElseIf Right(PASSWORD1, 3) = RbdKbPw Then
+                    ElseIf Strings.Right(PASSWORD1, 3) = RbdKbPw Then
                         PTypeChk = 1986350000
-                    ElseIf Right(PASSWORD1, 3) = abeKbPw Then
-                        If Left(Time_PASSWORD1(2), 8) = abgKbPw Then
+                    ElseIf Strings.Right(PASSWORD1, 3) = abeKbPw Then
+                        If Strings.Left(Time_PASSWORD1(2), 8) = abgKbPw Then
                             PTypeChk = 1681963370
                         Else
                             PTypeChk = 1

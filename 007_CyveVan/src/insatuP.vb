@@ -899,7 +899,7 @@ PASSWORD1:
                     Dim orgdata() As Byte
                     orgdata = System.Convert.FromBase64String(W)
                     W = System.Text.Encoding.UTF8.GetString(orgdata)
-                    If ((Left(W, 5) = abcKbPw) Or (Left(W, 5) = RbcKbPw)) AndAlso ((Right(W, 3) = abdKbPw) Or (Right(W, 3) = RbdKbPw) Or (Right(W, 3) = abeKbPw)) Then
+                    If ((Strings.Left(W, 5) = abcKbPw) Or (Strings.Left(W, 5) = RbcKbPw)) AndAlso ((Strings.Right(W, 3) = abdKbPw) Or (Strings.Right(W, 3) = RbdKbPw) Or (Strings.Right(W, 3) = abeKbPw)) Then
                         GoTo ETC_LBL33
                     End If
                 End If

@@ -793,16 +793,16 @@ Partial Public Class kankyo
             ' The first character of value 340 picks one group and the last character picks
             ' another. For example, "14" checks Radio準６１ and Radio準６４. A single-character value
             ' such as "1" is both first and last, so it only matches the first group.
-            If Left(KankyoSettei(340), 1) = "1" Then
+            If Strings.Left(KankyoSettei(340), 1) = "1" Then
                 Radio準６１.Checked = True
-            ElseIf Left(KankyoSettei(340), 1) = "2" Then
+            ElseIf Strings.Left(KankyoSettei(340), 1) = "2" Then
                 Radio準６２.Checked = True
             End If
-            If Right(KankyoSettei(340), 1) = "3" Then
+            If Strings.Right(KankyoSettei(340), 1) = "3" Then
                 Radio準６３.Checked = True
-            ElseIf Right(KankyoSettei(340), 1) = "4" Then
+            ElseIf Strings.Right(KankyoSettei(340), 1) = "4" Then
                 Radio準６４.Checked = True
-            ElseIf Right(KankyoSettei(340), 1) = "5" Then
+            ElseIf Strings.Right(KankyoSettei(340), 1) = "5" Then
                 Radio準６５.Checked = True
             End If
 

@@ -5,6 +5,8 @@ Partial Public Class keisan_kekka
 
     Private TempPath As String
     Private fileNO As Integer
+    Private WWW As String
+    Private JisinKentoCHK(3) As String
 
     Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
     Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox

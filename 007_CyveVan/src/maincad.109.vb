@@ -10,7 +10,6 @@ Partial Public Class maincad
 
 #Region " 変数定義 "
     Dim aaa As Object                   '壁量区分
-    Dim WWWork As Object()              '属性棒の作業
     Dim JusokuEria As Object            '自在床のエリア
     Dim Jusoku1 As Object               '自在床の左上位置
     Dim jusoku2 As Object               '自在床の右下位置

@@ -93,7 +93,7 @@ Partial Public Class maincad
             Loop
 
             'データ読込処理()
-            ErrMessage = data_readDXF()
+            data_readDXF()
             '通り芯表示対応()
             If JikuHyoji = 1 Or JikuHyoji = 2 Then
                 GamenSaiHyoji3()

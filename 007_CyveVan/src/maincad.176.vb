@@ -5,6 +5,7 @@ Partial Public Class maincad
     Dim dMojiH
     Dim dKaigyo1
     Dim dKaigyo2
+    Dim dKaigyo3
 
     Private Sub KanamonoIchiranDXF()
         Dim KK As Integer

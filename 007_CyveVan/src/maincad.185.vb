@@ -1,6 +1,7 @@
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
     Dim dInjiWW2
+    Dim dInjiWW3
     ''' <summary>
     ''' Writes one horizontal LINE from (dInjiLeft, dInjiTop) to 18100 units to the right. With Left
     ''' 1000 and Top 5000 it ends at (19100, 5000). It uses color 4; the first line of DXF_Hakidasi4

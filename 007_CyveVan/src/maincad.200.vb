@@ -270,7 +270,7 @@ Partial Public Class maincad
 
         ' Pending messages are processed here, so handlers they fire run before the remaining
         ' controls are disabled.
-        DoEvents()
+        Application.DoEvents()
 
         Panel入力状態.Enabled = False
         ToolStrip1.Enabled = False
@@ -331,7 +331,7 @@ Partial Public Class maincad
         GroupBox1.Enabled = True
         GroupBox2.Enabled = True
 
-        DoEvents()
+        Application.DoEvents()
 
         ToolStrip1.Enabled = True
         TabControl1.Enabled = True

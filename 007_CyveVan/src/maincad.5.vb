@@ -59,6 +59,10 @@ Partial Public Class maincad
     '++++++++++++++++++++++++++++++++++++++++++
     '           フック関数定義部
     '++++++++++++++++++++++++++++++++++++++++++
+    Const HCBT_ACTIVATE As Integer = 5
+    Dim intHookProcHandle As Integer
+    Private Declare Function SetWindowPos Lib "user32" (ByVal hWnd As IntPtr, ByVal hWndInsertAfter As IntPtr, ByVal x As Integer, ByVal y As Integer, ByVal cx As Integer, ByVal cy As Integer, ByVal wFlags As Integer) As Integer
+    Private Declare Function UnhookWindowsHookEx Lib "user32" (ByVal hHook As Integer) As Integer
     'フックプロシージャ
     Private Function CBTProc(ByVal nCode As Integer, _
                      ByVal wParam As IntPtr, _

@@ -117,6 +117,16 @@ Partial Public Class maincad
     Dim MMSyuturyokuChk As Boolean = False
 
     Dim HyojiNasiChk As Boolean = False
+    Dim ItijiHyoji As Integer
+    Dim ptTotyu, ptHukusya1, ptHukusya2 As Point
+    Dim wid, hgt As Integer
+    Dim gSH, gSubS As Graphics
+    Dim DfJiku As Integer
+    Dim XWX As Double
+    Dim SujikaiHoko As Integer
+    Dim TanTenChk, KabeJuhukuChk, GamenSaihyojiChk, ReHukusyaChk, PrnSentaku As Boolean
+    Dim TaPointChk As Integer
+    Dim NyuryokuJoutai4 As String
 
     Public Sub New()
         InitializeComponent()

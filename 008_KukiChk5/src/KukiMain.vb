@@ -249,10 +249,10 @@ Partial Public Class KukiMain
         Check便所換気２.Enabled = False
         Check便所換気３.Enabled = False
 
-        ' Every one of the seven Gohan entries starts at 1. savefile writes these to slots 50 to
-        ' 56.
+        ' Every one of the seven Gohan entries starts at 2 (等級２), the grade radio 1 checked above.
+        ' savefile writes these to slots 50 to 56.
         For i As Integer = 0 To 6
-            Gohan(i) = 1
+            Gohan(i) = 2
         Next
 
         '初期表示 ******************************************************

@@ -52,10 +52,11 @@ Partial Public Class insatu
         End If
 
         If DATEinsatuCHK = 1 Then
+            Dim 記録日付 As Integer = DATEinsatu
             Check日付印刷.Checked = True
-            If DATEinsatu = 0 Then
+            If 記録日付 = 0 Then
                 Radio日時.Checked = True
-            ElseIf DATEinsatu = 1 Then
+            ElseIf 記録日付 = 1 Then
                 Radio日付.Checked = True
             End If
         Else

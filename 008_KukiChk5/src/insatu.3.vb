@@ -165,12 +165,17 @@ Partial Public Class insatu
         If YukoKigenChk2 = True Then
 
         Else
-            ' The preview's toolbar and print button are found by their control names. TryCast
-            ' leaves the button enabled if the toolbar is not found.
+            ' The preview's toolbar and print button are found by their control names. Where the
+            ' dialog has no tool strip of that name (Mono), the first button of its tool bar, the
+            ' print button, is disabled.
             Dim toolStrip = TryCast(Me.PrintPreviewDialog1.Controls("toolStrip1"), ToolStrip)
             If toolStrip IsNot Nothing Then
 
                 toolStrip.Items("printToolStripButton").Enabled = False
+            Else
+                For Each previewToolBar As ToolBar In Me.PrintPreviewDialog1.Controls.OfType(Of ToolBar)()
+                    previewToolBar.Buttons(0).Enabled = False
+                Next
             End If
         End If
     End Sub

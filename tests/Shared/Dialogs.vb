@@ -1,32 +1,46 @@
 ' Test helper shared by every test project: answers the programs' modal message boxes
-' (MsgBox) so that a test run never waits for a person, and keeps their texts for the test.
+' (MsgBox) and closes their print previews once drawn, so that a test run never waits for a
+' person, and keeps what they showed for the test.
 Imports System.Reflection
 
 Public Module Dialogs
 
     Public ReadOnly Texts As New List(Of String)
+    Public ReadOnly Previews As New List(Of PrintPreviewDialog)
     Private ReadOnly Answers As New Queue(Of DialogResult)
     Private WithEvents Watch As Timer
 
     ''' <summary>Each message box that opens from now on is answered with the next result given here (OK when none is left).</summary>
     Public Sub Answer(ByVal ParamArray results() As DialogResult)
         Texts.Clear()
+        Previews.Clear()
         Answers.Clear()
         For Each r In results
             Answers.Enqueue(r)
         Next
-        If Watch Is Nothing Then
-            Watch = New Timer With {.Interval = 50}
-        End If
+        If Watch IsNot Nothing Then Watch.Dispose()
+        Watch = New Timer With {.Interval = 50}
         Watch.Start()
     End Sub
 
+    ''' <summary>Calls a routine of the program that its handlers call but that is Private.</summary>
+    Public Function CallRoutine(ByVal target As Object, ByVal name As String, ByVal ParamArray args() As Object) As Object
+        Return target.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(target, args)
+    End Function
+
     Private Sub Watch_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Watch.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If f.Modal AndAlso f.GetType().Name = "MessageBoxForm" AndAlso f.Visible Then
+            If f.Modal AndAlso f.Visible AndAlso f.GetType().Name = "MessageBoxForm" Then
                 Dim field = f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
                 Texts.Add(If(field Is Nothing, f.Text, CStr(field.GetValue(f))))
                 f.DialogResult = If(Answers.Count > 0, Answers.Dequeue(), DialogResult.OK)
+            ElseIf f.Visible AndAlso TypeOf f Is PrintPreviewDialog Then
+                If Previews.Contains(f) Then
+                    f.Close()
+                Else
+                    Previews.Add(f)
+                    f.Refresh()
+                End If
             End If
         Next
     End Sub

@@ -1,0 +1,222 @@
+Imports System.Drawing.Printing
+Imports System.Reflection
+Imports HikariChk5
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+Public Class HikariMainTests
+
+    Private ReadOnly main As HikariMain = Fresh()
+
+    ' 体験版の確認の後ろで開いた主画面を、表も空にして新規作成した状態で返す
+    Private Shared Function Fresh() As HikariMain
+        Dim f = HikariChk5.My.MyProject.Forms.HikariMain
+        If Not f.Visible Then
+            Dialogs.Answer(DialogResult.OK)
+            f.Show()
+            Application.DoEvents()
+        End If
+        Module1.YukoKigenChk2 = False
+        Array.Clear(Module1.Yuka, 0, Module1.Yuka.Length)
+        Array.Clear(Module1.Mado, 0, Module1.Mado.Length)
+        Dialogs.Answer(DialogResult.Yes)
+        f.ToolStrip新規.PerformClick()
+        Return f
+    End Function
+
+    Private Sub AddRoom(name As String, d1 As String, d2 As String, kai As String)
+        main.TabControl1.SelectedTab = main.TabPage2
+        main.Combo面積居室名.Text = name : main.Text部屋寸法１.Text = d1 : main.Text部屋寸法２.Text = d2 : main.Combo階数.Text = kai
+        Dialogs.Answer(DialogResult.Yes, DialogResult.OK)
+        main.Button床面積追加.PerformClick()
+    End Sub
+
+    Private Sub AddWindow(dir As String, w As String, h As String, n As String)
+        main.TabControl1.SelectedTab = main.TabPage3
+        main.Combo窓位置.Text = dir : main.Text窓寸法１.Text = w : main.Text窓寸法２.Text = h : main.Text窓箇所.Text = n : main.Combo窓居室名.Text = "居間"
+        Dialogs.Answer(DialogResult.Yes, DialogResult.OK)
+        main.Button窓面積追加.PerformClick()
+    End Sub
+
+    Private Sub Run(name As String)
+        GetType(HikariMain).GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(main, Nothing)
+    End Sub
+
+    <Fact>
+    Public Sub Start_ShowsTrialNoticeThenThreeTabs()
+        Dim f As New HikariMain
+        Dialogs.Answer(DialogResult.OK)
+        f.Show()
+        Application.DoEvents()
+        Assert.Contains(Dialogs.Texts, Function(t) t.Contains("体験版"))
+        Assert.False(Module1.YukoKigenChk2)
+        Assert.Equal({"概要", "居室の床面積", "開口部の面積"}, f.TabControl1.TabPages.Cast(Of TabPage)().Select(Function(p) p.Text).ToArray())
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub Floor_AddPageUpdateDelete()
+        AddRoom("和室", "3.64", "2.73", "１階")
+        AddRoom("洋間", "2", "3", "２階")
+        Assert.Equal(15.93, Module1.YukaMenseki, 6)
+        Assert.Equal("2 / 2", main.Label登録数.Text)
+        main.Button床面積前.PerformClick()
+        Assert.Equal("和室", main.Combo面積居室名.Text)
+        main.Combo階数.Text = "２階"
+        Dialogs.Answer(DialogResult.Yes)
+        main.Button床面積更新.PerformClick()
+        Assert.Equal(0, Module1.Yuka1Count)
+        Assert.Equal(2, Module1.Yuka2Count)
+        Dialogs.Answer(DialogResult.Yes, DialogResult.Yes)
+        main.Button床面積削除.PerformClick()
+        Assert.Equal("1 / 1", main.Label登録数.Text)
+        main.Button床面積削除.PerformClick()
+        Assert.Equal("0 / 0", main.Label登録数.Text)
+        Assert.Equal(0, Module1.Yuka2Count)
+    End Sub
+
+    <Fact>
+    Public Sub Floor_AreaIsCutToTwoDecimals_BadInputRefused_TotalMode()
+        AddRoom("和室", "3.64", "2.73", "１階")
+        Assert.Equal("9.93", main.Label床面積.Text)
+        AddRoom("洋間", "2", "3", "1階")
+        Assert.Contains(Dialogs.Texts, Function(t) t.Contains("左記階数以外"))
+        AddRoom("洋間", "2", "0", "２階")
+        Assert.Contains(Dialogs.Texts, Function(t) t.Contains("寸法が、入力されていません"))
+        Assert.Equal(1, Module1.YukaCount)
+        main.Radio合計面積.Checked = True
+        Assert.False(main.Group部屋毎面積.Enabled)
+        Assert.True(main.Group合計床面積.Enabled)
+        Assert.Equal("", main.Label床面積合計.Text)
+    End Sub
+
+    <Fact>
+    Public Sub Windows_AddPageUpdateDelete()
+        AddWindow("東側", "1", "2", "1")
+        AddWindow("南側", "1", "1", "1")
+        AddWindow("西側", "1", "1", "1")
+        Assert.Equal("4.00", main.Label窓合計面積.Text)
+        main.Button窓面積前.PerformClick()
+        Assert.Equal("南側", main.Combo窓位置.Text)
+        main.Combo窓位置.Text = "北側"
+        Dialogs.Answer(DialogResult.Yes)
+        main.Button窓面積更新.PerformClick()
+        Assert.Equal(1, Module1.KitaMadoCount)
+        Assert.Equal(0, Module1.MinamiMadoCount)
+        Dialogs.Answer(DialogResult.Yes, DialogResult.Yes)
+        main.Button窓面積削除.PerformClick()
+        main.Button窓面積削除.PerformClick()
+        Assert.Equal("1 / 1", main.Label窓登録数.Text)
+        Assert.Equal("西側", main.Combo窓位置.Text)
+        Assert.Equal("100", main.Label窓西割合.Text)
+    End Sub
+
+    <Fact>
+    Public Sub Windows_AreasCutToTwoDecimals_PercentagesCutToWholes_BadDirectionRefused()
+        AddWindow("東側", "1.25", "0.85", "2")
+        Assert.Equal(2.12, Module1.HigasiMadoMenseki, 6)
+        AddWindow("真上", "1", "2.12", "1")
+        AddWindow("北側", "2.12", "1", "1")
+        Assert.Equal(6.36, Module1.MaxMadoMenseki, 6)
+        Assert.Equal({33, 0, 0, 33, 33}, {Module1.HigasiMado, Module1.MinamiMado, Module1.NisiMado, Module1.KitaMado, Module1.MaueMado})
+        AddWindow("東", "1", "1", "1")
+        Assert.Contains(Dialogs.Texts, Function(t) t.Contains("左記方向以外"))
+        Assert.Equal(3, Module1.MadoCount)
+    End Sub
+
+    <Fact>
+    Public Sub NewLoadSave_RefusedInTrial_BothTablesRoundTripBehindCheck()
+        Dialogs.Answer(DialogResult.OK)
+        main.ToolStrip保存.PerformClick()
+        Assert.Contains(Dialogs.Texts, Function(t) t.Contains("保存できません"))
+        Module1.YukoKigenChk2 = True
+        main.Text工事名称.Text = "光視邸"
+        AddRoom("和室", "3.64", "2.73", "１階")
+        AddWindow("南側", "1.5", "2", "1")
+        main.SaveFileDialog1.FileName = Environment.GetEnvironmentVariable("HOME") & "\光視.hkbn"
+        Run("savefile")
+        Fresh()
+        Assert.Equal("", main.Text工事名称.Text)
+        main.OpenFileDialog1.FileName = main.SaveFileDialog1.FileName
+        Run("data_read")
+        Assert.Equal("光視邸", main.Text工事名称.Text)
+        Assert.Equal({"和室", "１階"}, {Module1.Yuka(1, 0), Module1.Yuka(1, 4)})
+        Assert.Equal("9.93", main.Label床面積合計.Text)
+        Assert.Equal({"南側", "居間"}, {Module1.Mado(1, 0), Module1.Mado(1, 4)})
+        Assert.Equal("3.00", main.Label窓南面積.Text)
+        Assert.Equal(1, Module1.MinamiMadoCount)
+    End Sub
+
+    Private printButtonOn As Boolean
+
+    ' 印刷画面を開いてプリンター PDF でプレビューし、頁数を数えて閉じる
+    Private Function PreviewPages() As Integer
+        Dialogs.Answer(DialogResult.OK)
+        main.ToolStrip印刷.PerformClick()
+        Dim ins = HikariChk5.My.MyProject.Forms.insatu
+        Assert.Contains("PDF", ins.Comboプリンター.Items.Cast(Of String)())
+        ins.Comboプリンター.Text = "PDF"
+        AddHandler ins.PrintPreviewDialog1.Shown,
+            Sub()
+                printButtonOn = ins.PrintPreviewDialog1.Controls.OfType(Of ToolBar)().First().Buttons(0).Enabled
+                ins.PrintPreviewDialog1.Close()
+            End Sub
+        ins.Buttonプレビュー.PerformClick()
+        ins.PrintDocument1.PrintController = New PreviewPrintController
+        ins.PrintDocument1.Print()
+        PreviewPages = DirectCast(ins.PrintDocument1.PrintController, PreviewPrintController).GetPreviewPageInfo().Length
+        ins.Close()
+    End Function
+
+    <Fact>
+    Public Sub Print_CoverAndTablePages_PagesFollowWindowCounts()
+        AddRoom("和室", "3.64", "2.73", "１階")
+        AddWindow("東側", "1", "1", "1")
+        Module1.DATEinsatuCHK = 1 : Module1.DATEinsatu = 1
+        printButtonOn = True
+        Assert.Equal(2, PreviewPages())
+        Assert.False(printButtonOn)
+        Assert.Equal(1, Module1.DATEinsatu)
+        Assert.True(main.TabControl1.Enabled)
+        For i = 1 To 11
+            AddWindow("東側", "1", "1", "1")
+        Next
+        Assert.Equal(3, PreviewPages())
+        main.Radio合計面積.Checked = True
+        main.Text床面積合計.Text = "50"
+        PreviewPages()
+        Assert.Equal(50.0, Module1.YukaMenseki)
+    End Sub
+
+    <Fact>
+    Public Sub Designer_ChosenFromSekeisya()
+        main.Text設計氏名.Text = "山田"
+        Dialogs.Answer(DialogResult.OK)
+        main.Button設計者選択.PerformClick()
+        Assert.Contains(Dialogs.Texts, Function(t) t.Contains("設計者.dat"))
+        Assert.False(main.TabControl1.Enabled)
+        Dim sek = HikariChk5.My.MyProject.Forms.sekeisya
+        Assert.Equal("山田", sek.Text氏名.Text)
+        sek.Text氏名.Text = "佐藤"
+        sek.Button選択.PerformClick()
+        Assert.Equal("佐藤", main.Text設計氏名.Text)
+        Assert.True(main.TabControl1.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub Exit_WritesSettings_NextStartTakesHandOffFile()
+        Dialogs.Answer(DialogResult.Yes)
+        main.Close()
+        Assert.NotEqual("", Dir(Module1.KihonFolder & "\性能環境設定.dat"))
+        Dim tpl = Environment.GetFolderPath(Environment.SpecialFolder.Templates)
+        IO.Directory.CreateDirectory(tpl)
+        IO.File.WriteAllLines(tpl & "/SeinoWORKCHK.DAT", {"光視邸", "東京都", "", "", "", "", "", "", "", "", "鈴木", ""}, System.Text.Encoding.GetEncoding(932))
+        Dim f = HikariChk5.My.MyProject.Forms.HikariMain
+        Dialogs.Answer(DialogResult.OK)
+        f.Show()
+        Assert.Equal("光視邸", f.Text工事名称.Text)
+        Assert.Equal("鈴木", f.Text設計氏名.Text)
+        Assert.False(IO.File.Exists(tpl & "/SeinoWORKCHK.DAT"))
+    End Sub
+
+End Class

@@ -1,0 +1,44 @@
+' Stand-in: maincad routines that the calls name and no file holds; each body is filled by the issue named.
+Partial Public Class maincad
+
+    Private Sub YukaMensekiSantei()
+        ' issue 12: YukaMensekiSantei
+    End Sub
+
+    Private Sub KabeRyoSantei()
+        ' issue 12: KabeRyoSantei
+    End Sub
+
+    Private Sub JusokuKAIBETUMenseki()
+        ' issue 12: JusokuKAIBETUMenseki
+    End Sub
+
+    Private Sub JusokuKaitenKoyauraMenseki()
+        ' issue 12: JusokuKaitenKoyauraMenseki
+    End Sub
+
+    Private Sub Seino_TorisinChk()
+        ' issue 12: Seino_TorisinChk
+    End Sub
+
+    Private Sub HeyaHyoji()
+        ' issue 12: HeyaHyoji
+    End Sub
+
+    Private Sub EriaSerch2()
+        ' issue 12: EriaSerch2
+    End Sub
+
+    Private Sub EriaKotenSerch()
+        ' issue 12: EriaKotenSerch
+    End Sub
+
+    Private Sub data_read()
+        ' issue 14: data_read
+    End Sub
+
+    Private Sub KabeRyoKeisansyoDXF()
+        ' issue 16: KabeRyoKeisansyoDXF
+    End Sub
+
+End Class
