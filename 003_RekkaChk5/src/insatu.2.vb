@@ -104,7 +104,8 @@ Partial Public Class insatu
     End Sub
 
     '印刷用プリンタ選択（コンボボックス）が変わったとき
-    Private Sub プリンター選択_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Comboプリンター.TextChanged
+    ' Mono raises no TextChanged when a drop-down list's choice changes, so SelectedIndexChanged runs it too.
+    Private Sub プリンター選択_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Comboプリンター.TextChanged, Comboプリンター.SelectedIndexChanged
         Dim i As Integer
         Dim x As System.Drawing.Printing.PaperSource
         Dim y As String

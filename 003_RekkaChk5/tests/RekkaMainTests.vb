@@ -16,21 +16,13 @@ Public Class RekkaMainTests
 
     <Fact>
     Public Sub Probe()
-        Dialogs.Answer(DialogResult.OK)
+        Pinsatu = "PDF"
         Main.ToolStrip印刷.PerformClick()
         Application.DoEvents()
         Dim p = RekkaChk5.My.MyProject.Forms.insatu
-        Console.WriteLine("items " & p.Comboプリンター.Items.Count)
-        AddHandler p.Comboプリンター.TextChanged, Sub() Console.WriteLine("tc [" & p.Comboプリンター.Text & "] sub " & p.給紙SUBList.Items.Count & " combo " & p.Combo給紙.Items.Count)
-        p.Comboプリンター.SelectedIndex = 0
-        Application.DoEvents()
-        Console.WriteLine("text " & p.Comboプリンター.Text & " trays " & p.Combo給紙.Items.Count)
-        p.Comboプリンター.Text = "PDF"
-        Console.WriteLine("ps " & p.PrintDocument1.PrinterSettings.PrinterName & " " & p.PrintDocument1.PrinterSettings.PaperSources.Count & " sub " & p.給紙SUBList.Items.Count)
-        Dim d As New Drawing.Printing.PrintDocument
-        d.PrinterSettings.PrinterName = "PDF"
-        Console.WriteLine("d " & d.PrinterSettings.PaperSources.Count & " valid " & d.PrinterSettings.IsValid & " " & Environment.GetEnvironmentVariable("HOME"))
-        Console.WriteLine("text " & p.Comboプリンター.Text & " trays " & p.Combo給紙.Items.Count)
+        Console.WriteLine("text " & p.Comboプリンター.Text & " trays " & p.Combo給紙.Items.Count & " sel " & p.Comboプリンター.SelectedIndex)
+        p.Combo給紙.SelectedIndex = 0
+        Console.WriteLine("tray " & p.Combo給紙.Text & " sub " & p.給紙SUBList.SelectedIndex)
     End Sub
 
 End Class

@@ -122,7 +122,7 @@ Partial Public Class insatu
     End Sub
 
     '------------印刷機選択-------------
-    Private Sub プリンター選択_TextChanged(sender As Object, e As System.EventArgs) Handles Comboプリンター.TextChanged
+    Private Sub プリンター選択_TextChanged(sender As Object, e As System.EventArgs) Handles Comboプリンター.TextChanged, Comboプリンター.SelectedIndexChanged
 
         ' The printer name is set before PaperSources is read so the trays listed belong to the
         ' chosen printer.

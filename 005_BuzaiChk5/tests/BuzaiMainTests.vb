@@ -122,9 +122,8 @@ Public Class BuzaiMainTests
         m.ToolStrip印刷.PerformClick()
         Dim ins = BuzaiChk5.My.MyProject.Forms.insatu
         Assert.False(m.TabControl1.Enabled)
-        Assert.Contains("PDF", ins.Comboプリンター.Items.Cast(Of Object).Select(Function(o) o.ToString()))
-        ins.Comboプリンター.SelectedItem = "PDF" : Assert.Equal("x", ins.Comboプリンター.Text & "|" & ins.Combo給紙.Items.Count & "|" & ins.PrintDocument1.PrinterSettings.PaperSources.Count)
-        ins.Combo給紙.SelectedIndex = 0
+        Assert.Contains("PDF", ins.Comboプリンター.Items.Cast(Of String))
+        ins.Comboプリンター.SelectedItem = "PDF" : ins.Combo給紙.SelectedIndex = 0
         Dim pages = 0
         AddHandler ins.PrintDocument1.PrintPage, Sub() pages += 1
         AddHandler ins.PrintDocument1.EndPrint, Sub() ins.PrintPreviewDialog1.BeginInvoke(New MethodInvoker(AddressOf ins.PrintPreviewDialog1.Close))
