@@ -101,7 +101,8 @@ Public Class insatu
     End Sub
 
 
-    Private Sub プリンター選択_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Comboプリンター.TextChanged
+    ' Mono raises no TextChanged when a drop-down list's choice changes, so SelectedIndexChanged runs it too.
+    Private Sub プリンター選択_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Comboプリンター.TextChanged, Comboプリンター.SelectedIndexChanged
 
         PrintDocument1.PrinterSettings.PrinterName = Comboプリンター.Text
 

@@ -1,176 +1,197 @@
 Imports System.Drawing.Printing
 Imports System.IO
-Imports System.Reflection
 Imports KasaiChk5
+Imports KasaiChk5.Module1
 
 Public Class KasaiMainTests
 
-    ''' <summary>The program's main window, started (past the trial notice) when it is not open.</summary>
-    Private Shared Function 起動() As KasaiMain
-        Dim main = KasaiChk5.My.MyProject.Forms.KasaiMain
-        If Not main.Visible Then
-            Dialogs.Answer(DialogResult.OK)
-            main.Show()
-            Application.DoEvents()
-        End If
-        Return main
+    Private ReadOnly Main As KasaiMain
+
+    Public Sub New()
+        Dialogs.Answer(DialogResult.OK)
+        Main = KasaiChk5.My.MyProject.Forms.KasaiMain
+        Main.Show()
+        Application.DoEvents()
+        YukoKigenChk2 = False
+    End Sub
+
+    Private Function Grades() As Integer()
+        Return {KantiTokyu, KaikoTokyu, GaihekiTokyu}
     End Function
 
-    Private Shared Sub 終了()
-        Dim main = KasaiChk5.My.MyProject.Forms.KasaiMain
+    Private Function Groups() As RadioButton()()
+        Return {New RadioButton() {Main.Radio感知等級１, Main.Radio感知等級２, Main.Radio感知等級３, Main.Radio感知等級４},
+                New RadioButton() {Main.Radio耐火開口等級１, Main.Radio耐火開口等級２, Main.Radio耐火開口等級３},
+                New RadioButton() {Main.Radio耐火開口無等級１, Main.Radio耐火開口無等級２, Main.Radio耐火開口無等級３, Main.Radio耐火開口無等級４}}
+    End Function
+
+    Private Sub Restart()
         Dialogs.Answer(DialogResult.Yes)
-        main.Close()
-    End Sub
-
-    Private Shared Sub 呼ぶ(ByVal f As Form, ByVal name As String)
-        f.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, Nothing)
-    End Sub
-
-    <Fact>
-    Public Sub Start_ShowsTrialNoticeThenThreeGradesAtOne()
-        終了()
-        Dim main = 起動()
-        Assert.True(main.Visible)
-        Assert.False(Module1.YukoKigenChk2)
-        Assert.Contains(Dialogs.Texts, Function(t) t.Contains("体験版"))
-        Assert.True(main.Radio感知等級１.Checked AndAlso main.Radio耐火開口等級１.Checked AndAlso main.Radio耐火開口無等級１.Checked)
-        Assert.Equal({1, 1, 1}, {CInt(KantiTokyu), CInt(KaikoTokyu), CInt(GaihekiTokyu)})
-    End Sub
-
-    <Fact>
-    Public Sub SaveNewOpen_RoundTripsEveryFieldAndTheThreeGrades()
-        Dim main = 起動()
-        Module1.YukoKigenChk2 = False
+        Main.Close()
         Dialogs.Answer(DialogResult.OK)
-        main.ToolStrip保存.PerformClick()
-        Assert.Contains(Dialogs.Texts, Function(t) t.Contains("保存できません"))
+        KasaiChk5.My.MyProject.Forms.KasaiMain.Show()
+        Application.DoEvents()
+    End Sub
 
-        Module1.YukoKigenChk2 = True
-        Dim boxes = main.GroupBox1.Controls.OfType(Of TextBox)().Concat(main.GroupBox2.Controls.OfType(Of TextBox)()).ToList()
+    ''' <summary>Renders the print document as the preview does and counts the long rules of the content page.</summary>
+    Private Shared Function ContentRules(ByVal doc As PrintDocument) As Integer
+        doc.Print()
+        Dim pages = DirectCast(doc.PrintController, PreviewPrintController).GetPreviewPageInfo()
+        Assert.Equal(2, pages.Length)
+        Dim bmp As New Bitmap(pages(1).Image)
+        Dim n = 0, before = False
+        For y = 0 To bmp.Height - 1
+            Dim dark = 0
+            For x = 0 To bmp.Width - 1
+                If bmp.GetPixel(x, y).R < 128 Then dark += 1
+            Next
+            If dark > bmp.Width * 0.6 AndAlso Not before Then n += 1
+            before = dark > bmp.Width * 0.6
+        Next
+        Return n
+    End Function
+
+    <Fact>
+    Public Sub Start_ShowsTrialNoticeThenTheThreeGradesAtOne()
+        Restart()
+        Dim m = KasaiChk5.My.MyProject.Forms.KasaiMain
+        Assert.Contains(Dialogs.Texts, Function(t) t.Contains("体験版"))
+        Assert.False(YukoKigenChk2)
+        Assert.True(m.Radio感知等級１.Checked AndAlso m.Radio耐火開口等級１.Checked AndAlso m.Radio耐火開口無等級１.Checked)
+        Assert.Equal({1, 1, 1}, Grades())
+    End Sub
+
+    <Fact>
+    Public Sub Save_IsRefusedInTrialState()
+        Dialogs.Answer(DialogResult.OK)
+        Main.ToolStrip保存.PerformClick()
+        Assert.Contains(Dialogs.Texts, Function(t) t.Contains("保存できません"))
+    End Sub
+
+    <Fact>
+    Public Sub SaveNewRead_BringsBackEveryFieldAndTheThreeGrades()
+        YukoKigenChk2 = True
+        Dim boxes = Main.GroupBox1.Controls.OfType(Of TextBox)().Concat(Main.GroupBox2.Controls.OfType(Of TextBox)()).ToList()
         For i = 0 To boxes.Count - 1
             boxes(i).Text = "火災" & i
         Next
-        main.Radio感知等級３.Checked = True
-        main.Radio耐火開口等級１.Checked = True
-        main.Radio耐火開口無等級４.Checked = True
-        Dim path = (Environment.GetEnvironmentVariable("HOME") & "/家.ikbn").Replace("/", "\")
-        main.SaveFileDialog1.FileName = path
-        呼ぶ(main, "savefile")
-        Assert.Equal({3, 1, 4}, {CInt(KantiTokyu), CInt(KaikoTokyu), CInt(GaihekiTokyu)})
+        Main.Radio感知等級３.Checked = True
+        Main.Radio耐火開口等級１.Checked = True
+        Main.Radio耐火開口無等級４.Checked = True
+        Dim path = (KihonFolder & "\試験.ikbn").Replace("/", "\")
+        Main.SaveFileDialog1.FileName = path
+        Dialogs.CallRoutine(Main, "savefile")
+        Assert.Equal({3, 1, 4}, Grades())
 
         Dialogs.Answer(DialogResult.Yes)
-        main.ToolStrip新規.PerformClick()
+        Main.ToolStrip新規.PerformClick()
         Assert.All(boxes, Sub(b) Assert.Equal("", b.Text))
-        Assert.Equal({1, 1, 1}, {CInt(KantiTokyu), CInt(KaikoTokyu), CInt(GaihekiTokyu)})
+        Assert.Equal({1, 1, 1}, Grades())
 
-        main.OpenFileDialog1.FileName = path
-        呼ぶ(main, "data_read")
+        Main.OpenFileDialog1.FileName = path
+        Dialogs.CallRoutine(Main, "data_read")
         For i = 0 To boxes.Count - 1
             Assert.Equal("火災" & i, boxes(i).Text)
         Next
-        Assert.Equal({3, 1, 4}, {CInt(KantiTokyu), CInt(KaikoTokyu), CInt(GaihekiTokyu)})
-        Assert.True(main.Radio感知等級３.Checked AndAlso main.Radio耐火開口無等級４.Checked)
+        Assert.Equal({3, 1, 4}, Grades())
+        Assert.True(Main.Radio感知等級３.Checked AndAlso Main.Radio耐火開口無等級４.Checked)
     End Sub
 
     <Fact>
-    Public Sub Print_PreviewsCoverAndContentWithTheChosenGradesBlocks()
-        Dim main = 起動()
-        Module1.YukoKigenChk2 = False
-        Module1.Pinsatu = "PDF"
+    Public Sub GradeRadios_SetTheirGrade()
+        For k = 0 To 2
+            For i = Groups()(k).Length - 1 To 0 Step -1
+                Groups()(k)(i).Checked = True
+                Assert.Equal(i + 1, Grades()(k))
+            Next
+        Next
+        Assert.Equal({1, 1, 1}, Grades())
+    End Sub
+
+    <Fact>
+    Public Sub Print_PreviewsCoverAndContentWithEachGradesBlock_PrintingBlocked()
         Dialogs.Answer(DialogResult.OK)
-        main.ToolStrip印刷.PerformClick()
-        Application.DoEvents()
-        Dim ins = KasaiChk5.My.MyProject.Forms.insatu
-        Assert.Contains("PDF", ins.Comboプリンター.Items.Cast(Of String)())
-        ins.Comboプリンター.SelectedIndex = -1 : ins.Comboプリンター.SelectedIndex = 0
-        Console.WriteLine("PROBE " & ins.PrintDocument1.PrinterSettings.PrinterName & "|" & ins.PrintDocument1.PrinterSettings.PaperSources.Count & "|" & ins.給紙SUBList.Items.Count & "|" & ins.Comboプリンター.Text & "|" & ins.Comboプリンター.SelectedIndex & "|" & ins.Combo給紙.Items.Count & "|" & ins.Comboプリンター.Items.Count)
-        ins.Combo給紙.SelectedIndex = 0
+        Main.ToolStrip印刷.PerformClick()
+        Assert.False(Main.GroupBox3.Enabled)
+        Dim p = KasaiChk5.My.MyProject.Forms.insatu
+        p.Comboプリンター.SelectedIndex = p.Comboプリンター.Items.IndexOf("PDF")
+        p.Combo給紙.SelectedIndex = 0
+        Dialogs.Answer()
+        p.Buttonプレビュー.PerformClick()
+        Assert.False(Dialogs.Previews.Single().Controls.OfType(Of ToolBar)().Single().Buttons(0).Enabled)
 
-        Dim printEnabled As Boolean = True
-        AddHandler ins.PrintPreviewDialog1.Shown, Sub(s, e)
-                                                      printEnabled = ins.PrintPreviewDialog1.Controls.OfType(Of ToolBar)().Single().Buttons(0).Enabled
-                                                      ins.PrintPreviewDialog1.Close()
-                                                  End Sub
-        ins.Buttonプレビュー.PerformClick()
-        Assert.False(printEnabled)
+        p.PrintDocument1.PrintController = New PreviewPrintController
+        Dim base = ContentRules(p.PrintDocument1)
+        For Each g In Groups()
+            For i = 1 To g.Length - 1
+                g(i).Checked = True
+                Assert.True(ContentRules(p.PrintDocument1) > base, g(i).Parent.Text & " " & g(i).Text)
+            Next
+            g(0).Checked = True
+        Next
+        ' 耐火等級（開口部） 等級２ draws its block as 等級３ does.
+        Main.Radio耐火開口等級２.Checked = True
+        Dim two = ContentRules(p.PrintDocument1)
+        Main.Radio耐火開口等級３.Checked = True
+        Assert.Equal(ContentRules(p.PrintDocument1), two)
 
-        ' The content page's rules: 耐火等級（開口部） 等級２ draws its block as 等級３ does.
-        Dim doc = ins.PrintDocument1
-        doc.PrintController = New PreviewPrintController
-        Dim rules = Function(radio As RadioButton)
-                        radio.Checked = True
-                        doc.Print()
-                        Dim pages = DirectCast(doc.PrintController, PreviewPrintController).GetPreviewPageInfo()
-                        Assert.Equal(2, pages.Length)
-                        Dim bmp As New Bitmap(pages(1).Image)
-                        Dim n = 0, before = False
-                        For y = 0 To bmp.Height - 1
-                            Dim dark = 0
-                            For x = 0 To bmp.Width - 1 Step 2
-                                If bmp.GetPixel(x, y).R < 128 Then dark += 1
-                            Next
-                            If dark * 2 > bmp.Width * 0.6 AndAlso Not before Then n += 1
-                            before = dark * 2 > bmp.Width * 0.6
-                        Next
-                        Return n
-                    End Function
-        Dim one = rules(main.Radio耐火開口等級１)
-        Dim two = rules(main.Radio耐火開口等級２)
-        Assert.Equal(rules(main.Radio耐火開口等級３), two)
-        Assert.True(two > one)
-        ins.Close()
-        Assert.True(main.ToolStrip1.Enabled)
+        p.Buttonキャンセル.PerformClick()
+        Assert.True(Main.GroupBox3.Enabled AndAlso Main.ToolStrip1.Enabled)
     End Sub
 
     <Fact>
     Public Sub PrintWindow_KeepsTheStoredDateOnlyChoice()
-        起動()
-        Module1.DATEinsatuCHK = 1
-        Module1.DATEinsatu = 1
+        DATEinsatuCHK = 1
+        DATEinsatu = 1
         Dialogs.Answer(DialogResult.OK)
-        Dim ins = KasaiChk5.My.MyProject.Forms.insatu
-        ins.Show()
-        Application.DoEvents()
-        Assert.True(ins.Radio日付.Checked)
-        Assert.Equal(1, Module1.DATEinsatu)
-        ins.Close()
+        Main.ToolStrip印刷.PerformClick()
+        Dim p = KasaiChk5.My.MyProject.Forms.insatu
+        Assert.True(p.Radio日付.Checked)
+        Assert.Equal(1, DATEinsatu)
+        p.Close()
     End Sub
 
     <Fact>
-    Public Sub DesignerSelect_RegistersAndCopiesTheDesignerToMain()
-        Dim main = 起動()
+    Public Sub Designer_RegistersAndSelectsIntoTheMainWindow()
         Dialogs.Answer(DialogResult.OK)
-        main.Button設計者選択.PerformClick()
-        Application.DoEvents()
-        Dim dlg = KasaiChk5.My.MyProject.Forms.sekeisya
-        dlg.Text氏名.Text = "佐藤花子"
-        dlg.Text事務所名１.Text = "佐藤設計"
+        Main.Button設計者選択.PerformClick()
+        Dim s = KasaiChk5.My.MyProject.Forms.sekeisya
+        s.Text氏名.Text = "佐藤花子"
+        s.Text事務所名１.Text = "佐藤設計"
         Dialogs.Answer(DialogResult.Yes, DialogResult.OK)
-        dlg.Button登録.PerformClick()
-        Assert.True(File.Exists(KihonFolder & "\設計者.dat"))
-        dlg.Button選択.PerformClick()
-        Assert.Equal("佐藤花子", main.Text設計氏名.Text)
-        Assert.Equal("佐藤設計", main.Text設計事務所名１.Text)
-        Assert.True(main.ToolStrip1.Enabled)
+        s.Button登録.PerformClick()
+        Assert.True(File.Exists(KihonFolder & "/設計者.dat"))
+        s.Button選択.PerformClick()
+        Assert.Equal("佐藤花子", Main.Text設計氏名.Text)
+        Assert.Equal("佐藤設計", Main.Text設計事務所名１.Text)
+        Assert.True(Main.GroupBox3.Enabled AndAlso Main.ToolStrip1.Enabled)
     End Sub
 
     <Fact>
-    Public Sub Exit_WritesSettings_AndStartTakesTheHandOffFile()
-        起動()
-        Dim handOff = Environment.GetFolderPath(Environment.SpecialFolder.Templates) & "\SeinoWORKCHK.DAT"
-        Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.Templates))
-        FileOpen(1, handOff, OpenMode.Output)
-        For i = 0 To 11
-            PrintLine(1, "引継" & i)
+    Public Sub Exit_AsksThenWritesSettingsThatTheNextStartReads()
+        Dialogs.Answer(DialogResult.No)
+        Main.Close()
+        Assert.True(Main.Visible)
+        Main.Left = 41
+        Restart()
+        Assert.True(File.Exists(KihonFolder & "/性能環境設定.dat"))
+        Assert.Equal(41, KasaiChk5.My.MyProject.Forms.KasaiMain.Left)
+    End Sub
+
+    <Fact>
+    Public Sub HandOffFrom007_PrefillsTheFieldsOnceAndIsDeleted()
+        Dim templates = Environment.GetFolderPath(Environment.SpecialFolder.Templates)
+        Directory.CreateDirectory(templates)
+        FileOpen(1, templates & "/SeinoWORKCHK.DAT", OpenMode.Output)
+        For i = 1 To 12
+            PrintLine(1, "項目" & i)
         Next
         FileClose(1)
-        終了()
-        Assert.True(File.Exists(KihonFolder & "\性能環境設定.dat"))
-
-        Dim main = 起動()
-        Assert.Equal("引継0", main.Text工事名称.Text)
-        Assert.Equal("引継11", main.Text設計電話番号.Text)
-        Assert.False(File.Exists(handOff))
+        Restart()
+        Dim m = KasaiChk5.My.MyProject.Forms.KasaiMain
+        Assert.Equal("項目1", m.Text工事名称.Text)
+        Assert.Equal("項目12", m.Text設計電話番号.Text)
+        Assert.False(File.Exists(templates & "/SeinoWORKCHK.DAT"))
     End Sub
 
 End Class

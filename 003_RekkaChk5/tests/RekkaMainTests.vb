@@ -1,3 +1,4 @@
+Imports System.IO
 Imports RekkaChk5
 Imports RekkaChk5.Module1
 
@@ -12,17 +13,210 @@ Public Class RekkaMainTests
         Main = RekkaChk5.My.MyProject.Forms.RekkaMain
         Main.Show()
         Application.DoEvents()
+        YukoKigenChk2 = False
+    End Sub
+
+    Private Function Grades() As RadioButton()
+        Return {Main.Radio劣化軽減等級１, Main.Radio劣化軽減等級２, Main.Radio劣化軽減等級３}
+    End Function
+
+    Private Sub Restart()
+        Dialogs.Answer(DialogResult.Yes)
+        Main.Close()
+        Dialogs.Answer(DialogResult.OK)
+        RekkaChk5.My.MyProject.Forms.RekkaMain.Show()
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Opens the print window from the main form and chooses the PDF printer and its first tray.</summary>
+    Private Function OpenPrintWindow() As insatu
+        Dialogs.Answer(DialogResult.OK)
+        Main.ToolStrip印刷.PerformClick()
+        Dim p = RekkaChk5.My.MyProject.Forms.insatu
+        p.Comboプリンター.SelectedIndex = p.Comboプリンター.Items.IndexOf("PDF")
+        p.Combo給紙.SelectedIndex = 0
+        Return p
+    End Function
+
+    <Fact>
+    Public Sub Start_ShowsTrialNoticeThenMainWindow()
+        Restart()
+        Assert.Contains(Dialogs.Texts, Function(t) t.Contains("体験版"))
+        Assert.False(YukoKigenChk2)
+        Assert.True(Directory.Exists(KihonFolder))
+        Assert.StartsWith("劣化Ｃｈｅｃｋ５", RekkaChk5.My.MyProject.Forms.RekkaMain.Text)
     End Sub
 
     <Fact>
-    Public Sub Probe()
-        Pinsatu = "PDF"
-        Main.ToolStrip印刷.PerformClick()
-        Application.DoEvents()
-        Dim p = RekkaChk5.My.MyProject.Forms.insatu
-        Console.WriteLine("text " & p.Comboプリンター.Text & " trays " & p.Combo給紙.Items.Count & " sel " & p.Comboプリンター.SelectedIndex)
-        p.Combo給紙.SelectedIndex = 0
-        Console.WriteLine("tray " & p.Combo給紙.Text & " sub " & p.給紙SUBList.SelectedIndex)
+    Public Sub New_ClearsFieldsAndSetsGrade1()
+        Main.Text工事名称.Text = "工事"
+        Main.Radio劣化軽減等級３.Checked = True
+        Dialogs.Answer(DialogResult.Yes)
+        Main.ToolStrip新規.PerformClick()
+        Assert.Equal("", Main.Text工事名称.Text)
+        Assert.Equal(1, RekkaTokyu)
+        Assert.True(Main.Radio劣化軽減等級１.Checked)
+    End Sub
+
+    <Fact>
+    Public Sub Save_IsRefusedInTrialState()
+        Dialogs.Answer(DialogResult.OK)
+        Main.ToolStrip保存.PerformClick()
+        Assert.Contains(Dialogs.Texts, Function(t) t.Contains("保存できません"))
+    End Sub
+
+    <Fact>
+    Public Sub SaveThenRead_BringsBackEveryFieldAndTheGrade()
+        YukoKigenChk2 = True
+        Dim path = (KihonFolder & "\試験.rkbn").Replace("/", "\")
+        Dim boxes = {Main.Text工事名称, Main.Text工事場所, Main.Text提出年月日, Main.Text設計郵便番号, Main.Text設計住所１, Main.Text設計住所２,
+                     Main.Text設計事務所登録, Main.Text設計事務所名１, Main.Text設計事務所名２, Main.Text設計資格, Main.Text設計氏名, Main.Text設計電話番号}
+        For i = 0 To 11
+            boxes(i).Text = "劣化" & i
+        Next
+        Main.Radio劣化軽減等級２.Checked = True
+        Main.SaveFileDialog1.FileName = path
+        Dialogs.CallRoutine(Main, "savefile")
+        Assert.True(File.Exists(path.Replace("\", "/")))
+
+        Dialogs.CallRoutine(Main, "FileSinki")
+        Main.OpenFileDialog1.FileName = path
+        Dialogs.CallRoutine(Main, "data_read")
+        For i = 0 To 11
+            Assert.Equal("劣化" & i, boxes(i).Text)
+        Next
+        Assert.Equal(2, RekkaTokyu)
+        Assert.True(Main.Radio劣化軽減等級２.Checked)
+    End Sub
+
+    <Fact>
+    Public Sub Read_MissingFileWarnsAndKeepsTheFields()
+        Main.Text工事名称.Text = "残る"
+        Main.OpenFileDialog1.FileName = (KihonFolder & "\無い.rkbn").Replace("/", "\")
+        Dialogs.Answer(DialogResult.OK)
+        Dialogs.CallRoutine(Main, "data_read")
+        Assert.Contains(Dialogs.Texts, Function(t) t.Contains("ファイルがありません"))
+        Assert.Equal("残る", Main.Text工事名称.Text)
+    End Sub
+
+    <Fact>
+    Public Sub Print_PreviewsThePagesOfEachGrade_WithPrintingBlocked()
+        Dim sheets As New List(Of Integer)
+        For Each grade In Grades()
+            grade.Checked = True
+            Dim p = OpenPrintWindow()
+            Assert.False(Main.GroupBox3.Enabled)
+            Dim pages = 0
+            Dim counter As Printing.PrintPageEventHandler = Sub() pages += 1
+            AddHandler p.PrintDocument1.PrintPage, counter
+            Dialogs.Answer()
+            p.Buttonプレビュー.PerformClick()
+            RemoveHandler p.PrintDocument1.PrintPage, counter
+            sheets.Add(pages)
+            Dim bar = Dialogs.Previews.Single().Controls.OfType(Of ToolBar)().Single()
+            Assert.False(bar.Buttons(0).Enabled)
+            p.Buttonキャンセル.PerformClick()
+            Assert.True(Main.GroupBox3.Enabled)
+            Assert.True(Main.ToolStrip1.Enabled)
+        Next
+        Assert.Equal({2, 5, 5}, sheets.ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub Print_TrialWatermarkOnTheBodyPage()
+        Dim silver As New List(Of Integer)
+        For Each licensed In {False, True}
+            YukoKigenChk2 = licensed
+            Dim p = OpenPrintWindow()
+            Dialogs.Answer()
+            p.Buttonプレビュー.PerformClick()
+            Dim preview As New Printing.PreviewPrintController
+            p.PrintDocument1.PrintController = preview
+            p.PrintDocument1.Print()
+            Dim body = CType(preview.GetPreviewPageInfo()(1).Image, Bitmap)
+            silver.Add(Enumerable.Range(0, body.Width * body.Height \ 4).Count(Function(i) body.GetPixel(i * 2 Mod body.Width, i * 2 \ body.Width * 2).ToArgb() = Color.Silver.ToArgb()))
+            p.Close()
+        Next
+        Assert.True(silver(0) > 10 * silver(1) + 100)
+    End Sub
+
+    <Fact>
+    Public Sub PrintWindow_KeepsTheStoredDateOnlyChoice()
+        DATEinsatuCHK = 1
+        DATEinsatu = 1
+        Dim p = OpenPrintWindow()
+        Assert.True(p.Radio日付.Checked)
+        Assert.Equal(1, DATEinsatu)
+        p.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Designer_WarnsRegistersStepsSelectsAndDeletes()
+        Dim store = KihonFolder & "/設計者.dat"
+        If File.Exists(store) Then File.Delete(store)
+        Dialogs.Answer(DialogResult.OK)
+        Main.Button設計者選択.PerformClick()
+        Assert.Contains(Dialogs.Texts, Function(t) t.Contains("設計者.dat"))
+        Dim s = RekkaChk5.My.MyProject.Forms.sekeisya
+        For Each name In {"山田", "鈴木"}
+            s.Text氏名.Text = name
+            Dialogs.Answer(DialogResult.Yes, DialogResult.OK)
+            s.Button登録.PerformClick()
+        Next
+        Assert.True(File.Exists(store))
+        Assert.Equal("2 / 2", s.Label登録数.Text)
+        s.Button前頁.PerformClick()
+        Assert.Equal("山田", s.Text氏名.Text)
+        s.Button選択.PerformClick()
+        Assert.Equal("山田", Main.Text設計氏名.Text)
+        Assert.True(Main.GroupBox3.Enabled)
+
+        Main.Button設計者選択.PerformClick()
+        s = RekkaChk5.My.MyProject.Forms.sekeisya
+        Dialogs.Answer(DialogResult.Yes, DialogResult.OK)
+        s.Button削除.PerformClick()
+        Assert.EndsWith("/ 1", s.Label登録数.Text)
+        s.Buttonキャンセル.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub GradeRadios_SetTheGrade()
+        For i = 0 To 2
+            Grades()(i).Checked = True
+            Assert.Equal(i + 1, RekkaTokyu)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub Exit_AsksThenWritesSettingsThatTheNextStartReads_PrintWindowsChoiceIncluded()
+        Dialogs.Answer(DialogResult.No)
+        Main.Close()
+        Assert.True(Main.Visible)
+        Main.Left = 37
+        Pinsatu = ""
+        KankyoSettei(20) = ""
+        OpenPrintWindow()
+        Restart()
+        Assert.True(File.Exists(KihonFolder & "/性能環境設定.dat"))
+        Assert.Equal(37, RekkaChk5.My.MyProject.Forms.RekkaMain.Left)
+        Assert.Equal("PDF", Pinsatu)
+    End Sub
+
+    <Fact>
+    Public Sub HandOffFrom007_PrefillsTheFieldsOnceAndIsDeleted()
+        Dim templates = Environment.GetFolderPath(Environment.SpecialFolder.Templates)
+        Directory.CreateDirectory(templates)
+        FileOpen(1, templates & "/SeinoWORKCHK.DAT", OpenMode.Output)
+        For i = 1 To 12
+            PrintLine(1, "項目" & i)
+        Next
+        FileClose(1)
+        Restart()
+        Dim m = RekkaChk5.My.MyProject.Forms.RekkaMain
+        Assert.Equal("項目1", m.Text工事名称.Text)
+        Assert.Equal("項目11", m.Text設計氏名.Text)
+        Assert.Equal("項目12", m.Text設計電話番号.Text)
+        Assert.False(File.Exists(templates & "/SeinoWORKCHK.DAT"))
     End Sub
 
 End Class

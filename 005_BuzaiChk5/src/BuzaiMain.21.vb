@@ -542,7 +542,9 @@ Partial Public Class BuzaiMain
         Else
             ' Cuts at the first dot, so "a.bkbn" is offered as "a" and the filter adds the
             ' extension back.
-            FileName = Strings.Left(FileName, InStr(FileName, ".") - 1)
+            If InStr(FileName, ".") > 0 Then
+                FileName = Strings.Left(FileName, InStr(FileName, ".") - 1)
+            End If
             SaveFileDialog1.FileName = FileName
 
         End If

@@ -151,12 +151,16 @@ Partial Public Class insatu
     End Sub
 
     Private Sub PrintPreviewDialog1_Load(sender As Object, e As EventArgs) Handles PrintPreviewDialog1.Load
-        ' The print button is found by control name; if the toolbar is not found, printing stays
-        ' enabled.
+        ' The print button is found by control name. Where the dialog has no tool strip of that
+        ' name (Mono), the first button of its tool bar, the print button, is disabled.
         If YukoKigenChk2 = False Then
             Dim ts As ToolStrip = TryCast(PrintPreviewDialog1.Controls("toolStrip1"), ToolStrip)
             If ts IsNot Nothing Then
                 ts.Items("printToolStripButton").Enabled = False
+            Else
+                For Each previewToolBar As ToolBar In Me.PrintPreviewDialog1.Controls.OfType(Of ToolBar)()
+                    previewToolBar.Buttons(0).Enabled = False
+                Next
             End If
         End If
 

@@ -71,12 +71,12 @@ Partial Public Class insatu
 
         '日付印刷選択
         If DATEinsatuCHK = 1 Then
-            Dim 日付選択 As Integer = DATEinsatu
+            Dim 記録日付 As Integer = DATEinsatu
             Check日付印刷.Checked = True
             ' DATEinsatu 0 means date and time, 1 means date only.
-            If 日付選択 = 0 Then
+            If 記録日付 = 0 Then
                 Radio日時.Checked = True
-            ElseIf 日付選択 = 1 Then
+            ElseIf 記録日付 = 1 Then
                 Radio日付.Checked = True
             End If
         Else

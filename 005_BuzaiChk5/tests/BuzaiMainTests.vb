@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Reflection
 Imports BuzaiChk5
 
 Public Class BuzaiMainTests
@@ -13,10 +12,6 @@ Public Class BuzaiMainTests
         Application.DoEvents()
         Return m
     End Function
-
-    Private Shared Sub Run(ByVal m As BuzaiMain, ByVal name As String)
-        GetType(BuzaiMain).GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(m, Nothing)
-    End Sub
 
     <Fact>
     Public Sub Start_ShowsTrialNoticeThenSixTabsAndRefusesSave()
@@ -54,10 +49,10 @@ Public Class BuzaiMainTests
     <Fact>
     Public Sub Calculation_FoundationTypePicksFootingOrSlab()
         Dim m = Fresh()
-        Run(m, "KeisanKekka")
+        Dialogs.CallRoutine(m, "KeisanKekka")
         Assert.Equal("3.63", Module1.TatemonoJuryo2) : Assert.Equal("30 *", Module1.NunokisoHaba)
         m.Radioベタ基礎.Checked = True
-        Run(m, "KeisanKekka")
+        Dialogs.CallRoutine(m, "KeisanKekka")
         Assert.Equal("4.00", Module1.TatemonoJuryo2) : Assert.Equal("D10@200S", Module1.SurabuHyo(1, 0))
     End Sub
 
@@ -65,13 +60,13 @@ Public Class BuzaiMainTests
     Public Sub Calculation_ModulePicksThe91Or100Tables()
         Dim m = Fresh()
         m.Radioベタ基礎.Checked = True
-        Run(m, "KeisanKekka")
+        Dialogs.CallRoutine(m, "KeisanKekka")
         Assert.Equal("2.73以下", Module1.SurabuHyo(0, 0))
         m.RadioＭ１００.Checked = True
-        Run(m, "KeisanKekka")
+        Dialogs.CallRoutine(m, "KeisanKekka")
         Assert.Equal("3.00以下", Module1.SurabuHyo(0, 0))
         m.Radio布基礎.Checked = True : m.Radio基礎間隔４５５.Checked = True
-        Run(m, "KeisanKekka")
+        Dialogs.CallRoutine(m, "KeisanKekka")
         Assert.Equal("35", Module1.NunokisoHaba)
     End Sub
 
@@ -79,10 +74,10 @@ Public Class BuzaiMainTests
     Public Sub Calculation_StoreysPickTheTwoStoreyTables()
         Dim m = Fresh()
         m.Radio建物立地２階.Checked = True
-        Run(m, "KeisanKekka")
+        Dialogs.CallRoutine(m, "KeisanKekka")
         Assert.Equal("6.87", Module1.TatemonoJuryo2) : Assert.Equal("45 *", Module1.NunokisoHaba)
         m.Radioベタ基礎.Checked = True
-        Run(m, "KeisanKekka")
+        Dialogs.CallRoutine(m, "KeisanKekka")
         Assert.Equal("7.50", Module1.TatemonoJuryo2) : Assert.Equal("D13@200D", Module1.SurabuHyo(2, 1))
     End Sub
 
@@ -108,13 +103,33 @@ Public Class BuzaiMainTests
         m.Radio木材算定多雪地区.Checked = True : m.Check根太断４５.Checked = False
         Dim before = Inputs(m) & Module1.Kaisu & Module1.Sekisetu & Module1.KisoKankaku & Module1.Neire
         m.SaveFileDialog1.FileName = Module1.KihonFolder & "\試験.bkbn"
-        Run(m, "savefile")
+        Dialogs.CallRoutine(m, "savefile")
         Dialogs.Answer(DialogResult.Yes)
         m.ToolStrip新規.PerformClick()
         Assert.Equal("", m.Text工事名称.Text) : Assert.True(m.Radio建物立地一般.Checked)
         m.OpenFileDialog1.FileName = m.SaveFileDialog1.FileName
-        Run(m, "data_read")
+        Dialogs.CallRoutine(m, "data_read")
         Assert.Equal(before, Inputs(m) & Module1.Kaisu & Module1.Sekisetu & Module1.KisoKankaku & Module1.Neire)
+    End Sub
+
+    <Fact>
+    Public Sub Save_AfterCancelledDialogKeepsTheBaseName()
+        Dim m = Fresh()
+        Module1.YukoKigenChk2 = True : Module1.FileName = "試験.bkbn"
+        For i = 1 To 2
+            Dialogs.Answer()
+            Dim closer As New Timer With {.Interval = 200}
+            AddHandler closer.Tick, Sub()
+                                        closer.Stop()
+                                        For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToList()
+                                            f.DialogResult = DialogResult.Cancel
+                                        Next
+                                    End Sub
+            closer.Start()
+            m.ToolStrip保存.PerformClick()
+        Next
+        Assert.Equal("試験", Module1.FileName)
+        Assert.True(m.TabControl1.Enabled)
     End Sub
 
     Private Shared Function PreviewPages(ByVal m As BuzaiMain) As Integer
@@ -126,17 +141,20 @@ Public Class BuzaiMainTests
         ins.Comboプリンター.SelectedItem = "PDF" : ins.Combo給紙.SelectedIndex = 0
         Dim pages = 0
         AddHandler ins.PrintDocument1.PrintPage, Sub() pages += 1
-        AddHandler ins.PrintDocument1.EndPrint, Sub() ins.PrintPreviewDialog1.BeginInvoke(New MethodInvoker(AddressOf ins.PrintPreviewDialog1.Close))
+        Dialogs.Answer()
         ins.Buttonプレビュー.PerformClick()
-        ins.Close()
-        Assert.True(m.TabControl1.Enabled)
+        Assert.False(Dialogs.Previews.Single().Controls.OfType(Of ToolBar)().Single().Buttons(0).Enabled)
+        ins.Buttonキャンセル.PerformClick()
+        Assert.True(m.TabControl1.Enabled And m.ToolStrip1.Enabled)
         Return pages
     End Function
 
     <Fact>
     Public Sub Print_PreviewsCoverOverviewAndEachTickedSection()
         Dim m = Fresh()
+        Module1.DATEinsatuCHK = 1 : Module1.DATEinsatu = 1
         Assert.Equal(8, PreviewPages(m))
+        Assert.Equal(1, Module1.DATEinsatu)
         m.Check表示基礎.Checked = False
         Assert.Equal(7, PreviewPages(m))
         m.Radio建物立地２階.Checked = True

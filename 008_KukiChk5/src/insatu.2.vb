@@ -101,7 +101,8 @@ Partial Public Class insatu
     ''' Reloads the trays for the chosen printer and blanks the tray choice, since a tray name only
     ''' makes sense for one printer.
     ''' </summary>
-    Private Sub プリンター選択_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Comboプリンター.TextChanged
+    ' Mono raises no TextChanged when a drop-down list's choice changes, so SelectedIndexChanged runs it too.
+    Private Sub プリンター選択_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Comboプリンター.TextChanged, Comboプリンター.SelectedIndexChanged
 
         ' 選択されたプリンタを取得する
         PrintDocument1.PrinterSettings.PrinterName = Comboプリンター.Text
