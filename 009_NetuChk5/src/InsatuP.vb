@@ -285,7 +285,10 @@ Partial Public Class insatu
         T1 = InjiTop - size6.Height / 2
         g.DrawString(W, MyFont, Brushes.Black, L1, T1)
 
-        W = DannetuT(0, 1)
+        ' Under method 1 column 1 is the ceiling and the wall is column 2; under method 2 the wall
+        ' is column 1.
+        Dim 壁列 As Integer = If(DannetuKoho = 1, 2, 1)
+        W = DannetuT(0, 壁列)
         size6 = g.MeasureString(W, MyFont, 5000, MyStringFormat)
         L1 = PLeft + 80 - (size6.Width / 2)
         T1 = InjiTop - size6.Height / 2
@@ -312,7 +315,7 @@ Partial Public Class insatu
         End If
         ' When the required resistance is "-", the class column also shows "-" whatever class code
         ' is set. The thickness is still looked up by Kabe.
-        If DannetuT(0, 1) = "-" Then
+        If DannetuT(0, 壁列) = "-" Then
             W = "-"
         End If
         size6 = g.MeasureString(W, MyFont, 5000, MyStringFormat)
@@ -320,7 +323,7 @@ Partial Public Class insatu
         T1 = InjiTop - size6.Height / 2
         g.DrawString(W, MyFont, Brushes.Black, L1, T1)
 
-        W = DannetuT(Kabe, 1)
+        W = DannetuT(Kabe, 壁列)
         size6 = g.MeasureString(W, MyFont, 5000, MyStringFormat)
         L1 = PLeft + 163 - (size6.Width)
         T1 = InjiTop - size6.Height / 2

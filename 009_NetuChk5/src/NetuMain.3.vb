@@ -339,7 +339,9 @@ Partial Public Class NetuMain
         Else
             ' Cuts at the first dot, so "a.b.nkbn" is offered as "a". FileName itself is changed,
             ' not just the dialog's default.
-            FileName = Strings.Left(FileName, InStr(FileName, ".") - 1)
+            If InStr(FileName, ".") > 0 Then
+                FileName = Strings.Left(FileName, InStr(FileName, ".") - 1)
+            End If
             Me.SaveFileDialog1.FileName = FileName
         End If
 

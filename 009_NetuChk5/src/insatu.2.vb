@@ -43,10 +43,11 @@ Partial Public Class insatu
 
         ' DATEinsatu 0 means date and time, 1 means date only.
         If DATEinsatuCHK = 1 Then
+            Dim 記録日付 As Integer = DATEinsatu
             Check日付印刷.Checked = True
-            If DATEinsatu = 0 Then
+            If 記録日付 = 0 Then
                 Radio日時.Checked = True
-            ElseIf DATEinsatu = 1 Then
+            ElseIf 記録日付 = 1 Then
                 Radio日付.Checked = True
             End If
         Else
@@ -86,7 +87,8 @@ Partial Public Class insatu
     End Sub
 
 
-    Private Sub プリンター選択_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Comboプリンター.TextChanged
+    ' Mono raises no TextChanged when a drop-down list's choice changes, so SelectedIndexChanged runs it too.
+    Private Sub プリンター選択_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Comboプリンター.TextChanged, Comboプリンター.SelectedIndexChanged
         ' Changing the printer changes the available paper sources, so the tray list is rebuilt
         ' from scratch.
         PrintDocument1.PrinterSettings.PrinterName = Comboプリンター.Text

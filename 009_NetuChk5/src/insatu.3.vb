@@ -153,13 +153,17 @@ Partial Public Class insatu
 
     Private Sub PrintPreviewDialog1_Load(sender As Object, e As System.EventArgs) Handles PrintPreviewDialog1.Load
         ' When the licence check fails, the print button in the preview's own toolbar is disabled.
-        ' Both are found by their internal control names, and TryCast gives Nothing if the toolbar
-        ' is not found.
+        ' Both are found by their internal control names. Where the dialog has no tool strip of
+        ' that name (Mono), the first button of its tool bar, the print button, is disabled.
         If YukoKigenChk2 = True Then
         Else
             Dim ts As ToolStrip = TryCast(PrintPreviewDialog1.Controls.Item("toolStrip1"), ToolStrip)
             If ts IsNot Nothing Then
                 ts.Items.Item("printToolStripButton").Enabled = False
+            Else
+                For Each previewToolBar As ToolBar In Me.PrintPreviewDialog1.Controls.OfType(Of ToolBar)()
+                    previewToolBar.Buttons(0).Enabled = False
+                Next
             End If
         End If
     End Sub

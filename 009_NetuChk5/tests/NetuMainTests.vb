@@ -86,6 +86,8 @@ Public Class NetuMainTests
         Main.Radio等級４.Checked = True
         Dim p = OpenPrintWindow()
         p.Check表紙.Checked = False
+        Dialogs.Answer()
+        p.Buttonプレビュー.PerformClick()
         Dim page = Function()
                        p.PrintDocument1.PrintController = New Printing.PreviewPrintController
                        p.PrintDocument1.Print()
@@ -99,6 +101,200 @@ Public Class NetuMainTests
         Next
         Assert.NotEqual(before, page())
         p.Close()
+    End Sub
+
+    <Fact>
+    Public Sub GradeAndRegion_SetTheirValuesAndEnableTheOptions()
+        Main.TabControl1.SelectedTab = Main.TabPage2
+        Main.Radio地域区分１.Checked = True
+        Main.Radio等級３.Checked = True
+        Assert.Equal({3, 1, 0}, {Tokyu, Kimitu, KabeSyurui})
+        Assert.True(Main.Group等級３.Enabled)
+        Assert.False(Main.Group等級４.Enabled)
+        Assert.False(Main.Radio気密住宅以外.Enabled)
+        Assert.True(Main.Panel土間他.Visible)
+        Main.Radio地域区分５.Checked = True
+        Assert.Equal(5, Chiiki)
+        Assert.True(Main.Radio気密住宅以外.Enabled)
+        Main.Radio気密住宅以外.Checked = True
+        Assert.Equal(2, Kimitu)
+
+        Main.Radio等級４.Checked = True
+        Assert.Equal({4, 1}, {Tokyu, DannetuKoho})
+        Assert.True(Main.Group等級４.Enabled)
+        Assert.False(Main.Radio気密住宅以外.Enabled)
+        Main.Radio外張断熱工法.Checked = True
+        Assert.Equal(2, DannetuKoho)
+        Assert.False(Main.Panel天井.Visible)
+        Assert.False(Main.Panel床他.Visible)
+
+        Main.Radio等級２.Checked = True
+        Assert.Equal({2, 0, 0, 1}, {Tokyu, Kimitu, DannetuKoho, KabeSyurui})
+        Assert.True(Main.Radio大壁造.Enabled)
+        Main.Radio大壁造.Checked = True
+        Assert.Equal(2, KabeSyurui)
+        Main.Radio地域区分１.Checked = True
+        Assert.False(Main.Radio大壁造.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub PartChoices_SetTheClassOfEachPart()
+        Main.Radio屋根４.Checked = True
+        Main.Radio天井２.Checked = True
+        Main.Radio壁６.Checked = True
+        Main.Radio床外気３.Checked = True
+        Main.Radio床他５.Checked = True
+        Main.Radio土間外気２.Checked = True
+        Main.Radio土間他４.Checked = True
+        Assert.Equal({4, 2, 6, 3, 5, 2, 4}, {Yane, Tenjo, Kabe, YukaGaiki, YukaSonota, DomaGaiki, DomaSonota})
+    End Sub
+
+    <Fact>
+    Public Sub New_ClearsFieldsAndResetsTheChoices()
+        Main.Text工事名称.Text = "工事"
+        Main.Radio等級４.Checked = True
+        Main.Radio屋根３.Checked = True
+        Dialogs.Answer(DialogResult.Yes)
+        Main.ToolStrip新規.PerformClick()
+        Assert.Equal("", Main.Text工事名称.Text)
+        Assert.Equal({1, 2, 1}, {Chiiki, Tokyu, Yane})
+        Assert.True(Main.Radio等級２.Checked)
+    End Sub
+
+    <Fact>
+    Public Sub Save_IsRefusedInTrialState()
+        Dialogs.Answer(DialogResult.OK)
+        Main.ToolStrip保存.PerformClick()
+        Assert.Contains(Dialogs.Texts, Function(t) t.Contains("保存できません"))
+    End Sub
+
+    <Fact>
+    Public Sub SaveThenRead_BringsBackEveryFieldAndChoice()
+        YukoKigenChk2 = True
+        Dim path = (KihonFolder & "\試験.nkbn").Replace("/", "\")
+        Main.Text工事名称.Text = "温熱の家"
+        Main.Text設計氏名.Text = "山田太郎"
+        Main.Text設計事務所名２.Text = "二号"
+        Main.Radio地域区分４.Checked = True
+        Main.Radio等級４.Checked = True
+        Main.Radio外張断熱工法.Checked = True
+        Main.Radio壁５.Checked = True
+        Main.SaveFileDialog1.FileName = path
+        Dialogs.CallRoutine(Main, "savefile")
+        Assert.True(File.Exists(path.Replace("\", "/")))
+
+        Dialogs.CallRoutine(Main, "FileSinki")
+        Main.OpenFileDialog1.FileName = path
+        Dialogs.CallRoutine(Main, "data_read")
+        Assert.Equal("温熱の家", Main.Text工事名称.Text)
+        Assert.Equal("山田太郎", Main.Text設計氏名.Text)
+        Assert.Equal("二号", Main.Text設計事務所名２.Text)
+        Assert.Equal({4, 4, 2, 5}, {Chiiki, Tokyu, DannetuKoho, Kabe})
+        Assert.True(Main.Radio外張断熱工法.Checked)
+        Assert.True(Main.Radio壁５.Checked)
+    End Sub
+
+    <Fact>
+    Public Sub Save_AfterCancelledDialogKeepsTheBaseName()
+        FileName = "house.nkbn"
+        YukoKigenChk2 = True
+        For i = 1 To 2
+            Dialogs.Answer()
+            Dim closer As New Timer With {.Interval = 200}
+            AddHandler closer.Tick, Sub()
+                                        closer.Stop()
+                                        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                            If f.Modal AndAlso f IsNot Main Then f.DialogResult = DialogResult.Cancel
+                                        Next
+                                    End Sub
+            closer.Start()
+            Main.ToolStrip保存.PerformClick()
+        Next
+        Assert.Equal("house", FileName)
+        Assert.True(Main.TabControl1.Enabled)
+    End Sub
+
+    ' Row 0 of the table (the required resistance of each part) for each branch of TokyuKubun2/3/4.
+    <Theory>
+    <InlineData("TokyuKubun2", 0, 1, "2.7,3.1,2.0,2.1,2.6,2.1,")>
+    <InlineData("TokyuKubun2", 0, 3, "1.2,1.0,0.8,0.8,0.7,,")>
+    <InlineData("TokyuKubun2", 0, 4, "0.8,0.7,0.6,0.6,0.5,,")>
+    <InlineData("TokyuKubun2", 0, 6, "0.5,-,-,-,-,,")>
+    <InlineData("TokyuKubun3", 1, 1, "4.3,2.4,3.7,2.4,2.1,0.6,")>
+    <InlineData("TokyuKubun3", 1, 2, "1.7,0.9,1.8,1.0,0.1,-,")>
+    <InlineData("TokyuKubun3", 1, 3, "1.2,0.9,1.8,1.0,0.1,-,")>
+    <InlineData("TokyuKubun3", 1, 4, "1.2,0.8,1.0,0.5,-,-,")>
+    <InlineData("TokyuKubun3", 1, 5, "1.2,0.5,0.7,0.3,-,-,")>
+    <InlineData("TokyuKubun3", 1, 6, "1.2,-,-,-,-,,")>
+    <InlineData("TokyuKubun3", 2, 1, ",,,,,,")>
+    <InlineData("TokyuKubun3", 2, 2, "2.8,1.8,3.2,1.8,1.4,0.3,")>
+    <InlineData("TokyuKubun3", 2, 3, "1.8,1.8,3.2,1.8,1.4,0.3,")>
+    <InlineData("TokyuKubun3", 2, 4, "1.8,1.2,1.6,0.9,-,-,")>
+    <InlineData("TokyuKubun3", 2, 5, "1.8,0.7,1.1,0.5,-,-,")>
+    <InlineData("TokyuKubun3", 2, 6, "1.8,-,-,-,-,,")>
+    <InlineData("TokyuKubun4", 1, 1, "6.6,5.7,3.3,5.2,3.3,3.5,1.2")>
+    <InlineData("TokyuKubun4", 1, 2, "4.6,4.0,2.2,5.2,3.3,3.5,1.2")>
+    <InlineData("TokyuKubun4", 1, 5, "4.6,4.0,2.2,3.3,2.2,1.7,0.5")>
+    <InlineData("TokyuKubun4", 1, 6, "4.6,4.0,2.2,-,-,-,-")>
+    <InlineData("TokyuKubun4", 2, 1, "5.7,2.9,3.8,-,3.5,1.2,")>
+    <InlineData("TokyuKubun4", 2, 2, "4.0,1.7,3.8,-,3.5,1.2,")>
+    <InlineData("TokyuKubun4", 2, 3, "4.0,1.7,2.5,-,1.7,0.5,")>
+    <InlineData("TokyuKubun4", 2, 6, "4.0,1.7,-,-,-,-,")>
+    Public Sub TokyuKubun_FillsTheTableOfTheRegionAndKind(routine As String, kind As Integer, region As Integer, row0 As String)
+        Array.Clear(DannetuT, 0, DannetuT.Length)
+        Chiiki = region
+        Kimitu = kind
+        DannetuKoho = kind
+        Dialogs.CallRoutine(Main, routine)
+        Assert.Equal(row0, String.Join(",", Enumerable.Range(0, 7).Select(Function(c) DannetuT(0, c))))
+    End Sub
+
+    <Fact>
+    Public Sub Designer_RegistersAndSelectsThenReenablesTheMainWindow()
+        Dim store = KihonFolder & "/設計者.dat"
+        If File.Exists(store) Then File.Delete(store)
+        Main.TabControl1.SelectedTab = Main.TabPage1
+        Dialogs.Answer(DialogResult.OK)
+        Main.Button設計者選択.PerformClick()
+        Assert.False(Main.TabControl1.Enabled)
+        Dim s = NetuChk5.My.MyProject.Forms.sekeisya
+        s.Text氏名.Text = "山田"
+        Dialogs.Answer(DialogResult.Yes, DialogResult.OK)
+        s.Button登録.PerformClick()
+        s.Button選択.PerformClick()
+        Assert.Equal("山田", Main.Text設計氏名.Text)
+        Assert.True(Main.TabControl1.Enabled)
+        Assert.True(Main.ToolStrip1.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub Exit_AsksThenWritesSettingsThatTheNextStartReads()
+        Dialogs.Answer(DialogResult.No)
+        Main.Close()
+        Assert.True(Main.Visible)
+        Main.Left = 37
+        KankyoSettei(20) = "PDF"
+        Restart()
+        Assert.True(File.Exists(KihonFolder & "/性能環境設定.dat"))
+        Assert.Equal(37, NetuChk5.My.MyProject.Forms.NetuMain.Left)
+        Assert.Equal("PDF", Pinsatu)
+    End Sub
+
+    <Fact>
+    Public Sub HandOffFrom007_PrefillsTheFieldsOnceAndIsDeleted()
+        Dim templates = Environment.GetFolderPath(Environment.SpecialFolder.Templates)
+        Directory.CreateDirectory(templates)
+        FileOpen(1, templates & "/SeinoWORKCHK.DAT", OpenMode.Output)
+        For i = 1 To 12
+            PrintLine(1, "項目" & i)
+        Next
+        FileClose(1)
+        Restart()
+        Dim m = NetuChk5.My.MyProject.Forms.NetuMain
+        Assert.Equal("項目1", m.Text工事名称.Text)
+        Assert.Equal("項目11", m.Text設計氏名.Text)
+        Assert.Equal("項目12", m.Text設計電話番号.Text)
+        Assert.False(File.Exists(templates & "/SeinoWORKCHK.DAT"))
     End Sub
 
 End Class
