@@ -300,65 +300,66 @@ Partial Public Class maincad
                     System.Windows.Forms.MessageBox.Show("「部材Ｃｈｅｃｋ５」が見つかりません。" & vbCr, "起動エラー", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Stop)
                 Else
                     ' The link file must be written before Shell, because Shell returns without
-                    ' waiting and the started program reads the file on its own.
+                    ' waiting and the started program reads the file on its own. Path.Combine joins
+                    ' with the host's separator, so the started program finds its .config beside it.
                     Call リンク保存()
-                    Shell(Application.StartupPath & "\BuzaiChk5.exe", AppWinStyle.NormalFocus)
+                    Shell(System.IO.Path.Combine(Application.StartupPath, "BuzaiChk5.exe"), AppWinStyle.NormalFocus)
                 End If
             Case 2
                 If Dir(Application.StartupPath & "\KasaiChk5.exe", FileAttribute.Normal) = "" Then
                     System.Windows.Forms.MessageBox.Show("「火災Ｃｈｅｃｋ５」が見つかりません。" & vbCr, "起動エラー", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Stop)
                 Else
                     Call リンク保存()
-                    Shell(Application.StartupPath & "\KasaiChk5.exe", AppWinStyle.NormalFocus)
+                    Shell(System.IO.Path.Combine(Application.StartupPath, "KasaiChk5.exe"), AppWinStyle.NormalFocus)
                 End If
             Case 3
                 If Dir(Application.StartupPath & "\RekkaChk5.exe", FileAttribute.Normal) = "" Then
                     System.Windows.Forms.MessageBox.Show("「劣化Ｃｈｅｃｋ５」が見つかりません。" & vbCr, "起動エラー", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Stop)
                 Else
                     Call リンク保存()
-                    Shell(Application.StartupPath & "\RekkaChk5.exe", AppWinStyle.NormalFocus)
+                    Shell(System.IO.Path.Combine(Application.StartupPath, "RekkaChk5.exe"), AppWinStyle.NormalFocus)
                 End If
             Case 4
                 If Dir(Application.StartupPath & "\IjikanriChk5.exe", FileAttribute.Normal) = "" Then
                     System.Windows.Forms.MessageBox.Show("「維持Ｃｈｅｃｋ５」が見つかりません。" & vbCr, "起動エラー", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Stop)
                 Else
                     Call リンク保存()
-                    Shell(Application.StartupPath & "\IjikanriChk5.exe", AppWinStyle.NormalFocus)
+                    Shell(System.IO.Path.Combine(Application.StartupPath, "IjikanriChk5.exe"), AppWinStyle.NormalFocus)
                 End If
             Case 5
                 If Dir(Application.StartupPath & "\NetuChk5.exe", FileAttribute.Normal) = "" Then
                     System.Windows.Forms.MessageBox.Show("「温熱Ｃｈｅｃｋ５」が見つかりません。" & vbCr, "起動エラー", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Stop)
                 Else
                     Call リンク保存()
-                    Shell(Application.StartupPath & "\NetuChk5.exe", AppWinStyle.NormalFocus)
+                    Shell(System.IO.Path.Combine(Application.StartupPath, "NetuChk5.exe"), AppWinStyle.NormalFocus)
                 End If
             Case 6
                 If Dir(Application.StartupPath & "\KukiChk5.exe", FileAttribute.Normal) = "" Then
                     System.Windows.Forms.MessageBox.Show("「空気Ｃｈｅｃｋ５」が見つかりません。" & vbCr, "起動エラー", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Stop)
                 Else
                     Call リンク保存()
-                    Shell(Application.StartupPath & "\KukiChk5.exe", AppWinStyle.NormalFocus)
+                    Shell(System.IO.Path.Combine(Application.StartupPath, "KukiChk5.exe"), AppWinStyle.NormalFocus)
                 End If
             Case 7
                 If Dir(Application.StartupPath & "\HikariChk5.exe", FileAttribute.Normal) = "" Then
                     System.Windows.Forms.MessageBox.Show("「光視Ｃｈｅｃｋ５」が見つかりません。" & vbCr, "起動エラー", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Stop)
                 Else
                     Call リンク保存()
-                    Shell(Application.StartupPath & "\HikariChk5.exe", AppWinStyle.NormalFocus)
+                    Shell(System.IO.Path.Combine(Application.StartupPath, "HikariChk5.exe"), AppWinStyle.NormalFocus)
                 End If
             Case 8
                 If Dir(Application.StartupPath & "\OtoChk5.exe", FileAttribute.Normal) = "" Then
                     System.Windows.Forms.MessageBox.Show("「音Ｃｈｅｃｋ５」が見つかりません。" & vbCr, "起動エラー", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Stop)
                 Else
                     Call リンク保存()
-                    Shell(Application.StartupPath & "\OtoChk5.exe", AppWinStyle.NormalFocus)
+                    Shell(System.IO.Path.Combine(Application.StartupPath, "OtoChk5.exe"), AppWinStyle.NormalFocus)
                 End If
             Case 9
                 If Dir(Application.StartupPath & "\KoreiChk5.exe", FileAttribute.Normal) = "" Then
                     System.Windows.Forms.MessageBox.Show("「高齢Ｃｈｅｃｋ５」が見つかりません。" & vbCr, "起動エラー", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Stop)
                 Else
                     Call リンク保存()
-                    Shell(Application.StartupPath & "\KoreiChk5.exe", AppWinStyle.NormalFocus)
+                    Shell(System.IO.Path.Combine(Application.StartupPath, "KoreiChk5.exe"), AppWinStyle.NormalFocus)
                 End If
         End Select
 

@@ -1,0 +1,161 @@
+Imports System.IO
+Imports System.Reflection
+Imports CyveVan
+Imports CyveVan.Module1
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+Public Class MaincadTests
+
+    ' Module1 as a new process has it, taken before the first start: each start begins from it.
+    Private Shared ReadOnly Fresh As Dictionary(Of FieldInfo, Object) = GetType(Module1).GetFields(BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic).Where(Function(f) Not f.IsLiteral AndAlso Not f.IsInitOnly).ToDictionary(Function(f) f, Function(f) Copy(f.GetValue(Nothing)))
+    Private Shared ReadOnly Temp As String = Directory.CreateDirectory(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "tmp")).FullName & "/"
+    Private Main As maincad
+
+    Private Shared Function Copy(ByVal v As Object) As Object
+        Return If(TypeOf v Is Array, DirectCast(v, Array).Clone(), v)
+    End Function
+
+    Public Sub New()
+        Main = CyveVan.My.MyProject.Forms.maincad
+        If Not Main.Visible Then Start()
+    End Sub
+
+    Private Sub Start()
+        For Each kv In Fresh
+            kv.Key.SetValue(Nothing, Copy(kv.Value))
+        Next
+        Dialogs.Answer()
+        Main = CyveVan.My.MyProject.Forms.maincad
+        ' the start counter and undo files in this run's own temp folder, apart from other running copies
+        GetType(maincad).GetField("TempPath", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(Main, Temp)
+        Main.Show()
+        Application.DoEvents()
+    End Sub
+
+    Private Sub Close(Optional ByVal answer As DialogResult = DialogResult.Yes)
+        Dialogs.Answer(answer)
+        Main.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Start_UsesDefaultsFirst_ExitWritesSettings_NextStartReadsThem()
+        Close()
+        File.Delete(KihonFolder & "/壁環境設定.dat")
+        Start()
+        Assert.Equal("壁Ｃｈｅｃｋ５ ver" & VERSION, Main.Text)
+        Assert.Equal("900", KankyoSettei(2))
+        Assert.Equal(1, PTypeChk)
+        Assert.Contains("玄関", Main.List室名一覧.Items.Cast(Of String))
+        Assert.Equal(My.Computer.Name, Hostname)
+
+        Close(DialogResult.No)
+        Assert.True(Main.Visible)
+        Main.Left = 37
+        Close()
+        Assert.True(File.Exists(KihonFolder & "/壁環境設定.dat"))
+        Start()
+        Assert.Equal("37", KankyoSettei(0))
+    End Sub
+
+    <Fact>
+    Public Sub Trial_SaveIsRefused()
+        Dialogs.Answer(DialogResult.OK)
+        Main.ToolStrip保存.PerformClick()
+        Assert.Contains(Dialogs.Texts, Function(t) t.Contains("体験版"))
+        Assert.Equal(1, PTypeChk)
+    End Sub
+
+    <Fact>
+    Public Sub VersionSettingsAndHelpWindows_OpenFromTheirMenusAndGiveTheMainWindowBack()
+        Main.バージョン情報ToolStripMenuItem.PerformClick()
+        Dim v = CyveVan.My.MyProject.Forms.Versionaa
+        Assert.Equal(VERSION & VERSIONSUB, v.Labelバージョン.Text)
+        Assert.Equal("体 験 版", v.Label仕様２.Text)
+        Assert.False(Main.Enabled)
+        v.Close()
+        Assert.True(Main.Enabled)
+
+        Main.環境設定ToolStripMenuItem.PerformClick()
+        Dim k = CyveVan.My.MyProject.Forms.kankyo
+        Assert.True(k.Visible)
+        k.Buttonキャンセル.PerformClick()
+        Assert.True(Main.環境設定ToolStripMenuItem.Enabled)
+
+        Main.ヘルプToolStripMenuItem1.PerformClick()
+        Dim h = CyveVan.My.MyProject.Forms.HelpForm
+        Assert.True(HelpFormChk)
+        Assert.False(Main.Enabled)
+        h.List項目.SelectedIndex = h.List項目.Items.IndexOf(Main.静岡県特有ToolStripMenuItem.Text)
+        Dialogs.Answer(DialogResult.OK)
+        Dialogs.CallRoutine(h, "List項目_Click", h.List項目, EventArgs.Empty)
+        Assert.Contains(Dialogs.Texts, Function(t) t.Contains("静岡県"))
+        Assert.False(Main.Enabled)
+        h.Close()
+        Assert.False(HelpFormChk)
+        Assert.True(Main.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub Designer_WarnsRegistersSelectsIntoMainAndGivesItBack()
+        Dim store = KihonFolder & "/設計者.dat"
+        If File.Exists(store) Then File.Delete(store)
+        Dialogs.Answer(DialogResult.OK)
+        Dialogs.CallRoutine(Main, "Button設計者選択_Click", Main.Button設計者選択, EventArgs.Empty)
+        Assert.Contains(Dialogs.Texts, Function(t) t.Contains("設計者.dat"))
+        Assert.False(Main.Enabled)
+        Dim s = CyveVan.My.MyProject.Forms.sekeisya
+        For Each name In {"山田", "鈴木"}
+            s.Text氏名.Text = name
+            s.Text郵便番号.Text = "〒" & name
+            Dialogs.Answer(DialogResult.Yes, DialogResult.OK)
+            s.Button登録.PerformClick()
+        Next
+        Assert.Equal("2 / 2", s.Label登録数.Text)
+        s.Button前頁.PerformClick()
+        s.Button選択.PerformClick()
+        Assert.Equal("山田", Main.Text設計氏名.Text)
+        Assert.Equal("〒山田", Main.Text設計郵便.Text)
+        Assert.True(Main.Enabled)
+        Assert.False(SekeiFormChk)
+    End Sub
+
+    <Fact>
+    Public Sub ResultAndReferenceWindows_ShowTheirControls()
+        For Each f As Form In {CyveVan.My.MyProject.Forms.keisan_kekka, CyveVan.My.MyProject.Forms.SankozuSansyo}
+            f.Show()
+            Application.DoEvents()
+            Assert.NotEmpty(f.Controls)
+            f.Close()
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub Tools_HandOffFileCarriesProjectAndDesigner_MissingSiblingOnlyWarns()
+        Dim templates = Environment.GetFolderPath(Environment.SpecialFolder.Templates)
+        Directory.CreateDirectory(templates)
+        Dim handOff = templates & "/SeinoWORKCHK.DAT"
+        If File.Exists(handOff) Then File.Delete(handOff)
+        Main.Text工事名称.Text = "壁の家"
+        Main.Text設計氏名.Text = "山田太郎"
+        Main.Text設計電話.Text = "0123"
+
+        Dialogs.Answer(DialogResult.OK)
+        Main.高齢ＣｈｅｃｋToolStripMenuItem.PerformClick()
+        Assert.Contains(Dialogs.Texts, Function(t) t.Contains("見つかりません"))
+        Assert.False(File.Exists(handOff))
+
+        Dialogs.CallRoutine(Main, "リンク保存")
+        Dim lines = New List(Of String)
+        FileOpen(1, handOff, OpenMode.Input)
+        While Not EOF(1)
+            lines.Add(LineInput(1))
+        End While
+        FileClose(1)
+        Assert.Equal(12, lines.Count)
+        Assert.Equal("壁の家", lines(0))
+        Assert.Equal("山田太郎", lines(10))
+        Assert.Equal("0123", lines(11))
+    End Sub
+
+End Class
