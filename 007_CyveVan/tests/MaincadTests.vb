@@ -7,35 +7,18 @@ Imports CyveVan.Module1
 
 Public Class MaincadTests
 
-    ' Module1 as a new process has it, taken before the first start: each start begins from it.
-    Private Shared ReadOnly Fresh As Dictionary(Of FieldInfo, Object) = GetType(Module1).GetFields(BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic).Where(Function(f) Not f.IsLiteral AndAlso Not f.IsInitOnly).ToDictionary(Function(f) f, Function(f) Copy(f.GetValue(Nothing)))
-    Private Shared ReadOnly Temp As String = Directory.CreateDirectory(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "tmp")).FullName & "/"
     Private Main As maincad
 
-    Private Shared Function Copy(ByVal v As Object) As Object
-        Return If(TypeOf v Is Array, DirectCast(v, Array).Clone(), v)
-    End Function
-
     Public Sub New()
-        Main = CyveVan.My.MyProject.Forms.maincad
-        If Not Main.Visible Then Start()
+        Main = Cad.Shown()
     End Sub
 
     Private Sub Start()
-        For Each kv In Fresh
-            kv.Key.SetValue(Nothing, Copy(kv.Value))
-        Next
-        Dialogs.Answer()
-        Main = CyveVan.My.MyProject.Forms.maincad
-        ' the start counter and undo files in this run's own temp folder, apart from other running copies
-        GetType(maincad).GetField("TempPath", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(Main, Temp)
-        Main.Show()
-        Application.DoEvents()
+        Main = Cad.Start()
     End Sub
 
     Private Sub Close(Optional ByVal answer As DialogResult = DialogResult.Yes)
-        Dialogs.Answer(answer)
-        Main.Close()
+        Cad.Close(answer)
     End Sub
 
     <Fact>

@@ -1,0 +1,40 @@
+Imports System.IO
+Imports System.Reflection
+Imports CyveVan
+
+''' <summary>Starts and closes maincad for the tests as the program does, each start from Module1 as a new process has it.</summary>
+Public Module Cad
+
+    ' Module1 as a new process has it, taken before the first start: each start begins from it.
+    Private ReadOnly Fresh As Dictionary(Of FieldInfo, Object) = GetType(Module1).GetFields(BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic).Where(Function(f) Not f.IsLiteral AndAlso Not f.IsInitOnly).ToDictionary(Function(f) f, Function(f) Copy(f.GetValue(Nothing)))
+    Private ReadOnly Temp As String = Directory.CreateDirectory(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "tmp")).FullName & "/"
+
+    Private Function Copy(ByVal v As Object) As Object
+        Return If(TypeOf v Is Array, DirectCast(v, Array).Clone(), v)
+    End Function
+
+    ''' <summary>maincad, started unless it is already shown.</summary>
+    Public Function Shown() As maincad
+        Dim main = CyveVan.My.MyProject.Forms.maincad
+        Return If(main.Visible, main, Start())
+    End Function
+
+    Public Function Start() As maincad
+        For Each kv In Fresh
+            kv.Key.SetValue(Nothing, Copy(kv.Value))
+        Next
+        Dialogs.Answer()
+        Dim main = CyveVan.My.MyProject.Forms.maincad
+        ' the start counter and undo files in this run's own temp folder, apart from other running copies
+        GetType(maincad).GetField("TempPath", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(main, Temp)
+        main.Show()
+        Application.DoEvents()
+        Return main
+    End Function
+
+    Public Sub Close(Optional ByVal answer As DialogResult = DialogResult.Yes)
+        Dialogs.Answer(answer)
+        CyveVan.My.MyProject.Forms.maincad.Close()
+    End Sub
+
+End Module
