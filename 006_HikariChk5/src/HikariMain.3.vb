@@ -299,7 +299,9 @@ Partial Public Class HikariMain
         Else
             ' The name is cut at its first dot, so plan.hkbn is offered as plan. FileName keeps
             ' the shortened value.
-            FileName = Strings.Left(FileName, (InStr(FileName, ".") - 1))
+            If InStr(FileName, ".") > 0 Then
+                FileName = Strings.Left(FileName, (InStr(FileName, ".") - 1))
+            End If
             SaveFileDialog1.FileName = FileName
         End If
 

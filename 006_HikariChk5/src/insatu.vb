@@ -139,9 +139,10 @@ Public Class insatu
     End Sub
 
     ''' <summary>
-    ''' Rebuilds the tray lists for the newly chosen printer.
+    ''' Rebuilds the tray lists for the newly chosen printer. Mono raises no TextChanged when a
+    ''' drop-down list's choice changes, so SelectedIndexChanged runs it too.
     ''' </summary>
-    Private Sub プリンター選択_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Comboプリンター.TextChanged
+    Private Sub プリンター選択_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Comboプリンター.TextChanged, Comboプリンター.SelectedIndexChanged
 
         ' The new printer name must be set before PaperSources is read, or the trays of the
         ' previous printer would be listed.

@@ -1,5 +1,3 @@
-Imports System.Drawing.Printing
-Imports System.Reflection
 Imports HikariChk5
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
@@ -26,20 +24,16 @@ Public Class HikariMainTests
 
     Private Sub AddRoom(name As String, d1 As String, d2 As String, kai As String)
         main.TabControl1.SelectedTab = main.TabPage2
-        main.Combo面積居室名.Text = name : main.Text部屋寸法１.Text = d1 : main.Text部屋寸法２.Text = d2 : main.Combo階数.Text = kai
+        main.Combo面積居室名.Text = name : main.Text部屋寸法１.Text = d1 : main.Text部屋寸法２.Text = d2 : main.Combo階数.SelectedIndex = main.Combo階数.Items.IndexOf(kai)
         Dialogs.Answer(DialogResult.Yes, DialogResult.OK)
         main.Button床面積追加.PerformClick()
     End Sub
 
     Private Sub AddWindow(dir As String, w As String, h As String, n As String)
         main.TabControl1.SelectedTab = main.TabPage3
-        main.Combo窓位置.Text = dir : main.Text窓寸法１.Text = w : main.Text窓寸法２.Text = h : main.Text窓箇所.Text = n : main.Combo窓居室名.Text = "居間"
+        main.Combo窓位置.SelectedIndex = main.Combo窓位置.Items.IndexOf(dir) : main.Text窓寸法１.Text = w : main.Text窓寸法２.Text = h : main.Text窓箇所.Text = n : main.Combo窓居室名.Text = "居間"
         Dialogs.Answer(DialogResult.Yes, DialogResult.OK)
         main.Button窓面積追加.PerformClick()
-    End Sub
-
-    Private Sub Run(name As String)
-        GetType(HikariMain).GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(main, Nothing)
     End Sub
 
     <Fact>
@@ -79,7 +73,7 @@ Public Class HikariMainTests
     Public Sub Floor_AreaIsCutToTwoDecimals_BadInputRefused_TotalMode()
         AddRoom("和室", "3.64", "2.73", "１階")
         Assert.Equal("9.93", main.Label床面積.Text)
-        AddRoom("洋間", "2", "3", "1階")
+        AddRoom("洋間", "2", "3", "")
         Assert.Contains(Dialogs.Texts, Function(t) t.Contains("左記階数以外"))
         AddRoom("洋間", "2", "0", "２階")
         Assert.Contains(Dialogs.Texts, Function(t) t.Contains("寸法が、入力されていません"))
@@ -119,7 +113,7 @@ Public Class HikariMainTests
         AddWindow("北側", "2.12", "1", "1")
         Assert.Equal(6.36, Module1.MaxMadoMenseki, 6)
         Assert.Equal({33, 0, 0, 33, 33}, {Module1.HigasiMado, Module1.MinamiMado, Module1.NisiMado, Module1.KitaMado, Module1.MaueMado})
-        AddWindow("東", "1", "1", "1")
+        AddWindow("", "1", "1", "1")
         Assert.Contains(Dialogs.Texts, Function(t) t.Contains("左記方向以外"))
         Assert.Equal(3, Module1.MadoCount)
     End Sub
@@ -134,11 +128,11 @@ Public Class HikariMainTests
         AddRoom("和室", "3.64", "2.73", "１階")
         AddWindow("南側", "1.5", "2", "1")
         main.SaveFileDialog1.FileName = Environment.GetEnvironmentVariable("HOME") & "\光視.hkbn"
-        Run("savefile")
+        Dialogs.CallRoutine(main, "savefile")
         Fresh()
         Assert.Equal("", main.Text工事名称.Text)
         main.OpenFileDialog1.FileName = main.SaveFileDialog1.FileName
-        Run("data_read")
+        Dialogs.CallRoutine(main, "data_read")
         Assert.Equal("光視邸", main.Text工事名称.Text)
         Assert.Equal({"和室", "１階"}, {Module1.Yuka(1, 0), Module1.Yuka(1, 4)})
         Assert.Equal("9.93", main.Label床面積合計.Text)
@@ -147,37 +141,41 @@ Public Class HikariMainTests
         Assert.Equal(1, Module1.MinamiMadoCount)
     End Sub
 
-    Private printButtonOn As Boolean
-
     ' 印刷画面を開いてプリンター PDF でプレビューし、頁数を数えて閉じる
     Private Function PreviewPages() As Integer
         Dialogs.Answer(DialogResult.OK)
         main.ToolStrip印刷.PerformClick()
-        Dim ins = HikariChk5.My.MyProject.Forms.insatu
-        Assert.Contains("PDF", ins.Comboプリンター.Items.Cast(Of String)())
-        ins.Comboプリンター.Text = "PDF"
-        AddHandler ins.PrintPreviewDialog1.Shown,
-            Sub()
-                printButtonOn = ins.PrintPreviewDialog1.Controls.OfType(Of ToolBar)().First().Buttons(0).Enabled
-                ins.PrintPreviewDialog1.Close()
-            End Sub
-        ins.Buttonプレビュー.PerformClick()
-        ins.PrintDocument1.PrintController = New PreviewPrintController
-        ins.PrintDocument1.Print()
-        PreviewPages = DirectCast(ins.PrintDocument1.PrintController, PreviewPrintController).GetPreviewPageInfo().Length
-        ins.Close()
+        Assert.False(main.TabControl1.Enabled)
+        Dim p = HikariChk5.My.MyProject.Forms.insatu
+        Assert.Contains("PDF", p.Comboプリンター.Items.Cast(Of Object).Select(Function(x) x.ToString()))
+        p.Comboプリンター.SelectedIndex = p.Comboプリンター.Items.IndexOf("PDF")
+        p.Combo給紙.SelectedIndex = 0
+        Dim pages = 0
+        AddHandler p.PrintDocument1.PrintPage, Sub() pages += 1
+        Dialogs.Answer()
+        p.Buttonプレビュー.PerformClick()
+        Assert.False(Dialogs.Previews.Single().Controls.OfType(Of ToolBar)().Single().Buttons(0).Enabled)
+        p.Buttonキャンセル.PerformClick()
+        Assert.True(main.TabControl1.Enabled)
+        Return pages
     End Function
 
     <Fact>
-    Public Sub Print_CoverAndTablePages_PagesFollowWindowCounts()
+    Public Sub Save_AfterCancelledDialogKeepsTheBaseName()
+        Module1.FileName = "house.hkbn"
+        Module1.YukoKigenChk2 = True
+        Dialogs.Answer()
+        main.ToolStrip保存.PerformClick()
+        main.ToolStrip保存.PerformClick()
+        Assert.Equal("house", Module1.FileName)
+        Assert.True(main.TabControl1.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub Print_CoverAndTablePages_TableSheetsFollowWindowCounts()
         AddRoom("和室", "3.64", "2.73", "１階")
         AddWindow("東側", "1", "1", "1")
-        Module1.DATEinsatuCHK = 1 : Module1.DATEinsatu = 1
-        printButtonOn = True
         Assert.Equal(2, PreviewPages())
-        Assert.False(printButtonOn)
-        Assert.Equal(1, Module1.DATEinsatu)
-        Assert.True(main.TabControl1.Enabled)
         For i = 1 To 11
             AddWindow("東側", "1", "1", "1")
         Next
@@ -186,6 +184,17 @@ Public Class HikariMainTests
         main.Text床面積合計.Text = "50"
         PreviewPages()
         Assert.Equal(50.0, Module1.YukaMenseki)
+    End Sub
+
+    <Fact>
+    Public Sub PrintWindow_KeepsTheStoredDateOnlyChoice()
+        Module1.DATEinsatuCHK = 1 : Module1.DATEinsatu = 1
+        Dialogs.Answer(DialogResult.OK)
+        main.ToolStrip印刷.PerformClick()
+        Dim p = HikariChk5.My.MyProject.Forms.insatu
+        Assert.True(p.Radio日付.Checked)
+        Assert.Equal(1, Module1.DATEinsatu)
+        p.Close()
     End Sub
 
     <Fact>
@@ -210,7 +219,11 @@ Public Class HikariMainTests
         Assert.NotEqual("", Dir(Module1.KihonFolder & "\性能環境設定.dat"))
         Dim tpl = Environment.GetFolderPath(Environment.SpecialFolder.Templates)
         IO.Directory.CreateDirectory(tpl)
-        IO.File.WriteAllLines(tpl & "/SeinoWORKCHK.DAT", {"光視邸", "東京都", "", "", "", "", "", "", "", "", "鈴木", ""}, System.Text.Encoding.GetEncoding(932))
+        FileOpen(1, tpl & "/SeinoWORKCHK.DAT", OpenMode.Output)
+        For Each line In {"光視邸", "東京都", "", "", "", "", "", "", "", "", "鈴木", ""}
+            PrintLine(1, line)
+        Next
+        FileClose(1)
         Dim f = HikariChk5.My.MyProject.Forms.HikariMain
         Dialogs.Answer(DialogResult.OK)
         f.Show()

@@ -1,5 +1,5 @@
 ' Test helper shared by every test project: answers the programs' modal message boxes
-' (MsgBox) and closes their print previews once drawn, so that a test run never waits for a
+' (MsgBox), cancels their file dialogs and closes their print previews once drawn, so that a test run never waits for a
 ' person, and keeps what they showed for the test.
 Imports System.Reflection
 
@@ -34,6 +34,9 @@ Public Module Dialogs
                 Dim field = f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
                 Texts.Add(If(field Is Nothing, f.Text, CStr(field.GetValue(f))))
                 f.DialogResult = If(Answers.Count > 0, Answers.Dequeue(), DialogResult.OK)
+            ElseIf f.Modal AndAlso f.Visible AndAlso f.GetType().Namespace = "System.Windows.Forms" AndAlso Not TypeOf f Is PrintPreviewDialog Then
+                ' a file dialog: cancelled
+                f.DialogResult = DialogResult.Cancel
             ElseIf f.Visible AndAlso TypeOf f Is PrintPreviewDialog Then
                 If Previews.Contains(f) Then
                     f.Close()
