@@ -110,18 +110,9 @@ Public Class OtoMainTests
     Public Sub Save_AfterCancelledDialogKeepsTheBaseName()
         FileName = "house.okbn"
         YukoKigenChk2 = True
-        For i = 1 To 2
-            Dialogs.Answer()
-            Dim closer As New Timer With {.Interval = 200}
-            AddHandler closer.Tick, Sub()
-                                        closer.Stop()
-                                        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                            If f.Modal AndAlso f IsNot Main Then f.DialogResult = DialogResult.Cancel
-                                        Next
-                                    End Sub
-            closer.Start()
-            Main.ToolStrip保存.PerformClick()
-        Next
+        Dialogs.Answer()
+        Main.ToolStrip保存.PerformClick()
+        Main.ToolStrip保存.PerformClick()
         Assert.Equal("house", FileName)
         Assert.True(Main.GroupBox3.Enabled)
     End Sub

@@ -116,18 +116,9 @@ Public Class BuzaiMainTests
     Public Sub Save_AfterCancelledDialogKeepsTheBaseName()
         Dim m = Fresh()
         Module1.YukoKigenChk2 = True : Module1.FileName = "試験.bkbn"
-        For i = 1 To 2
-            Dialogs.Answer()
-            Dim closer As New Timer With {.Interval = 200}
-            AddHandler closer.Tick, Sub()
-                                        closer.Stop()
-                                        For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToList()
-                                            f.DialogResult = DialogResult.Cancel
-                                        Next
-                                    End Sub
-            closer.Start()
-            m.ToolStrip保存.PerformClick()
-        Next
+        Dialogs.Answer()
+        m.ToolStrip保存.PerformClick()
+        m.ToolStrip保存.PerformClick()
         Assert.Equal("試験", Module1.FileName)
         Assert.True(m.TabControl1.Enabled)
     End Sub
