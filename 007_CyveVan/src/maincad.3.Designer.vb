@@ -793,6 +793,7 @@ Partial Class maincad
         '
         Me.上削除ToolStripMenuItem.Name = "上削除ToolStripMenuItem"
         Me.上削除ToolStripMenuItem.Size = New System.Drawing.Size(154, 22)
+        Me.上削除ToolStripMenuItem.Tag = "1"
         Me.上削除ToolStripMenuItem.Text = "上　削除"
         '
         '下削除ToolStripMenuItem

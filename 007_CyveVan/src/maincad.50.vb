@@ -340,7 +340,7 @@ Partial Public Class maincad
     End Sub
 
 
-    Private Sub 金物関連表示ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 金物平面表示ToolStripMenuItem.Click, 金物Ｎ値平面表示ToolStripMenuItem.Click, 金物い平面表示無ToolStripMenuItem.Click, 金物数量一覧ToolStripMenuItem.Click
+    Private Sub 金物関連表示ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 金物平面表示ToolStripMenuItem.Click, 金物Ｎ値平面表示ToolStripMenuItem.Click, 金物い平面表示無ToolStripMenuItem.Click
         Select Case sender.tag
             Case 1
                 ' Hardware display needs finished connection results; without them the click is

@@ -88,7 +88,7 @@ Partial Public Class maincad
                 ' ProcessName has no ".exe" extension, and the "=" comparison is case-sensitive.
                 For Each procc In Process.GetProcesses                                  '報告書印刷が起動中なら 
                     If procc.ProcessName = "Ka5HspCk2" Then
-                        objProcess.Kill()                                               '終了する 
+                        procc.Kill()                                               '終了する 
                         GoTo M2F3
                     End If
                 Next
@@ -104,7 +104,7 @@ Partial Public Class maincad
                 End If
                 For Each procc In Process.GetProcesses              '復数面図面サインインが起動中なら
                     If procc.ProcessName = "Ka5HspCk3" Then
-                        objProcess.Kill()                           '起動中なら停止
+                        procc.Kill()                           '起動中なら停止
                         GoTo M2F3
                     End If
                 Next
@@ -120,7 +120,7 @@ Partial Public Class maincad
                 End If
                 For Each procc In Process.GetProcesses              '壁倍率確認表がいりなら 
                     If procc.ProcessName = "Ka5HspCk1" Then
-                        objProcess.Kill()                       '終了する 
+                        procc.Kill()                       '終了する 
                         Exit For
                     End If
                 Next

@@ -1,0 +1,124 @@
+Imports System.ComponentModel
+Imports System.IO
+Imports System.Reflection
+Imports CyveVan
+Imports CyveVan.Module1
+
+Public Class SpecialWallAndMenuTests
+
+    Private Main As maincad
+
+    Public Sub New()
+        Main = Cad.Shown()
+    End Sub
+
+    Private Shared Sub Raise(ByVal box As Control, ByVal name As String)
+        If name = "OnEnter" Then
+            Dialogs.CallRoutine(box, name, EventArgs.Empty)
+        Else
+            Dialogs.CallRoutine(box, name, New MouseEventArgs(MouseButtons.None, 0, 0, 0, 0))
+        End If
+    End Sub
+
+    <Fact>
+    Public Sub EnteringABox_SelectsAllOnlyWhileTheMenuIsOn_AClickThatEntersSelectsOnce()
+        If Not TextSentakuChk Then Main.テキスト全選択ToolStripMenuItem.PerformClick()
+        Dim box = Main.Text設計氏名
+        box.Text = "山田太郎"
+        box.Select(1, 0)
+        Raise(box, "OnEnter")
+        Assert.Equal(4, box.SelectionLength)
+
+        ' a click that enters: Enter sets the flag with the button down, MouseDown selects all once
+        GetType(maincad).GetField("m_bFlag", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(Main, True)
+        box.Select(1, 0)
+        Raise(box, "OnMouseDown")
+        Assert.Equal(4, box.SelectionLength)
+        box.Select(1, 0)
+        Raise(box, "OnMouseDown")
+        Assert.Equal(0, box.SelectionLength)
+
+        Main.テキスト全選択ToolStripMenuItem.PerformClick()
+        Assert.False(TextSentakuChk)
+        Raise(box, "OnEnter")
+        Assert.Equal(0, box.SelectionLength)
+    End Sub
+
+    ' the overview button shows the tabs, as a user opens them
+    Private Sub SpecialWallTab()
+        Main.ToolStrip概要.PerformClick()
+        Main.TabControl1.SelectedTab = Main.TabPage4
+    End Sub
+
+    <Fact>
+    Public Sub SpecialWallCopy_OpensWithNoSourceChosen_CopiesTheChosenSpecIntoTheClickedOne()
+        KabeYoso(2, 0) = "構造用合板"
+        KabeYoso(2, 3) = 2.5
+        Main.Radio仕様特壁C.Checked = True
+        SpecialWallTab()
+        Main.Button特殊複写Ａ.PerformClick()
+        Assert.True(Main.Panel壁仕様複写.Visible)
+        Assert.Equal("壁仕様　Ａ", Main.Label特殊壁仕様2.Text)
+        Assert.False(Main.Radio仕様特壁A.Enabled)
+        Assert.False(Main.Radio仕様特壁C.Checked)
+        Assert.False(Main.TabControl1.Enabled)
+
+        Dialogs.Answer(DialogResult.OK)
+        Main.Button壁番号複写.PerformClick()
+        Assert.Contains(Dialogs.Texts, Function(t) t.Contains("選択されていません"))
+        Assert.True(Main.Panel壁仕様複写.Visible)
+
+        Main.Radio仕様特壁C.Checked = True
+        Dialogs.Answer(DialogResult.Yes)
+        Main.Button壁番号複写.PerformClick()
+        Assert.Equal("構造用合板", KabeYoso(0, 0))
+        Assert.Equal(2.5, KabeYoso(0, 3))
+        Assert.False(Main.Panel壁仕様複写.Visible)
+        Assert.True(Main.TabControl1.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub SpecialWallMemo_SavedAndShownWhenASpecOpens()
+        SpecialWallTab()
+        Main.Button特殊仕倍Ｂ.PerformClick()
+        Main.Text壁仕メモ.Text = "倍率は試験値"
+        Main.Button壁仕メモ.PerformClick()
+        Main.Button壁仕様戻る.PerformClick()
+        Assert.True(File.Exists(KihonFolder & "/特殊壁メモＮ.dat"))
+        Main.Button特殊仕倍Ｃ.PerformClick()
+        Assert.Equal("倍率は試験値", Main.Text壁仕メモ.Text)
+        Main.Button壁仕様戻る.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub QuarterFloorTopDelete_RemovesOnlyTheTopZones()
+        JusokuCount = 2
+        For Each row In {New Object() {1, 3}, New Object() {2, 2}}
+            JusokuData(row(0), 0) = 2
+            JusokuData(row(0), 8) = Kaisu
+            JusokuData(row(0), 9) = row(1)
+        Next
+        Dialogs.Answer(DialogResult.Yes)
+        Main.上削除ToolStripMenuItem.PerformClick()
+        Assert.Equal(1, JusokuCount)
+        Assert.Equal(2, JusokuData(1, 9))
+    End Sub
+
+    <Fact>
+    Public Sub HardwareList_OneClickRunsOneHandler()
+        Dim item = Main.金物数量一覧ToolStripMenuItem
+        Dim events = CType(GetType(Component).GetProperty("Events", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(item), EventHandlerList)
+        Dim key = GetType(ToolStripItem).GetFields(BindingFlags.Static Or BindingFlags.NonPublic).First(Function(f) f.Name = "ClickEvent" Or f.Name = "EventClick").GetValue(Nothing)
+        Assert.Single(events(key).GetInvocationList())
+
+        SetugoKekkaKeisanCHK = True
+        item.Enabled = True
+        item.PerformClick()
+        Dim k = CyveVan.My.MyProject.Forms.kankyo
+        Assert.True(k.Visible)
+        Assert.False(Main.Panel座標面積.Enabled)
+        k.Close()
+        Assert.True(Main.Panel座標面積.Enabled)
+    End Sub
+
+End Class
