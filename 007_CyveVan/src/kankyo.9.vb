@@ -551,11 +551,8 @@ err_push:
 
     End Sub
 
-    ''' <summary>
-    ''' This method has no Handles clause, so it runs only where it is attached with AddHandler or
-    ''' called directly.
-    ''' </summary>
-    Private Sub Check特殊壁Ｎ値計算_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Check特殊壁Ｎ値計算_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _
+    Check特殊壁Ｎ値計算.CheckedChanged
 
         ' Rule kept across the three boxes: Check特殊壁偏心率計算 and Check特殊壁充足率計算 may be on only while
         ' Check特殊壁Ｎ値計算 is on. Turning the latter off clears both.
