@@ -58,6 +58,8 @@ Public Class SpecialWallAndMenuTests
         SpecialWallTab()
         Main.Button特殊複写Ａ.PerformClick()
         Assert.True(Main.Panel壁仕様複写.Visible)
+        ' in front of the tabs it is opened from
+        Assert.True(Main.Controls.GetChildIndex(Main.Panel壁仕様複写) < Main.Controls.GetChildIndex(Main.TabControl1))
         Assert.Equal("壁仕様　Ａ", Main.Label特殊壁仕様2.Text)
         Assert.False(Main.Radio仕様特壁A.Enabled)
         Assert.False(Main.Radio仕様特壁C.Checked)
@@ -81,6 +83,7 @@ Public Class SpecialWallAndMenuTests
     Public Sub SpecialWallMemo_SavedAndShownWhenASpecOpens()
         SpecialWallTab()
         Main.Button特殊仕倍Ｂ.PerformClick()
+        Assert.True(Main.Controls.GetChildIndex(Main.Panel壁仕様設定) < Main.Controls.GetChildIndex(Main.TabControl1))
         Main.Text壁仕メモ.Text = "倍率は試験値"
         Main.Button壁仕メモ.PerformClick()
         Main.Button壁仕様戻る.PerformClick()
