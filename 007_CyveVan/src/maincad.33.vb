@@ -2,9 +2,9 @@ Partial Public Class maincad
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Index of the special-wall specification chosen as the copy target: 0 for A up to 19 for T.
-    ''' It is declared without a type, so it holds an Object, and it is only written by the
-    ''' CheckedChanged handler below.
+    ''' Index of the special-wall specification chosen as the copy source: 0 for A up to 19 for T.
+    ''' It is declared without a type, so it holds an Object. It is written by the CheckedChanged
+    ''' handler below, and set to 1000 (none chosen) when a 複写 button opens the copy panel.
     ''' </summary>
     Dim CopySaki
 
