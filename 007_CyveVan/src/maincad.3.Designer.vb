@@ -237,7 +237,7 @@ Partial Class maincad
         '
         Me.原点右上ToolStripMenuItem.Name = "原点右上ToolStripMenuItem"
         Me.原点右上ToolStripMenuItem.Size = New System.Drawing.Size(118, 22)
-        Me.原点右上ToolStripMenuItem.Tag = "2"
+        Me.原点右上ToolStripMenuItem.Tag = "1"
         Me.原点右上ToolStripMenuItem.Text = "原点右上"
         '
         '原点左下ToolStripMenuItem

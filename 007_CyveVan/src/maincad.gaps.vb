@@ -33,10 +33,6 @@ Partial Public Class maincad
         ' issue 12: EriaKotenSerch
     End Sub
 
-    Private Sub data_read()
-        ' issue 14: data_read
-    End Sub
-
     Private Sub KabeRyoKeisansyoDXF()
         ' issue 16: KabeRyoKeisansyoDXF
     End Sub
