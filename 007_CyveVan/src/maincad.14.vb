@@ -47,9 +47,8 @@ Partial Public Class maincad
                 ' Opening a drawing is refused while HojoHensyu is above zero.
                 If HojoHensyu > 0 Then Return
 
-                ListBox8.Visible = False
-                Call 読込操作()
-                HozonTime = 0
+                ' The menu's path: autosave stopped while loading, as 読込操作 pumps DoEvents.
+                開くToolStripMenuItem_Click(sender, e)
                 ' Returns before the shared redraw and cursor reset at the end.
                 Return
             Case 5

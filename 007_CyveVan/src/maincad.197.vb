@@ -120,6 +120,8 @@ Partial Public Class maincad
                  MessageBoxIcon.Exclamation)
                 Exit Sub
             End If
+            ' Only the other formats, opened without a lock, release the one held, as in 読込操作.
+            If LCase(Microsoft.VisualBasic.Right(strTempFilePath, 4)) <> "kkbn" Then
             If HAYAIMONOGATI = True Then
                 '                        最終管理者ファイルを消す
                 ChkFileName = Dir(KanriPCname, FileAttribute.Hidden)
@@ -131,6 +133,7 @@ Partial Public Class maincad
             HAYAIMONOGATI = False
             KanriPCname = ""
             YomikomiFileName = ""
+            End If
         End If
         ' For example, HyojunBairitu 100 gives 100 × 0.005 + 0.023 = 0.523.
         scaleFactor = HyojunBairitu * 0.005 + 0.023

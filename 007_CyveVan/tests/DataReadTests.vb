@@ -136,6 +136,28 @@ Public Class DataReadTests
     End Sub
 
     <Fact>
+    Public Sub ToolbarOpen_StopsAutosaveWhileTheDialogIsOpen()
+        Dim during As Boolean = True
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToList()
+                                   during = Main.Timer2.Enabled
+                                   f.DialogResult = DialogResult.Cancel
+                               Next
+                           End Sub
+        JidoHozonChk = True
+        Main.Timer2.Enabled = True
+        HozonCHK = False
+        t.Start()
+        Main.ToolStrip開く.PerformClick()
+        t.Dispose()
+        Assert.False(during)
+        Assert.True(Main.Timer2.Enabled)
+        JidoHozonChk = False
+        Main.Timer2.Enabled = False
+    End Sub
+
+    <Fact>
     Public Sub AutoOpen_ReadsTheAutosaveFile()
         Plan("AUTOSAVE.kkbn", "自動保存邸")
         Main.AUTO開くToolStripMenuItem.Visible = True
@@ -169,6 +191,7 @@ Public Class DataReadTests
         Drop(KihonFolder & "\broken.kkbn")
         Assert.Contains("読み込みできません", Dialogs.Texts(0))
         Assert.Equal("", Main.Text工事名称.Text)
+        Assert.Equal(My.Computer.Name, File.ReadAllLines(KihonFolder & "\broken.$kbn")(0))
     End Sub
 
     Private Sub Drop(ByVal path As String, ParamArray answers() As DialogResult)
