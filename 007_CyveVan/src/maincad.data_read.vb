@@ -182,6 +182,8 @@ Partial Public Class maincad
         System.Windows.Forms.Application.DoEvents()
 
         '■設計概要へ渡す（概要設定１が読み返す順）
+        ' As in FileNew, Saisyo1Chk keeps the boxes' handlers from asking or marking unsaved data.
+        Saisyo1Chk = True
         If FormNameChk = False Then
             Me.Text = "壁Ｃｈｅｃｋ５　　　" & Komoku(0)
         Else
@@ -787,6 +789,8 @@ Partial Public Class maincad
                 YukaJuryo(0) = YaneYukaJuryo(3) '根太、断熱、天井
             End If
         End If
+
+        Saisyo1Chk = False
 
         '工事・設計者の内容を渡す
         ＤＡＴＡ渡し()

@@ -70,6 +70,7 @@ Public Class DataReadTests
         File.Delete(KihonFolder & "\plan.$kbn")
         Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.Templates))
         History({path}, MouseButtons.Left)
+        Assert.Empty(Dialogs.Texts)
 
         For Each bl In Blocks()
             For Each rc In Cells(bl)
