@@ -1,4 +1,5 @@
 Imports System.IO
+Imports System.Reflection
 Imports CyveVan
 Imports CyveVan.Module1
 
@@ -136,26 +137,50 @@ Public Class DataReadTests
         Assert.Equal("", KOJIFOLDA(0))
     End Sub
 
-    <Fact>
-    Public Sub ToolbarOpen_StopsAutosaveWhileTheDialogIsOpen()
-        Dim during As Boolean = True
+    ''' <summary>Answers the program's next file dialog with path as a user does (Mono's dialog: name box, then Open); seen runs while it is shown.</summary>
+    Private Sub Pick(ByVal path As String, Optional ByVal seen As Action = Nothing)
+        Dim d = Main.OpenFileDialog1
         Dim t As New Timer With {.Interval = 100}
         AddHandler t.Tick, Sub()
-                               For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToList()
-                                   during = Main.Timer2.Enabled
-                                   f.DialogResult = DialogResult.Cancel
-                               Next
+                               Dim f = DirectCast(GetType(CommonDialog).GetField("form", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(d), Form)
+                               If f Is Nothing OrElse Not f.Visible Then Return
+                               t.Dispose()
+                               If seen IsNot Nothing Then seen()
+                               GetType(FileDialog).GetField("fileNameComboBox", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(d).Text = path
+                               DirectCast(GetType(FileDialog).GetField("openSaveButton", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(d), Button).PerformClick()
                            End Sub
+        t.Start()
+    End Sub
+
+    <Fact>
+    Public Sub ToolbarOpen_StopsAutosaveWhileLoading_AsTheMenuDoes()
+        Dim path = Plan("bar.kkbn", "ツールバー邸")
+        Dim during As Boolean = True
         JidoHozonChk = True
         Main.Timer2.Enabled = True
         HozonCHK = False
-        t.Start()
+        Dialogs.Answer()
+        Pick(path, Sub() during = Main.Timer2.Enabled)
         Main.ToolStrip開く.PerformClick()
-        t.Dispose()
         Assert.False(during)
         Assert.True(Main.Timer2.Enabled)
+        Assert.Equal("ツールバー邸", Main.Text工事名称.Text)
+        Assert.Equal("bar.kkbn", FileName)
         JidoHozonChk = False
         Main.Timer2.Enabled = False
+    End Sub
+
+    <Fact>
+    Public Sub DefaultFolder_OpensTheDialogThere_SwapsTheCurrentToTheBackupFolder()
+        DATADRIVE = "\x"
+        Dialogs.Answer(DialogResult.Yes, DialogResult.Yes)
+        Dim shown As String = ""
+        Pick(Plan("def.kkbn", "既定邸"), Sub() shown = Main.OpenFileDialog1.InitialDirectory)
+        Main.デフォルトフォルダToolStripMenuItem.PerformClick()
+        Assert.Equal(KihonFolder, shown)
+        Assert.Equal("\x", TaihiDRIVE)
+        Assert.Equal("既定邸", Main.Text工事名称.Text)
+        Assert.Equal(KihonFolder, DATADRIVE)
     End Sub
 
     <Fact>
@@ -214,14 +239,14 @@ Public Class DataReadTests
 
     <Fact>
     Public Sub NewDxf_UpperRightAndLowerLeftOrigins_MoveThatCornerToZero()
-        Main.OpenFileDialog1.FileName = Dxf()
+        Dim path = Dxf()
         JikuHyoji = 0 : Kaisu = 1
-        DXF_GentenIchi = Main.原点右上ToolStripMenuItem.Tag
-        Dialogs.CallRoutine(Main, "data_readDXF")
+        Pick(path)
+        Main.原点右上ToolStripMenuItem.PerformClick()
         Assert.Equal(3, DxfData1count)
         Assert.Equal({-4000.0, -4000.0, 0.0, -4000.0}, Enumerable.Range(1, 4).Select(Function(c) CDbl(DxfData1(1, c))))
-        DXF_GentenIchi = Main.原点左下ToolStripMenuItem.Tag
-        Dialogs.CallRoutine(Main, "data_readDXF")
+        Pick(path)
+        Main.原点左下ToolStripMenuItem.PerformClick()
         Assert.Equal({0.0, 0.0, 4000.0, 0.0}, Enumerable.Range(1, 4).Select(Function(c) CDbl(DxfData1(1, c))))
     End Sub
 
