@@ -99,6 +99,10 @@ Public Class DataReadTests
         Assert.Equal({1.0, 1.0, 2.0, 34.0, 0.15, 910.0, 1.5, 2950.0}, {CDbl(Kaidate), CDbl(YaneSyurui), CDbl(TaiSinTokyu), CDbl(KijunHusoku), CDbl(KyoyoHensinRitu), CDbl(GRID), CDbl(TokuYukaSiyo(0, 1)), CDbl(KaiTakasa(0))})
         Assert.Equal({1, 24}, {CInt(JibanSyurui), CInt(MenZaiSeino(5, 0))})
         Assert.Equal({"試験邸", "ダンパ"}, {CStr(Komoku(0)), CStr(DanperName)})
+
+        ' closing releases the lock
+        Cad.Close()
+        Assert.False(File.Exists(KihonFolder & "\plan.$kbn"))
     End Sub
 
     <Fact>
