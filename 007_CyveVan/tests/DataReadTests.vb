@@ -141,19 +141,8 @@ Public Class DataReadTests
         Assert.Equal("", KOJIFOLDA(0))
     End Sub
 
-    ''' <summary>Answers the program's next file dialog with path as a user does (Mono's dialog: name box, then Open); seen runs while it is shown.</summary>
     Private Sub Pick(ByVal path As String, Optional ByVal seen As Action = Nothing)
-        Dim d = Main.OpenFileDialog1
-        Dim t As New Timer With {.Interval = 100}
-        AddHandler t.Tick, Sub()
-                               Dim f = DirectCast(GetType(CommonDialog).GetField("form", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(d), Form)
-                               If f Is Nothing OrElse Not f.Visible Then Return
-                               t.Dispose()
-                               If seen IsNot Nothing Then seen()
-                               GetType(FileDialog).GetField("fileNameComboBox", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(d).Text = path
-                               DirectCast(GetType(FileDialog).GetField("openSaveButton", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(d), Button).PerformClick()
-                           End Sub
-        t.Start()
+        Dialogs.Pick(Main.OpenFileDialog1, path, seen)
     End Sub
 
     <Fact>

@@ -1,5 +1,5 @@
 ' Test helper shared by every test project: answers the programs' modal message boxes
-' (MsgBox), cancels their file dialogs and closes their print previews once drawn, so that a test run never waits for a
+' (MsgBox), answers or cancels their file dialogs and closes their print previews once drawn, so that a test run never waits for a
 ' person, and keeps what they showed for the test.
 Imports System.Reflection
 
@@ -8,6 +8,7 @@ Public Module Dialogs
     Public ReadOnly Texts As New List(Of String)
     Public ReadOnly Previews As New List(Of PrintPreviewDialog)
     Private ReadOnly Answers As New Queue(Of DialogResult)
+    Private ReadOnly Picks As New Queue(Of Tuple(Of FileDialog, String, Action))
     Private WithEvents Watch As Timer
 
     ''' <summary>Each message box that opens from now on is answered with the next result given here (OK when none is left).</summary>
@@ -23,19 +24,36 @@ Public Module Dialogs
         Watch.Start()
     End Sub
 
+    ''' <summary>The next time dialog shows, its name box gets path and Open is pressed, as a user does in Mono's dialog; seen runs while it is shown.</summary>
+    Public Sub Pick(ByVal dialog As FileDialog, ByVal path As String, Optional ByVal seen As Action = Nothing)
+        Picks.Enqueue(Tuple.Create(dialog, path, seen))
+        If Watch Is Nothing Then Answer()
+    End Sub
+
     ''' <summary>Calls a routine of the program that its handlers call but that is Private.</summary>
     Public Function CallRoutine(ByVal target As Object, ByVal name As String, ByVal ParamArray args() As Object) As Object
         Return target.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(target, args)
     End Function
 
     Private Sub Watch_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Watch.Tick
+        If Picks.Count > 0 Then
+            Dim p = Picks.Peek()
+            Dim shown = DirectCast(GetType(CommonDialog).GetField("form", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(p.Item1), Form)
+            If shown IsNot Nothing AndAlso shown.Visible Then
+                Picks.Dequeue()
+                If p.Item3 IsNot Nothing Then p.Item3.Invoke()
+                DirectCast(GetType(FileDialog).GetField("fileNameComboBox", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(p.Item1), Control).Text = p.Item2
+                DirectCast(GetType(FileDialog).GetField("openSaveButton", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(p.Item1), Button).PerformClick()
+                Return
+            End If
+        End If
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If f.Modal AndAlso f.Visible AndAlso f.GetType().Name = "MessageBoxForm" Then
                 Dim field = f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
                 Texts.Add(If(field Is Nothing, f.Text, CStr(field.GetValue(f))))
                 f.DialogResult = If(Answers.Count > 0, Answers.Dequeue(), DialogResult.OK)
-            ElseIf f.Modal AndAlso f.Visible AndAlso f.GetType().Namespace = "System.Windows.Forms" AndAlso Not TypeOf f Is PrintPreviewDialog Then
-                ' a file dialog: cancelled
+            ElseIf f.Modal AndAlso f.Visible AndAlso Picks.Count = 0 AndAlso f.GetType().Namespace = "System.Windows.Forms" AndAlso Not TypeOf f Is PrintPreviewDialog Then
+                ' a file dialog that no Pick waits for: cancelled
                 f.DialogResult = DialogResult.Cancel
             ElseIf f.Visible AndAlso TypeOf f Is PrintPreviewDialog Then
                 If Previews.Contains(f) Then
