@@ -30,6 +30,8 @@ Partial Public Class insatu
         ' The name is cleared on every call so that the later DocumentName checks only pass after
         ' this call has set a name for an allowed PTypeChk.
         PrintDocument1.DocumentName = ""
+        ' キャンセル (tag 10) closes before the printer checks.
+        If sender.tag > 3 Then GoTo Label_Print_2
         Pinsatu = Trim(Comboプリンター.Text)
         Pinsatu2 = Combo給紙.Text
 

@@ -8,7 +8,8 @@ Partial Public Class insatu
     Dim KaidakaHyojiDesu As Object
     Dim SitumeiHyojiDesu As Object
 
-    Private Sub プリンター選択_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Comboプリンター.TextChanged
+    ' Mono raises no TextChanged when a drop-down list's choice changes, so SelectedIndexChanged runs it too.
+    Private Sub プリンター選択_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Comboプリンター.TextChanged, Comboプリンター.SelectedIndexChanged
         Dim i As Integer
         Dim PageS As System.Drawing.Printing.PaperSource
         Dim str As String

@@ -387,6 +387,11 @@ m30:
             End If
         End If
 
+        ' Where the dialog has no tool strip of that name (Mono), the first button of its tool bar,
+        ' the print button, is disabled here and enabled below only by the same rule as the strip.
+        Dim previewToolBar As ToolBar = PrintPreviewDialog1.Controls.OfType(Of ToolBar)().FirstOrDefault()
+        If previewToolBar IsNot Nothing Then previewToolBar.Buttons(0).Enabled = False
+
         ' Each check value must equal the one assigned in a licensed branch. Any mismatch leaves
         ' the Sub before the toolbar is touched, so the print button keeps the dialog's default
         ' state. The values are set only when a matching helper process is found, or in the
@@ -432,8 +437,8 @@ m30:
         End If
 
         ' "toolStrip1" and "printToolStripButton" are the names used inside the Framework's
-        ' PrintPreviewDialog. If the strip is not found, TryCast gives Nothing and the button is
-        ' left as it is.
+        ' PrintPreviewDialog. If the strip is not found, TryCast gives Nothing and the tool bar's
+        ' button is set at the end instead.
         Dim ts As ToolStrip = TryCast(PrintPreviewDialog1.Controls("toolStrip1"), ToolStrip)
         If Not ts Is Nothing Then
             ' These four values enable printing only when TaiSinTokyu or TaiHuTokyu is 1.
@@ -459,6 +464,8 @@ m30:
             If PTypeChk = 3780268 Or PTypeChk = 1681963370 Then
                 ts.Items("printToolStripButton").Enabled = True
             End If
+        ElseIf previewToolBar IsNot Nothing Then
+            previewToolBar.Buttons(0).Enabled = ((PTypeChk = 2789100 Or PTypeChk = 2789200 Or PTypeChk = 1986250000 Or PTypeChk = 1986350000) And (TaiSinTokyu = 1 Or TaiHuTokyu = 1)) Or PTypeChk = 3780268 Or PTypeChk = 1681963370
         End If
     End Sub
 
