@@ -37,8 +37,4 @@ Partial Public Class maincad
         ' issue 14: data_read
     End Sub
 
-    Private Sub KabeRyoKeisansyoDXF()
-        ' issue 16: KabeRyoKeisansyoDXF
-    End Sub
-
 End Class

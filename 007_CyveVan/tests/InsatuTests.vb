@@ -1,0 +1,212 @@
+Imports System.IO
+Imports System.Reflection
+Imports CyveVan
+Imports CyveVan.Module1
+
+Public Class InsatuTests
+
+    Private Main As maincad
+    Private ReadOnly Property P As insatu
+        Get
+            Return CyveVan.My.MyProject.Forms.insatu
+        End Get
+    End Property
+
+    Public Sub New()
+        Main = Cad.Shown()
+        InsatuFont = "ＭＳ 明朝"
+        PLeft = 10
+        PTop = 10
+    End Sub
+
+    Private Property Field(ByVal name As String) As Object
+        Get
+            Return GetType(insatu).GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(P)
+        End Get
+        Set(ByVal value As Object)
+            GetType(insatu).GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(P, value)
+        End Set
+    End Property
+
+    ''' <summary>Draws one page routine on an A4/A3 bitmap (mm units, or the transform given) and counts the dark pixels in the area given in mm.</summary>
+    Private Function Draw(ByVal routine As String, ByVal area As RectangleF, Optional ByVal model As Boolean = False) As Integer
+        Using bmp As New Bitmap(1600, 1130), g = Graphics.FromImage(bmp)
+            g.Clear(Color.White)
+            g.PageUnit = GraphicsUnit.Millimeter
+            If model Then
+                ' Model units as the framing grid leaves them: origin at (100, 150) mm, Y upward.
+                g.TranslateTransform(100, 150)
+                g.ScaleTransform(0.0085F, -0.0085F)
+            End If
+            Dialogs.CallRoutine(P, routine, g)
+            Dim n = 0
+            For x = CInt(area.Left * 96 / 25.4) To CInt(area.Right * 96 / 25.4) - 1
+                For y = CInt(area.Top * 96 / 25.4) To CInt(area.Bottom * 96 / 25.4) - 1
+                    If bmp.GetPixel(x, y).GetBrightness() < 0.6 Then n += 1
+                Next
+            Next
+            Return n
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub PrintWindow_ListsPdf_CancelClosesWithoutPrinter_PreviewsWithPrintingBlocked()
+        ' A floor on each of the two storeys, which the print menu asks for.
+        For i = 1 To 2
+            CadData(i, 0) = 2 : CadData(i, 1) = 0 : CadData(i, 2) = 0 : CadData(i, 3) = 3640 : CadData(i, 4) = 3640 : CadData(i, 8) = i
+        Next
+        LineCount = 2
+        Kaidate = 1
+        ' Grade 1 for earthquake and wind: the plain report, without the performance sheets.
+        TaiSinTokyu = 1
+        TaiHuTokyu = 1
+        Dialogs.Answer(DialogResult.OK)
+        Main.ToolStrip印刷.PerformClick()
+        Assert.True(P.Visible)
+        Assert.Contains(Dialogs.Texts, Function(t) t.Contains("体験版"))
+        Assert.Contains("PDF", P.Comboプリンター.Items.Cast(Of Object).Select(Function(x) x.ToString()))
+        ' As on a machine with no printer: nothing to choose.
+        P.Comboプリンター.Items.Clear()
+        Dialogs.Answer()
+        P.Buttonキャンセル.PerformClick()
+        Assert.Empty(Dialogs.Texts)
+        Assert.False(P.Visible)
+        Assert.True(Main.印刷ToolStripMenuItem.Enabled)
+
+        Dialogs.Answer(DialogResult.OK)
+        Main.ToolStrip印刷.PerformClick()
+        P.Comboプリンター.SelectedIndex = P.Comboプリンター.Items.IndexOf("PDF")
+        Assert.NotEmpty(P.Combo給紙.Items)
+        P.Combo給紙.SelectedIndex = 0
+        P.Radio全頁印刷無.Checked = True
+        P.Check表紙.Checked = True
+        Dim pages = 0
+        Dim counter As Printing.PrintPageEventHandler = Sub() pages += 1
+        AddHandler P.PrintDocument1.PrintPage, counter
+        Dialogs.Answer(DialogResult.OK, DialogResult.OK)
+        P.Buttonプレビュー.PerformClick()
+        RemoveHandler P.PrintDocument1.PrintPage, counter
+        Assert.True(pages > 0)
+        Assert.False(Dialogs.Previews.Single().Controls.OfType(Of ToolBar)().Single().Buttons(0).Enabled)
+
+        ' The floor-rigidity sheets of PrintDocument2, run as its preview runs them: one storey, one page.
+        Kaidate = 0
+        pages = 0
+        AddHandler P.PrintDocument2.PrintPage, counter
+        P.PrintDocument2.PrinterSettings.PrinterName = "PDF"
+        P.PrintDocument2.PrintController = New Printing.PreviewPrintController
+        P.PrintDocument2.Print()
+        RemoveHandler P.PrintDocument2.PrintPage, counter
+        Assert.Equal(1, pages)
+        P.Buttonキャンセル.PerformClick()
+        Assert.False(P.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub FloorAreaTable_DrawsTheRowsAndPrintsTheTotal()
+        Field("MMkai") = 1
+        YukaMaisu(1) = 2
+        For Each r In {New Object() {1, 8000, 6000, 48, 2}, New Object() {2, 1820, 910, 1.6562, 2}}
+            YukaSyuturyokuData1(r(0), 0) = r(1)
+            YukaSyuturyokuData1(r(0), 1) = r(2)
+            YukaSyuturyokuData1(r(0), 4) = r(3)
+            YukaSyuturyokuData1(r(0), 5) = r(4)
+        Next
+        SumYukaMenseki(1) = 49.6562
+        Assert.True(Draw("床面積算定", New RectangleF(10, 18, 181, 20)) > 200)
+        Assert.Equal("49.66", CStr(Field("W")).Trim())
+        ' The wall table continues below the closing rule: two rows of 3 mm with their frame.
+        Assert.Equal(10 + 8 + 12 - 1 + 2 * 3 + 5 + 10, CSng(Field("InjiTop")), 1)
+    End Sub
+
+    <Fact>
+    Public Sub PerformanceEccentricity_DrawsEachStoreyAndPrintsTheRoundedUpRatio()
+        Kaidate = 0
+        Seino_HensinRituX(1) = 0.2
+        Seino_HensinRituY(1) = 0.123
+        Assert.True(Draw("性能表示偏心率出力", New RectangleF(10, 18, 181, 50)) > 500)
+        Assert.Equal("0.13", CStr(Field("W")).Trim())
+        ' A second storey adds a second block 67 mm below.
+        Kaidate = 1
+        Assert.True(Draw("性能表示偏心率出力", New RectangleF(10, 85, 181, 50)) > 500)
+    End Sub
+
+    <Fact>
+    Public Sub FloorRigidity_DrawsTheZoneBetweenTwoLinesOfEachStorey()
+        Field("Pbairitu") = 0.7
+        For Each kai In {1, 2}
+            Dim d As Object(,) = If(kai = 1, YukaBairituKeisan1Y, YukaBairituKeisan2Y)
+            d(0, 0) = 1 : d(0, 1) = 0 : d(0, 3) = "A" : d(0, 9) = 3640 : d(0, 16) = "1" : d(0, 24) = 1.2 : d(0, 25) = 0.9 : d(0, 27) = 1.5 * kai
+            d(1, 0) = 2 : d(1, 1) = 3640
+            If kai = 1 Then YukaBairituCount1Y = 2 Else YukaBairituCount2Y = 2
+            Assert.True(Draw(If(kai = 1, "性能表示床倍率１階", "性能表示床倍率２階"), New RectangleF(10, 17, 266, 24)) > 300)
+            Assert.Equal(Format(1.5 * kai, "0.00"), Field("W"))
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub FramingPages_DrawColumnsAndWallOnTheirLine_AndPrintTheWallRatio()
+        SakuzuGosa = 10
+        Miman900Chk = False
+        DFRenkabe = False
+        SinCount = 2
+        SinData(1, 0) = 2 : SinData(1, 2) = 0 : SinData(1, 9) = 1
+        SinData(2, 0) = 1 : SinData(2, 1) = 0 : SinData(2, 9) = 1
+        YTori = 1
+        XTori = 1
+        NTori = 1
+        ' Wall, through column and column on each line: (0, 0) to (a, b) in plan, 1820 across.
+        For Each c In {New Object() {"軸組図Ｘ方向柱壁表示", 1820, 0, 0}, New Object() {"軸組図Ｙ方向柱壁表示", 0, 1820, 0},
+                       New Object() {"斜め軸組図柱壁表示水平", 1820, 910, 3}, New Object() {"斜め軸組図柱壁表示垂直", 910, 1820, 4}}
+            NanameSinData(1, 0) = c(3) : NanameSinData(1, 1) = 0 : NanameSinData(1, 2) = 0 : NanameSinData(1, 3) = c(1) : NanameSinData(1, 4) = c(2)
+            For Each r In {New Object() {1, 4, c(1), c(2)}, New Object() {2, 8, 0, 0}, New Object() {3, 9, c(1), c(2)}}
+                CadData(r(0), 0) = r(1) : CadData(r(0), 1) = 0 : CadData(r(0), 2) = 0 : CadData(r(0), 3) = r(2) : CadData(r(0), 4) = r(3)
+                CadData(r(0), 1) = If(r(1) = 9, r(2), 0) : CadData(r(0), 2) = If(r(1) = 9, r(3), 0)
+                CadData(r(0), 8) = 1 : CadData(r(0), 9) = 2.5 : CadData(r(0), 10) = 3
+            Next
+            LineCount = 3
+            Field("W") = ""
+            ' Through column at 0 (500 to 3300), wall panel from 100 to 1720, column at 1820: model
+            ' units × 0.0085 mm, Y upward from 150 mm.
+            Dim across = 1820 * 0.0085F
+            Assert.True(Draw(c(0), New RectangleF(100 - 0.5F, 150 - 3300 * 0.0085F, 1, 2800 * 0.0085F), True) > 20, c(0))
+            Assert.True(Draw(c(0), New RectangleF(100 + 200 * 0.0085F, 150 - 2950 * 0.0085F, across - 400 * 0.0085F, 2400 * 0.0085F), True) > 100, c(0))
+            Assert.True(Draw(c(0), New RectangleF(100 + across - 0.5F, 150 - 3000 * 0.0085F, 1, 2500 * 0.0085F), True) > 20, c(0))
+            Assert.Equal("2.50", Field("W"))
+            ' Nothing beyond the line's last column.
+            Assert.Equal(0, Draw(c(0), New RectangleF(100 + across + 2, 150 - 3300 * 0.0085F, 20, 28), True))
+        Next
+        ' A wall off the line draws nothing.
+        CadData(1, 2) = 5000 : CadData(1, 4) = 5000
+        NanameSinData(1, 0) = 0
+        Field("W") = ""
+        Dialogs.CallRoutine(P, "軸組図Ｘ方向柱壁表示", Graphics.FromImage(New Bitmap(10, 10)))
+        Assert.Equal("", Field("W"))
+    End Sub
+
+    <Fact>
+    Public Sub DxfExport_WritesThePlanAndTheWallQuantitySheet_RefusedInTrial()
+        Dialogs.Answer(DialogResult.OK)
+        Main.ＤＸＦ出力当階ToolStripMenuItem.PerformClick()
+        Assert.Contains(Dialogs.Texts, Function(t) t.Contains("体験版"))
+
+        ' Behind the check: the routine the export runs for the file chosen.
+        Dim file = Path.Combine(Path.GetTempPath(), "w16_one_wall.dxf")
+        If IO.File.Exists(file) Then IO.File.Delete(file)
+        ' The program splits the chosen path at "\", as the Windows dialog gives it.
+        Main.SaveFileDialog1.FileName = file.Replace("/", "\")
+        CadData(1, 0) = 4 : CadData(1, 1) = 0 : CadData(1, 2) = 0 : CadData(1, 3) = 1820 : CadData(1, 4) = 0
+        CadData(1, 8) = 1 : CadData(1, 9) = 2.5 : CadData(1, 10) = 3
+        LineCount = 1
+        Kaidate = 0
+        SumYukaMenseki(1) = 12.34
+        GetType(maincad).GetField("MMKai", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(Main, 1)
+        Dialogs.CallRoutine(Main, "SaveFileDXF")
+        Dim dxf = IO.File.ReadAllText(file)
+        Assert.Contains("必要壁量計算", dxf)
+        Assert.Contains("12.34", dxf)
+        Assert.EndsWith("EOF", dxf.TrimEnd())
+        Assert.DoesNotContain("下階重心算定用", dxf)
+    End Sub
+
+End Class
