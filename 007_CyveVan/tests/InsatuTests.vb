@@ -207,6 +207,37 @@ Public Class InsatuTests
         Assert.Contains("12.34", dxf)
         Assert.EndsWith("EOF", dxf.TrimEnd())
         Assert.DoesNotContain("下階重心算定用", dxf)
+
+        ' With a second storey, floor 1's sheet takes in floor 2's floors.
+        Kaidate = 1
+        Dialogs.CallRoutine(Main, "SaveFileDXF")
+        Assert.Contains("下階重心算定用", IO.File.ReadAllText(file))
+    End Sub
+
+    <Fact>
+    Public Sub BearingCapacitySheet_PreviewsItsPagesFromTheWeightTab()
+        Kaidate = 1
+        PrintSentakuChk = True
+        Dialogs.Answer(DialogResult.OK)
+        Main.ToolStrip印刷.PerformClick()
+        Assert.True(Main.Panel印刷.Visible)
+        Main.プリンター選択Combo.SelectedIndex = Main.プリンター選択Combo.Items.IndexOf("PDF")
+        Main.Radio表示プレビュー.Checked = True
+        ' Pages of the first rendering: the preview may render the document again when shown.
+        Dim pages = 0, done = False
+        Dim counter As Printing.PrintPageEventHandler = Sub(s, e)
+                                                            If Not done Then pages += 1
+                                                            done = done Or Not e.HasMorePages
+                                                        End Sub
+        AddHandler Main.PrintDocument1.PrintPage, counter
+        Dialogs.Answer()
+        Main.Button印刷.PerformClick()
+        RemoveHandler Main.PrintDocument1.PrintPage, counter
+        Assert.Single(Dialogs.Previews)
+        Assert.Equal(8, pages)
+        Main.Button戻る.PerformClick()
+        Assert.False(Main.Panel印刷.Visible)
+        PrintSentakuChk = False
     End Sub
 
 End Class
