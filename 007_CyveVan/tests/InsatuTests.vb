@@ -159,19 +159,21 @@ Public Class InsatuTests
         For Each c In {New Object() {"軸組図Ｘ方向柱壁表示", 1820, 0, 0}, New Object() {"軸組図Ｙ方向柱壁表示", 0, 1820, 0},
                        New Object() {"斜め軸組図柱壁表示水平", 1820, 910, 3}, New Object() {"斜め軸組図柱壁表示垂直", 910, 1820, 4}}
             NanameSinData(1, 0) = c(3) : NanameSinData(1, 1) = 0 : NanameSinData(1, 2) = 0 : NanameSinData(1, 3) = c(1) : NanameSinData(1, 4) = c(2)
-            For Each r In {New Object() {1, 4, c(1), c(2)}, New Object() {2, 8, 0, 0}, New Object() {3, 9, c(1), c(2)}}
-                CadData(r(0), 0) = r(1) : CadData(r(0), 1) = 0 : CadData(r(0), 2) = 0 : CadData(r(0), 3) = r(2) : CadData(r(0), 4) = r(3)
-                CadData(r(0), 1) = If(r(1) = 9, r(2), 0) : CadData(r(0), 2) = If(r(1) = 9, r(3), 0)
+            For Each r In {New Object() {1, 4, 0, 0, c(1), c(2)}, New Object() {2, 8, 0, 0, 0, 0}, New Object() {3, 9, c(1), c(2), c(1), c(2)}}
+                For k = 1 To 5
+                    CadData(r(0), k - 1) = r(k)
+                Next
                 CadData(r(0), 8) = 1 : CadData(r(0), 9) = 2.5 : CadData(r(0), 10) = 3
             Next
             LineCount = 3
             Field("W") = ""
-            ' Through column at 0 (500 to 3300), wall panel from 100 to 1720, column at 1820: model
-            ' units × 0.0085 mm, Y upward from 150 mm.
+            ' Through column at 0 up to 3300, above the wall's outline (500 to 3000); panel from 100
+            ' to 1720; column filled at 1820 inside its outline: model units × 0.0085 mm, Y upward
+            ' from 150 mm.
             Dim across = 1820 * 0.0085F
-            Assert.True(Draw(c(0), New RectangleF(100 - 0.5F, 150 - 3300 * 0.0085F, 1, 2800 * 0.0085F), True) > 20, c(0))
+            Assert.True(Draw(c(0), New RectangleF(100 - 0.3F, 150 - 3250 * 0.0085F, 0.6F, 200 * 0.0085F), True) > 3, c(0))
             Assert.True(Draw(c(0), New RectangleF(100 + 200 * 0.0085F, 150 - 2950 * 0.0085F, across - 400 * 0.0085F, 2400 * 0.0085F), True) > 100, c(0))
-            Assert.True(Draw(c(0), New RectangleF(100 + across - 0.5F, 150 - 3000 * 0.0085F, 1, 2500 * 0.0085F), True) > 20, c(0))
+            Assert.True(Draw(c(0), New RectangleF(100 + across - 0.3F, 150 - 2500 * 0.0085F, 0.6F, 1500 * 0.0085F), True) > 10, c(0))
             Assert.Equal("2.50", Field("W"))
             ' Nothing beyond the line's last column.
             Assert.Equal(0, Draw(c(0), New RectangleF(100 + across + 2, 150 - 3300 * 0.0085F, 20, 28), True))
@@ -207,6 +209,13 @@ Public Class InsatuTests
         Assert.Contains("12.34", dxf)
         Assert.EndsWith("EOF", dxf.TrimEnd())
         Assert.DoesNotContain("下階重心算定用", dxf)
+        ' It reads back as a background drawing of floor 1.
+        JikuHyoji = 0
+        Kaisu = 1
+        DxfData1count = 0
+        Main.OpenFileDialog1.FileName = file
+        Dialogs.CallRoutine(Main, "data_readDXF")
+        Assert.True(DxfData1count > 0)
 
         ' With a second storey, floor 1's sheet takes in floor 2's floors.
         Kaidate = 1
