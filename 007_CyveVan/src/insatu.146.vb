@@ -394,7 +394,7 @@ m30:
 
         ' Each check value must equal the one assigned in a licensed branch. Any mismatch leaves
         ' the Sub before the toolbar is touched, so the print button keeps the dialog's default
-        ' state. The values are set only when a matching helper process is found, or in the
+        ' state (under Mono, the disabled state set above). The values are set only when a matching helper process is found, or in the
         ' registry branch.
         If PrintkakuninChk5 <> 24 Then
             Exit Sub
