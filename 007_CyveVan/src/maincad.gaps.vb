@@ -33,8 +33,4 @@ Partial Public Class maincad
         ' issue 12: EriaKotenSerch
     End Sub
 
-    Private Sub KabeRyoKeisansyoDXF()
-        ' issue 16: KabeRyoKeisansyoDXF
-    End Sub
-
 End Class
