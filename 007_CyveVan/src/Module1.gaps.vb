@@ -1,10 +1,6 @@
 ' Stand-in: Module1 routines that the calls name and no file holds; each body is filled by the issue named.
 Partial Module Module1
 
-    Sub SetugoKeisanAll()
-        ' issue 13: SetugoKeisanAll
-    End Sub
-
     Sub YukaBairituSantei()
         ' issue 13: YukaBairituSantei
     End Sub

@@ -1,0 +1,58 @@
+Imports CyveVan
+Imports CyveVan.Module1
+
+Public Class SetugoKeisanTests
+
+    Private Main As maincad
+
+    Public Sub New()
+        Main = Cad.Shown()
+    End Sub
+
+    ' Ｙ1通り (Y = 0): 床 １階 0→3640、２階 0→1820。壁 １階 倍率2.5 (0→1820) と 1.0 (1820→3640)、２階 2.5 (0→1820)
+    Private Sub Frame()
+        SinCount = 1
+        SinData(1, 0) = 2 : SinData(1, 1) = -100000 : SinData(1, 3) = 100000 : SinData(1, 7) = 2 : SinData(1, 9) = 1
+        LineCount = 0
+        Wall(0, 3640, 1, 0)
+        Wall(0, 1820, 2, 0)
+        CadData(1, 0) = 2 : CadData(2, 0) = 2
+        Wall(0, 1820, 1, 2.5)
+        Wall(1820, 3640, 1, 1)
+        Wall(0, 1820, 2, 2.5)
+    End Sub
+
+    Private Sub Wall(ByVal x1 As Double, ByVal x2 As Double, ByVal kai As Integer, ByVal bairitu As Double, Optional ByVal sujikai As Integer = 0)
+        LineCount += 1
+        For j = 0 To 15
+            CadData(LineCount, j) = 0
+        Next
+        CadData(LineCount, 0) = 4 : CadData(LineCount, 1) = x1 : CadData(LineCount, 3) = x2
+        CadData(LineCount, 8) = kai : CadData(LineCount, 9) = bairitu : CadData(LineCount, 10) = sujikai : CadData(LineCount, 12) = 1
+    End Sub
+
+    <Fact>
+    Public Sub XFramingView_GivesEachColumnItsNValueAndHardware()
+        Frame()
+        L1HasiraCHK = False
+        Main.ToolStrip１階.PerformClick()
+        Dialogs.Answer(DialogResult.OK, DialogResult.OK)
+        Main.ToolStripＸ方向軸組.PerformClick()
+        Assert.Equal(1, JikuHyoji)
+        Assert.Equal(3, CInt(KenkokuSetugoCount))
+        ' X=0: 出隅  N2 = 2.5×0.8－0.4 = 1.6、N1＋N2 = 2.5×0.8＋2.5×0.8－1.0 = 3.0
+        Assert.Equal(1.6, CDbl(KenkokuSetugo2(1, 10)), 2)
+        Assert.Equal(KanaITIRAN(0, 4), KenkokuSetugo2(1, 13))
+        Assert.Equal(3.0, CDbl(KenkokuSetugo1(1, 11)), 2)
+        Assert.Equal(KanaITIRAN(0, 7), KenkokuSetugo1(1, 13))
+        Assert.Equal(20.0, CDbl(KenkokuSetugo1(1, 12)))
+        ' X=1820: １階は中柱、２階は出隅  (2.5－1.0)×0.5＋2.5×0.8－1.6 = 1.15
+        Assert.Equal(1.15, CDbl(KenkokuSetugo1(2, 11)), 2)
+        Assert.Equal(KanaITIRAN(0, 3), KenkokuSetugo1(2, 13))
+        ' X=3640: 平屋部分の出隅  1.0×0.8－0.4 = 0.4
+        Assert.NotEqual("有", CStr(KenkokuSetugo2(3, 15)))
+        Assert.Equal(0.4, CDbl(KenkokuSetugo1(3, 11)), 2)
+        Assert.Equal(KanaITIRAN(0, 1), KenkokuSetugo1(3, 13))
+    End Sub
+
+End Class
