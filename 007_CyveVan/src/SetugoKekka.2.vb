@@ -140,25 +140,25 @@ Partial Public Class SetugoKekka
             ' Mode 0 does not take the geometry branch at the top, so the window bounds are
             ' applied here, after the calculation.
             If maincad.WindowState = FormWindowState.Normal Then
-                If SetugoKekkaGamen(1, 1) = 0 Then
+                If SetugoKekkaGamen(0, 1) = 0 Then
                     Me.Width = maincad.Width
                 Else
-                    Me.Width = SetugoKekkaGamen(1, 1)
+                    Me.Width = SetugoKekkaGamen(0, 1)
                 End If
-                If SetugoKekkaGamen(1, 2) = 0 Then
+                If SetugoKekkaGamen(0, 2) = 0 Then
                     Me.Height = maincad.Height
                 Else
-                    Me.Height = SetugoKekkaGamen(1, 2)
+                    Me.Height = SetugoKekkaGamen(0, 2)
                 End If
-                If SetugoKekkaGamen(1, 3) = 0 Then
+                If SetugoKekkaGamen(0, 3) = 0 Then
                     Me.Left = maincad.Left
                 Else
-                    Me.Left = SetugoKekkaGamen(1, 3)
+                    Me.Left = SetugoKekkaGamen(0, 3)
                 End If
-                If SetugoKekkaGamen(1, 4) = 0 Then
+                If SetugoKekkaGamen(0, 4) = 0 Then
                     Me.Top = maincad.Top
                 Else
-                    Me.Top = SetugoKekkaGamen(1, 4)
+                    Me.Top = SetugoKekkaGamen(0, 4)
                 End If
             Else
                 Me.Left = KankyoSettei(0)

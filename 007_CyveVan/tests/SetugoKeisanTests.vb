@@ -11,8 +11,15 @@ Public Class SetugoKeisanTests
 
     ' Ｙ1通り (Y = 0): 床 １階 0→3640、２階 0→1820。壁 １階 倍率2.5 (0→1820) と 1.0 (1820→3640)、２階 2.5 (0→1820)
     Private Sub Frame()
-        SinCount = 1
+        ' 金物一覧の名前（新規作成が設定から入れる）
+        For k = 0 To 10
+            KanaITIRAN(0, k) = "K" & k
+        Next
+        SinCount = 4
         SinData(1, 0) = 2 : SinData(1, 1) = -100000 : SinData(1, 3) = 100000 : SinData(1, 7) = 2 : SinData(1, 9) = 1
+        For i = 2 To 4
+            SinData(i, 0) = 1 : SinData(i, 1) = (i - 2) * 1820 : SinData(i, 3) = SinData(i, 1) : SinData(i, 2) = -100000 : SinData(i, 4) = 100000 : SinData(i, 7) = 2 : SinData(i, 9) = i - 1
+        Next
         LineCount = 0
         Wall(0, 3640, 1, 0)
         Wall(0, 1820, 2, 0)
@@ -53,6 +60,25 @@ Public Class SetugoKeisanTests
         Assert.NotEqual("有", CStr(KenkokuSetugo2(3, 15)))
         Assert.Equal(0.4, CDbl(KenkokuSetugo1(3, 11)), 2)
         Assert.Equal(KanaITIRAN(0, 1), KenkokuSetugo1(3, 13))
+    End Sub
+
+    <Fact>
+    Public Sub HardwareList_OpensWithEachColumnsHardwareInItsOwnWindowSize()
+        Frame()
+        L1HasiraCHK = False
+        SetugoKekkaGamen(0, 1) = 700 : SetugoKekkaGamen(0, 2) = 500 : SetugoKekkaGamen(0, 3) = 10 : SetugoKekkaGamen(0, 4) = 20
+        SetugoKekkaGamen(1, 1) = 900 : SetugoKekkaGamen(1, 2) = 600 : SetugoKekkaGamen(1, 3) = 30 : SetugoKekkaGamen(1, 4) = 40
+        Main.ToolStrip１階.PerformClick()
+        Dialogs.Answer(DialogResult.OK, DialogResult.OK)
+        Main.Button接合金物一覧.PerformClick()
+        Dim f = CyveVan.My.MyProject.Forms.SetugoKekka
+        Assert.True(f.Visible)
+        Assert.Equal(New Integer() {700, 500, 10, 20}, {f.Width, f.Height, f.Left, f.Top})
+        ' １階 (ろ)(ち) 各1本、X2 は２階の (ほ) が大きいので "*(ほ)"。２階 (ほ) 2本
+        Assert.Equal("*" & KanaITIRAN(0, 4), Hyo3Kekka1(3, 2))
+        Assert.Equal({1, 1, 1}, {CInt(KanaITIRAN(1, 1)), CInt(KanaITIRAN(1, 4)), CInt(KanaITIRAN(1, 7))})
+        Assert.Equal(2, CInt(KanaITIRAN(2, 4)))
+        f.Close()
     End Sub
 
 End Class
