@@ -15,6 +15,7 @@ Public Class SetugoKeisanTests
         For k = 0 To 10
             KanaITIRAN(0, k) = "K" & k
         Next
+        SumiKakuChk = False : L1HasiraCHK = False
         SinCount = 4
         SinData(1, 0) = 2 : SinData(1, 1) = -100000 : SinData(1, 3) = 100000 : SinData(1, 7) = 2 : SinData(1, 9) = 1
         For i = 2 To 4
@@ -41,7 +42,6 @@ Public Class SetugoKeisanTests
     <Fact>
     Public Sub XFramingView_GivesEachColumnItsNValueAndHardware()
         Frame()
-        L1HasiraCHK = False
         Main.ToolStrip１階.PerformClick()
         Dialogs.Answer(DialogResult.OK, DialogResult.OK)
         Main.ToolStripＸ方向軸組.PerformClick()
@@ -65,7 +65,6 @@ Public Class SetugoKeisanTests
     <Fact>
     Public Sub HardwareList_OpensWithEachColumnsHardwareInItsOwnWindowSize()
         Frame()
-        L1HasiraCHK = False
         SetugoKekkaGamen(0, 1) = 700 : SetugoKekkaGamen(0, 2) = 500 : SetugoKekkaGamen(0, 3) = 10 : SetugoKekkaGamen(0, 4) = 20
         SetugoKekkaGamen(1, 1) = 900 : SetugoKekkaGamen(1, 2) = 600 : SetugoKekkaGamen(1, 3) = 30 : SetugoKekkaGamen(1, 4) = 40
         Main.ToolStrip１階.PerformClick()
@@ -79,6 +78,39 @@ Public Class SetugoKeisanTests
         Assert.Equal({1, 1, 1}, {CInt(KanaITIRAN(1, 1)), CInt(KanaITIRAN(1, 4)), CInt(KanaITIRAN(1, 7))})
         Assert.Equal(2, CInt(KanaITIRAN(2, 4)))
         f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub NValue_BraceCorrectionCornersAndTable3Bounds()
+        Frame()
+        For i = 0 To 53 : For j = 0 To 26 : KenkokuSetugo1(i, j) = 0 : KenkokuSetugo2(i, j) = 0 : Next : Next
+        ' X=1820 の柱、壁の範囲 0～3640 の中。２階 筋かい45×90 (倍率2) が柱から右へ、１階 倍率5
+        JikuHyoji = 1 : KenkokuSetugoCount = 1
+        XWidth1(0) = 0 : XWidth1(1) = 3640 : XWidth2(0) = 0 : XWidth2(1) = 3640
+        KenkokuSetugo2(1, 1) = 1820 : KenkokuSetugo2(1, 2) = 2 : KenkokuSetugo2(1, 3) = 2 : KenkokuSetugo2(1, 15) = "有"
+        KenkokuSetugo1(1, 1) = 1820 : KenkokuSetugo1(1, 2) = 5 : KenkokuSetugo1(1, 15) = "有"
+        SetugoKeisanAll()
+        ' (2＋0.5)×0.5－0.6 = 0.65 は (ろ) の上限に入る。１階 5×0.5－1.0＋0.65 = 2.15
+        Assert.Equal(0.5, CDbl(KenkokuSetugo2(1, 7)))
+        Assert.Equal(KanaITIRAN(0, 1), KenkokuSetugo2(1, 13))
+        Assert.Equal(2.15, CDbl(KenkokuSetugo1(1, 11)), 2)
+        Assert.Equal({15.0, 3.4}, {CDbl(KenkokuSetugo1(1, 12)), CDbl(KenkokuSetugo2(1, 12))})
+
+        ' 出隅柱の指定 (CadData 種類9) が１階に有れば B1 0.8、L1 0.6: 5×0.8－0.6＋0.65 = 4.05
+        SumiKakuChk = True
+        LineCount = 1 : CadData(1, 0) = 9 : CadData(1, 1) = 1820 : CadData(1, 2) = 0 : CadData(1, 8) = 1
+        SetugoKeisanAll()
+        Assert.Equal(4.05, CDbl(KenkokuSetugo1(1, 11)), 2)
+        Assert.Equal(0.5, CDbl(KenkokuSetugo2(1, 8)))
+        ' 5.6 を超えると表外、耐力はＮ×5.3
+        KenkokuSetugo1(1, 2) = 10
+        SetugoKeisanAll()
+        Assert.Equal(KanaITIRAN(0, 10), KenkokuSetugo1(1, 13))
+        Assert.Equal(8.05 * 5.3, CDbl(KenkokuSetugo1(1, 12)), 1)
+        ' ななめ軸組は NanameDesumiARI の出隅
+        JikuHyoji = 3
+        SetugoKeisanAll()
+        Assert.Equal(0.8, CDbl(KenkokuSetugo1(1, 8)))
     End Sub
 
 End Class
