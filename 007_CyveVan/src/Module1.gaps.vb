@@ -5,12 +5,4 @@ Partial Module Module1
         ' issue 13: YukaBairituSantei
     End Sub
 
-    Sub YukaKukakuHyojiCount()
-        ' issue 13: YukaKukakuHyojiCount
-    End Sub
-
-    Sub HiutiYukabaiKeisan()
-        ' issue 13: HiutiYukabaiKeisan
-    End Sub
-
 End Module

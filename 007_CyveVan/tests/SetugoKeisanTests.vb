@@ -113,4 +113,37 @@ Public Class SetugoKeisanTests
         Assert.Equal(0.8, CDbl(KenkokuSetugo1(1, 8)))
     End Sub
 
+    ' １階 床区画1 (X方向) 0～1820 × 0～1820、火打梁 鋼製 (種類0) 2本
+    <Fact>
+    Public Sub FloorZoneEditor_ShowsTheBraceFloorRatioOfTheZone()
+        Frame()
+        LineCount = 0
+        Dim pts = {0, 0, 1820, 0, 1820, 1820, 0, 1820, 0, 0}
+        For k = 0 To 3
+            Line(14, pts(k * 2), pts(k * 2 + 1), pts(k * 2 + 2), pts(k * 2 + 3))
+            CadData(LineCount, 5) = "A" : CadData(LineCount, 6) = 1 : CadData(LineCount, 9) = 1
+        Next
+        Line(12, 100, 500, 500, 100)
+        Line(12, 1320, 100, 1720, 500)
+        WorkSentakuSyile = 8 : WWorkLine = 1 : WorkStyle = 0 : YukaBairituChk = False
+        Dialogs.CallRoutine(Main, "属性編集")
+        Dim z = CyveVan.My.MyProject.Forms.zokuseihensyu
+        Dialogs.Answer()
+        z.Button呼出2.PerformClick()
+        ' 3.31㎡ / 2本 = 1.66㎡ ≦ 2.5 ⇒ 仕様21、床倍率0.8
+        Assert.Equal({"3.31", "2", "1.66", "21", "0.80"}, {z.Label区画面積.Text, z.Label本数.Text, z.Label負担面積.Text, z.Label仕様番号.Text, z.Label床倍率.Text})
+        ' 長方形の区画なので区画線を変更できる
+        Assert.Equal(4, HekisenNO)
+        Assert.True(z.Button床区画線変更.Enabled)
+        z.Close()
+    End Sub
+
+    Private Sub Line(ByVal syurui As Integer, ByVal x1 As Double, ByVal y1 As Double, ByVal x2 As Double, ByVal y2 As Double)
+        LineCount += 1
+        For j = 0 To 15
+            CadData(LineCount, j) = 0
+        Next
+        CadData(LineCount, 0) = syurui : CadData(LineCount, 1) = x1 : CadData(LineCount, 2) = y1 : CadData(LineCount, 3) = x2 : CadData(LineCount, 4) = y2 : CadData(LineCount, 8) = 1
+    End Sub
+
 End Class
