@@ -113,6 +113,25 @@ Public Class SetugoKeisanTests
         Assert.Equal(0.8, CDbl(KenkokuSetugo1(1, 8)))
     End Sub
 
+    ' Ｘ1通り (X = 0) に １・２階とも 倍率2.5 (Y 0→1820)、出隅柱の指定は１階の (0, 1820) だけ
+    <Fact>
+    Public Sub YFramingView_TakesCornerMarksAtTheColumnsOwnPoint()
+        Frame()
+        Line(2, 0, 0, 0, 1820) : Line(2, 0, 0, 0, 1820) : CadData(LineCount, 8) = 2
+        Line(4, 0, 0, 0, 1820) : CadData(LineCount, 9) = 2.5
+        Line(4, 0, 0, 0, 1820) : CadData(LineCount, 9) = 2.5 : CadData(LineCount, 8) = 2
+        Line(9, 0, 1820, 0, 0)
+        SumiKakuChk = True
+        Main.ToolStrip１階.PerformClick()
+        Dialogs.Answer(DialogResult.OK, DialogResult.OK)
+        Main.ToolStripＹ方向軸組.PerformClick()
+        Assert.Equal(2, JikuHyoji)
+        ' Y=0: 2.5×0.5－1.0＋2.5×0.5－0.6 = 0.9、Y=1820 (出隅): 2.5×0.8－0.6＋0.65 = 2.05
+        Assert.Equal({0.0, 1820.0}, {CDbl(KenkokuSetugo1(1, 1)), CDbl(KenkokuSetugo1(2, 1))})
+        Assert.Equal(0.9, CDbl(KenkokuSetugo1(1, 11)), 2)
+        Assert.Equal(2.05, CDbl(KenkokuSetugo1(2, 11)), 2)
+    End Sub
+
     ' １階 床区画1 (X方向) 0～1820 × 0～1820、火打梁 鋼製 (種類0) 2本
     <Fact>
     Public Sub FloorZoneEditor_ShowsTheBraceFloorRatioOfTheZone()
