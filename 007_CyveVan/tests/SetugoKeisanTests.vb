@@ -78,6 +78,14 @@ Public Class SetugoKeisanTests
         Assert.Equal({1, 1, 1}, {CInt(KanaITIRAN(1, 1)), CInt(KanaITIRAN(1, 4)), CInt(KanaITIRAN(1, 7))})
         Assert.Equal(2, CInt(KanaITIRAN(2, 4)))
         f.Close()
+        ' 閉じると金物平面表示、金物Ｎ値平面表示、金物数量一覧
+        Assert.True(Main.金物平面表示ToolStripMenuItem.Checked)
+        Main.金物Ｎ値平面表示ToolStripMenuItem.PerformClick()
+        Assert.Equal(2, KanaHyojiCHK)
+        Main.金物数量一覧ToolStripMenuItem.PerformClick()
+        Dim k = CyveVan.My.MyProject.Forms.kankyo
+        Assert.Equal({"1", "2"}, {k.Label１階8.Text, k.Label２階5.Text})
+        k.Close()
     End Sub
 
     <Fact>
