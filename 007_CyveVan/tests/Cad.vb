@@ -13,10 +13,10 @@ Public Module Cad
         Return If(TypeOf v Is Array, DirectCast(v, Array).Clone(), v)
     End Function
 
-    ''' <summary>maincad, started unless it is already shown.</summary>
+    ''' <summary>maincad as a new start gives it: one still shown from the test before is closed first.</summary>
     Public Function Shown() As maincad
-        Dim main = CyveVan.My.MyProject.Forms.maincad
-        Return If(main.Visible, main, Start())
+        If CyveVan.My.MyProject.Forms.maincad.Visible Then Close()
+        Return Start()
     End Function
 
     Public Function Start() As maincad
