@@ -1,0 +1,208 @@
+Imports CyveVan
+Imports CyveVan.Module1
+
+''' <summary>Input on the drawing board: clicks sent to main_bord's handlers, checked in CadData.</summary>
+Public Class BordTests
+
+    Private Main As maincad
+
+    Public Sub New()
+        Main = Cad.Shown()
+        FileNew()
+        ' the plan of floor 1 shown, as the 1F button shows it
+        GetType(maincad).GetField("GamenHyojiChk", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(Main, False)
+        Kaisu = 1
+        Main.ToolStrip概要.Checked = False
+        Dialogs.CallRoutine(Main, "GamenSaihyoji")
+        Main.RadioButtonグリッド.Checked = True
+    End Sub
+
+    ''' <summary>A button press and release at drawing point x, y, converted as the board converts it.</summary>
+    Private Sub Klik(ByVal x As Double, ByVal y As Double, Optional ByVal b As MouseButtons = MouseButtons.Left)
+        Down(x, y, b)
+        Up(x, y, b)
+    End Sub
+
+    Private Function Args(ByVal x As Double, ByVal y As Double, ByVal b As MouseButtons) As MouseEventArgs
+        Dim w = Int(Main.main_bord.Width / scaleFactor)
+        Dim h = Int(Main.main_bord.Height / scaleFactor)
+        Dim w1 = Int((0 - w) / 2 - w * GentenX)
+        Dim h1 = Int(h / 2 + h * GentenY)
+        Return New MouseEventArgs(b, 1, CInt((x - w1) * scaleFactor), CInt((h1 - y) * scaleFactor), 0)
+    End Function
+
+    Private Sub Down(ByVal x As Double, ByVal y As Double, Optional ByVal b As MouseButtons = MouseButtons.Left)
+        Dialogs.CallRoutine(Main, "main_bord_MouseDown", Main.main_bord, Args(x, y, b))
+    End Sub
+
+    Private Sub Up(ByVal x As Double, ByVal y As Double, Optional ByVal b As MouseButtons = MouseButtons.Left)
+        Dialogs.CallRoutine(Main, "main_bord_MouseUp", Main.main_bord, Args(x, y, b))
+    End Sub
+
+    ''' <summary>The rows of kind k on floor Kaisu.</summary>
+    Private Function Rows(ByVal k As Integer) As List(Of Integer)
+        Return Enumerable.Range(1, LineCount).Where(Function(i) CadData(i, 0) = k And CadData(i, 8) = Kaisu).ToList()
+    End Function
+
+    <Fact>
+    Public Sub Walls_TwoClicksPlaceABearingWallOfTheChosenRatio_SemiBearingToo_RightClickCancels()
+        Main.RadioButton壁入力.Checked = True
+        Main.RadioButton壁20.Checked = True
+        Klik(0, 0)
+        Klik(1820, 0)
+        Dim r = Rows(4).Single()
+        Assert.Equal({0.0, 0.0, 1820.0, 0.0}, {CadData(r, 1), CadData(r, 2), CadData(r, 3), CadData(r, 4)})
+        Assert.Equal(2.0, CDbl(CadData(r, 9)))
+        Assert.Equal(1, CInt(CadData(r, 12)))
+        Klik(0, 910)
+        Klik(0, 910, MouseButtons.Right)
+        Assert.False(drawFlag)
+        Klik(1820, 910)
+        Assert.Single(Rows(4))
+
+        Main.RadioButton準耐力壁.Checked = True
+        Main.RadioButton準壁2.Checked = True
+        Klik(0, 1820)
+        Klik(0, 3640)
+        r = Rows(41).Single()
+        Assert.Equal(2, CInt(CadData(r, 10)))
+        Assert.Equal(2, CInt(CadData(r, 12)))
+    End Sub
+
+    <Fact>
+    Public Sub Floors_SquareTriangleAndPolygon_CarryTheRoomPickedFromTheList()
+        Main.RadioButton床入力.Checked = True
+        Main.List室名一覧.SelectedIndex = Main.List室名一覧.Items.IndexOf("玄関")
+        Dialogs.CallRoutine(Main, "List室名一覧_Click", Main.List室名一覧, EventArgs.Empty)
+        Main.RadioButton四角床.Checked = True
+        Klik(0, 0)
+        Klik(1820, 1820)
+        Assert.Equal(4, Rows(2).Count)
+        Assert.All(Rows(2), Sub(i) Assert.Equal("玄関", CStr(CadData(i, 5))))
+
+        Main.RadioButton三角床.Checked = True
+        Klik(5460, 0)
+        Klik(7280, 0)
+        Klik(5460, 1820)
+        Assert.Equal(3, Rows(5).Count)
+        Assert.Single(Rows(5).Select(Function(i) CadData(i, 9)).Distinct())
+
+        Main.RadioButton多角入力.Checked = True
+        Klik(0, 5460)
+        Klik(2730, 5460)
+        Klik(2730, 7280)
+        Klik(0, 7280, MouseButtons.Right)
+        Dim poly = Rows(500)
+        Assert.Equal(4, poly.Count)
+        Assert.All(poly, Sub(i) Assert.Equal(4.9686, CDbl(CadData(i, 11)), 3))
+        Assert.Equal("玄関", CStr(CadData(poly(0), 5)))
+    End Sub
+
+    <Fact>
+    Public Sub Columns_SinglePlacesAnywhere_ThroughOnlyOnAColumn()
+        Main.RadioButton柱入力.Checked = True
+        Main.RadioButton単柱.Checked = True
+        Klik(910, 910)
+        Klik(910, 910)
+        Assert.Single(Rows(6))
+        Main.RadioButton通し柱.Checked = True
+        Klik(2730, 910)
+        Assert.Empty(Rows(8))
+        Klik(910, 910)
+        Dim r = Rows(8).Single()
+        Assert.Equal(910.0, CDbl(CadData(r, 1)))
+    End Sub
+
+    <Fact>
+    Public Sub Delete_AClickedWallGoes_RightClickBringsItBack()
+        Main.RadioButton壁入力.Checked = True
+        Main.RadioButton壁10.Checked = True
+        Klik(0, 0)
+        Klik(3640, 0)
+        Klik(0, 1820)
+        Klik(3640, 1820)
+        Main.RadioButton単線削除.Checked = True
+        Klik(1820, 0)
+        Assert.Equal(1820.0, CDbl(CadData(Rows(4).Single(), 2)))
+        Main.RadioButtonエリア削除.Checked = True
+        Down(-455, 1365)
+        Up(4095, 2275)
+        Assert.Empty(Rows(4))
+    End Sub
+
+    <Fact>
+    Public Sub MoveAndCopy_AreaThenBaseThenTarget()
+        Main.RadioButton壁入力.Checked = True
+        Main.RadioButton壁10.Checked = True
+        Klik(0, 0)
+        Klik(1820, 0)
+        Main.RadioButton移動.Checked = True
+        Down(-455, -455)
+        Up(2275, 455)
+        Assert.True(IdoHukusyaChk)
+        Klik(0, 0)
+        Klik(0, 910)
+        Assert.Equal(910.0, CDbl(CadData(Rows(4).Single(), 2)))
+        Main.RadioButton複写.Checked = True
+        Down(-455, 455)
+        Up(2275, 1365)
+        Klik(0, 0)
+        Klik(0, 910)
+        Assert.Equal({910.0, 1820.0}, Rows(4).Select(Function(i) CDbl(CadData(i, 2))).OrderBy(Function(v) v))
+        Assert.False(IdoHukusyaChk)
+    End Sub
+
+    <Fact>
+    Public Sub Select_OpensTheAttributeEditorOnTheClickedWall()
+        Main.RadioButton壁入力.Checked = True
+        Main.RadioButton壁10.Checked = True
+        Klik(0, 0)
+        Klik(1820, 0)
+        Main.RadioButton選択.Checked = True
+        Klik(910, 0)
+        Dim z = CyveVan.My.MyProject.Forms.zokuseihensyu
+        Assert.True(z.Visible)
+        Assert.Equal(5, CInt(CadData(Rows(4).Single(), 7)))
+        z.Close()
+    End Sub
+
+    <Fact>
+    Public Sub GuideLines_DrawExtendJoin_RightClickGivesTheMenusBack()
+        Main.RadioButton壁入力.Checked = True
+        Main.RadioButton補助線.Checked = True
+        Klik(0, 0)
+        Klik(1820, 0)
+        Klik(3640, 910)
+        Klik(3640, 2730)
+        Assert.Equal(2, Rows(1).Count)
+        Dialogs.CallRoutine(Main, "補助線延長ToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+        Assert.False(Main.ファイルToolStripMenuItem.Enabled)
+        Klik(910, 0)
+        Klik(2730, 0)
+        Assert.Equal(2730.0, CDbl(CadData(Rows(1)(0), 3)))
+        Klik(0, 0, MouseButtons.Right)
+        Assert.True(Main.ファイルToolStripMenuItem.Enabled)
+        Dialogs.CallRoutine(Main, "補助線連結ToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+        Klik(1820, 0)
+        Klik(3640, 1820)
+        Assert.Equal({2730.0, 0.0, 3640.0, 0.0}, {CDbl(CadData(Rows(1)(0), 1)) + 2730, CDbl(CadData(Rows(1)(0), 2)), CDbl(CadData(Rows(1)(0), 3)), CDbl(CadData(Rows(1)(1), 2))})
+        Klik(0, 0, MouseButtons.Right)
+        Assert.True(Main.GroupBox1.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub TwoPointMove_ShiftsTheData_RightClickEndsTheMode()
+        Main.RadioButton柱入力.Checked = True
+        Main.RadioButton単柱.Checked = True
+        Klik(0, 0)
+        Main.全ＤＡＴＡ２ToolStripMenuItem1.PerformClick()
+        Assert.True(DXF_IdoChk)
+        Klik(0, 0)
+        Klik(1820, 910)
+        Assert.Equal({1820.0, 910.0}, {CDbl(CadData(Rows(6).Single(), 1)), CDbl(CadData(Rows(6).Single(), 2))})
+        Klik(0, 0, MouseButtons.Right)
+        Assert.False(DXF_IdoChk)
+        Assert.True(Main.ファイルToolStripMenuItem.Enabled)
+    End Sub
+
+End Class
