@@ -81,13 +81,17 @@ Partial Public Class maincad
                 Else
                     三角床入力()
                 End If
-            Case 31                                                     '多角床
-                If WorkSentakuSyile = 0 Then 多角点追加(w1, h1)
+            Case 31                                                     '多角床・床剛性
+                If WorkSentakuSyile = 0 Or WorkSentakuSyile = 11 Then 多角点追加(w1, h1)
             Case 19, 23, 24                                             '単柱・通し柱・出隅柱
                 PointStyleSelect()
                 柱入力()
-            Case 21, 22                                                 '通り芯
-                If WorkSentakuSyile = 2 Then ToriSinSakusei()
+            Case 21, 22                                                 '通り芯・床区画
+                If WorkSentakuSyile = 2 Then
+                    ToriSinSakusei()
+                ElseIf WorkSentakuSyile = 8 Then
+                    多角点追加(w1, h1)
+                End If
             Case 1                                                      '単線削除
                 TansenSakujoChk = False
                 If WorkSentakuSyile = 2 Then
@@ -165,7 +169,7 @@ Partial Public Class maincad
             Group特筋かい.Enabled = True : Group壁仕様.Enabled = True : Panel筋かい表.Enabled = True
             戻るToolStripMenuItem.Enabled = False : ToolStrip戻る.Enabled = False
             ToolStripStatusLabel1.Text = Word1
-        ElseIf WorkStyle = 31 And TakakuNyurokuChk Then                 '閉じる前の点で確定
+        ElseIf (WorkStyle = 31 Or WorkSentakuSyile = 8) And TakakuNyurokuChk Then    '閉じる前の点で確定
             多角点追加(w1, h1)
             多角床入力()
         ElseIf (WorkStyle = 4 Or WorkStyle = 5) And IdoHukusyaChk Then '移動・複写の取消
@@ -350,6 +354,8 @@ Partial Public Class maincad
     Private Sub 多角床入力()
         Dim i As Integer
         Dim n As Integer = TakakuCount - 1
+        Dim Syurui As Integer = 500
+        Dim Bango As Integer
         TakakuNyurokuChk = False
         TakakuCount = 0
         drawFlag = False
@@ -358,10 +364,28 @@ Partial Public Class maincad
             Exit Sub
         End If
         Situmei = Situmei1
-        TakakuYukaCount = TakakuYukaCount + 1
+        If WorkSentakuSyile = 11 Then                                   '床剛性
+            Syurui = 13
+            YukaGoseiCount = YukaGoseiCount + 1
+            Bango = YukaGoseiCount
+        ElseIf WorkSentakuSyile = 8 Then                                '床区画（名称 X1,X2… / Y1,Y2…、面積）
+            Syurui = 14
+            YukaKukakuCount = YukaKukakuCount + 1
+            Bango = YukaKukakuCount
+            Situmei = IIf(WorkStyle = 21, "X", "Y")
+            Situmei = Situmei & (Enumerable.Range(1, LineCount).Where(Function(j) CadData(j, 0) = 14 And CadData(j, 8) = Kaisu And CadData(j, 7) = IIf(WorkStyle = 21, 44, 45)).Select(Function(j) CadData(j, 9)).Distinct().Count() + 1)
+            TakakuX(n + 1) = TakakuX(1)
+            TakakuY(n + 1) = TakakuY(1)
+            TakakuCount = n + 1
+            多角床面積重心算定()
+            TakakuCount = 0
+        Else
+            TakakuYukaCount = TakakuYukaCount + 1
+            Bango = TakakuYukaCount
+        End If
         For i = 1 To n
             LineCount = LineCount + 1
-            CadData(LineCount, 0) = 500
+            CadData(LineCount, 0) = Syurui
             CadData(LineCount, 1) = Int(TakakuX(i) * 10 + 0.1) / 10
             CadData(LineCount, 2) = Int(TakakuY(i) * 10 + 0.1) / 10
             CadData(LineCount, 3) = Int(TakakuX(i Mod n + 1) * 10 + 0.1) / 10
@@ -370,13 +394,22 @@ Partial Public Class maincad
             CadData(LineCount, 6) = 1
             CadData(LineCount, 7) = 7
             CadData(LineCount, 8) = Kaisu
-            CadData(LineCount, 9) = TakakuYukaCount
+            CadData(LineCount, 9) = Bango
             CadData(LineCount, 10) = 8
             CadData(LineCount, 14) = SitumeiHyoji1
             CadData(LineCount, 15) = YukaZokuSei
+            If Syurui = 14 Then
+                CadData(LineCount, 7) = IIf(WorkStyle = 21, 44, 45)
+                CadData(LineCount, 10) = Fix(TakakuYukaMENSEKI * 100) / 100
+            ElseIf Syurui = 13 Then
+                For Each c In {5, 7, 10, 14, 15}
+                    CadData(LineCount, c) = 0
+                Next
+            End If
         Next
         WorkYukaLineCount = n
-        多角床面積重心再計算()
+        If Syurui = 500 Then 多角床面積重心再計算()
+        GamenSaihyoji()
         HozonCHK = True
         ToolStrip戻る.Enabled = True
         戻るToolStripMenuItem.Enabled = True

@@ -96,6 +96,16 @@ Public Class BordTests
         Assert.Equal(4, poly.Count)
         Assert.All(poly, Sub(i) Assert.Equal(4.9686, CDbl(CadData(i, 11)), 3))
         Assert.Equal("玄関", CStr(CadData(poly(0), 5)))
+
+        Main.RadioButton耐力壁線.Checked = True
+        Main.RadioButtonＸ方向.Checked = True
+        Klik(0, 0)
+        Klik(3640, 0)
+        Klik(3640, 1820, MouseButtons.Right)
+        Dim zone = Rows(14)
+        Assert.Equal(3, zone.Count)
+        Assert.All(zone, Sub(i) Assert.Equal("X1", CStr(CadData(i, 5))))
+        Assert.Equal(3.31, CDbl(CadData(zone(0), 10)), 2)
     End Sub
 
     <Fact>
