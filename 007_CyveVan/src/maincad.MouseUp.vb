@@ -83,9 +83,12 @@ Partial Public Class maincad
                 End If
             Case 31                                                     '多角床・床剛性
                 If WorkSentakuSyile = 0 Or WorkSentakuSyile = 11 Then 多角点追加(w1, h1)
-            Case 19, 23, 24                                             '単柱・通し柱・出隅柱
+            Case 19, 23, 24, 36                                         '単柱・通し柱・出隅柱・制震金具
                 PointStyleSelect()
                 柱入力()
+            Case 32                                                     '火打（種類・角・距離は OffsetBord）
+                PointStyleSelect()
+                火打入力()
             Case 21, 22                                                 '通り芯・床区画
                 If WorkSentakuSyile = 2 Then
                     ToriSinSakusei()
@@ -426,11 +429,12 @@ Partial Public Class maincad
         Select Case WorkStyle
             Case 19 : Syurui = 6
             Case 23 : Syurui = 8
-            Case Else : Syurui = 9
+            Case 24 : Syurui = 9
+            Case Else : Syurui = 200                                    '制震金具（方向 DanperNo）
         End Select
         For i = 1 To LineCount
             If CadData(i, 8) = Kaisu And 点一致(i, 1) Then
-                If CadData(i, 0) = Syurui Then
+                If CadData(i, 0) = Syurui And (Syurui <> 200 OrElse CadData(i, 10) = DanperNo) Then
                     Console.Beep()                                      '同じ柱がある
                     Exit Sub
                 End If
@@ -454,9 +458,33 @@ Partial Public Class maincad
         CadData(LineCount, 3) = CadData(LineCount, 1)
         CadData(LineCount, 4) = CadData(LineCount, 2)
         CadData(LineCount, 8) = Kaisu
+        If Syurui = 200 Then CadData(LineCount, 10) = DanperNo
         HozonCHK = True
         ToolStrip戻る.Enabled = True
         戻るToolStripMenuItem.Enabled = True
+        GamenSaihyoji()
+    End Sub
+
+    '----------------------------------------------------------------------
+    '　機能：火打（角点 WX,WY から OffsetBord の角 HiutiNO・距離 OsetHiuti へ、火打設定の下書きと同じ形）
+    '----------------------------------------------------------------------
+    Private Sub 火打入力()
+        Dim sx As Integer = IIf(HiutiNO < 2, 1, -1)
+        Dim sy As Integer = IIf(HiutiNO = 0 Or HiutiNO = 3, 1, -1)
+        If LineCount = 1000 Then
+            MessageBox.Show("ＤＡＴＡが、許容値に達しています。", "作図不能", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
+        End If
+        LineCount = LineCount + 1
+        CadData(LineCount, 0) = 12
+        CadData(LineCount, 1) = Int((WX + OsetHiuti(0) + sx * 747) * 10 + 0.1) / 10
+        CadData(LineCount, 2) = Int((WY + OsetHiuti(1) + sy * 153) * 10 + 0.1) / 10
+        CadData(LineCount, 3) = Int((WX + OsetHiuti(0) + sx * 153) * 10 + 0.1) / 10
+        CadData(LineCount, 4) = Int((WY + OsetHiuti(1) + sy * 747) * 10 + 0.1) / 10
+        CadData(LineCount, 7) = 25
+        CadData(LineCount, 8) = Kaisu
+        CadData(LineCount, 9) = HiutiSyurui
+        HozonCHK = True
         GamenSaihyoji()
     End Sub
 

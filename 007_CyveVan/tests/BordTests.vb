@@ -124,6 +124,30 @@ Public Class BordTests
     End Sub
 
     <Fact>
+    Public Sub HiuchiAndDamper_TakeTheCornerAndDirectionChosenInTheirWindow()
+        Main.RadioButton床剛性.Checked = True
+        Main.RadioButton火打.Checked = True
+        HiutiNO = 1
+        OsetHiuti(0) = 0
+        OsetHiuti(1) = 0
+        Klik(0, 0)
+        Dim r = Rows(12).Single()
+        Assert.Equal({747.0, -153.0, 153.0, -747.0}, {CDbl(CadData(r, 1)), CDbl(CadData(r, 2)), CDbl(CadData(r, 3)), CDbl(CadData(r, 4))})
+        CyveVan.My.MyProject.Forms.OffsetBord.Close()
+
+        Main.RadioButton柱入力.Checked = True
+        Main.RadioButton単柱.Checked = True
+        Klik(910, 910)
+        Main.RadioButton制震金具.Checked = True
+        DanperNo = 5
+        Klik(2730, 910)
+        Assert.Empty(Rows(200))
+        Klik(910, 910)
+        Assert.Equal(5, CInt(CadData(Rows(200).Single(), 10)))
+        CyveVan.My.MyProject.Forms.OffsetBord.Close()
+    End Sub
+
+    <Fact>
     Public Sub Delete_AClickedWallGoes_RightClickBringsItBack()
         Main.RadioButton壁入力.Checked = True
         Main.RadioButton壁10.Checked = True
