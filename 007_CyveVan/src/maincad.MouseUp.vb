@@ -119,6 +119,27 @@ Partial Public Class maincad
                 移動複写(w1, h1)
             Case 18                                                     '平行複写・移動
                 平行複写(w1, h1)
+            Case 120 To 123                                             '面積ライン（多角形）
+                If WorkSentakuSyile = 12 Then 多角点追加(w1, h1)
+            Case 124, 125                                               '壁長ライン（外壁・内壁）
+                If WorkSentakuSyile <> 13 Then Exit Sub
+                PointStyleSelect()
+                If drawFlag = False Then
+                    始点設定(w1, h1)
+                ElseIf (WX <> PX1 Or WY <> PY1) And KabetyoCount <= UBound(KabetyoData) Then
+                    KabetyoData(KabetyoCount, 0) = Kaisu
+                    KabetyoData(KabetyoCount, 1) = PX1
+                    KabetyoData(KabetyoCount, 2) = PY1
+                    KabetyoData(KabetyoCount, 4) = Int(WX * 10 + 0.1) / 10
+                    KabetyoData(KabetyoCount, 5) = Int(WY * 10 + 0.1) / 10
+                    KabetyoData(KabetyoCount, 6) = 1
+                    KabetyoData(KabetyoCount, 7) = IIf(WorkStyle = 124, 2, 1)
+                    KabetyoData(KabetyoCount, 9) = 0
+                    KabetyoCount = KabetyoCount + 1
+                    drawFlag = False
+                    HozonCHK = True
+                    GamenSaihyoji()
+                End If
             Case 33                                                     '耐力壁線の軸名
                 TairyokusenZokuHen()
             Case 35                                                     '数値入力の位置
@@ -172,7 +193,7 @@ Partial Public Class maincad
             Group特筋かい.Enabled = True : Group壁仕様.Enabled = True : Panel筋かい表.Enabled = True
             戻るToolStripMenuItem.Enabled = False : ToolStrip戻る.Enabled = False
             ToolStripStatusLabel1.Text = Word1
-        ElseIf (WorkStyle = 31 Or WorkSentakuSyile = 8) And TakakuNyurokuChk Then    '閉じる前の点で確定
+        ElseIf (WorkStyle = 31 Or WorkSentakuSyile = 8 Or WorkSentakuSyile = 12) And TakakuNyurokuChk Then    '閉じる前の点で確定
             多角点追加(w1, h1)
             多角床入力()
         ElseIf (WorkStyle = 4 Or WorkStyle = 5) And IdoHukusyaChk Then '移動・複写の取消
@@ -364,6 +385,29 @@ Partial Public Class maincad
         drawFlag = False
         If n < 3 Or LineCount + n > 1000 Then
             Console.Beep()
+            Exit Sub
+        End If
+        If WorkSentakuSyile = 12 Then                                   '面積ライン（MensekiData は 0 行目から、種類 1 床・2 屋根・3 小屋裏・4 バルコニー）
+            If MensekiCount + n > UBound(MensekiData) + 1 Then
+                Console.Beep()
+                Exit Sub
+            End If
+            KobetuMensekiCount = KobetuMensekiCount + 1
+            For i = 1 To n
+                MensekiData(MensekiCount, 0) = Kaisu
+                MensekiData(MensekiCount, 1) = Int(TakakuX(i) * 10 + 0.1) / 10
+                MensekiData(MensekiCount, 2) = Int(TakakuY(i) * 10 + 0.1) / 10
+                MensekiData(MensekiCount, 4) = Int(TakakuX(i Mod n + 1) * 10 + 0.1) / 10
+                MensekiData(MensekiCount, 5) = Int(TakakuY(i Mod n + 1) * 10 + 0.1) / 10
+                MensekiData(MensekiCount, 7) = Choose(WorkStyle - 119, 1, 2, 4, 3)
+                MensekiData(MensekiCount, 8) = KobetuMensekiCount
+                MensekiData(MensekiCount, 9) = 1
+                MensekiCount = MensekiCount + 1
+            Next
+            HozonCHK = True
+            ToolStrip戻る.Enabled = True
+            戻るToolStripMenuItem.Enabled = True
+            GamenSaihyoji()
             Exit Sub
         End If
         Situmei = Situmei1

@@ -148,6 +148,26 @@ Public Class BordTests
     End Sub
 
     <Fact>
+    Public Sub AreaAndWallLengthLines_GoToTheirOwnTables()
+        Main.RadioButton面積ライン.Checked = True
+        Main.RadioButton床面積ライン.Checked = True
+        Klik(0, 0)
+        Klik(1820, 0)
+        Klik(1820, 1820)
+        Klik(0, 1820, MouseButtons.Right)
+        Assert.Equal(4, MensekiCount)
+        Assert.Equal({0.0, 1820.0}, {CDbl(MensekiData(3, 1)), CDbl(MensekiData(3, 2))})
+        Assert.Equal(1, CInt(MensekiData(3, 7)))
+
+        Main.RadioButton壁長ライン.Checked = True
+        Main.RadioButton外壁ライン.Checked = True
+        Klik(0, 0)
+        Klik(0, 2730)
+        Assert.Equal(1, KabetyoCount)
+        Assert.Equal({2730.0, 2.0}, {CDbl(KabetyoData(0, 5)), CDbl(KabetyoData(0, 7))})
+    End Sub
+
+    <Fact>
     Public Sub Delete_AClickedWallGoes_RightClickBringsItBack()
         Main.RadioButton壁入力.Checked = True
         Main.RadioButton壁10.Checked = True
