@@ -119,6 +119,15 @@ Partial Public Class maincad
                 移動複写(w1, h1)
             Case 18                                                     '平行複写・移動
                 平行複写(w1, h1)
+            Case 111                                                    '計測（２点間の距離）
+                PointStyleSelect()
+                If drawFlag = False Then
+                    始点設定(w1, h1)
+                Else
+                    Label計測表示.Text = Format(Math.Sqrt((WX - PX1) ^ 2 + (WY - PY1) ^ 2), "0.0")
+                    drawFlag = False
+                    GamenSaihyoji()
+                End If
             Case 120 To 123                                             '面積ライン（多角形）
                 If WorkSentakuSyile = 12 Then 多角点追加(w1, h1)
             Case 124, 125                                               '壁長ライン（外壁・内壁）
@@ -471,7 +480,10 @@ Partial Public Class maincad
         Dim Syurui As Integer
         Dim Ari As Boolean = False
         Select Case WorkStyle
-            Case 19 : Syurui = 6
+            Case 19                                                     '単柱はオフセット（Panel属性移動）を足した位置
+                Syurui = 6
+                WX = WX + Fix(Val(Text属性移動Ｘ.Text) * 10) / 10
+                WY = WY + Fix(Val(Text属性移動Ｙ.Text) * 10) / 10
             Case 23 : Syurui = 8
             Case 24 : Syurui = 9
             Case Else : Syurui = 200                                    '制震金具（方向 DanperNo）

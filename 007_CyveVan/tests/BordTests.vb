@@ -115,6 +115,9 @@ Public Class BordTests
         Klik(910, 910)
         Klik(910, 910)
         Assert.Single(Rows(6))
+        Main.Text属性移動Ｘ.Text = "455"
+        Klik(910, 910)
+        Assert.Equal(1365.0, CDbl(CadData(Rows(6)(1), 1)))
         Main.RadioButton通し柱.Checked = True
         Klik(2730, 910)
         Assert.Empty(Rows(8))
