@@ -108,11 +108,11 @@ Partial Public Class maincad
                 End If
                 HozonCHK = True
                 GamenSaihyoji()
-            Case 2                                                      'エリア削除
+            Case 2, 110, 112                                            'エリア削除・三角編集・選択２（エリアで囲む）
                 If drawFlag = False Then Exit Sub
                 EriaSakujo()
                 drawFlag = False
-                HozonCHK = True
+                If WorkStyle = 2 Then HozonCHK = True
             Case 6                                                      '選択 → 属性編集
                 選択()
             Case 4, 5                                                   '移動・複写

@@ -207,6 +207,10 @@ Public Class BordTests
         Klik(0, 910)
         Assert.Equal({910.0, 1820.0}, Rows(4).Select(Function(i) CDbl(CadData(i, 2))).OrderBy(Function(v) v))
         Assert.False(IdoHukusyaChk)
+        Main.RadioButton三角編集.Checked = True
+        Down(-455, 455)
+        Up(455, 1365)
+        Assert.Equal(1, SankakuDataCount)
     End Sub
 
     <Fact>
