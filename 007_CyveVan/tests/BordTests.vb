@@ -171,6 +171,18 @@ Public Class BordTests
     End Sub
 
     <Fact>
+    Public Sub Drags_WallSpecPanelFollowsThePointerUntilRelease()
+        Dim p = Main.Panel壁仕様設定
+        Dim at = p.Location
+        Dialogs.CallRoutine(Main, "Panel壁仕様_MouseDown", p, New MouseEventArgs(MouseButtons.Left, 1, 10, 10, 0))
+        Dialogs.CallRoutine(Main, "Panel壁仕様_MouseMove", p, New MouseEventArgs(MouseButtons.Left, 0, 30, 25, 0))
+        Assert.Equal(New Point(at.X + 20, at.Y + 15), p.Location)
+        Dialogs.CallRoutine(Main, "Panel壁仕様_MouseUp", p, New MouseEventArgs(MouseButtons.Left, 1, 30, 25, 0))
+        Dialogs.CallRoutine(Main, "Panel壁仕様_MouseMove", p, New MouseEventArgs(MouseButtons.None, 0, 50, 50, 0))
+        Assert.Equal(New Point(at.X + 20, at.Y + 15), p.Location)
+    End Sub
+
+    <Fact>
     Public Sub Delete_AClickedWallGoes_RightClickBringsItBack()
         Main.RadioButton壁入力.Checked = True
         Main.RadioButton壁10.Checked = True
