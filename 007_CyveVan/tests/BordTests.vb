@@ -59,6 +59,16 @@ Public Class BordTests
         Assert.False(drawFlag)
         Klik(1820, 910)
         Assert.Single(Rows(4))
+        Klik(1820, 910, MouseButtons.Right)
+
+        Main.RadioButton平行複写.Checked = True
+        Dim o = CyveVan.My.MyProject.Forms.OffsetBord
+        o.Text平行距離.Text = "910"
+        Klik(910, 0)
+        Klik(910, 300)
+        Assert.Equal({0.0, 910.0}, Rows(4).Select(Function(i) CDbl(CadData(i, 2))).OrderBy(Function(v) v))
+        Klik(0, 0, MouseButtons.Right)
+        Assert.False(o.Visible)
 
         Main.RadioButton準耐力壁.Checked = True
         Main.RadioButton準壁2.Checked = True
