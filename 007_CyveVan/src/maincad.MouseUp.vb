@@ -55,7 +55,8 @@ Partial Public Class maincad
 
         Select Case WorkStyle
             Case 0, 8 To 17, 20, 25 To 30, 34, 40 To 59                 '補助線・壁・梁・準耐力壁
-                If WorkStyle = 0 And Not (WorkSentakuSyile = 0 Or WorkSentakuSyile = 1 Or WorkSentakuSyile = 3 Or WorkSentakuSyile = 4) Then Exit Sub
+                ' 部屋線消去（7）と斜め軸芯（2）の補助線ボタンは別の道具
+                If WorkStyle = 0 And (WorkSentakuSyile = 2 Or WorkSentakuSyile = 7) Then Exit Sub
                 PointStyleSelect()
                 If drawFlag = False Then
                     始点設定(w1, h1)
