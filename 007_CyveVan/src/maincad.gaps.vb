@@ -1,14 +1,6 @@
 ' Stand-in: maincad routines that the calls name and no file holds; each body is filled by the issue named.
 Partial Public Class maincad
 
-    Private Sub YukaMensekiSantei()
-        ' issue 12: YukaMensekiSantei
-    End Sub
-
-    Private Sub KabeRyoSantei()
-        ' issue 12: KabeRyoSantei
-    End Sub
-
     Private Sub JusokuKAIBETUMenseki()
         ' issue 12: JusokuKAIBETUMenseki
     End Sub

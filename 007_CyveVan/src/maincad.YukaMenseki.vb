@@ -1,0 +1,168 @@
+Option Strict Off
+Option Explicit On
+
+Partial Public Class maincad
+    Inherits System.Windows.Forms.Form
+
+    '*********************************************************************************
+    '     床面積算定
+    '     床（2:四角形, 5:三角形）、小屋裏物置・太陽光Ｐ（10）を階ごとに集計し、
+    '     床面積一覧、重心、地震時・風圧時の必要壁量を求める
+    '*********************************************************************************
+    Private Sub YukaMensekiSantei()
+        Dim i, j, k, kai, n As Integer
+        Dim px(20), py(20) As Double
+        Dim Menseki, A2, Cx, Cy, c As Double
+        Dim Nama As String
+        Dim Koyaura(3), KoyauraH(3), Sumi, X1, X2, Y1, Y2 As Double
+        Dim Hani(3), Sanyu As Boolean
+
+        For i = 0 To 3
+            SumYukaMenseki(i) = 0 : SumBalMenseki(i) = 0 : SumOHMenseki(i) = 0
+            SumPochMenseki(i) = 0 : SumHukiMenseki(i) = 0
+            SumKoyauraMenseki(i) = 0 : KoyauraMenseki(i) = 0 : MaxKoyaTakasa(i) = 0
+            SumNX(i) = 0 : SumNY(i) = 0 : YukaMaisu(i) = 0
+            JisinjiKabeRyo(i) = 0 : HuatujiKabeRyoX(i) = 0 : HuatujiKabeRyoY(i) = 0
+            MaxWidthX1(i) = 0 : MaxWidthX2(i) = 0 : MaxWidthY1(i) = 0 : MaxWidthY2(i) = 0
+            Koyaura(i) = 0 : KoyauraH(i) = 0 : Hani(i) = False
+        Next i
+        For i = 0 To 100
+            For j = 0 To 9
+                YukaSyuturyokuData1(i, j) = 0
+                YukaSyuturyokuData2(i, j) = 0
+                YukaSyuturyokuData3(i, j) = 0
+            Next j
+        Next i
+
+        For i = 1 To LineCount
+            If CadData(i, 0) <> 2 And CadData(i, 0) <> 5 And CadData(i, 0) <> 10 Then Continue For
+            kai = Val(CadData(i, 8))
+            If kai < 1 Or kai > 3 Then Continue For
+
+            '同じ図形（種類・番号・階）の最初の行だけで集計する
+            For j = 1 To i - 1
+                If CadData(j, 0) = CadData(i, 0) And CadData(j, 9) = CadData(i, 9) And CadData(j, 8) = CadData(i, 8) Then Exit For
+            Next j
+            If j < i Then Continue For
+
+            n = 0
+            For j = i To LineCount
+                If CadData(j, 0) = CadData(i, 0) And CadData(j, 9) = CadData(i, 9) And CadData(j, 8) = CadData(i, 8) And n <= 20 Then
+                    px(n) = CadData(j, 1) : py(n) = CadData(j, 2)
+                    n = n + 1
+                End If
+            Next j
+            If n < 3 Then Continue For
+
+            '多角形の面積と図心（座標mm）
+            A2 = 0 : Cx = 0 : Cy = 0
+            For j = 0 To n - 1
+                k = (j + 1) Mod n
+                c = px(j) * py(k) - px(k) * py(j)
+                A2 = A2 + c
+                Cx = Cx + (px(j) + px(k)) * c
+                Cy = Cy + (py(j) + py(k)) * c
+            Next j
+            If A2 = 0 Then Continue For
+            X1 = px(0) : X2 = px(0) : Y1 = py(0) : Y2 = py(0)
+            For j = 1 To n - 1
+                X1 = Math.Min(X1, px(j)) : X2 = Math.Max(X2, px(j))
+                Y1 = Math.Min(Y1, py(j)) : Y2 = Math.Max(Y2, py(j))
+            Next j
+            Cx = Cx / (3 * A2) : Cy = Cy / (3 * A2)
+            Menseki = Fix(Math.Abs(A2) / 2 / 100) / 10000     '㎡ 小数４桁
+            Sanyu = False
+
+            If CadData(i, 0) = 10 Then
+                If Val(CadData(i, 15)) = 1 Then
+                    Nama = "太陽光Ｐ"
+                Else
+                    '小屋裏物置：水平投影面積と高さ
+                    Nama = "小屋裏物置"
+                    Koyaura(kai) = Koyaura(kai) + Menseki
+                    KoyauraH(kai) = KoyauraH(kai) + Menseki * Val(CadData(i, 5)) / 2.1
+                    If MaxKoyaTakasa(kai) < Val(CadData(i, 5)) Then MaxKoyaTakasa(kai) = Val(CadData(i, 5))
+                End If
+            Else
+                Nama = CadData(i, 5) & ""
+                Select Case Nama
+                    Case "Bal"
+                        SumBalMenseki(kai) = SumBalMenseki(kai) + Menseki
+                    Case "OH", "oh", "Oh", "ＯＨ", "ｏｈ", "Ｏｈ"
+                        SumOHMenseki(kai) = SumOHMenseki(kai) + Menseki
+                    Case "ポーチ", "ﾎﾟｰﾁ"
+                        SumPochMenseki(kai) = SumPochMenseki(kai) + Menseki
+                    Case "吹抜"
+                        SumHukiMenseki(kai) = SumHukiMenseki(kai) + Menseki
+                    Case Else
+                        Sanyu = True
+                        SumYukaMenseki(kai) = SumYukaMenseki(kai) + Menseki
+                        SumNX(kai) = SumNX(kai) + Menseki * Cx / 1000
+                        SumNY(kai) = SumNY(kai) + Menseki * Cy / 1000
+                        '建物の範囲（四分割法・偏心率用）
+                        If Hani(kai) = False Then
+                            MaxWidthX1(kai) = X1 : MaxWidthX2(kai) = X2 : MaxWidthY1(kai) = Y1 : MaxWidthY2(kai) = Y2
+                            Hani(kai) = True
+                        End If
+                        MaxWidthX1(kai) = Math.Min(MaxWidthX1(kai), X1) : MaxWidthX2(kai) = Math.Max(MaxWidthX2(kai), X2)
+                        MaxWidthY1(kai) = Math.Min(MaxWidthY1(kai), Y1) : MaxWidthY2(kai) = Math.Max(MaxWidthY2(kai), Y2)
+                End Select
+            End If
+
+            '床面積一覧（0:幅 1:奥行/三角形の頂点 2:重心X 3:重心Y 4:面積 5:種類 6:面積×X 7:面積×Y 8:室名 9:集計区分）
+            If YukaMaisu(kai) >= 100 Then Continue For
+            YukaMaisu(kai) = YukaMaisu(kai) + 1
+            Dim Gyo(9) As Object
+            If CadData(i, 0) = 5 Then
+                Gyo(0) = 0
+                Gyo(1) = "(" & px(0) / 1000 & "," & py(0) / 1000 & ")(" & px(1) / 1000 & "," & py(1) / 1000 & ")(" & px(2) / 1000 & "," & py(2) / 1000 & ")"
+            Else
+                Gyo(0) = X2 - X1
+                Gyo(1) = Y2 - Y1
+            End If
+            Gyo(2) = Fix(Cx) : Gyo(3) = Fix(Cy) : Gyo(4) = Menseki : Gyo(5) = CadData(i, 0)
+            Gyo(6) = Fix(Menseki * Cx) / 1000 : Gyo(7) = Fix(Menseki * Cy) / 1000
+            Gyo(8) = Nama
+            '9: 2=床面積・重心に算入, 1=算入しない
+            If Sanyu Then Gyo(9) = 2 Else Gyo(9) = 1
+            For j = 0 To 9
+                Select Case kai
+                    Case 1 : YukaSyuturyokuData1(YukaMaisu(1), j) = Gyo(j)
+                    Case 2 : YukaSyuturyokuData2(YukaMaisu(2), j) = Gyo(j)
+                    Case 3 : YukaSyuturyokuData3(YukaMaisu(3), j) = Gyo(j)
+                End Select
+            Next j
+        Next i
+
+        For kai = 1 To 3
+            SumKoyauraMenseki(kai) = Koyaura(kai)
+            '小屋裏物置：その階の床面積の1/8を超える場合、高さ/2.1を乗じた面積を加える（平12建告1351号）
+            If Koyaura(kai) > SumYukaMenseki(kai) / 8 Then
+                KoyauraMenseki(kai) = Fix(KoyauraH(kai) * 100) / 100
+            End If
+
+            If SumYukaMenseki(kai) > 0 Then
+                JusinX(kai) = Fix(SumNX(kai) * 1000 / SumYukaMenseki(kai))
+                JusinY(kai) = Fix(SumNY(kai) * 1000 / SumYukaMenseki(kai))
+            End If
+
+            '地震時必要壁量 = 床面積 × 係数(cm/㎡)、風圧時必要壁量 = 見付面積 × 係数(cm/㎡)
+            If TyokuYukaMensekiChk = True Then
+                Sumi = TyokuYukaMenseki(kai)
+            Else
+                Sumi = SumYukaMenseki(kai)
+            End If
+            JisinjiKabeRyo(kai) = Fix((Sumi + KoyauraMenseki(kai)) * JisinRyoku(kai) * 100 + 0.9) / 100
+            If Radio簡易計算.Checked = True Then
+                HuatujiKabeRyoX(kai) = Fix(KaniMitukeMensekiX(kai) * Val(HuatuRyoku) * 100) / 100
+                HuatujiKabeRyoY(kai) = Fix(KaniMitukeMensekiY(kai) * Val(HuatuRyoku) * 100) / 100
+            Else
+                HuatujiKabeRyoX(kai) = Fix(MitukeMensekiX(kai) * Val(HuatuRyoku) * 100) / 100
+                HuatujiKabeRyoY(kai) = Fix(MitukeMensekiY(kai) * Val(HuatuRyoku) * 100) / 100
+            End If
+        Next kai
+
+        YukaMensekiSanteiCHK = True
+    End Sub
+
+End Class

@@ -1,0 +1,153 @@
+Imports System.Reflection
+Imports CyveVan
+Imports CyveVan.Module1
+
+''' <summary>Floor areas, wall quantities and quarter division on a small plan built in the program's own data arrays.</summary>
+Public Class YukaKabeRyoTests
+
+    Private Main As maincad
+
+    Public Sub New()
+        Main = Cad.Shown()
+        ' the pointer off the drawing board: its MouseMove needs a first redraw's scale
+        Cursor.Position = New Point(Screen.PrimaryScreen.Bounds.Right - 1, Screen.PrimaryScreen.Bounds.Bottom - 1)
+    End Sub
+
+    ' A row of CadData as the drawing board writes it.
+    Private Sub Gyo(ByVal ParamArray v() As Object)
+        LineCount += 1
+        For j = 0 To v.Length - 1
+            CadData(LineCount, j) = v(j)
+        Next
+    End Sub
+
+    ' The 1F plan: an 8 m x 6 m room (kind 2, shape 1), walls on its outline: ratio 2 on three sides, 1 on the right.
+    Private Sub Plan(Optional ByVal migi As Double = 1)
+        ' a new drawing: one storey, light roof
+        Dialogs.Answer(DialogResult.Yes)
+        Main.新規作成ToolStripMenuItem.PerformClick()
+        Kaku4Count = 1
+        Dim p = {0, 0, 8000, 0, 8000, 6000, 0, 6000}
+        For k = 0 To 3
+            Gyo(2, p(2 * k), p(2 * k + 1), p((2 * k + 2) Mod 8), p((2 * k + 3) Mod 8), "居間", 1, 7, 1, 1, 8)
+        Next
+        Gyo(4, 0, 0, 8000, 0, 0, 2, 0, 1, 2.0)
+        Gyo(4, 0, 6000, 8000, 6000, 0, 2, 0, 1, 2.0)
+        Gyo(4, 0, 0, 0, 6000, 0, 2, 0, 1, 2.0)
+        Gyo(4, 8000, 0, 8000, 6000, 0, 2, 0, 1, migi)
+        Main.Text単位グリッド.Text = "910"
+        Main.Radio精算面積.Checked = True
+        Main.Text筋かい面Ｘ１.Text = "20"
+        Main.Text筋かい面Ｙ１.Text = "10"
+        Dialogs.Answer()
+        Gaiyo()
+    End Sub
+
+    Private Sub Gaiyo()
+        Routine("概要設定１")
+    End Sub
+
+    Private Sub Routine(ByVal name As String)
+        Dialogs.CallRoutine(Main, name)
+    End Sub
+
+    <Fact>
+    Public Sub Results_ShowAreaRequiredAndExistingWallsOfThePlan()
+        Plan()
+        Main.ToolStrip計算結果.PerformClick()
+        Dim k = CyveVan.My.MyProject.Forms.keisan_kekka
+        Assert.True(k.Visible)
+        ' 8 x 6 = 48 m2; 48 x 11 cm/m2 = 528 cm; wind 20 m2 x 50 = 1000 cm (X), 10 x 50 = 500 (Y)
+        Assert.Equal(48.0, CDbl(SumYukaMenseki(1)))
+        Assert.Equal("528.00", k.ListView6.Items(0).SubItems(3).Text)
+        Assert.Equal("1000.00", k.ListView6.Items(1).SubItems(3).Text)
+        ' X walls 2 x 800 x 2 = 3200 cm >= 1000; Y walls 2 x 600 + 1 x 600 = 1800 >= 528
+        Assert.Equal("3200.00", k.ListView8.Items(0).SubItems(2).Text)
+        Assert.Equal("1000.00", k.ListView8.Items(0).SubItems(4).Text)
+        Assert.Equal("1800.00", k.ListView9.Items(0).SubItems(2).Text)
+        Assert.Equal("528.00", k.ListView9.Items(0).SubItems(4).Text)
+        Assert.Equal("OK", k.Label23.Text)
+        Assert.Equal("OK", k.Label26.Text)
+        Assert.Equal(2, k.ListView1.Items.Count)
+        k.Close()
+    End Sub
+
+    <Fact>
+    Public Sub YukaMensekiSantei_ListsEachFloorWithItsCentroid_BalconyApart_TriangleByItsVertices()
+        Plan()
+        ' a balcony 2 m x 1 m (shape 2) and a triangle (kind 5) of 4 m x 3 m / 2 = 6 m2
+        Kaku4Count = 2
+        Dim p = {0, 6000, 2000, 6000, 2000, 7000, 0, 7000}
+        For k = 0 To 3
+            Gyo(2, p(2 * k), p(2 * k + 1), p((2 * k + 2) Mod 8), p((2 * k + 3) Mod 8), "Bal", 1, 7, 1, 2, 8)
+        Next
+        Gyo(5, 8000, 0, 12000, 0, "", 1, 7, 1, 1, 8)
+        Gyo(5, 12000, 0, 8000, 3000, "", 1, 7, 1, 1, 8)
+        Gyo(5, 8000, 3000, 8000, 0, "", 1, 7, 1, 1, 8)
+        Routine("YukaMensekiSantei")
+        Assert.Equal(3, YukaMaisu(1))
+        Assert.Equal(54.0, CDbl(SumYukaMenseki(1)))
+        Assert.Equal(2.0, CDbl(SumBalMenseki(1)))
+        Assert.Equal({8000.0, 6000.0, 4000.0, 3000.0, 48.0}, Enumerable.Range(0, 5).Select(Function(j) CDbl(YukaSyuturyokuData1(1, j))))
+        Assert.Equal("(8,0)(12,0)(8,3)", YukaSyuturyokuData1(3, 1))
+        ' centre of gravity: (48 x 4 + 6 x 9.333) / 54 m, balcony left out
+        Assert.Equal(Fix((48 * 4000.0 + 6 * 28000 / 3) / 54), CDbl(JusinX(1)), 0)
+        Assert.Equal({0, 12000, 0, 6000}, {MaxWidthX1(1), MaxWidthX2(1), MaxWidthY1(1), MaxWidthY2(1)}.Select(Function(v) CInt(v)))
+        Assert.True(YukaMensekiSanteiCHK)
+    End Sub
+
+    <Fact>
+    Public Sub KabeRyoSantei_EccentricityFollowsTheWeakSide_RatiosAboveFiveCountAsFive()
+        Plan()
+        Routine("YukaMensekiSantei")
+        Routine("KabeRyoSantei")
+        ' Y walls: 1200 cm at x=0, 600 at x=8000: rigidity centre 600 x 8000 / 1800 = 2666; centre of gravity 4000
+        Assert.Equal(3000, CInt(GosinY(1)))
+        Assert.Equal(2666, CInt(GosinX(1)))
+        ' torsion 2 x 1600 x 3000^2 + 1200 x 2666^2 + 600 x 5334^2 = 54.4e9; radius sqrt(54.4e9 / 1800) = 5497
+        Assert.Equal(54400000000.0, CDbl(SumKabeNejiriX(1) + SumKabeNejiriY(1)))
+        Assert.Equal(5497.0F, DanryokuHankeiY(1))
+        Assert.Equal(0.0, CDbl(HensinRituX(1)))
+        Assert.Equal(0.242, CDbl(HensinRituY(1)))
+        Assert.Equal(1000.0, CDbl(HituyoKabeRyoX(1)))
+        Assert.Equal(528.0, CDbl(HituyoKabeRyoY(1)))
+        Assert.True(KabeRyoSanteiCHK)
+
+        ' a ratio of 7 counts as 5 in the check: 1200 + 5 x 600 = 4200
+        Plan(7)
+        Routine("KabeRyoSantei")
+        Assert.Equal(4200.0, CDbl(SumKabeRyoY1(1)))
+        Assert.Equal(7.0, CDbl(KabeSyuturyokuData1Y(2, 11)))
+    End Sub
+
+    <Fact>
+    Public Sub KabeRyoSantei_DiagonalWallCountsInBothDirections_UpperStoreyApart()
+        Plan()
+        ' a 2F diagonal wall 3 m x 4 m (5 m long), ratio 1: X share 5000 x 0.36 = 1800 mm, Y share 3200 mm
+        Gyo(4, 0, 0, 3000, 4000, 0, 2, 0, 2, 1.0)
+        Routine("KabeRyoSantei")
+        Assert.Equal(180.0, CDbl(SumKabeRyoX1(2)))
+        Assert.Equal(320.0, CDbl(SumKabeRyoY1(2)))
+        Assert.Equal(2000.0, CDbl(KabeSyuturyokuData2X(1, 0)))
+        Assert.Equal(3200.0, CDbl(SumKabeRyoX1(1)))
+    End Sub
+
+    <Fact>
+    Public Sub DesignOutline_HeavyRoofAndTwoStoreysRaiseTheSeismicRequirement()
+        Plan()
+        Routine("YukaMensekiSantei")
+        Assert.Equal(528.0, CDbl(JisinjiKabeRyo(1)))
+        Main.Radio重い屋根建物.Checked = True
+        Gaiyo()
+        Routine("YukaMensekiSantei")
+        ' heavy roof, one storey: 15 cm/m2
+        Assert.Equal(720.0, CDbl(JisinjiKabeRyo(1)))
+        Main.Radio軽い屋根建物.Checked = True
+        Main.Radio２階建.Checked = True
+        Gaiyo()
+        Routine("YukaMensekiSantei")
+        ' light roof, 1F of two storeys: 29 cm/m2
+        Assert.Equal(1392.0, CDbl(JisinjiKabeRyo(1)))
+    End Sub
+
+End Class
