@@ -39,19 +39,7 @@ Partial Public Class maincad
             kai = Val(CadData(i, 8))
             If kai < 1 Or kai > 3 Then Continue For
 
-            '同じ図形（種類・番号・階）の最初の行だけで集計する
-            For j = 1 To i - 1
-                If CadData(j, 0) = CadData(i, 0) And CadData(j, 9) = CadData(i, 9) And CadData(j, 8) = CadData(i, 8) Then Exit For
-            Next j
-            If j < i Then Continue For
-
-            n = 0
-            For j = i To LineCount
-                If CadData(j, 0) = CadData(i, 0) And CadData(j, 9) = CadData(i, 9) And CadData(j, 8) = CadData(i, 8) And n <= 20 Then
-                    px(n) = CadData(j, 1) : py(n) = CadData(j, 2)
-                    n = n + 1
-                End If
-            Next j
+            n = YukaTen(i, px, py)
             If n < 3 Then Continue For
 
             '多角形の面積と図心（座標mm）
@@ -164,5 +152,23 @@ Partial Public Class maincad
 
         YukaMensekiSanteiCHK = True
     End Sub
+
+    ''' <summary>
+    ''' 行 i が床図形（種類・番号・階が同じ行の組）の最初の行なら、その頂点を順に px, py に入れて数を返す。
+    ''' 最初の行でなければ 0。
+    ''' </summary>
+    Private Function YukaTen(ByVal i As Integer, ByVal px() As Double, ByVal py() As Double) As Integer
+        Dim j, n As Integer
+        For j = 1 To i - 1
+            If CadData(j, 0) = CadData(i, 0) And CadData(j, 9) = CadData(i, 9) And CadData(j, 8) = CadData(i, 8) Then Return 0
+        Next j
+        For j = i To LineCount
+            If CadData(j, 0) = CadData(i, 0) And CadData(j, 9) = CadData(i, 9) And CadData(j, 8) = CadData(i, 8) And n <= 20 Then
+                px(n) = CadData(j, 1) : py(n) = CadData(j, 2)
+                n = n + 1
+            End If
+        Next j
+        Return n
+    End Function
 
 End Class

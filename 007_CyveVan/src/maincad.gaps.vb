@@ -1,10 +1,6 @@
 ' Stand-in: maincad routines that the calls name and no file holds; each body is filled by the issue named.
 Partial Public Class maincad
 
-    Private Sub JusokuKAIBETUMenseki()
-        ' issue 12: JusokuKAIBETUMenseki
-    End Sub
-
     Private Sub JusokuKaitenKoyauraMenseki()
         ' issue 12: JusokuKaitenKoyauraMenseki
     End Sub

@@ -69,6 +69,8 @@ Public Class YukaKabeRyoTests
         Assert.Equal("OK", k.Label23.Text)
         Assert.Equal("OK", k.Label26.Text)
         Assert.Equal(2, k.ListView1.Items.Count)
+        ' quarter division: each side part 2 m x 6 m = 12 m2, 132 cm required
+        Assert.Equal(132.0, CDbl(HituyoKabe1P4Y(1, 1)))
         k.Close()
     End Sub
 
@@ -130,6 +132,28 @@ Public Class YukaKabeRyoTests
         Assert.Equal(320.0, CDbl(SumKabeRyoY1(2)))
         Assert.Equal(2000.0, CDbl(KabeSyuturyokuData2X(1, 0)))
         Assert.Equal(3200.0, CDbl(SumKabeRyoX1(1)))
+    End Sub
+
+    <Fact>
+    Public Sub JusokuKAIBETUMenseki_SidePartsCutTheFloorsAndTakeTheWallsInside()
+        Plan()
+        ' a wall inside the plan (x = 4000) lies in no side part; a triangle 8..12 m x 0..3 m reaches into the right one
+        Gyo(4, 4000, 0, 4000, 6000, 0, 2, 0, 1, 2.0)
+        Gyo(5, 8000, 0, 12000, 0, "", 1, 7, 1, 1, 8)
+        Gyo(5, 12000, 0, 8000, 3000, "", 1, 7, 1, 1, 8)
+        Gyo(5, 8000, 3000, 8000, 0, "", 1, 7, 1, 1, 8)
+        Routine("YukaMensekiSantei")
+        Routine("KabeRyoSantei")
+        Routine("JusokuKAIBETUMenseki")
+        ' building 0..12 m x 0..6 m: left part x <= 3000 is 3 x 6 = 18 m2; right part x >= 9000 holds the triangle's tip, 3 x 2.25 / 2 = 3.375 m2
+        ' lower part y <= 1500: 8 x 1.5 + the triangle's 4 x (1.5 - 1.5^2 / 6) = 16.5 m2
+        Assert.Equal({18.0, 3.37, 16.5, 12.0}, Enumerable.Range(0, 4).Select(Function(s) CDbl(MaxTakakuMenseki(1, s))))
+        Assert.Equal(1200.0, CDbl(SumKabe1P4Y(1, 0)))
+        Assert.Equal(0.0, CDbl(SumKabe1P4Y(1, 1)))
+        Assert.Equal(198.0, CDbl(HituyoKabe1P4Y(1, 0)))
+        Assert.Equal(Fix(1200 / 198.0 * 100) / 100, CDbl(JusokuRituY(1, 0)))
+        Assert.Equal({0.0, 2.0}, {CDbl(KabeJusokuData1LY(1, 0)), CDbl(KabeJusokuData1LY(1, 1))})
+        Assert.Equal(0.0, CDbl(KabeJusokuData1LY(2, 1)))
     End Sub
 
     <Fact>

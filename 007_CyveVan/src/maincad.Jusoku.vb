@@ -1,0 +1,161 @@
+Option Strict Off
+Option Explicit On
+
+Partial Public Class maincad
+    Inherits System.Windows.Forms.Form
+
+    '*********************************************************************************
+    '     四分割法（平12建告1352号）
+    '     各階の建物の範囲（MaxWidth）の両端1/4を側端部分とし、その床面積、必要壁量、
+    '     存在壁量、壁量充足率を求める
+    '     側端部分の番号  0:左(X小) 1:右(X大) 2:下(Y小) 3:上(Y大)
+    '*********************************************************************************
+    Private Sub JusokuKAIBETUMenseki()
+        Dim i, kai, s, n As Integer
+        Dim px(20), py(20) As Double
+        Dim Obi(3, 3, 1) As Double
+        Dim Tbl(,) As Object
+        Dim Ryo As Double
+
+        For kai = 0 To 3
+            For s = 0 To 3
+                MaxTakakuMenseki(kai, s) = 0
+            Next s
+            For s = 0 To 1
+                SumKabe1P4X(kai, s) = 0 : SumKabe1P4Y(kai, s) = 0
+                HituyoKabe1P4X(kai, s) = 0 : HituyoKabe1P4Y(kai, s) = 0
+                JusokuRituX(kai, s) = 0 : JusokuRituY(kai, s) = 0
+            Next s
+        Next kai
+        For i = 0 To 100
+            For s = 0 To 5
+                KabeJusokuData1UX(i, s) = 0 : KabeJusokuData1DX(i, s) = 0 : KabeJusokuData1LY(i, s) = 0 : KabeJusokuData1RY(i, s) = 0
+                KabeJusokuData2UX(i, s) = 0 : KabeJusokuData2DX(i, s) = 0 : KabeJusokuData2LY(i, s) = 0 : KabeJusokuData2RY(i, s) = 0
+                KabeJusokuData3UX(i, s) = 0 : KabeJusokuData3DX(i, s) = 0 : KabeJusokuData3LY(i, s) = 0 : KabeJusokuData3RY(i, s) = 0
+            Next s
+        Next i
+
+        For kai = 1 To 3
+            If MaxWidthX1(kai) = MaxWidthX2(kai) Or MaxWidthY1(kai) = MaxWidthY2(kai) Then Continue For
+            JusokuObi(kai, Obi)
+
+            '側端部分の床面積（床面積に算入する床、小屋裏物置等は JusokuKoyauraMenseki の値を加える）
+            For i = 1 To LineCount
+                If (CadData(i, 0) <> 2 And CadData(i, 0) <> 5) Or Val(CadData(i, 8)) <> kai Then Continue For
+                Select Case CadData(i, 5) & ""
+                    Case "Bal", "OH", "oh", "Oh", "ＯＨ", "ｏｈ", "Ｏｈ", "ポーチ", "ﾎﾟｰﾁ", "吹抜"
+                        Continue For
+                End Select
+                n = YukaTen(i, px, py)
+                If n < 3 Then Continue For
+                For s = 0 To 3
+                    MaxTakakuMenseki(kai, s) = MaxTakakuMenseki(kai, s) + ObiMenseki(px, py, n, s \ 2, Obi(kai, s, 0), Obi(kai, s, 1)) / 1000000
+                Next s
+            Next i
+            For s = 0 To 3
+                MaxTakakuMenseki(kai, s) = Fix(MaxTakakuMenseki(kai, s) * 100 + 0.001) / 100 + JusikuKoyaMenseki(kai, s)
+                If kai = 1 Then MaxTakakuMenseki(kai, s) = MaxTakakuMenseki(kai, s) + JusikuKoyaMensekiTA1(2, s) + JusikuKoyaMensekiTA1(3, s)
+                If kai = 2 Then MaxTakakuMenseki(kai, s) = MaxTakakuMenseki(kai, s) + JusikuKoyaMensekiTA2(3, s)
+            Next s
+
+            '必要壁量 = 側端部分の床面積 × その階の係数(cm/㎡)
+            HituyoKabe1P4Y(kai, 0) = Fix(MaxTakakuMenseki(kai, 0) * JisinRyoku(kai) * 100 + 0.9) / 100
+            HituyoKabe1P4Y(kai, 1) = Fix(MaxTakakuMenseki(kai, 1) * JisinRyoku(kai) * 100 + 0.9) / 100
+            HituyoKabe1P4X(kai, 0) = Fix(MaxTakakuMenseki(kai, 2) * JisinRyoku(kai) * 100 + 0.9) / 100
+            HituyoKabe1P4X(kai, 1) = Fix(MaxTakakuMenseki(kai, 3) * JisinRyoku(kai) * 100 + 0.9) / 100
+
+            '存在壁量：壁量一覧（KabeRyoSantei）の壁で、側端部分の中にあるもの
+            For s = 0 To 3
+                If s < 2 Then Tbl = KabeHyo(kai, 2) Else Tbl = KabeHyo(kai, 1)
+                For i = 1 To 100
+                    If Val(Tbl(i, 1)) = 0 Then Exit For
+                    If Tbl(i, 0) < Obi(kai, s, 0) Or Tbl(i, 0) > Obi(kai, s, 1) Then Continue For
+                    Ryo = Fix(Tbl(i, 1) * Tbl(i, 2) * 10) / 100
+                    Select Case s
+                        Case 0 : SumKabe1P4Y(kai, 0) = SumKabe1P4Y(kai, 0) + Ryo
+                        Case 1 : SumKabe1P4Y(kai, 1) = SumKabe1P4Y(kai, 1) + Ryo
+                        Case 2 : SumKabe1P4X(kai, 0) = SumKabe1P4X(kai, 0) + Ryo
+                        Case 3 : SumKabe1P4X(kai, 1) = SumKabe1P4X(kai, 1) + Ryo
+                    End Select
+                    JusokuGyo(kai, s, Tbl(i, 0), Tbl(i, 1), Tbl(i, 2), Ryo, Tbl(i, 7))
+                Next i
+            Next s
+
+            '壁量充足率 = 存在壁量 / 必要壁量
+            For s = 0 To 1
+                If HituyoKabe1P4X(kai, s) <> 0 Then JusokuRituX(kai, s) = Fix(SumKabe1P4X(kai, s) / HituyoKabe1P4X(kai, s) * 100) / 100
+                If HituyoKabe1P4Y(kai, s) <> 0 Then JusokuRituY(kai, s) = Fix(SumKabe1P4Y(kai, s) / HituyoKabe1P4Y(kai, s) * 100) / 100
+            Next s
+        Next kai
+    End Sub
+
+    ''' <summary>各階の側端部分の範囲 Obi(階, 番号, 0:から 1:まで)。</summary>
+    Private Sub JusokuObi(ByVal kai As Integer, ByVal Obi(,,) As Double)
+        Dim W, D As Double
+        W = (MaxWidthX2(kai) - MaxWidthX1(kai)) / 4
+        D = (MaxWidthY2(kai) - MaxWidthY1(kai)) / 4
+        Obi(kai, 0, 0) = MaxWidthX1(kai) : Obi(kai, 0, 1) = MaxWidthX1(kai) + W
+        Obi(kai, 1, 0) = MaxWidthX2(kai) - W : Obi(kai, 1, 1) = MaxWidthX2(kai)
+        Obi(kai, 2, 0) = MaxWidthY1(kai) : Obi(kai, 2, 1) = MaxWidthY1(kai) + D
+        Obi(kai, 3, 0) = MaxWidthY2(kai) - D : Obi(kai, 3, 1) = MaxWidthY2(kai)
+    End Sub
+
+    ''' <summary>側端部分の壁一覧に１行加える（0:座標 1:倍率 2:長さ 3:壁量 4:色）。</summary>
+    Private Sub JusokuGyo(ByVal kai As Integer, ByVal s As Integer, ByVal Zahyo As Object, ByVal Bai As Object, ByVal L As Object, ByVal Ryo As Double, ByVal Iro As Object)
+        Dim Tbl(,) As Object = Nothing
+        Dim i As Integer
+        Select Case kai * 10 + s
+            Case 10 : Tbl = KabeJusokuData1LY
+            Case 11 : Tbl = KabeJusokuData1RY
+            Case 12 : Tbl = KabeJusokuData1DX
+            Case 13 : Tbl = KabeJusokuData1UX
+            Case 20 : Tbl = KabeJusokuData2LY
+            Case 21 : Tbl = KabeJusokuData2RY
+            Case 22 : Tbl = KabeJusokuData2DX
+            Case 23 : Tbl = KabeJusokuData2UX
+            Case 30 : Tbl = KabeJusokuData3LY
+            Case 31 : Tbl = KabeJusokuData3RY
+            Case 32 : Tbl = KabeJusokuData3DX
+            Case Else : Tbl = KabeJusokuData3UX
+        End Select
+        For i = 1 To 99
+            If Val(Tbl(i, 1)) = 0 Then Exit For
+        Next i
+        Tbl(i, 0) = Zahyo : Tbl(i, 1) = Bai : Tbl(i, 2) = L : Tbl(i, 3) = Ryo : Tbl(i, 4) = Iro
+    End Sub
+
+    ''' <summary>
+    ''' 多角形（頂点 px, py を n 個）のうち、軸 Jiku（0:X 1:Y）の座標が a1 から a2 の帯にある部分の面積（mm2）。
+    ''' </summary>
+    Private Function ObiMenseki(ByVal px() As Double, ByVal py() As Double, ByVal n As Integer, ByVal Jiku As Integer, ByVal a1 As Double, ByVal a2 As Double) As Double
+        Dim P As New List(Of PointF)
+        For i As Integer = 0 To n - 1
+            P.Add(New PointF(px(i), py(i)))
+        Next i
+        P = ObiKiri(P, Jiku, a1, 1)
+        P = ObiKiri(P, Jiku, a2, -1)
+        Dim Wa As Double = 0
+        For i As Integer = 0 To P.Count - 1
+            Dim k As Integer = (i + 1) Mod P.Count
+            Wa = Wa + CDbl(P(i).X) * P(k).Y - CDbl(P(k).X) * P(i).Y
+        Next i
+        Return Math.Abs(Wa) / 2
+    End Function
+
+    ' 多角形を 座標 × Muki >= a × Muki の側で切る
+    Private Function ObiKiri(ByVal P As List(Of PointF), ByVal Jiku As Integer, ByVal a As Double, ByVal Muki As Integer) As List(Of PointF)
+        Dim Q As New List(Of PointF)
+        For i As Integer = 0 To P.Count - 1
+            Dim p1 As PointF = P(i), p2 As PointF = P((i + 1) Mod P.Count)
+            Dim c1 As Double = If(Jiku = 0, p1.X, p1.Y), c2 As Double = If(Jiku = 0, p2.X, p2.Y)
+            Dim In1 As Boolean = c1 * Muki >= a * Muki, In2 As Boolean = c2 * Muki >= a * Muki
+            If In1 Then Q.Add(p1)
+            If In1 <> In2 Then
+                Dim t As Double = (a - c1) / (c2 - c1)
+                Q.Add(New PointF(p1.X + t * (p2.X - p1.X), p1.Y + t * (p2.Y - p1.Y)))
+            End If
+        Next i
+        Return Q
+    End Function
+
+End Class
