@@ -9,10 +9,6 @@ Partial Public Class maincad
         ' issue 12: Seino_TorisinChk
     End Sub
 
-    Private Sub HeyaHyoji()
-        ' issue 12: HeyaHyoji
-    End Sub
-
     Private Sub EriaSerch2()
         ' issue 12: EriaSerch2
     End Sub

@@ -157,6 +157,24 @@ Public Class YukaKabeRyoTests
     End Sub
 
     <Fact>
+    Public Sub HeyaHyoji_FillsTheRoomsOfTheShownStoreyOnTheRedraw()
+        Plan()
+        WorkSentakuSyile = 0
+        Main.床入力時塗床表示ToolStripMenuItem.Checked = True
+        Routine("GamenSaihyoji")
+        Dim b = DirectCast(Main.main_bord.Image, Bitmap)
+        Dim Px = Function(x As Double, y As Double) b.GetPixel(CInt(b.Width / 2 + b.Width * GentenX + x * scaleFactor), CInt(b.Height / 2 + b.Height * GentenY - y * scaleFactor)).ToArgb()
+        Assert.Equal(Color.FromArgb(245, 255, 255).ToArgb(), Px(1000, 1000))
+        Assert.NotEqual(Color.FromArgb(245, 255, 255).ToArgb(), Px(-1000, 1000))
+        ' the room is on 1F: the 2F view leaves it out
+        Kaisu = 2
+        Routine("GamenSaihyoji")
+        b = DirectCast(Main.main_bord.Image, Bitmap)
+        Assert.NotEqual(Color.FromArgb(245, 255, 255).ToArgb(), Px(1000, 1000))
+        Kaisu = 1
+    End Sub
+
+    <Fact>
     Public Sub DesignOutline_HeavyRoofAndTwoStoreysRaiseTheSeismicRequirement()
         Plan()
         Routine("YukaMensekiSantei")
