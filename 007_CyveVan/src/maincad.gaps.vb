@@ -5,10 +5,6 @@ Partial Public Class maincad
         ' issue 12: JusokuKaitenKoyauraMenseki
     End Sub
 
-    Private Sub Seino_TorisinChk()
-        ' issue 12: Seino_TorisinChk
-    End Sub
-
     Private Sub EriaSerch2()
         ' issue 12: EriaSerch2
     End Sub

@@ -175,6 +175,19 @@ Public Class YukaKabeRyoTests
     End Sub
 
     <Fact>
+    Public Sub Seino_TorisinChk_MarksTheGridLinesOfTheStoreyThatCarryWalls()
+        Plan()
+        ' grid lines x = 0 (1F, a wall on it), x = 4000 (1F, none), x = 0 (2F only)
+        SinCount = 3
+        For Each r In {({1, 1, 0, 1}), ({2, 1, 4000, 1}), ({3, 1, 0, 2})}
+            SinData(r(0), 0) = r(1) : SinData(r(0), 1) = r(2) : SinData(r(0), 8) = r(3) : SinData(r(0), 7) = 0
+        Next
+        TairyokuKabekaisu = 1
+        Routine("Seino_TorisinChk")
+        Assert.Equal({2, 9, 0}, {SinData(1, 7), SinData(2, 7), SinData(3, 7)}.Select(Function(v) CInt(v)))
+    End Sub
+
+    <Fact>
     Public Sub DesignOutline_HeavyRoofAndTwoStoreysRaiseTheSeismicRequirement()
         Plan()
         Routine("YukaMensekiSantei")
