@@ -5,14 +5,6 @@ Partial Public Class maincad
         ' issue 12: JusokuKaitenKoyauraMenseki
     End Sub
 
-    Private Sub EriaSerch2()
-        ' issue 12: EriaSerch2
-    End Sub
-
-    Private Sub EriaKotenSerch()
-        ' issue 12: EriaKotenSerch
-    End Sub
-
     Private Sub data_read()
         ' issue 14: data_read
     End Sub

@@ -187,6 +187,38 @@ Public Class YukaKabeRyoTests
         Assert.Equal({2, 9, 0}, {SinData(1, 7), SinData(2, 7), SinData(3, 7)}.Select(Function(v) CInt(v)))
     End Sub
 
+    ' A drag on the board from (x1, y1) to (x3, y3) in plan coordinates, then the area search.
+    Private Function Nazori(ByVal x1 As Double, ByVal y1 As Double, ByVal x3 As Double, ByVal y3 As Double, ByVal name As String) As Integer
+        Dim v = {x1, y1, x3, y3}
+        For Each f In {"PX1", "PY1", "PX3", "PY3"}
+            Main.GetType().GetField(f, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(Main, v(Array.IndexOf({"PX1", "PY1", "PX3", "PY3"}, f)))
+        Next
+        Routine(name)
+        Return CInt(Main.GetType().GetField("ItijiDataCount", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(Main))
+    End Function
+
+    <Fact>
+    Public Sub EriaKotenSerch_CrossingDragAlsoTakesTheWallsItCuts()
+        Plan()
+        WorkSentakuSyile = 1 : WorkStyle = 2
+        DrawstyleChk = True
+        ' crossing drag around the left wall: the bottom and top walls it cuts come too; the right wall stays
+        Assert.Equal(3, Nazori(-500, -500, 1000, 6500, "EriaSerch"))
+        Assert.Equal(1, Enumerable.Range(1, LineCount).Count(Function(i) CadData(i, 0) = 4))
+    End Sub
+
+    <Fact>
+    Public Sub EriaSerch2_ColumnAreaDeleteTakesTheColumnKindsInside()
+        Plan()
+        WorkSentakuSyile = 3 : WorkStyle = 2
+        Gyo(6, 1000, 1000, 1000, 1000, 0, 0, 0, 1)
+        Gyo(8, 2000, 1000, 2000, 1000, 0, 0, 0, 2)
+        Gyo(9, 5000, 1000, 5000, 1000, 0, 0, 0, 1)
+        ' a drag over x 500..3000: the 1F column and the through column (on any storey), not the one at x 5000
+        Assert.Equal(2, Nazori(500, 500, 3000, 1500, "EriaSerch2"))
+        Assert.Equal(1, Enumerable.Range(1, LineCount).Count(Function(i) CadData(i, 0) = 9))
+    End Sub
+
     <Fact>
     Public Sub DesignOutline_HeavyRoofAndTwoStoreysRaiseTheSeismicRequirement()
         Plan()
