@@ -89,6 +89,49 @@ Partial Public Class maincad
         Next kai
     End Sub
 
+    ''' <summary>
+    ''' JusokuKoyauraMenseki の続き：寸法入力・回転した小屋裏物置／太陽光Ｐ（10、11列<>0）の側端部分にある面積を、
+    ''' その階（JusikuKoyaMenseki）、その下の１階（TA1）・２階（TA2）の側端部分ごとに加える。
+    ''' 小屋裏物置は 高さ/2.1、太陽光Ｐは TaiyoPanelRitu を乗じる（直交の四角形と同じ）。
+    ''' </summary>
+    Private Sub JusokuKaitenKoyauraMenseki()
+        Dim i, kai, f, s, n As Integer
+        Dim px(20), py(20) As Double
+        Dim Obi(3, 3, 1) As Double
+        Dim mnsk, w, a As Double
+
+        If YaneSyurui = 0 Then
+            mnsk = TaiyoPanelRitu1 / 100
+        ElseIf YaneSyurui = 1 Then
+            mnsk = TaiyoPanelRitu2 / 100
+        End If
+        For kai = 1 To 3
+            If MaxWidthX1(kai) <> MaxWidthX2(kai) And MaxWidthY1(kai) <> MaxWidthY2(kai) Then JusokuObi(kai, Obi)
+        Next kai
+
+        For i = 1 To LineCount
+            If CadData(i, 0) <> 10 Or Val(CadData(i, 11)) = 0 Then Continue For
+            f = Val(CadData(i, 8))
+            If f < 1 Or f > 3 Then Continue For
+            n = YukaTen(i, px, py)
+            If n < 3 Then Continue For
+            If CadData(i, 15) = 1 Then w = mnsk Else w = MaxKoyaTakasa(f) / 2.1
+            For kai = 1 To f
+                If MaxWidthX1(kai) = MaxWidthX2(kai) Or MaxWidthY1(kai) = MaxWidthY2(kai) Then Continue For
+                For s = 0 To 3
+                    a = Fix(ObiMenseki(px, py, n, s \ 2, Obi(kai, s, 0), Obi(kai, s, 1)) * w / 100) / 10000
+                    If kai = f Then
+                        JusikuKoyaMenseki(f, s) = JusikuKoyaMenseki(f, s) + a
+                    ElseIf kai = 1 Then
+                        JusikuKoyaMensekiTA1(f, s) = JusikuKoyaMensekiTA1(f, s) + a
+                    Else
+                        JusikuKoyaMensekiTA2(f, s) = JusikuKoyaMensekiTA2(f, s) + a
+                    End If
+                Next s
+            Next kai
+        Next i
+    End Sub
+
     ''' <summary>各階の側端部分の範囲 Obi(階, 番号, 0:から 1:まで)。</summary>
     Private Sub JusokuObi(ByVal kai As Integer, ByVal Obi(,,) As Double)
         Dim W, D As Double

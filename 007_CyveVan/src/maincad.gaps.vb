@@ -1,10 +1,6 @@
 ' Stand-in: maincad routines that the calls name and no file holds; each body is filled by the issue named.
 Partial Public Class maincad
 
-    Private Sub JusokuKaitenKoyauraMenseki()
-        ' issue 12: JusokuKaitenKoyauraMenseki
-    End Sub
-
     Private Sub data_read()
         ' issue 14: data_read
     End Sub

@@ -157,6 +157,23 @@ Public Class YukaKabeRyoTests
     End Sub
 
     <Fact>
+    Public Sub JusokuKaitenKoyauraMenseki_AtticsByDimensionCountInTheSidePartsByHeight()
+        Plan()
+        ' a 1F attic given by dimensions (column 11), 2 m x 2 m in the corner, h = 4.2 m: counts twice its area
+        Kaku4Count = 2
+        Dim p = {0, 0, 2000, 0, 2000, 2000, 0, 2000}
+        For k = 0 To 3
+            Gyo(10, p(2 * k), p(2 * k + 1), p((2 * k + 2) Mod 8), p((2 * k + 3) Mod 8), 4.2, 1, 2, 1, 2, 8, 1)
+        Next
+        Routine("YukaMensekiSantei")
+        Routine("JusokuKoyauraMenseki")
+        ' left part x <= 2000: 4 m2 x 2; lower part y <= 1500: 3 m2 x 2; nothing in the right part
+        Assert.Equal({8.0, 0, 6.0, 0}, Enumerable.Range(0, 4).Select(Function(s) CDbl(JusikuKoyaMenseki(1, s))))
+        Routine("JusokuKAIBETUMenseki")
+        Assert.Equal(12 + 8.0, CDbl(MaxTakakuMenseki(1, 0)))
+    End Sub
+
+    <Fact>
     Public Sub HeyaHyoji_FillsTheRoomsOfTheShownStoreyOnTheRedraw()
         Plan()
         WorkSentakuSyile = 0
