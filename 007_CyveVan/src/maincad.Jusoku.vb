@@ -9,13 +9,17 @@ Partial Public Class maincad
     '     各階の建物の範囲（MaxWidth）の両端1/4を側端部分とし、その床面積、必要壁量、
     '     存在壁量、壁量充足率を求める
     '     側端部分の番号  0:左(X小) 1:右(X大) 2:下(Y小) 3:上(Y大)
+    '     必要壁量の係数は側端部分ごとに、その上にある階の数で決める（告示：階数は側端部分ごとに独立して計算）
+    '       SonotaJisinRyoku(1,0):平家建 (1,1):２階建１階 (1,2):３階建１階 (2,0):２階建２階 (2,1):３階建２階
+    '       JusikuKaiMenseki1(0,番号):１階の側端部分にある２階の床面積 (1,番号):同じく３階  JusikuKaiMenseki2(0,番号):２階の側端部分にある３階
     '*********************************************************************************
     Private Sub JusokuKAIBETUMenseki()
         Dim i, kai, s, n As Integer
         Dim px(20), py(20) As Double
         Dim Obi(3, 3, 1) As Double
         Dim Tbl(,) As Object
-        Dim Ryo As Double
+        Dim Ryo, Keisu As Double
+        Dim Ue, f As Integer
 
         For kai = 0 To 3
             For s = 0 To 3
@@ -27,6 +31,20 @@ Partial Public Class maincad
                 JusokuRituX(kai, s) = 0 : JusokuRituY(kai, s) = 0
             Next s
         Next kai
+        For s = 0 To 3
+            JusikuKaiMenseki1(0, s) = 0 : JusikuKaiMenseki1(1, s) = 0 : JusikuKaiMenseki2(0, s) = 0 : JusikuKaiMenseki2(1, s) = 0
+        Next s
+        '側端部分ごとの係数（設計概要の地震時壁量係数と同じ算定）
+        For i = 0 To 2
+            For s = 0 To 2
+                SonotaJisinRyoku(i, s) = 0
+            Next s
+        Next i
+        SonotaJisinRyoku(1, 0) = JisinKeisu(0)
+        SonotaJisinRyoku(1, 1) = JisinKeisu(3)
+        SonotaJisinRyoku(2, 0) = JisinKeisu(4)
+        SonotaJisinRyoku(1, 2) = JisinKeisu(6)
+        SonotaJisinRyoku(2, 1) = JisinKeisu(7)
         For i = 0 To 100
             For s = 0 To 5
                 KabeJusokuData1UX(i, s) = 0 : KabeJusokuData1DX(i, s) = 0 : KabeJusokuData1LY(i, s) = 0 : KabeJusokuData1RY(i, s) = 0
@@ -39,9 +57,11 @@ Partial Public Class maincad
             If MaxWidthX1(kai) = MaxWidthX2(kai) Or MaxWidthY1(kai) = MaxWidthY2(kai) Then Continue For
             JusokuObi(kai, Obi)
 
-            '側端部分の床面積（床面積に算入する床、小屋裏物置等は JusokuKoyauraMenseki の値を加える）
+            '側端部分の床面積（床面積に算入する床、小屋裏物置等は JusokuKoyauraMenseki の値を加える）と、その上の階の床
             For i = 1 To LineCount
-                If (CadData(i, 0) <> 2 And CadData(i, 0) <> 5) Or Val(CadData(i, 8)) <> kai Then Continue For
+                If (CadData(i, 0) <> 2 And CadData(i, 0) <> 5) Then Continue For
+                f = Val(CadData(i, 8))
+                If f < kai Or f > 3 Then Continue For
                 Select Case CadData(i, 5) & ""
                     Case "Bal", "OH", "oh", "Oh", "ＯＨ", "ｏｈ", "Ｏｈ", "ポーチ", "ﾎﾟｰﾁ", "吹抜"
                         Continue For
@@ -49,7 +69,14 @@ Partial Public Class maincad
                 n = YukaTen(i, px, py)
                 If n < 3 Then Continue For
                 For s = 0 To 3
-                    MaxTakakuMenseki(kai, s) = MaxTakakuMenseki(kai, s) + ObiMenseki(px, py, n, s \ 2, Obi(kai, s, 0), Obi(kai, s, 1)) / 1000000
+                    Ryo = ObiMenseki(px, py, n, s \ 2, Obi(kai, s, 0), Obi(kai, s, 1)) / 1000000
+                    If f = kai Then
+                        MaxTakakuMenseki(kai, s) = MaxTakakuMenseki(kai, s) + Ryo
+                    ElseIf kai = 1 Then
+                        JusikuKaiMenseki1(f - 2, s) = JusikuKaiMenseki1(f - 2, s) + Ryo
+                    Else
+                        JusikuKaiMenseki2(0, s) = JusikuKaiMenseki2(0, s) + Ryo
+                    End If
                 Next s
             Next i
             For s = 0 To 3
@@ -58,11 +85,19 @@ Partial Public Class maincad
                 If kai = 2 Then MaxTakakuMenseki(kai, s) = MaxTakakuMenseki(kai, s) + JusikuKoyaMensekiTA2(3, s)
             Next s
 
-            '必要壁量 = 側端部分の床面積 × その階の係数(cm/㎡)
-            HituyoKabe1P4Y(kai, 0) = Fix(MaxTakakuMenseki(kai, 0) * JisinRyoku(kai) * 100 + 0.9) / 100
-            HituyoKabe1P4Y(kai, 1) = Fix(MaxTakakuMenseki(kai, 1) * JisinRyoku(kai) * 100 + 0.9) / 100
-            HituyoKabe1P4X(kai, 0) = Fix(MaxTakakuMenseki(kai, 2) * JisinRyoku(kai) * 100 + 0.9) / 100
-            HituyoKabe1P4X(kai, 1) = Fix(MaxTakakuMenseki(kai, 3) * JisinRyoku(kai) * 100 + 0.9) / 100
+            '必要壁量 = 側端部分の床面積 × その部分の階数による係数(cm/㎡)
+            For s = 0 To 3
+                If kai = 1 Then
+                    If JusikuKaiMenseki1(1, s) > 0 Then Ue = 2 Else If JusikuKaiMenseki1(0, s) > 0 Then Ue = 1 Else Ue = 0
+                    Keisu = SonotaJisinRyoku(1, Ue)
+                ElseIf kai = 2 Then
+                    If JusikuKaiMenseki2(0, s) > 0 Then Keisu = SonotaJisinRyoku(2, 1) Else Keisu = SonotaJisinRyoku(2, 0)
+                Else
+                    Keisu = JisinRyoku(3)
+                End If
+                Ryo = Fix(MaxTakakuMenseki(kai, s) * Keisu * 100 + 0.9) / 100
+                If s < 2 Then HituyoKabe1P4Y(kai, s) = Ryo Else HituyoKabe1P4X(kai, s - 2) = Ryo
+            Next s
 
             '存在壁量：壁量一覧（KabeRyoSantei）の壁で、側端部分の中にあるもの
             For s = 0 To 3
@@ -131,6 +166,11 @@ Partial Public Class maincad
             Next kai
         Next i
     End Sub
+
+    ''' <summary>地震時壁量係数 JisinBairitu(屋根, k) に地域係数・ばらつき・地盤の係数を乗じた値（JisinBairituHyoji と同じ）。</summary>
+    Private Function JisinKeisu(ByVal k As Integer) As Double
+        Return Fix(Val(WJisinTiikiKeisu) * Val(WTaisinSeinoBaratuki) * Val(WJibanBairitu) * JisinBairitu(Val(WYaneSyurui), k) * 1000 + 0.9) / 1000
+    End Function
 
     ''' <summary>各階の側端部分の範囲 Obi(階, 番号, 0:から 1:まで)。</summary>
     Private Sub JusokuObi(ByVal kai As Integer, ByVal Obi(,,) As Double)

@@ -157,6 +157,27 @@ Public Class YukaKabeRyoTests
     End Sub
 
     <Fact>
+    Public Sub JusokuKAIBETUMenseki_EachSidePartTakesTheFactorOfTheStoreysAboveIt()
+        Plan()
+        Main.Radio２階建.Checked = True
+        Gaiyo()
+        ' a 2F room over the left half (x 0..4000)
+        Kaku4Count = 2
+        Dim p = {0, 0, 4000, 0, 4000, 6000, 0, 6000}
+        For k = 0 To 3
+            Gyo(2, p(2 * k), p(2 * k + 1), p((2 * k + 2) Mod 8), p((2 * k + 3) Mod 8), "洋室", 1, 7, 2, 2, 8)
+        Next
+        Routine("YukaMensekiSantei")
+        Routine("KabeRyoSantei")
+        Routine("JusokuKAIBETUMenseki")
+        ' 1F left part lies under 2F: 12 m2 x 29 (1F of two storeys); 1F right part has nothing above: 12 x 11 (one storey)
+        Assert.Equal(348.0, CDbl(HituyoKabe1P4Y(1, 0)))
+        Assert.Equal(132.0, CDbl(HituyoKabe1P4Y(1, 1)))
+        ' 2F side parts: 1 m x 6 m = 6 m2 x 15 (2F of two storeys)
+        Assert.Equal(90.0, CDbl(HituyoKabe1P4Y(2, 0)))
+    End Sub
+
+    <Fact>
     Public Sub JusokuKaitenKoyauraMenseki_AtticsByDimensionCountInTheSidePartsByHeight()
         Plan()
         ' a 1F attic given by dimensions (column 11), 2 m x 2 m in the corner, h = 4.2 m: counts twice its area
