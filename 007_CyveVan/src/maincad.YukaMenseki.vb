@@ -150,6 +150,14 @@ Partial Public Class maincad
             End If
         Next kai
 
+        '下階の重心算定に加える各階の床（すべて加える）と、この階だけに加える分（なし）
+        For kai = 1 To 3
+            SumYukaMensekiSub(kai) = SumYukaMenseki(kai) : SumNXSub(kai) = SumNX(kai) : SumNYSub(kai) = SumNY(kai)
+            SumYukaMensekiDSub(kai) = 0 : SumNXDSub(kai) = 0 : SumNYDSub(kai) = 0
+        Next kai
+        '重心：上の階の床を含めて求め直す（２階建・３階建）
+        YukaMensekiSantei2()
+
         YukaMensekiSanteiCHK = True
     End Sub
 

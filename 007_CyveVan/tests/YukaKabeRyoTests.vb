@@ -167,7 +167,10 @@ Public Class YukaKabeRyoTests
         For k = 0 To 3
             Gyo(2, p(2 * k), p(2 * k + 1), p((2 * k + 2) Mod 8), p((2 * k + 3) Mod 8), "洋室", 1, 7, 2, 2, 8)
         Next
+        OmomiChk = False
         Routine("YukaMensekiSantei")
+        ' the 1F centre of gravity takes the 2F floor above it: (48 x 4 + 24 x 2) / 72 m; 2F its own
+        Assert.Equal({3333, 3000, 2000}, {JusinX(1), JusinY(1), JusinX(2)}.Select(Function(v) CInt(v)))
         Routine("KabeRyoSantei")
         Routine("JusokuKAIBETUMenseki")
         ' 1F left part lies under 2F: 12 m2 x 29 (1F of two storeys); 1F right part has nothing above: 12 x 11 (one storey)
