@@ -1,0 +1,281 @@
+Imports System.Reflection
+Imports CyveVan
+Imports CyveVan.Module1
+
+''' <summary>Floor areas, wall quantities and quarter division on a small plan built in the program's own data arrays.</summary>
+Public Class YukaKabeRyoTests
+
+    Private Main As maincad
+
+    Public Sub New()
+        Main = Cad.Shown()
+        ' the pointer off the drawing board: its MouseMove needs a first redraw's scale
+        Cursor.Position = New Point(Screen.PrimaryScreen.Bounds.Right - 1, Screen.PrimaryScreen.Bounds.Bottom - 1)
+    End Sub
+
+    ' A row of CadData as the drawing board writes it.
+    Private Sub Gyo(ByVal ParamArray v() As Object)
+        LineCount += 1
+        For j = 0 To v.Length - 1
+            CadData(LineCount, j) = v(j)
+        Next
+    End Sub
+
+    ' The 1F plan: an 8 m x 6 m room (kind 2, shape 1), walls on its outline: ratio 2 on three sides, 1 on the right.
+    Private Sub Plan(Optional ByVal migi As Double = 1)
+        ' a new drawing: one storey, light roof
+        Dialogs.Answer(DialogResult.Yes)
+        Main.新規作成ToolStripMenuItem.PerformClick()
+        Kaku4Count = 1
+        Dim p = {0, 0, 8000, 0, 8000, 6000, 0, 6000}
+        For k = 0 To 3
+            Gyo(2, p(2 * k), p(2 * k + 1), p((2 * k + 2) Mod 8), p((2 * k + 3) Mod 8), "居間", 1, 7, 1, 1, 8)
+        Next
+        Gyo(4, 0, 0, 8000, 0, 0, 2, 0, 1, 2.0)
+        Gyo(4, 0, 6000, 8000, 6000, 0, 2, 0, 1, 2.0)
+        Gyo(4, 0, 0, 0, 6000, 0, 2, 0, 1, 2.0)
+        Gyo(4, 8000, 0, 8000, 6000, 0, 2, 0, 1, migi)
+        Main.Text単位グリッド.Text = "910"
+        Main.Radio精算面積.Checked = True
+        Main.Text筋かい面Ｘ１.Text = "20"
+        Main.Text筋かい面Ｙ１.Text = "10"
+        Dialogs.Answer()
+        Gaiyo()
+    End Sub
+
+    Private Sub Gaiyo()
+        Routine("概要設定１")
+    End Sub
+
+    Private Sub Routine(ByVal name As String)
+        Dialogs.CallRoutine(Main, name)
+    End Sub
+
+    <Fact>
+    Public Sub Results_ShowAreaRequiredAndExistingWallsOfThePlan()
+        Plan()
+        Main.ToolStrip計算結果.PerformClick()
+        Dim k = CyveVan.My.MyProject.Forms.keisan_kekka
+        Assert.True(k.Visible)
+        ' 8 x 6 = 48 m2; 48 x 11 cm/m2 = 528 cm; wind 20 m2 x 50 = 1000 cm (X), 10 x 50 = 500 (Y)
+        Assert.Equal(48.0, CDbl(SumYukaMenseki(1)))
+        Assert.Equal("528.00", k.ListView6.Items(0).SubItems(3).Text)
+        Assert.Equal("1000.00", k.ListView6.Items(1).SubItems(3).Text)
+        ' X walls 2 x 800 x 2 = 3200 cm >= 1000; Y walls 2 x 600 + 1 x 600 = 1800 >= 528
+        Assert.Equal("3200.00", k.ListView8.Items(0).SubItems(2).Text)
+        Assert.Equal("1000.00", k.ListView8.Items(0).SubItems(4).Text)
+        Assert.Equal("1800.00", k.ListView9.Items(0).SubItems(2).Text)
+        Assert.Equal("528.00", k.ListView9.Items(0).SubItems(4).Text)
+        Assert.Equal("OK", k.Label23.Text)
+        Assert.Equal("OK", k.Label26.Text)
+        Assert.Equal(2, k.ListView1.Items.Count)
+        ' quarter division: each side part 2 m x 6 m = 12 m2, 132 cm required
+        Assert.Equal(132.0, CDbl(HituyoKabe1P4Y(1, 1)))
+        k.Close()
+    End Sub
+
+    <Fact>
+    Public Sub YukaMensekiSantei_ListsEachFloorWithItsCentroid_BalconyApart_TriangleByItsVertices()
+        Plan()
+        ' a balcony 2 m x 1 m (shape 2) and a triangle (kind 5) of 4 m x 3 m / 2 = 6 m2
+        Kaku4Count = 2
+        Dim p = {0, 6000, 2000, 6000, 2000, 7000, 0, 7000}
+        For k = 0 To 3
+            Gyo(2, p(2 * k), p(2 * k + 1), p((2 * k + 2) Mod 8), p((2 * k + 3) Mod 8), "Bal", 1, 7, 1, 2, 8)
+        Next
+        Gyo(5, 8000, 0, 12000, 0, "", 1, 7, 1, 1, 8)
+        Gyo(5, 12000, 0, 8000, 3000, "", 1, 7, 1, 1, 8)
+        Gyo(5, 8000, 3000, 8000, 0, "", 1, 7, 1, 1, 8)
+        Routine("YukaMensekiSantei")
+        Assert.Equal(3, YukaMaisu(1))
+        Assert.Equal(54.0, CDbl(SumYukaMenseki(1)))
+        Assert.Equal(2.0, CDbl(SumBalMenseki(1)))
+        Assert.Equal({8000.0, 6000.0, 4000.0, 3000.0, 48.0}, Enumerable.Range(0, 5).Select(Function(j) CDbl(YukaSyuturyokuData1(1, j))))
+        Assert.Equal("(8,0)(12,0)(8,3)", YukaSyuturyokuData1(3, 1))
+        ' centre of gravity: (48 x 4 + 6 x 9.333) / 54 m, balcony left out
+        Assert.Equal(Fix((48 * 4000.0 + 6 * 28000 / 3) / 54), CDbl(JusinX(1)), 0)
+        Assert.Equal({0, 12000, 0, 6000}, {MaxWidthX1(1), MaxWidthX2(1), MaxWidthY1(1), MaxWidthY2(1)}.Select(Function(v) CInt(v)))
+        Assert.True(YukaMensekiSanteiCHK)
+    End Sub
+
+    <Fact>
+    Public Sub KabeRyoSantei_EccentricityFollowsTheWeakSide_RatiosAboveFiveCountAsFive()
+        Plan()
+        Routine("YukaMensekiSantei")
+        Routine("KabeRyoSantei")
+        ' Y walls: 1200 cm at x=0, 600 at x=8000: rigidity centre 600 x 8000 / 1800 = 2666; centre of gravity 4000
+        Assert.Equal(3000, CInt(GosinY(1)))
+        Assert.Equal(2666, CInt(GosinX(1)))
+        ' torsion 2 x 1600 x 3000^2 + 1200 x 2666^2 + 600 x 5334^2 = 54.4e9; radius sqrt(54.4e9 / 1800) = 5497
+        Assert.Equal(54400000000.0, CDbl(SumKabeNejiriX(1) + SumKabeNejiriY(1)))
+        Assert.Equal(5497.0F, DanryokuHankeiY(1))
+        Assert.Equal(0.0, CDbl(HensinRituX(1)))
+        Assert.Equal(0.242, CDbl(HensinRituY(1)))
+        Assert.Equal(1000.0, CDbl(HituyoKabeRyoX(1)))
+        Assert.Equal(528.0, CDbl(HituyoKabeRyoY(1)))
+        Assert.True(KabeRyoSanteiCHK)
+
+        ' a ratio of 7 counts as 5 in the check: 1200 + 5 x 600 = 4200
+        Plan(7)
+        Routine("KabeRyoSantei")
+        Assert.Equal(4200.0, CDbl(SumKabeRyoY1(1)))
+        Assert.Equal(7.0, CDbl(KabeSyuturyokuData1Y(2, 11)))
+    End Sub
+
+    <Fact>
+    Public Sub KabeRyoSantei_DiagonalWallCountsInBothDirections_UpperStoreyApart()
+        Plan()
+        ' a 2F diagonal wall 3 m x 4 m (5 m long), ratio 1: X share 5000 x 0.36 = 1800 mm, Y share 3200 mm
+        Gyo(4, 0, 0, 3000, 4000, 0, 2, 0, 2, 1.0)
+        Routine("KabeRyoSantei")
+        Assert.Equal(180.0, CDbl(SumKabeRyoX1(2)))
+        Assert.Equal(320.0, CDbl(SumKabeRyoY1(2)))
+        Assert.Equal(2000.0, CDbl(KabeSyuturyokuData2X(1, 0)))
+        Assert.Equal(3200.0, CDbl(SumKabeRyoX1(1)))
+    End Sub
+
+    <Fact>
+    Public Sub JusokuKAIBETUMenseki_SidePartsCutTheFloorsAndTakeTheWallsInside()
+        Plan()
+        ' a wall inside the plan (x = 4000) lies in no side part; a triangle 8..12 m x 0..3 m reaches into the right one
+        Gyo(4, 4000, 0, 4000, 6000, 0, 2, 0, 1, 2.0)
+        Gyo(5, 8000, 0, 12000, 0, "", 1, 7, 1, 1, 8)
+        Gyo(5, 12000, 0, 8000, 3000, "", 1, 7, 1, 1, 8)
+        Gyo(5, 8000, 3000, 8000, 0, "", 1, 7, 1, 1, 8)
+        Routine("YukaMensekiSantei")
+        Routine("KabeRyoSantei")
+        Routine("JusokuKAIBETUMenseki")
+        ' building 0..12 m x 0..6 m: left part x <= 3000 is 3 x 6 = 18 m2; right part x >= 9000 holds the triangle's tip, 3 x 2.25 / 2 = 3.375 m2
+        ' lower part y <= 1500: 8 x 1.5 + the triangle's 4 x (1.5 - 1.5^2 / 6) = 16.5 m2
+        Assert.Equal({18.0, 3.37, 16.5, 12.0}, Enumerable.Range(0, 4).Select(Function(s) CDbl(MaxTakakuMenseki(1, s))))
+        Assert.Equal(1200.0, CDbl(SumKabe1P4Y(1, 0)))
+        Assert.Equal(0.0, CDbl(SumKabe1P4Y(1, 1)))
+        Assert.Equal(198.0, CDbl(HituyoKabe1P4Y(1, 0)))
+        Assert.Equal(Fix(1200 / 198.0 * 100) / 100, CDbl(JusokuRituY(1, 0)))
+        Assert.Equal({0.0, 2.0}, {CDbl(KabeJusokuData1LY(1, 0)), CDbl(KabeJusokuData1LY(1, 1))})
+        Assert.Equal(0.0, CDbl(KabeJusokuData1LY(2, 1)))
+    End Sub
+
+    <Fact>
+    Public Sub JusokuKAIBETUMenseki_EachSidePartTakesTheFactorOfTheStoreysAboveIt()
+        Plan()
+        Main.Radio２階建.Checked = True
+        Gaiyo()
+        ' a 2F room over the left half (x 0..4000)
+        Kaku4Count = 2
+        Dim p = {0, 0, 4000, 0, 4000, 6000, 0, 6000}
+        For k = 0 To 3
+            Gyo(2, p(2 * k), p(2 * k + 1), p((2 * k + 2) Mod 8), p((2 * k + 3) Mod 8), "洋室", 1, 7, 2, 2, 8)
+        Next
+        OmomiChk = False
+        Routine("YukaMensekiSantei")
+        ' the 1F centre of gravity takes the 2F floor above it: (48 x 4 + 24 x 2) / 72 m; 2F its own
+        Assert.Equal({3333, 3000, 2000}, {JusinX(1), JusinY(1), JusinX(2)}.Select(Function(v) CInt(v)))
+        Routine("KabeRyoSantei")
+        Routine("JusokuKAIBETUMenseki")
+        ' 1F left part lies under 2F: 12 m2 x 29 (1F of two storeys); 1F right part has nothing above: 12 x 11 (one storey)
+        Assert.Equal(348.0, CDbl(HituyoKabe1P4Y(1, 0)))
+        Assert.Equal(132.0, CDbl(HituyoKabe1P4Y(1, 1)))
+        ' 2F side parts: 1 m x 6 m = 6 m2 x 15 (2F of two storeys)
+        Assert.Equal(90.0, CDbl(HituyoKabe1P4Y(2, 0)))
+    End Sub
+
+    <Fact>
+    Public Sub JusokuKaitenKoyauraMenseki_AtticsByDimensionCountInTheSidePartsByHeight()
+        Plan()
+        ' a 1F attic given by dimensions (column 11), 2 m x 2 m in the corner, h = 4.2 m: counts twice its area
+        Kaku4Count = 2
+        Dim p = {0, 0, 2000, 0, 2000, 2000, 0, 2000}
+        For k = 0 To 3
+            Gyo(10, p(2 * k), p(2 * k + 1), p((2 * k + 2) Mod 8), p((2 * k + 3) Mod 8), 4.2, 1, 2, 1, 2, 8, 1)
+        Next
+        Routine("YukaMensekiSantei")
+        Routine("JusokuKoyauraMenseki")
+        ' left part x <= 2000: 4 m2 x 2; lower part y <= 1500: 3 m2 x 2; nothing in the right part
+        Assert.Equal({8.0, 0, 6.0, 0}, Enumerable.Range(0, 4).Select(Function(s) CDbl(JusikuKoyaMenseki(1, s))))
+        Routine("JusokuKAIBETUMenseki")
+        Assert.Equal(12 + 8.0, CDbl(MaxTakakuMenseki(1, 0)))
+    End Sub
+
+    <Fact>
+    Public Sub HeyaHyoji_FillsTheRoomsOfTheShownStoreyOnTheRedraw()
+        Plan()
+        WorkSentakuSyile = 0
+        Main.床入力時塗床表示ToolStripMenuItem.Checked = True
+        Routine("GamenSaihyoji")
+        Dim b = DirectCast(Main.main_bord.Image, Bitmap)
+        Dim Px = Function(x As Double, y As Double) b.GetPixel(CInt(b.Width / 2 + b.Width * GentenX + x * scaleFactor), CInt(b.Height / 2 + b.Height * GentenY - y * scaleFactor)).ToArgb()
+        Assert.Equal(Color.FromArgb(245, 255, 255).ToArgb(), Px(1000, 1000))
+        Assert.NotEqual(Color.FromArgb(245, 255, 255).ToArgb(), Px(-1000, 1000))
+        ' the room is on 1F: the 2F view leaves it out
+        Kaisu = 2
+        Routine("GamenSaihyoji")
+        b = DirectCast(Main.main_bord.Image, Bitmap)
+        Assert.NotEqual(Color.FromArgb(245, 255, 255).ToArgb(), Px(1000, 1000))
+        Kaisu = 1
+    End Sub
+
+    <Fact>
+    Public Sub Seino_TorisinChk_MarksTheGridLinesOfTheStoreyThatCarryWalls()
+        Plan()
+        ' grid lines x = 0 (1F, a wall on it), x = 4000 (1F, none), x = 0 (2F only)
+        SinCount = 3
+        For Each r In {({1, 1, 0, 1}), ({2, 1, 4000, 1}), ({3, 1, 0, 2})}
+            SinData(r(0), 0) = r(1) : SinData(r(0), 1) = r(2) : SinData(r(0), 8) = r(3) : SinData(r(0), 7) = 0
+        Next
+        TairyokuKabekaisu = 1
+        Routine("Seino_TorisinChk")
+        Assert.Equal({2, 9, 0}, {SinData(1, 7), SinData(2, 7), SinData(3, 7)}.Select(Function(v) CInt(v)))
+    End Sub
+
+    ' A drag on the board from (x1, y1) to (x3, y3) in plan coordinates, then the area search.
+    Private Function Nazori(ByVal x1 As Double, ByVal y1 As Double, ByVal x3 As Double, ByVal y3 As Double, ByVal name As String) As Integer
+        Dim v = {x1, y1, x3, y3}
+        For Each f In {"PX1", "PY1", "PX3", "PY3"}
+            Main.GetType().GetField(f, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(Main, v(Array.IndexOf({"PX1", "PY1", "PX3", "PY3"}, f)))
+        Next
+        Routine(name)
+        Return CInt(Main.GetType().GetField("ItijiDataCount", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(Main))
+    End Function
+
+    <Fact>
+    Public Sub EriaKotenSerch_CrossingDragAlsoTakesTheWallsItCuts()
+        Plan()
+        WorkSentakuSyile = 1 : WorkStyle = 2
+        DrawstyleChk = True
+        ' crossing drag around the left wall: the bottom and top walls it cuts come too; the right wall stays
+        Assert.Equal(3, Nazori(-500, -500, 1000, 6500, "EriaSerch"))
+        Assert.Equal(1, Enumerable.Range(1, LineCount).Count(Function(i) CadData(i, 0) = 4))
+    End Sub
+
+    <Fact>
+    Public Sub EriaSerch2_ColumnAreaDeleteTakesTheColumnKindsInside()
+        Plan()
+        WorkSentakuSyile = 3 : WorkStyle = 2
+        Gyo(6, 1000, 1000, 1000, 1000, 0, 0, 0, 1)
+        Gyo(8, 2000, 1000, 2000, 1000, 0, 0, 0, 2)
+        Gyo(9, 5000, 1000, 5000, 1000, 0, 0, 0, 1)
+        ' a drag over x 500..3000: the 1F column and the through column (on any storey), not the one at x 5000
+        Assert.Equal(2, Nazori(500, 500, 3000, 1500, "EriaSerch2"))
+        Assert.Equal(1, Enumerable.Range(1, LineCount).Count(Function(i) CadData(i, 0) = 9))
+    End Sub
+
+    <Fact>
+    Public Sub DesignOutline_HeavyRoofAndTwoStoreysRaiseTheSeismicRequirement()
+        Plan()
+        Routine("YukaMensekiSantei")
+        Assert.Equal(528.0, CDbl(JisinjiKabeRyo(1)))
+        Main.Radio重い屋根建物.Checked = True
+        Gaiyo()
+        Routine("YukaMensekiSantei")
+        ' heavy roof, one storey: 15 cm/m2
+        Assert.Equal(720.0, CDbl(JisinjiKabeRyo(1)))
+        Main.Radio軽い屋根建物.Checked = True
+        Main.Radio２階建.Checked = True
+        Gaiyo()
+        Routine("YukaMensekiSantei")
+        ' light roof, 1F of two storeys: 29 cm/m2
+        Assert.Equal(1392.0, CDbl(JisinjiKabeRyo(1)))
+    End Sub
+
+End Class
