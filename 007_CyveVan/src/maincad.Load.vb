@@ -11,7 +11,6 @@ Partial Public Class maincad
 
         VERSION = "1.01"
         VERSIONSUB = ""
-        Me.Text = "壁Ｃｈｅｃｋ５ ver" & VERSION
         KihonFolder = My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\壁Check5"
         If System.IO.Directory.Exists(KihonFolder) = False Then
             System.IO.Directory.CreateDirectory(KihonFolder)
@@ -51,6 +50,10 @@ Partial Public Class maincad
             地耐力環境設定ファイル()
         End If
         Call 読込記録読込()
+        '新しい図面の状態で始める（各Ｃｈｅｃｋ５の Load の FileSinki と同じ）。初めの表示倍率は 新規作成操作 と同じ
+        FileNew()
+        scaleFactor = HyojunBairitu * 0.005 + 0.023
+        Me.Text = "壁Ｃｈｅｃｋ５ ver" & VERSION
         室名一覧ファイル１()
         室名リストの再読込ToolStripMenuItem_Click(Nothing, Nothing)
 
