@@ -19,7 +19,7 @@ Partial Public Class SankozuSansyo
     ''' panel state back to the main window, and restores the auto-save timer before the main window
     ''' repaints.
     ''' </summary>
-    Private Sub SankozuSansyo_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub SankozuSansyo_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
         Dim TempSiyouKasyo As String = ""
 
@@ -84,7 +84,7 @@ Partial Public Class SankozuSansyo
     End Sub
 
     '重量入力時のみサイズ変更可とする
-    Private Sub SankozuSansyo_Resize(sender As Object, e As System.EventArgs)
+    Private Sub SankozuSansyo_Resize(sender As Object, e As System.EventArgs) Handles Me.Resize
         ' Mode 100 enforces a minimum size of 785 x 290. Other modes accept any size here.
         If Sankozu = 100 Then
             If Me.Width < 785 Then
@@ -179,7 +179,7 @@ Partial Public Class SankozuSansyo
 
     End Sub
 
-    Private Sub Radio一般計算_CheckedChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub Radio一般計算_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles Radio一般計算.CheckedChanged, Radio性能表示計算.CheckedChanged
 
         Radio一般計算.FlatStyle = FlatStyle.Standard
         Radio性能表示計算.FlatStyle = FlatStyle.Standard

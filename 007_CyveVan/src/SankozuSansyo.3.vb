@@ -20,7 +20,7 @@ Partial Public Class SankozuSansyo
     Friend WithEvents ListBox2 As System.Windows.Forms.ListBox
 
 
-    Private Sub Radio１階_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub Radio１階_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles Radio１階.CheckedChanged, Radio２階.CheckedChanged, Radio３階.CheckedChanged
 
         Radio１階.FlatStyle = System.Windows.Forms.FlatStyle.Standard
         Radio２階.FlatStyle = System.Windows.Forms.FlatStyle.Standard
@@ -137,7 +137,7 @@ Partial Public Class SankozuSansyo
 
     End Sub
 
-    Private Sub Button設定_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button設定_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button設定.Click, Button戻る.Click
 
         Dim i, j As Integer
         Dim tempName, tempData, tempAite As String

@@ -122,7 +122,7 @@ Partial Public Class SankozuSansyo
         End If
     End Sub
 
-    Private Sub ListView1_ColumnWidthChanging(sender As Object, e As ColumnWidthChangingEventArgs)
+    Private Sub ListView1_ColumnWidthChanging(sender As Object, e As ColumnWidthChangingEventArgs) Handles ListView1.ColumnWidthChanging
 
         ' Cancels the resize by keeping the current width, so the columns stay fixed.
         e.NewWidth = ListView1.Columns(e.ColumnIndex).Width
@@ -146,8 +146,8 @@ Partial Public Class SankozuSansyo
             j = ListView3.SelectedIndices(i).ToString
         Next i
 
-        ' Rows 0-19 map to specs 1-20 and take their value from subitem 3. Rows 40-44 map to 22-26
-        ' and take it from subitem 2. Any other row, including 20 and 39, gives 0.
+        ' Rows 0-19 map to specs 1-20 and rows 40-44 to 22-26; both take their value from subitem 3.
+        ' Any other row, including 20 and 39, gives 0.
         If j < 20 Then
             SuiheiyukaNo = j + 1
             SuiheiyukaNo2 = Val(ListView3.Items(j).SubItems(3).Text)
@@ -157,7 +157,7 @@ Partial Public Class SankozuSansyo
         ElseIf j > 39 And j < 45 Then
             ' For example, row 40 gives spec 22, which the label shows as "41".
             SuiheiyukaNo = j - 18
-            SuiheiyukaNo2 = Val(ListView3.Items(j).SubItems(2).Text)
+            SuiheiyukaNo2 = Val(ListView3.Items(j).SubItems(3).Text)
         Else
             SuiheiyukaNo = 0
             SuiheiyukaNo2 = 0

@@ -6,7 +6,7 @@ Partial Public Class SankozuSansyo
     ''' 11, 30 or 100) to choose which panels are visible, size the form and fill them. It ends by
     ''' setting SankoFormChk in every mode.
     ''' </summary>
-    Private Sub SankozuSansyo_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub SankozuSansyo_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         ' Turns off the main form's Timer2 while this dialog loads. Nothing in this handler turns
         ' it back on.
         maincad.Timer2.Enabled = False
@@ -143,7 +143,7 @@ Partial Public Class SankozuSansyo
                 If WorkSentakuSyile >= 8 And WorkSentakuSyile <= 11 Then
                     Radio性能表示計算.Checked = True
                 Else
-                    Radio一般計算.Enabled = True
+                    Radio一般計算.Checked = True
                 End If
             End If
 

@@ -463,10 +463,10 @@ Public Class zokuseihensyu1
                             SinData(WWorkLine, 3) = Val(Text通り芯座標.Text)
                             TorisinHenNO = WWorkLine
                             Ippan_TorisinChk()
-                            ' Column 7 becomes 2 or 9 depending on whether Ippan_TorisinChk leaves
-                            ' TorisinHenNO at 200, so TorisinHenNO must be set to WWorkLine just
+                            ' Column 7 becomes 2 or 9 depending on whether Ippan_TorisinChk sets
+                            ' TorisinHenNO to 1000, so TorisinHenNO must be set to WWorkLine just
                             ' before the call.
-                            If TorisinHenNO = 200 Then
+                            If TorisinHenNO = 1000 Then
                                 SinData(WWorkLine, 7) = 2
                             Else
                                 SinData(WWorkLine, 7) = 9
@@ -481,7 +481,7 @@ Public Class zokuseihensyu1
                             SinData(WWorkLine, 4) = Val(Text通り芯座標.Text)
                             TorisinHenNO = WWorkLine
                             Ippan_TorisinChk()
-                            If TorisinHenNO = 200 Then
+                            If TorisinHenNO = 1000 Then
                                 SinData(WWorkLine, 7) = 2
                             Else
                                 SinData(WWorkLine, 7) = 9

@@ -3,7 +3,7 @@ Imports Microsoft.Win32
 Partial Public Class keisan_kekka
     Inherits System.Windows.Forms.Form
 
-    Private TempPath As String
+    Private TempPath As String = System.IO.Path.GetTempPath()
     Private fileNO As Integer
     Private WWW As String
     Private JisinKentoCHK(3) As String

@@ -1,0 +1,127 @@
+Imports System.Reflection
+Imports CyveVan
+Imports CyveVan.Module1
+
+Public Class OtherFormsTests
+
+    Private Main As maincad = Cad.Shown()
+
+    Private Shared Sub Raise(ByVal c As Control, ByVal name As String, ByVal e As EventArgs)
+        c.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, {e})
+    End Sub
+
+    <Fact>
+    Public Sub SankozuSansyo_FloorRatingList_CustomRowTakesItsRating_KeepsMinimumSize()
+        For i = 0 To 4
+            TokuYukaSiyo(i, 0) = "" : TokuYukaSiyo(i, 1) = ""
+        Next
+        TokuYukaSiyo(0, 0) = "特殊床"
+        TokuYukaSiyo(0, 1) = "1.5"
+        Main.床剛性一覧表ToolStripMenuItem.PerformClick()
+        Application.DoEvents()
+        Dim s = CyveVan.My.MyProject.Forms.SankozuSansyo
+        Assert.Equal("水平構面床倍率一覧", s.Text)
+        Assert.True(SankoFormChk)
+        s.ListView3.Items(40).Selected = True
+        Assert.Equal(22, SuiheiyukaNo)
+        Assert.Equal(1.5, SuiheiyukaNo2)
+        Assert.Equal("1.50", s.Label12.Text)
+        s.Width = 500
+        Assert.Equal(785, s.Width)
+        s.Close()
+        Assert.False(SankoFormChk)
+    End Sub
+
+    <Fact>
+    Public Sub SankozuSansyo_CentreDistances_OpenInGeneralMode_SwitchToPerformance_ColumnsStayFixed()
+        Kaisu = 1
+        MaxWidthX1(1) = 0 : MaxWidthX2(1) = 9100
+        JusinX(1) = 4550 : GosinX(1) = 4000 : Seino_GosinX(1) = 3000
+        Sankozu = 1 : SetugoKekkaHyoji = 2
+        Dim s = CyveVan.My.MyProject.Forms.SankozuSansyo
+        s.Show()
+        Assert.True(s.Radio一般計算.Checked)
+        Assert.Equal(4, s.ListView1.Items.Count)
+        Assert.Equal("550", s.Label重剛心差Ｘ方向.Text)
+        s.Radio性能表示計算.Checked = True
+        Assert.Equal("1,550", s.Label重剛心差Ｘ方向.Text)
+        Dim e = New ColumnWidthChangingEventArgs(2, 200)
+        Raise(s.ListView1, "OnColumnWidthChanging", e)
+        Assert.True(e.Cancel)
+        Assert.Equal(80, e.NewWidth)
+        s.Close()
+        Assert.True(Main.main_bord.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub SankozuSansyo_WallLayout_FloorRadioShowsThatFloorsRatio()
+        Kaisu = 1
+        Main.耐力壁配置確認ToolStripMenuItem.PerformClick()
+        Dim s = CyveVan.My.MyProject.Forms.SankozuSansyo
+        Assert.Equal("----", s.LabelＸ直下率.Text)
+        TyokaKabeRituX(1) = 0.55
+        s.Radio２階.Checked = True
+        Assert.Equal("0.55", s.LabelＸ直下率.Text)
+        Assert.Equal("○", s.LabelＸ直下率判定.Text)
+        Assert.Equal(FlatStyle.Popup, s.Radio２階.FlatStyle)
+        s.Close()
+    End Sub
+
+    <Fact>
+    Public Sub SankozuSansyo_AxisNames_SetAppliesAndBackLeavesThem()
+        SinCount = 2
+        SinData(1, 0) = 1 : SinData(1, 1) = 0 : SinData(1, 9) = "1" : SinData(1, 18) = ""
+        SinData(2, 0) = 2 : SinData(2, 2) = 0 : SinData(2, 9) = "1" : SinData(2, 18) = ""
+        Main.通芯任意一括ToolStripMenuItem.PerformClick()
+        Dim s = CyveVan.My.MyProject.Forms.SankozuSansyo
+        s.DataGridView任意Ｘ.Rows(0).Cells(1).Value = "い"
+        s.Button戻る.PerformClick()
+        Assert.False(s.Visible)
+        Assert.Equal("", SinData(1, 18))
+
+        Main.通芯任意一括ToolStripMenuItem.PerformClick()
+        s = CyveVan.My.MyProject.Forms.SankozuSansyo
+        s.DataGridView任意Ｘ.Rows(0).Cells(1).Value = "い"
+        s.DataGridView任意Ｙ.Rows(0).Cells(1).Value = "ろ"
+        s.Button設定.PerformClick()
+        Assert.False(s.Visible)
+        Assert.Equal("い", SinData(1, 18))
+        Assert.Equal("ろ", SinData(2, 18))
+        Assert.True(Main.任意軸名ToolStripMenuItem.Checked)
+    End Sub
+
+    <Fact>
+    Public Sub BearingWallLineEdit_AxisOnAGridLineStaysPrintable()
+        Kaisu = 1 : WWorkLine = 1 : FromZokuseiHensyu1 = 2 : GaisyuSinChk = False
+        SinData(1, 0) = 1 : SinData(1, 1) = 910 : SinData(1, 3) = 910 : SinData(1, 9) = 1 : SinData(1, 5) = 0
+        MaxWidthY2(1) = 9100
+        LineCount = 1
+        CadData(1, 0) = 4 : CadData(1, 1) = 910 : CadData(1, 3) = 910
+        Dim z = CyveVan.My.MyProject.Forms.zokuseihensyu1
+        z.Show()
+        z.Text通り芯座標.Text = "910"
+        z.Text耐力壁通.Text = "2"
+        z.Text耐力壁奥行長.Text = "1000"
+        z.Text耐力壁起座標.Text = "0"
+        z.ButtonＯＫ.PerformClick()
+        Assert.False(z.Visible)
+        Assert.Equal(2, CInt(SinData(1, 7)))
+    End Sub
+
+    <Fact>
+    Public Sub SetugoKekka_PictureDragsWithTheLeftButton()
+        Main.耐力壁仕様一覧ToolStripMenuItem.PerformClick()
+        Dim k = CyveVan.My.MyProject.Forms.SetugoKekka
+        k.PictureBox1.Location = New Point(0, 0)
+        k.PictureBox1.Height = k.Panel1.Height + 300
+        Raise(k.PictureBox1, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 10, 200, 0))
+        Raise(k.PictureBox1, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, 10, 100, 0))
+        Dim top = k.PictureBox1.Top
+        Assert.True(top < 0)
+        Raise(k.PictureBox1, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 10, 100, 0))
+        Raise(k.PictureBox1, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, 10, 0, 0))
+        Assert.Equal(top, k.PictureBox1.Top)
+        k.Close()
+    End Sub
+
+End Class
