@@ -37,7 +37,7 @@ Public Class OtherFormsTests
         Kaisu = 1
         MaxWidthX1(1) = 0 : MaxWidthX2(1) = 9100
         JusinX(1) = 4550 : GosinX(1) = 4000 : Seino_GosinX(1) = 3000
-        Sankozu = 1 : SetugoKekkaHyoji = 2
+        Sankozu = 1 : SetugoKekkaHyoji = 2 : WorkSentakuSyile = 1
         Dim s = CyveVan.My.MyProject.Forms.SankozuSansyo
         s.Show()
         Assert.True(s.Radio一般計算.Checked)

@@ -1,0 +1,145 @@
+Imports System.Reflection
+Imports CyveVan
+Imports CyveVan.Module1
+
+Public Class ZokuseihensyuTests
+
+    Private Main As maincad = Cad.Shown()
+
+    ' The editor as 属性編集 opens it, filled by one tick of its Timer1 as on screen (numeric entry, 35, stops the timer).
+    Private Function Open(ByVal syile As Integer, Optional ByVal style As Integer = 6) As zokuseihensyu
+        WorkSentakuSyile = syile : WorkStyle = style : SentakuZumiChk = True : ZokuseiHensyuChk = 0
+        scaleFactor = 0.048     ' the main board's first redraw sets it
+        Dim z = CyveVan.My.MyProject.Forms.zokuseihensyu
+        z.Show()
+        Application.DoEvents()
+        If style <> 35 Then Dialogs.CallRoutine(z, "Timer1_Tick", z, EventArgs.Empty)
+        Return z
+    End Function
+
+    ' Whole CadData rows of one type, as the program stores them, on the floors given.
+    Private Sub Lines(ByVal type As Integer, ByVal ParamArray kai() As Integer)
+        LineCount = kai.Length : WWorkLine = 1 : Kaisu = 1
+        For i = 1 To kai.Length
+            For j = 0 To 15
+                CadData(i, j) = 0
+            Next
+            CadData(i, 0) = type : CadData(i, 8) = kai(i - 1)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub BraceBeam_ShowsItsKind_RadioPicksAnother_SetWritesItBack_EndCloses()
+        Lines(12, 1, 1)
+        Dim z = Open(11)
+        Assert.True(z.Radio火打金１.Checked)
+        z.Radio火打木２.Checked = True
+        Assert.StartsWith("梁背 150 以上", z.Label情報.Text)
+        Assert.Equal(Color.FromArgb(192, 255, 255).ToArgb(), z.Radio火打木２.BackColor.ToArgb())
+        Assert.Equal(SystemColors.Control.ToArgb(), z.Radio火打金１.BackColor.ToArgb())
+        z.Button設定.PerformClick()
+        Assert.Equal(4, CInt(CadData(1, 9)))
+        Assert.Equal(0, CInt(CadData(2, 9)))
+        z.Button終了.PerformClick()
+        Assert.False(z.Visible)
+        Assert.False(ZokuseiHensyuFormChk)
+    End Sub
+
+    <Fact>
+    Public Sub BatchBraceConversion_ChangesEveryBeamOfThisFloor()
+        Lines(12, 1, 1, 2)
+        WorkSentakuSyile = 11 : WorkStyle = 6
+        Main.火打一括変換ToolStripMenuItem.PerformClick()
+        Dim z = CyveVan.My.MyProject.Forms.zokuseihensyu
+        Assert.Equal("火打属性一括変換", z.Text)
+        z.Radio火打木３.Checked = True
+        z.Button設定.PerformClick()
+        Assert.Equal({5, 5, 0}, {CInt(CadData(1, 9)), CInt(CadData(2, 9)), CInt(CadData(3, 9))})
+        z.Button終了.PerformClick()
+        Assert.True(Main.main_bord.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub PerformanceWall_SetWritesBothKinds()
+        Lines(1, 1)
+        CadData(1, 9) = 1 : CadData(1, 10) = 1
+        Dim z = Open(9)
+        Assert.True(z.RadioButton準壁1.Checked)
+        z.RadioButton準壁3.Checked = True
+        z.Radio性能壁腰大.Checked = True
+        z.Button設定.PerformClick()
+        Assert.Equal(3, CInt(CadData(1, 10)))
+        Assert.Equal(3, CInt(CadData(1, 9)))
+        z.Close()
+    End Sub
+
+    <Fact>
+    Public Sub AxisName_SetWritesTheFreeName()
+        LineCount = 0 : SinCount = 1 : SinWorkLine = 1
+        For j = 0 To 29
+            SinData(1, j) = 0
+        Next
+        SinData(1, 0) = 1 : SinData(1, 9) = "1" : SinData(1, 18) = ""
+        ToriSinHen = "True"
+        Dim z = Open(2)
+        z.Text任意軸名.Text = "い"
+        z.Button設定.PerformClick()
+        Assert.Equal("い", SinData(1, 18))
+        z.Close()
+    End Sub
+
+    <Fact>
+    Public Sub NumericEntry_BasePointRadioAndRotationSetTheCorners()
+        LineCount = 0 : WWorkLine = 0
+        Dim z = Open(1, 35)
+        z.Radio基準ＬＭ.Checked = True
+        Assert.Equal(3, CInt(Kijunten))
+        z.CheckBox1.Checked = True
+        z.TextＸ座標基準.Text = "1000"
+        z.TextＸ方向長.Text = "2000"
+        z.Text回転角度.Text = "0"
+        z.Button設定.PerformClick()
+        Dim x = SutiNyurokuZahyo(1, 0), y = SutiNyurokuZahyo(1, 1)
+        Assert.NotEqual(0.0, CDbl(x))
+        z.Text回転角度.Text = "30"
+        z.Button設定.PerformClick()
+        Assert.Equal(30, CInt(SutiNyurokuData(17)))
+        Assert.Equal(1, CInt(SutiNyurokuData(20)))
+        Assert.Equal(2000, CInt(SutiNyurokuData(3)))
+        Dim c = Math.Cos(Math.PI / 6), sn = Math.Sin(Math.PI / 6)
+        Assert.Equal(Math.Round(x * c - y * sn, 1), Math.Round(CDbl(SutiNyurokuZahyo(1, 0)), 1))
+        Assert.Equal(Math.Round(x * sn + y * c, 1), Math.Round(CDbl(SutiNyurokuZahyo(1, 1)), 1))
+        z.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Calculator_OpensBesideInSumMode_FollowsTheEditor()
+        Lines(12, 1)
+        Dim z = Open(4)
+        z.Button計算.PerformClick()
+        Dim c = CyveVan.My.MyProject.Forms.zokuseihensyu1
+        Assert.True(c.Visible)
+        Assert.Equal(3, CInt(FromZokuseiHensyu1))
+        Assert.True(c.Group計算.Visible)
+        z.Left += 40
+        Assert.Equal(z.Left + z.Width + 10, c.Left)
+        c.Close()
+        z.Close()
+    End Sub
+
+    <Fact>
+    Public Sub SelectAllOnEntry_OnlyWithTheMenuOn()
+        Lines(12, 1)
+        Dim z = Open(4)
+        Dim enter = GetType(Control).GetMethod("OnEnter", BindingFlags.Instance Or BindingFlags.NonPublic)
+        For Each chk In {False, True}
+            TextSentakuChk = chk
+            z.TextＸ方向長.Text = "1820"
+            z.TextＸ方向長.SelectionLength = 0
+            enter.Invoke(z.TextＸ方向長, {EventArgs.Empty})
+            Assert.Equal(If(chk, 4, 0), z.TextＸ方向長.SelectionLength)
+        Next
+        z.Close()
+    End Sub
+
+End Class
