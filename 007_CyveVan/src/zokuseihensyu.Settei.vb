@@ -2,7 +2,7 @@ Partial Public Class zokuseihensyu
 
     '設定：編集した属性を選択中の要素へ書き戻す（Timer1 が CadData・SinData から表示した対応の逆）
     Private Sub Button設定_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button設定.Click
-        Dim n As Integer
+        Dim n, syu As Integer
 
         If ZokuseiHensyuChk = 1 Then                                '火打一括変換
             Call HiutihariHenkan()
@@ -24,6 +24,35 @@ Partial Public Class zokuseihensyu
             End If
         ElseIf WorkSentakuSyile = 2 And WorkStyle = 6 Then         '任意軸名
             If SinWorkLine > 0 Then SinData(SinWorkLine, 18) = Text任意軸名.Text
+        ElseIf (WorkSentakuSyile = 0 Or WorkSentakuSyile = 6 Or WorkSentakuSyile = 10) And SentakuKaku4Count > 0 Then
+            '床・小屋裏・用途：選択した四角形の各行（選択時に Situmei 等へ読んだ列）へ戻す
+            If WorkSentakuSyile = 0 Then
+                syu = 2
+                Situmei = Combo部屋名.Text
+                SitumeiHyoji = If(Check部屋名非表示.Checked, 1, 0)
+                YukaZokuSei = If(Radio面積考慮有重心考慮無.Checked, 1, If(Radio面積重心考慮無.Checked, 2, 0))
+            ElseIf WorkSentakuSyile = 6 Then
+                syu = 10
+                KoyaTakasa = Val(Text物置高.Text) / 1000
+                TaiyoPanel = If(Radio小屋太陽２.Checked, 1, 0)
+            Else
+                syu = 21
+                Situmei = If(Radio用途バルコニー.Checked, "1", "0")
+            End If
+            For n = 1 To LineCount
+                If CadData(n, 9) = SentakuKaku4Count And CadData(n, 0) = syu And CadData(n, 8) = Kaisu And CadData(n, 11) = 0 Then
+                    If WorkSentakuSyile = 6 Then
+                        CadData(n, 5) = KoyaTakasa
+                        CadData(n, 15) = TaiyoPanel
+                    Else
+                        CadData(n, 5) = Situmei
+                        If WorkSentakuSyile = 0 Then
+                            CadData(n, 14) = SitumeiHyoji
+                            CadData(n, 15) = YukaZokuSei
+                        End If
+                    End If
+                End If
+            Next
         ElseIf WWorkLine <> 0 Then
             If WorkSentakuSyile = 1 And CadData(WWorkLine, 0) = 4 Then      '壁倍率
                 n = ChkTag(RadioButton壁05, RadioButton壁10, RadioButton壁15, RadioButton壁20, RadioButton壁25, _

@@ -60,6 +60,26 @@ Public Class ZokuseihensyuTests
     End Sub
 
     <Fact>
+    Public Sub Floor_RoomNameAndAttributes_GoToEveryLineOfTheChosenArea()
+        Lines(2, 1, 1, 1, 1, 2)
+        For i = 1 To 5
+            CadData(i, 9) = 1 : CadData(i, 5) = "和室"
+        Next
+        SentakuKaku4Count = 1 : SentakuKaku3Count = 0 : Situmei = "和室" : SitumeiHyoji = 0 : YukaZokuSei = 0
+        WWxx1 = 0 : WWxx2 = 3640 : WWyy1 = 0 : WWyy2 = 3640
+        Dim z = Open(0)
+        Assert.Equal("和室", z.Combo部屋名.Text)
+        Assert.True(z.Radio面積重心考慮有.Checked)
+        z.Combo部屋名.Text = "洋室"
+        z.Check部屋名非表示.Checked = True
+        z.Radio面積重心考慮無.Checked = True
+        z.Button設定.PerformClick()
+        Assert.Equal({"洋室", "1", "2"}, {CStr(CadData(4, 5)), CStr(CadData(4, 14)), CStr(CadData(4, 15))})
+        Assert.Equal("和室", CStr(CadData(5, 5)))
+        z.Close()
+    End Sub
+
+    <Fact>
     Public Sub PerformanceWall_SetWritesBothKinds()
         Lines(1, 1)
         CadData(1, 9) = 1 : CadData(1, 10) = 1
