@@ -72,6 +72,11 @@ Partial Public Class zokuseihensyu
             ElseIf WorkSentakuSyile = 11 And CadData(WWorkLine, 0) = 12 Then '火打梁
                 n = ChkTag(Radio火打金１, Radio火打金２, Radio火打金３, Radio火打木１, Radio火打木２, Radio火打木３)
                 If n >= 0 Then CadData(WWorkLine, 9) = n
+            ElseIf WorkSentakuSyile = 11 And CadData(WWorkLine, 0) = 13 Then '水平構面の面材（Tag＋1）
+                n = ChkTag(Radio面材１, Radio面材２, Radio面材３, Radio面材４, Radio面材５, Radio面材６, Radio面材７, Radio面材８, Radio面材９, Radio面材１０, _
+                           Radio面材１１, Radio面材１２, Radio面材１３, Radio面材１４, Radio面材１５, Radio面材１６, Radio面材１７, Radio面材１８, Radio面材１９, _
+                           Radio面材２０, Radio面材０, Radio面材４１, Radio面材４２, Radio面材４３, Radio面材４４, Radio面材４５)
+                If n >= 0 Then CadData(WWorkLine, 10) = n + 1
             End If
         End If
 

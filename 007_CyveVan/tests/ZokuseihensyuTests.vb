@@ -46,6 +46,18 @@ Public Class ZokuseihensyuTests
     End Sub
 
     <Fact>
+    Public Sub Diaphragm_SetWritesTheChosenFloorPanel()
+        Lines(13, 1)
+        CadData(1, 10) = 1
+        Dim z = Open(11)
+        Assert.True(z.Radio面材１.Checked)
+        z.Radio面材０.Checked = True
+        z.Button設定.PerformClick()
+        Assert.Equal(21, CInt(CadData(1, 10)))
+        z.Close()
+    End Sub
+
+    <Fact>
     Public Sub BatchBraceConversion_ChangesEveryBeamOfThisFloor()
         Lines(12, 1, 1, 2)
         WorkSentakuSyile = 11 : WorkStyle = 6
