@@ -53,6 +53,18 @@ Partial Public Class zokuseihensyu
                     End If
                 End If
             Next
+        ElseIf WorkSentakuSyile = 8 And WWorkLine <> 0 Then                  '床区画（Timer1 が ◇ 区切りで読む列）
+            CadData(WWorkLine, 5) = Text区画名称.Text
+            CadData(WWorkLine, 10) = Val(Text区画面積.Text)
+            CadData(WWorkLine, 11) = Val(Text最短距離２.Text) & "◇" & Val(Text最短距離１.Text)
+            CadData(WWorkLine, 12) = Kugiri(Textゾーン１補正距離, Text合成ゾーン１種類, Text合成ゾーン１床倍, Text合成ゾーン１距離, Text合成ゾーン１床量, _
+                                            Text合成ゾーン３種類, Text合成ゾーン３床倍, Text合成ゾーン３距離, Text合成ゾーン３床量, _
+                                            Text合成ゾーン１３種類, Text合成ゾーン１３床倍, Text合成ゾーン１３距離)
+            CadData(WWorkLine, 13) = Kugiri(Textゾーン２補正距離, Text合成ゾーン２種類, Text合成ゾーン２床倍, Text合成ゾーン２距離, Text合成ゾーン２床量, _
+                                            Text合成ゾーン４種類, Text合成ゾーン４床倍, Text合成ゾーン４距離, Text合成ゾーン４床量, _
+                                            Text合成ゾーン２４種類, Text合成ゾーン２４床倍, Text合成ゾーン２４距離)
+            CadData(WWorkLine, 14) = Kugiri(Textゾーン１補正床倍, Textゾーン１補正種類)
+            CadData(WWorkLine, 15) = Kugiri(Textゾーン２補正床倍, Textゾーン２補正種類) & "◇" & If(CheckBox3.Checked, "1", "0")
         ElseIf WWorkLine <> 0 Then
             If WorkSentakuSyile = 1 And CadData(WWorkLine, 0) = 4 Then      '壁倍率
                 n = ChkTag(RadioButton壁05, RadioButton壁10, RadioButton壁15, RadioButton壁20, RadioButton壁25, _
@@ -83,6 +95,42 @@ Partial Public Class zokuseihensyu
         HozonCHK = True
         maincad.GamenSaihyoji()
     End Sub
+
+    '床区画の合成：ゾーン１と３を１３へ、２と４を２４へ、距離で重み付けした床倍率（Σ床倍×距離／Σ距離）にまとめる
+    Private Sub Button合成_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button合成.Click
+        Gosei(Text合成ゾーン１種類, Text合成ゾーン１床倍, Text合成ゾーン１距離, Text合成ゾーン３種類, Text合成ゾーン３床倍, Text合成ゾーン３距離, _
+              Text合成ゾーン１３種類, Text合成ゾーン１３床倍, Text合成ゾーン１３距離)
+        Gosei(Text合成ゾーン２種類, Text合成ゾーン２床倍, Text合成ゾーン２距離, Text合成ゾーン４種類, Text合成ゾーン４床倍, Text合成ゾーン４距離, _
+              Text合成ゾーン２４種類, Text合成ゾーン２４床倍, Text合成ゾーン２４距離)
+    End Sub
+
+    Private Sub Gosei(ByVal s1 As TextBox, ByVal b1 As TextBox, ByVal k1 As TextBox, ByVal s2 As TextBox, ByVal b2 As TextBox, ByVal k2 As TextBox, _
+                      ByVal s As TextBox, ByVal b As TextBox, ByVal k As TextBox)
+        Dim Kyori As Single = Val(k1.Text) + Val(k2.Text)
+        If Kyori = 0 Then Exit Sub
+        s.Text = If(s2.Text = "", s1.Text, s1.Text & "+" & s2.Text)
+        b.Text = Format((Val(b1.Text) * Val(k1.Text) + Val(b2.Text) * Val(k2.Text)) / Kyori, "0.00")
+        k.Text = Format(Kyori, "0.0")
+    End Sub
+
+    '転写：合成した１３・２４を、ゾーン１・２の補正へ写す
+    Private Sub Button転写_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button転写.Click
+        If Text合成ゾーン１３床倍.Text <> "" Then
+            Textゾーン１補正種類.Text = Text合成ゾーン１３種類.Text
+            Textゾーン１補正床倍.Text = Text合成ゾーン１３床倍.Text
+            Textゾーン１補正距離.Text = Text合成ゾーン１３距離.Text
+        End If
+        If Text合成ゾーン２４床倍.Text <> "" Then
+            CheckBox3.Checked = True
+            Textゾーン２補正種類.Text = Text合成ゾーン２４種類.Text
+            Textゾーン２補正床倍.Text = Text合成ゾーン２４床倍.Text
+            Textゾーン２補正距離.Text = Text合成ゾーン２４距離.Text
+        End If
+    End Sub
+
+    Private Function Kugiri(ByVal ParamArray t() As TextBox) As String
+        Return String.Join("◇", t.Select(Function(x) x.Text))
+    End Function
 
     'チェックされたボタンの Tag（無ければ -1）
     Private Function ChkTag(ByVal ParamArray r() As RadioButton) As Integer

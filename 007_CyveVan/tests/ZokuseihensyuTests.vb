@@ -92,6 +92,31 @@ Public Class ZokuseihensyuTests
     End Sub
 
     <Fact>
+    Public Sub FloorZone_ComposeTransferSet_ReadBackOnTheNextOpening()
+        Lines(14, 1)
+        CadData(1, 5) = "A" : CadData(1, 6) = 1 : CadData(1, 12) = "0" : CadData(1, 13) = "0" : CadData(1, 14) = "" : CadData(1, 15) = ""
+        Dialogs.Answer(DialogResult.OK, DialogResult.OK)
+        Dim z = Open(8)
+        z.Button呼出.PerformClick()
+        Assert.True(z.Group床倍率合成.Visible)
+        z.Text合成ゾーン１種類.Text = "1" : z.Text合成ゾーン１床倍.Text = "2.00" : z.Text合成ゾーン１距離.Text = "3640"
+        z.Text合成ゾーン３種類.Text = "3" : z.Text合成ゾーン３床倍.Text = "1.00" : z.Text合成ゾーン３距離.Text = "1820"
+        z.Button合成.PerformClick()
+        Assert.Equal({"1+3", "1.67", "5460.0"}, {z.Text合成ゾーン１３種類.Text, z.Text合成ゾーン１３床倍.Text, z.Text合成ゾーン１３距離.Text})
+        z.Button転写.PerformClick()
+        Assert.Equal("1.67", z.Textゾーン１補正床倍.Text)
+        z.Text区画名称.Text = "B"
+        z.Button設定.PerformClick()
+        Assert.Equal("1.67◇1+3", CadData(1, 14))
+        Assert.Equal("B", CadData(1, 5))
+        z.Close()
+        WWorkLine = 1           ' the zone chosen again
+        z = Open(8)
+        Assert.Equal({"B", "1.67", "7.28"}, {z.Text区画名称.Text, z.Text合成ゾーン１３床倍.Text, z.Text合成ゾーン１床量.Text})
+        z.Close()
+    End Sub
+
+    <Fact>
     Public Sub PerformanceWall_SetWritesBothKinds()
         Lines(1, 1)
         CadData(1, 9) = 1 : CadData(1, 10) = 1
