@@ -1,6 +1,6 @@
 Partial Public Class zokuseihensyu
 
-    '各グループの選択ボタン：チェックされたボタンだけを色付けし、基準点・帖数・火打種類は Tag の値を取る
+    '各グループの選択ボタン：チェックされたボタンを示し、基準点・帖数・火打種類は Tag の値を取る
     Private Sub Radio選択_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles _
         RadioButton準壁1.CheckedChanged, RadioButton準壁2.CheckedChanged, RadioButton準壁3.CheckedChanged, RadioButton準壁4.CheckedChanged, _
         RadioButton準壁5.CheckedChanged, RadioButton準壁6.CheckedChanged, RadioButtonＸ方向.CheckedChanged, RadioButtonＹ方向.CheckedChanged, _
@@ -16,13 +16,17 @@ Partial Public Class zokuseihensyu
         Radio用途その他.CheckedChanged, Radio用途バルコニー.CheckedChanged, Radio筋かい30.CheckedChanged, Radio筋かい302.CheckedChanged, Radio筋かい45.CheckedChanged, _
         Radio筋かい452.CheckedChanged, Radio筋かい90.CheckedChanged, Radio筋かい902.CheckedChanged, Radio筋かい変更有.CheckedChanged, Radio筋かい変更無.CheckedChanged, _
         Radio筋かい無.CheckedChanged
+        ' 基準点は背景色、他は RadioButton壁選択 と同じく Popup で、チェックされたボタンだけを示す
+        Dim Kijun As Boolean = sender.Name.StartsWith("Radio基準")
         For Each b As Control In sender.Parent.Controls
-            If TypeOf b Is RadioButton Then b.BackColor = Color.FromKnownColor(KnownColor.Control)
+            If TypeOf b Is RadioButton Then
+                If Kijun Then b.BackColor = Color.FromKnownColor(KnownColor.Control) Else DirectCast(b, RadioButton).FlatStyle = FlatStyle.Standard
+            End If
         Next
         If sender.Checked = False Then Exit Sub
-        sender.BackColor = Color.FromArgb(192, 255, 255)
+        If Kijun Then sender.BackColor = Color.FromArgb(192, 255, 255) Else sender.FlatStyle = FlatStyle.Popup
 
-        If sender.Name.StartsWith("Radio基準") Then
+        If Kijun Then
             Kijunten = Val(sender.Tag)
         ElseIf sender.Name.StartsWith("Radio帖数") Then
             TatamiMai = Val(sender.Tag)

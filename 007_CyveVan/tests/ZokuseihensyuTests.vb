@@ -35,8 +35,7 @@ Public Class ZokuseihensyuTests
         Assert.True(z.Radio火打金１.Checked)
         z.Radio火打木２.Checked = True
         Assert.StartsWith("梁背 150 以上", z.Label情報.Text)
-        Assert.Equal(Color.FromArgb(192, 255, 255).ToArgb(), z.Radio火打木２.BackColor.ToArgb())
-        Assert.Equal(SystemColors.Control.ToArgb(), z.Radio火打金１.BackColor.ToArgb())
+        Assert.Equal({FlatStyle.Popup, FlatStyle.Standard}, {z.Radio火打木２.FlatStyle, z.Radio火打金１.FlatStyle})
         z.Button設定.PerformClick()
         Assert.Equal(4, CInt(CadData(1, 9)))
         Assert.Equal(0, CInt(CadData(2, 9)))
@@ -151,6 +150,7 @@ Public Class ZokuseihensyuTests
         Dim z = Open(1, 35)
         z.Radio基準ＬＭ.Checked = True
         Assert.Equal(3, CInt(Kijunten))
+        Assert.Equal(Color.FromArgb(192, 255, 255).ToArgb(), z.Radio基準ＬＭ.BackColor.ToArgb())
         z.CheckBox1.Checked = True
         z.TextＸ座標基準.Text = "1000"
         z.TextＸ方向長.Text = "2000"
