@@ -112,6 +112,13 @@ Public Class ZokuseihensyuTests
         WWorkLine = 1           ' the zone chosen again
         z = Open(8)
         Assert.Equal({"B", "1.67", "7.28"}, {z.Text区画名称.Text, z.Text合成ゾーン１３床倍.Text, z.Text合成ゾーン１床量.Text})
+        Dialogs.Answer(DialogResult.OK)
+        z.Button呼出2.PerformClick()
+        z.Button数値計算変更.PerformClick()
+        Dim c = CyveVan.My.MyProject.Forms.zokuseihensyu1
+        Assert.Equal(5, CInt(FromZokuseiHensyu1))
+        Assert.True(c.Group火打ち計算.Visible)
+        c.Close()
         z.Close()
     End Sub
 
