@@ -1,0 +1,209 @@
+Imports System.Reflection
+Imports CyveVan
+Imports CyveVan.Module1
+
+Public Class ZokuseihensyuTests
+
+    Private Main As maincad = Cad.Shown()
+
+    ' The editor as 属性編集 opens it, filled by one tick of its Timer1 as on screen (numeric entry, 35, stops the timer).
+    Private Function Open(ByVal syile As Integer, Optional ByVal style As Integer = 6) As zokuseihensyu
+        WorkSentakuSyile = syile : WorkStyle = style : SentakuZumiChk = True : ZokuseiHensyuChk = 0
+        scaleFactor = 0.048     ' the main board's first redraw sets it
+        Dim z = CyveVan.My.MyProject.Forms.zokuseihensyu
+        z.Show()
+        Application.DoEvents()
+        If style <> 35 Then Dialogs.CallRoutine(z, "Timer1_Tick", z, EventArgs.Empty)
+        Return z
+    End Function
+
+    ' Whole CadData rows of one type, as the program stores them, on the floors given.
+    Private Sub Lines(ByVal type As Integer, ByVal ParamArray kai() As Integer)
+        LineCount = kai.Length : WWorkLine = 1 : Kaisu = 1
+        For i = 1 To kai.Length
+            For j = 0 To 15
+                CadData(i, j) = 0
+            Next
+            CadData(i, 0) = type : CadData(i, 8) = kai(i - 1)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub BraceBeam_ShowsItsKind_RadioPicksAnother_SetWritesItBack_EndCloses()
+        Lines(12, 1, 1)
+        Dim z = Open(11)
+        Assert.True(z.Radio火打金１.Checked)
+        z.Radio火打木２.Checked = True
+        Assert.StartsWith("梁背 150 以上", z.Label情報.Text)
+        Assert.Equal({FlatStyle.Popup, FlatStyle.Standard}, {z.Radio火打木２.FlatStyle, z.Radio火打金１.FlatStyle})
+        z.Button設定.PerformClick()
+        Assert.Equal(4, CInt(CadData(1, 9)))
+        Assert.Equal(0, CInt(CadData(2, 9)))
+        z.Button終了.PerformClick()
+        Assert.False(z.Visible)
+        Assert.False(ZokuseiHensyuFormChk)
+    End Sub
+
+    <Fact>
+    Public Sub Diaphragm_SetWritesTheChosenFloorPanel()
+        Lines(13, 1)
+        CadData(1, 10) = 1
+        Dim z = Open(11)
+        Assert.True(z.Radio面材１.Checked)
+        z.Radio面材０.Checked = True
+        z.Button設定.PerformClick()
+        Assert.Equal(21, CInt(CadData(1, 10)))
+        z.Close()
+    End Sub
+
+    <Fact>
+    Public Sub BatchBraceConversion_ChangesEveryBeamOfThisFloor()
+        Lines(12, 1, 1, 2)
+        WorkSentakuSyile = 11 : WorkStyle = 6
+        Main.火打一括変換ToolStripMenuItem.PerformClick()
+        Dim z = CyveVan.My.MyProject.Forms.zokuseihensyu
+        Assert.Equal("火打属性一括変換", z.Text)
+        z.Radio火打木３.Checked = True
+        z.Button設定.PerformClick()
+        Assert.Equal({5, 5, 0}, {CInt(CadData(1, 9)), CInt(CadData(2, 9)), CInt(CadData(3, 9))})
+        z.Button終了.PerformClick()
+        Assert.True(Main.main_bord.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub Floor_RoomNameAndAttributes_GoToEveryLineOfTheChosenArea()
+        Lines(2, 1, 1, 1, 1, 2)
+        For i = 1 To 5
+            CadData(i, 9) = 1 : CadData(i, 5) = "和室"
+        Next
+        SentakuKaku4Count = 1 : SentakuKaku3Count = 0 : Situmei = "和室" : SitumeiHyoji = 0 : YukaZokuSei = 0
+        WWxx1 = 0 : WWxx2 = 3640 : WWyy1 = 0 : WWyy2 = 3640
+        Dim z = Open(0)
+        Assert.Equal("和室", z.Combo部屋名.Text)
+        Assert.True(z.Radio面積重心考慮有.Checked)
+        z.Combo部屋名.Text = "洋室"
+        z.Check部屋名非表示.Checked = True
+        z.Radio面積重心考慮無.Checked = True
+        z.Button設定.PerformClick()
+        Assert.Equal({"洋室", "1", "2"}, {CStr(CadData(4, 5)), CStr(CadData(4, 14)), CStr(CadData(4, 15))})
+        Assert.Equal("和室", CStr(CadData(5, 5)))
+        z.Close()
+    End Sub
+
+    <Fact>
+    Public Sub FloorZone_ComposeTransferSet_ReadBackOnTheNextOpening()
+        Lines(14, 1)
+        CadData(1, 5) = "A" : CadData(1, 6) = 1 : CadData(1, 12) = "0" : CadData(1, 13) = "0" : CadData(1, 14) = "" : CadData(1, 15) = ""
+        Dialogs.Answer(DialogResult.OK, DialogResult.OK)
+        Dim z = Open(8)
+        z.Button呼出.PerformClick()
+        Assert.True(z.Group床倍率合成.Visible)
+        z.Text合成ゾーン１種類.Text = "1" : z.Text合成ゾーン１床倍.Text = "2.00" : z.Text合成ゾーン１距離.Text = "3640"
+        z.Text合成ゾーン３種類.Text = "3" : z.Text合成ゾーン３床倍.Text = "1.00" : z.Text合成ゾーン３距離.Text = "1820"
+        z.Button合成.PerformClick()
+        Assert.Equal({"1+3", "1.67", "5460.0"}, {z.Text合成ゾーン１３種類.Text, z.Text合成ゾーン１３床倍.Text, z.Text合成ゾーン１３距離.Text})
+        z.Button転写.PerformClick()
+        Assert.Equal("1.67", z.Textゾーン１補正床倍.Text)
+        z.Text区画名称.Text = "B"
+        z.Button設定.PerformClick()
+        Assert.Equal("1.67◇1+3", CadData(1, 14))
+        Assert.Equal("B", CadData(1, 5))
+        z.Close()
+        WWorkLine = 1           ' the zone chosen again
+        z = Open(8)
+        Assert.Equal({"B", "1.67", "7.28"}, {z.Text区画名称.Text, z.Text合成ゾーン１３床倍.Text, z.Text合成ゾーン１床量.Text})
+        Dialogs.Answer(DialogResult.OK)
+        z.Button呼出2.PerformClick()
+        z.Button数値計算変更.PerformClick()
+        Dim c = CyveVan.My.MyProject.Forms.zokuseihensyu1
+        Assert.Equal(5, CInt(FromZokuseiHensyu1))
+        Assert.True(c.Group火打ち計算.Visible)
+        c.Close()
+        z.Close()
+    End Sub
+
+    <Fact>
+    Public Sub PerformanceWall_SetWritesBothKinds()
+        Lines(1, 1)
+        CadData(1, 9) = 1 : CadData(1, 10) = 1
+        Dim z = Open(9)
+        Assert.True(z.RadioButton準壁1.Checked)
+        z.RadioButton準壁3.Checked = True
+        z.Radio性能壁腰大.Checked = True
+        z.Button設定.PerformClick()
+        Assert.Equal(3, CInt(CadData(1, 10)))
+        Assert.Equal(3, CInt(CadData(1, 9)))
+        z.Close()
+    End Sub
+
+    <Fact>
+    Public Sub AxisName_SetWritesTheFreeName()
+        LineCount = 0 : SinCount = 1 : SinWorkLine = 1
+        For j = 0 To 29
+            SinData(1, j) = 0
+        Next
+        SinData(1, 0) = 1 : SinData(1, 9) = "1" : SinData(1, 18) = ""
+        ToriSinHen = "True"
+        Dim z = Open(2)
+        z.Text任意軸名.Text = "い"
+        z.Button設定.PerformClick()
+        Assert.Equal("い", SinData(1, 18))
+        z.Close()
+    End Sub
+
+    <Fact>
+    Public Sub NumericEntry_BasePointRadioAndRotationSetTheCorners()
+        LineCount = 0 : WWorkLine = 0
+        Dim z = Open(1, 35)
+        z.Radio基準ＬＭ.Checked = True
+        Assert.Equal(3, CInt(Kijunten))
+        Assert.Equal(Color.FromArgb(192, 255, 255).ToArgb(), z.Radio基準ＬＭ.BackColor.ToArgb())
+        z.CheckBox1.Checked = True
+        z.TextＸ座標基準.Text = "1000"
+        z.TextＸ方向長.Text = "2000"
+        z.Text回転角度.Text = "0"
+        z.Button設定.PerformClick()
+        Dim x = SutiNyurokuZahyo(1, 0), y = SutiNyurokuZahyo(1, 1)
+        Assert.NotEqual(0.0, CDbl(x))
+        z.Text回転角度.Text = "30"
+        z.Button設定.PerformClick()
+        Assert.Equal(30, CInt(SutiNyurokuData(17)))
+        Assert.Equal(1, CInt(SutiNyurokuData(20)))
+        Assert.Equal(2000, CInt(SutiNyurokuData(3)))
+        Dim c = Math.Cos(Math.PI / 6), sn = Math.Sin(Math.PI / 6)
+        Assert.Equal(Math.Round(x * c - y * sn, 1), Math.Round(CDbl(SutiNyurokuZahyo(1, 0)), 1))
+        Assert.Equal(Math.Round(x * sn + y * c, 1), Math.Round(CDbl(SutiNyurokuZahyo(1, 1)), 1))
+        z.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Calculator_OpensBesideInSumMode_FollowsTheEditor()
+        Lines(12, 1)
+        Dim z = Open(4)
+        z.Button計算.PerformClick()
+        Dim c = CyveVan.My.MyProject.Forms.zokuseihensyu1
+        Assert.True(c.Visible)
+        Assert.Equal(3, CInt(FromZokuseiHensyu1))
+        Assert.True(c.Group計算.Visible)
+        z.Left += 40
+        Assert.Equal(z.Left + z.Width + 10, c.Left)
+        c.Close()
+        z.Close()
+    End Sub
+
+    <Fact>
+    Public Sub SelectAllOnEntry_OnlyWithTheMenuOn()
+        Lines(12, 1)
+        Dim z = Open(4)
+        Dim enter = GetType(Control).GetMethod("OnEnter", BindingFlags.Instance Or BindingFlags.NonPublic)
+        For Each chk In {False, True}
+            TextSentakuChk = chk
+            z.TextＸ方向長.Text = "1820"
+            z.TextＸ方向長.SelectionLength = 0
+            enter.Invoke(z.TextＸ方向長, {EventArgs.Empty})
+            Assert.Equal(If(chk, 4, 0), z.TextＸ方向長.SelectionLength)
+        Next
+        z.Close()
+    End Sub
+
+End Class
