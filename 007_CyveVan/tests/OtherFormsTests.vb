@@ -17,7 +17,7 @@ Public Class OtherFormsTests
         Next
         TokuYukaSiyo(0, 0) = "特殊床"
         TokuYukaSiyo(0, 1) = "1.5"
-        Main.床剛性一覧表ToolStripMenuItem.PerformClick()
+        Dialogs.CallRoutine(Main, "床剛性一覧表ToolStripMenuItem_Click", Nothing, EventArgs.Empty)
         Application.DoEvents()
         Dim s = CyveVan.My.MyProject.Forms.SankozuSansyo
         Assert.Equal("水平構面床倍率一覧", s.Text)
