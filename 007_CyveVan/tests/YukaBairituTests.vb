@@ -84,22 +84,35 @@ Public Class YukaBairituTests
         Assert.Equal({1, 1, 0}, {CInt(YukaSiyoBango(1)), CInt(YukaSiyoBango(7)), CInt(Val(YukaSiyoBango(3)))})
     End Sub
 
+    ' 結果画面（KekkaFormChk 1）を床倍率の表で開く：Load が耐力壁線と床倍率を算定して表を描く
     <Fact>
     Public Sub SetugoKekka_FloorRatioSheet_DrawsTheZoneRow()
-        Hitokukaku()
-        Dim f = CyveVan.My.MyProject.Forms.SetugoKekka
-        f.Radio１階.Checked = True
-        f.Radio床倍率.Checked = True
-        KabeBaiHyoji = 2 : YukaBaiHojoCount1 = 0
-        Dialogs.Answer()
-        Dialogs.CallRoutine(f, "表示項目内容")
-        Assert.Equal("床倍率及び床梁・小屋梁の接合部のチェック", f.Text)
-        Dim b = DirectCast(f.PictureBox1.Image, Bitmap)
-        Assert.Equal(54 + 4 * 17 + 67 + 709, b.Height)
-        ' 区画 X1 の行（y≒95）の (8) 必要床倍率の欄に字がある、最後の線の下の行にはない
+        SinCount = 2
+        For f = 1 To 2
+            SinData(f, 0) = 2 : SinData(f, 1) = -100000 : SinData(f, 3) = 100000 : SinData(f, 2) = (f - 1) * 3640 : SinData(f, 4) = SinData(f, 2)
+            SinData(f, 8) = 1 : SinData(f, 9) = f : SinData(f, 12) = 5460 : SinData(f, 16) = 0
+        Next
+        Yuka(1, 0, 0, 5460, 3640, 1.0, 3)
+        ' 床区画（種類14）がないと床倍率の表は選べない
+        Dim p = {0, 0, 5460, 0, 5460, 3640, 0, 3640, 0, 0}
+        For k = 0 To 3
+            Line(14, p(k * 2), p(k * 2 + 1), p(k * 2 + 2), p(k * 2 + 3), 1)
+            CadData(LineCount, 6) = 1
+        Next
+        YukaKukakuCount = 1
+        Seino_CE(1) = 0.17
+        KekkaFormChk = 1 : SetugoKekkaGamen(1, 5) = 2 : Kaisu = 1 : HozonCHK = False
+        Dialogs.Answer(DialogResult.OK, DialogResult.OK, DialogResult.OK)
+        Dim f1 = CyveVan.My.MyProject.Forms.SetugoKekka
+        f1.Show()
+        Application.DoEvents()
+        Assert.Equal("床倍率及び床梁・小屋梁の接合部のチェック", f1.Text)
+        Assert.Equal({"X1", "1", "0.62"}, {3, 24, 25}.Select(Function(c) CStr(YukaBairituKeisan1X(0, c))).ToArray())
+        Dim b = DirectCast(f1.PictureBox1.Image, Bitmap)
+        ' 区画 X1 の行（y≒95）の (8) 必要床倍率の欄に字がある、最後の線の下にはない
         Assert.True(Kuro(b, 466, 532, 88, 102))
         Assert.False(Kuro(b, 466, 532, 104, 111))
-        f.Close()
+        f1.Close()
     End Sub
 
     Private Function Kuro(ByVal b As Bitmap, ByVal x1 As Integer, ByVal x2 As Integer, ByVal y1 As Integer, ByVal y2 As Integer) As Boolean
