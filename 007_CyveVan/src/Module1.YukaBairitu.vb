@@ -37,7 +37,7 @@ Partial Module Module1
             Next i
         Next k
         n = 0
-        For k = 0 To Val(KSCount) - 1
+        For k = 0 To Val(KSCount & "") - 1
             If (KS(k, 9) = 1 Or KS(k, 9) = 2) And n <= 20 Then
                 Ichi(n) = IIf(Hoko = 1, -KS(k, 1), KS(k, 1))
                 Gyo(n) = k
@@ -58,7 +58,7 @@ Partial Module Module1
             KD(k, 3) = IIf(Hoko = 1, "X", "Y") & (k + 1)
             KD(k, 9) = Kyori
 
-            '区画の範囲（壁線方向）：２本の耐力壁線の長さの範囲
+            '区画の範囲（壁線方向）：床剛性の範囲、床のない時は２本の耐力壁線の長さの範囲
             A1 = Math.Min(KS(Gyo(k), 11), KS(Gyo(k + 1), 11))
             A2 = Math.Max(KS(Gyo(k), 11) + KS(Gyo(k), 5) * 10, KS(Gyo(k + 1), 11) + KS(Gyo(k + 1), 5) * 10)
 
@@ -123,7 +123,8 @@ Partial Module Module1
             Heikin = KD(k, 8)
             If SumL > 0 Then Heikin = Heikin + SumBL / SumL
             KD(k, 24) = Fix(Heikin * 100 + 0.5) / 100
-            '必要床倍率＝α×ＣＥ×ℓ（性能表示の床倍率の確認、α＝1、ＣＥは Seino_CE、ℓ は壁線間距離 m）
+            '必要床倍率＝α×ＣＥ×ℓ：ＣＥ（必要壁量÷200）は Seino_CE、ℓ は壁線間距離(m)
+            'α はコードにないので性能表示の床倍率の確認の基準から、両側を耐力壁線に挟まれた区画の 1 とする
             KD(k, 25) = Fix(Seino_CE(kai) * Kyori / 1000 * 100 + 0.5) / 100
             KD(k, 26) = IIf(KD(k, 24) >= KD(k, 25), "OK", "NG")
             '必要接合部倍率（印刷の「床梁・小屋梁の継手・仕口のチェック方法」③④）：
