@@ -32,6 +32,7 @@ Partial Public Class zokuseihensyu
             TatamiMai = Val(sender.Tag)
         ElseIf sender.Name.StartsWith("Radio火打") Then
             HiutiBangoINSub = Val(sender.Tag)
+            HiutiMensekiSub = Val(Label負担面積.Text)           '呼出2 の１本当り負担面積
             Call HiutiSanteiSub()
         End If
     End Sub

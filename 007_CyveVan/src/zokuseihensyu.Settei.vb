@@ -24,8 +24,9 @@ Partial Public Class zokuseihensyu
             End If
         ElseIf WorkSentakuSyile = 2 And WorkStyle = 6 Then         '任意軸名
             If SinWorkLine > 0 Then SinData(SinWorkLine, 18) = Text任意軸名.Text
-        ElseIf (WorkSentakuSyile = 0 Or WorkSentakuSyile = 6 Or WorkSentakuSyile = 10) And SentakuKaku4Count > 0 Then
-            '床・小屋裏・用途：選択した四角形の各行（選択時に Situmei 等へ読んだ列）へ戻す
+        ElseIf (WorkSentakuSyile = 0 Or WorkSentakuSyile = 6 Or WorkSentakuSyile = 10) And (SentakuKaku4Count > 0 Or SentakuKaku3Count > 0 Or SentakuTakakuYukaCount > 0) Then
+            '床・小屋裏・用途：選択した四角形・三角形・多角形の各行（選択時に Situmei 等へ読んだ列）へ戻す
+            If SentakuKaku3Count = 0 And SentakuTakakuYukaCount = 0 Then Call Okisa()
             If WorkSentakuSyile = 0 Then
                 syu = 2
                 Situmei = Combo部屋名.Text
@@ -40,7 +41,9 @@ Partial Public Class zokuseihensyu
                 Situmei = If(Radio用途バルコニー.Checked, "1", "0")
             End If
             For n = 1 To LineCount
-                If CadData(n, 9) = SentakuKaku4Count And CadData(n, 0) = syu And CadData(n, 8) = Kaisu And CadData(n, 11) = 0 Then
+                If CadData(n, 8) = Kaisu And (SentakuKaku3Count > 0 And CadData(n, 9) = SentakuKaku3Count And CadData(n, 0) = If(syu = 21, 51, 5) Or _
+                    SentakuTakakuYukaCount > 0 And CadData(n, 9) = SentakuTakakuYukaCount And CadData(n, 0) = 500 Or _
+                    SentakuKaku3Count = 0 And SentakuTakakuYukaCount = 0 And CadData(n, 9) = SentakuKaku4Count And CadData(n, 0) = syu And CadData(n, 11) = 0) Then
                     If WorkSentakuSyile = 6 Then
                         CadData(n, 5) = KoyaTakasa
                         CadData(n, 15) = TaiyoPanel
@@ -65,13 +68,25 @@ Partial Public Class zokuseihensyu
                                             Text合成ゾーン２４種類, Text合成ゾーン２４床倍, Text合成ゾーン２４距離)
             CadData(WWorkLine, 14) = Kugiri(Textゾーン１補正床倍, Textゾーン１補正種類)
             CadData(WWorkLine, 15) = Kugiri(Textゾーン２補正床倍, Textゾーン２補正種類) & "◇" & If(CheckBox3.Checked, "1", "0")
+        ElseIf WorkSentakuSyile = 13 And WWorkLine <> 0 Then                  '布基礎仕様（壁長さ属性編集が読む列）
+            KabetyoData(WWorkLine, 6) = If(Radio布平家部.Checked, 1, If(Radio布２階建以上.Checked, 2, 0))
         ElseIf WWorkLine <> 0 Then
+            If WorkSentakuSyile = 1 Or WorkSentakuSyile = 4 Or WorkSentakuSyile = 9 Or WorkSentakuSyile = 12 Then Call Okisa()
             If WorkSentakuSyile = 1 And CadData(WWorkLine, 0) = 4 Then      '壁倍率
                 n = ChkTag(RadioButton壁05, RadioButton壁10, RadioButton壁15, RadioButton壁20, RadioButton壁25, _
                            RadioButton壁30, RadioButton壁35, RadioButton壁40, RadioButton壁45, RadioButton壁50)
                 If n >= 30 Then
                     CadData(WWorkLine, 9) = KabeBairitu
                     CadData(WWorkLine, 7) = KabeColor
+                ElseIf RadioButton特殊壁.Checked Then                       '特殊壁（任意倍率、壁線入力と同じく小数２桁）
+                    CadData(WWorkLine, 10) = 30
+                    CadData(WWorkLine, 15) = 0
+                    CadData(WWorkLine, 7) = 20
+                    CadData(WWorkLine, 9) = Fix(Val(TextBox1.Text) * 100 + 0.01) / 100
+                End If
+                If Radio筋かい変更有.Checked Then                           '筋かい：Radio特壁筋かい と同じ番号、向き（1/2,4/5,7/8）はそのまま
+                    n = Choose(ChkTag(Radio筋かい無, Radio筋かい30, Radio筋かい302, Radio筋かい45, Radio筋かい452, Radio筋かい90, Radio筋かい902) + 1, 0, 1, 3, 4, 6, 7, 9)
+                    If Not ((n = 1 Or n = 4 Or n = 7) And CadData(WWorkLine, 11) = n + 1) Then CadData(WWorkLine, 11) = n
                 End If
             ElseIf WorkSentakuSyile = 3 And CadData(WWorkLine, 0) = 400 Then '接合金物
                 n = ChkTag(Radio接金065, Radio接金10, Radio接金14, Radio接金16, Radio接金18, Radio接金28, Radio接金37, Radio接金47, Radio接金56)
@@ -126,6 +141,49 @@ Partial Public Class zokuseihensyu
             Textゾーン２補正床倍.Text = Text合成ゾーン２４床倍.Text
             Textゾーン２補正距離.Text = Text合成ゾーン２４距離.Text
         End If
+    End Sub
+
+    '大きさ・基準座標：ZahyoSantei が基準点ごとに表示した長さと基準座標から、線（WWorkLine）又は四角形の端点を戻す
+    Private Sub Okisa()
+        Dim fx, fy, dx, dy, x1, y1 As Double
+        Dim i, j As Integer
+        Dim Gyaku, Xsaki, Ysaki As Boolean
+        Dim Yuka As Boolean = WorkSentakuSyile = 0 And CadData(WWorkLine, 0) <> 1 Or WorkSentakuSyile = 6 Or WorkSentakuSyile = 10
+
+        If Group大きさ.Visible = False Or TextＸ座標基準.Text = "" Or TextＹ座標基準.Text = "" Or KaitenChk = True Then Exit Sub
+        '基準点の位置（WWxx1→WWxx2、WWyy1→WWyy2 の割合）
+        fx = Choose(Kijunten + 1, 0.5, 0.5, 0.5, 0, 1, 1, 0, 0, 0)
+        fy = Choose(Kijunten + 1, 0.5, 1, 0, 0.5, 0.5, 1, 0, 0, 0)
+        If Kijunten = 6 Then
+            fx = If(Yuka Or WWyy2 <= WWyy1, 1, 0) : fy = If(Yuka, If(WWorkLine <> 0, 1, 0), If(WWyy2 > WWyy1, 0, 1))
+        ElseIf Kijunten = 8 Then
+            fx = If(Yuka Or WWyy2 <= WWyy1, 0, 1) : fy = If(Yuka, If(WWorkLine <> 0, 0, 1), If(WWyy2 > WWyy1, 1, 0))
+        End If
+        dx = (Val(TextＸ方向長.Text) + Val(TextＸ方向増減.Text)) * If(WWxx2 < WWxx1, -1, 1)
+        dy = (Val(TextＹ方向長.Text) + Val(TextＹ方向増減.Text)) * If(WWyy2 < WWyy1, -1, 1)
+        x1 = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text) - fx * dx
+        y1 = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text) - fy * dy
+        '表示は小数１桁なので、それより小さい違いは変更としない
+        If Math.Abs(x1 - WWxx1) < 0.05 And Math.Abs(y1 - WWyy1) < 0.05 And Math.Abs(x1 + dx - WWxx2) < 0.05 And Math.Abs(y1 + dy - WWyy2) < 0.05 Then Exit Sub
+
+        For i = 1 To LineCount
+            If Not Yuka Then
+                If i <> WWorkLine Then Continue For
+            ElseIf Not (CadData(i, 9) = SentakuKaku4Count And CadData(i, 8) = Kaisu And CadData(i, 11) = 0 And CadData(i, 0) = Choose(WorkSentakuSyile \ 4 + 1, 2, 10, 21)) Then
+                Continue For
+            End If
+            Gyaku = Not (CadData(i, 1) = WWxx1 And CadData(i, 2) = WWyy1)     '線の始点が WWxx2 側
+            For j = 1 To 3 Step 2
+                If Yuka Then                                            '四角形は各座標が WWxx1/2・WWyy1/2 のどちらか
+                    Xsaki = CadData(i, j) <> WWxx1 : Ysaki = CadData(i, j + 1) <> WWyy1
+                Else
+                    Xsaki = (j = 3) Xor Gyaku : Ysaki = Xsaki
+                End If
+                CadData(i, j) = If(Xsaki, x1 + dx, x1)
+                CadData(i, j + 1) = If(Ysaki, y1 + dy, y1)
+            Next
+        Next
+        WWxx1 = x1 : WWxx2 = x1 + dx : WWyy1 = y1 : WWyy2 = y1 + dy
     End Sub
 
     Private Function Kugiri(ByVal ParamArray t() As TextBox) As String

@@ -192,6 +192,79 @@ Public Class ZokuseihensyuTests
     End Sub
 
     <Fact>
+    Public Sub FloorZoneLine_MovesTheSideAwayFromTheBasePoint()
+        Lines(14, 1, 1, 1, 1)
+        Dim c = {0, 0, 3640, 0, 3640, 0, 3640, 2730, 3640, 2730, 0, 2730, 0, 2730, 0, 0}
+        For i = 1 To 4
+            For j = 1 To 4
+                CadData(i, j) = c((i - 1) * 4 + j - 1)
+            Next
+            CadData(i, 5) = "A" : CadData(i, 6) = 1 : CadData(i, 9) = 1 : CadData(i, 12) = "0" : CadData(i, 13) = "0" : CadData(i, 14) = "" : CadData(i, 15) = ""
+        Next
+        Dim z = Open(8)
+        z.Button呼出2.PerformClick()
+        Assert.True(z.Button床区画線変更.Enabled)
+        z.Text壁線方向距離変更.Text = "2730"
+        z.Button床区画線変更.PerformClick()          ' 左 kept: the right side comes to 0 + 2730
+        Assert.Equal({0, 2730, 2730, 2730}, {CInt(CadData(1, 1)), CInt(CadData(1, 3)), CInt(CadData(2, 1)), CInt(CadData(3, 1))})
+        z.Radio壁線方向基点2.Checked = True
+        z.Text壁線方向距離変更.Text = "1820"
+        z.Button床区画線変更.PerformClick()          ' 右 kept: the left side goes to 2730 - 1820
+        Assert.Equal({910, 2730, 910}, {CInt(CadData(1, 1)), CInt(CadData(1, 3)), CInt(CadData(4, 1))})
+        z.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Wall_SetWritesLengthFreeSpecialValueAndBrace()
+        Lines(4, 1)
+        CadData(1, 3) = 3640 : CadData(1, 10) = 30 : CadData(1, 15) = 0 : CadData(1, 9) = 2.5 : CadData(1, 11) = 2
+        WWxx1 = 0 : WWxx2 = 3640 : WWyy1 = 0 : WWyy2 = 0
+        Dim z = Open(1)
+        Assert.Equal({"3640.0", "0.0", "2.50"}, {z.TextＸ方向長.Text, z.TextＸ座標基準.Text, z.TextBox1.Text})
+        Assert.True(z.Radio筋かい30.Checked)
+        z.TextＸ方向長.Text = "2730"
+        z.TextBox1.Text = "3.2"
+        z.Radio筋かい変更有.Checked = True
+        z.Button設定.PerformClick()
+        Assert.Equal({0.0, 2730.0, 3.2, 2.0}, {CDbl(CadData(1, 1)), CDbl(CadData(1, 3)), CDbl(CadData(1, 9)), CDbl(CadData(1, 11))})
+        z.Radio筋かい452.Checked = True
+        z.Button設定.PerformClick()
+        Assert.Equal(6, CInt(CadData(1, 11)))
+        z.Close()
+    End Sub
+
+    <Fact>
+    Public Sub TriangleAndPolygonFloors_SetWritesTheRoomNameToTheirOwnLines()
+        Lines(5, 1, 1, 1, 1)
+        CadData(4, 0) = 500
+        For i = 1 To 4
+            CadData(i, 9) = 1 : CadData(i, 5) = "和室"
+        Next
+        SentakuKaku4Count = 0 : SentakuKaku3Count = 1 : Situmei = "和室"
+        Dim z = Open(0)
+        z.Combo部屋名.Text = "洋室"
+        z.Button設定.PerformClick()
+        Assert.Equal({"洋室", "洋室", "和室"}, {CStr(CadData(1, 5)), CStr(CadData(3, 5)), CStr(CadData(4, 5))})
+        SentakuKaku3Count = 0 : SentakuTakakuYukaCount = 1
+        z.Combo部屋名.Text = "居間"
+        z.Button設定.PerformClick()
+        Assert.Equal({"居間", "洋室"}, {CStr(CadData(4, 5)), CStr(CadData(1, 5))})
+        z.Close()
+    End Sub
+
+    <Fact>
+    Public Sub StripFoundation_SetWritesTheWallLengthAttribute()
+        LineCount = 0 : KabetyoCount = 2 : WWorkLine = 1
+        KabetyoData(1, 6) = 1
+        Dim z = Open(13)
+        Assert.True(z.Radio布平家部.Checked)
+        z.Radio布算定無し.Checked = True
+        z.Button設定.PerformClick()
+        Assert.Equal(0, CInt(KabetyoData(1, 6)))
+        z.Close()
+    End Sub
+
+    <Fact>
     Public Sub SelectAllOnEntry_OnlyWithTheMenuOn()
         Lines(12, 1)
         Dim z = Open(4)
