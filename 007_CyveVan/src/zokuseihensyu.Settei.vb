@@ -9,9 +9,11 @@ Partial Public Class zokuseihensyu
         ElseIf WorkStyle = 35 Then                                  '数値入力（Load が SutiNyurokuData から表示した値）
             n = ChkTag(RadioButtonＸ方向, RadioButtonＹ方向)
             If n >= 0 Then SutiNyurokuData(0) = n
-            n = ChkTag(RadioButton壁05, RadioButton壁10, RadioButton壁15, RadioButton壁20, RadioButton壁25, _
-                       RadioButton壁30, RadioButton壁35, RadioButton壁40, RadioButton壁45, RadioButton壁50)
+            n = KabeTag()                                           '0～9 倍率、10 特殊壁、11～30 特殊Ａ～Ｔ
             If n >= 30 Then SutiNyurokuData(5) = n - 30
+            If n = 40 Then SutiNyurokuData(14) = Val(TextBox1.Text)
+            n = ChkTag(Radio筋かい無, Radio筋かい30, Radio筋かい302, Radio筋かい45, Radio筋かい452, Radio筋かい90, Radio筋かい902)
+            If n >= 0 Then SutiNyurokuData(15) = n
             SutiNyurokuData(3) = Val(TextＸ方向長.Text)
             SutiNyurokuData(4) = Val(TextＹ方向長.Text)
             SutiNyurokuData(21) = Val(TextＸ方向増減.Text)
@@ -73,16 +75,20 @@ Partial Public Class zokuseihensyu
         ElseIf WWorkLine <> 0 Then
             If WorkSentakuSyile = 1 Or WorkSentakuSyile = 4 Or WorkSentakuSyile = 9 Or WorkSentakuSyile = 12 Then Call Okisa()
             If WorkSentakuSyile = 1 And CadData(WWorkLine, 0) = 4 Then      '壁倍率
-                n = ChkTag(RadioButton壁05, RadioButton壁10, RadioButton壁15, RadioButton壁20, RadioButton壁25, _
-                           RadioButton壁30, RadioButton壁35, RadioButton壁40, RadioButton壁45, RadioButton壁50)
-                If n >= 30 Then
+                n = KabeTag()
+                If n >= 30 And n < 40 Then
                     CadData(WWorkLine, 9) = KabeBairitu
                     CadData(WWorkLine, 7) = KabeColor
-                ElseIf RadioButton特殊壁.Checked Then                       '特殊壁（任意倍率、壁線入力と同じく小数２桁）
+                ElseIf n >= 40 Then                                         '特殊壁（15 列：0 任意倍率、1～20 特殊Ａ～Ｔ）
                     CadData(WWorkLine, 10) = 30
-                    CadData(WWorkLine, 15) = 0
+                    CadData(WWorkLine, 15) = n - 40
                     CadData(WWorkLine, 7) = 20
-                    CadData(WWorkLine, 9) = Fix(Val(TextBox1.Text) * 100 + 0.01) / 100
+                    If n = 40 Then                                          '任意倍率は壁線入力と同じく小数２桁
+                        CadData(WWorkLine, 9) = Fix(Val(TextBox1.Text) * 100 + 0.01) / 100
+                    Else                                                    '特殊Ａ～Ｔは KabeYoso の倍率（6 列）と筋かい（7 列）
+                        CadData(WWorkLine, 9) = Val(KabeYoso(n - 41, 6))
+                        CadData(WWorkLine, 11) = Math.Max(Val(KabeYoso(n - 41, 7)), 0)
+                    End If
                 End If
                 If Radio筋かい変更有.Checked Then                           '筋かい：Radio特壁筋かい と同じ番号、向き（1/2,4/5,7/8）はそのまま
                     n = Choose(ChkTag(Radio筋かい無, Radio筋かい30, Radio筋かい302, Radio筋かい45, Radio筋かい452, Radio筋かい90, Radio筋かい902) + 1, 0, 1, 3, 4, 6, 7, 9)
@@ -188,6 +194,11 @@ Partial Public Class zokuseihensyu
 
     Private Function Kugiri(ByVal ParamArray t() As TextBox) As String
         Return String.Join("◇", t.Select(Function(x) x.Text))
+    End Function
+
+    '壁倍率グループでチェックされたボタンの Tag（30～39 倍率、40 特殊壁、41～60 特殊Ａ～Ｔ。無ければ -1）
+    Private Function KabeTag() As Integer
+        Return ChkTag(Group壁倍率.Controls.OfType(Of RadioButton)().ToArray())
     End Function
 
     'チェックされたボタンの Tag（無ければ -1）

@@ -162,7 +162,11 @@ Public Class ZokuseihensyuTests
         z.TextＸ座標基準.Text = "1000"
         z.TextＸ方向長.Text = "2000"
         z.Text回転角度.Text = "0"
+        z.RadioButton特殊壁.Checked = True
+        z.TextBox1.Text = "2.7"
+        z.Radio筋かい45.Checked = True
         z.Button設定.PerformClick()
+        Assert.Equal({10.0, 2.7, 3.0}, {CDbl(SutiNyurokuData(5)), CDbl(SutiNyurokuData(14)), CDbl(SutiNyurokuData(15))})
         Dim x = SutiNyurokuZahyo(1, 0), y = SutiNyurokuZahyo(1, 1)
         Assert.NotEqual(0.0, CDbl(x))
         z.Text回転角度.Text = "30"
@@ -230,6 +234,28 @@ Public Class ZokuseihensyuTests
         z.Radio筋かい452.Checked = True
         z.Button設定.PerformClick()
         Assert.Equal(6, CInt(CadData(1, 11)))
+        KabeYoso(2, 6) = "2.8" : KabeYoso(2, 7) = "4"
+        z.Radio筋かい変更無.Checked = True
+        z.RadioButton特殊C.Checked = True
+        z.Button設定.PerformClick()
+        Assert.Equal({3.0, 2.8, 4.0}, {CDbl(CadData(1, 15)), CDbl(CadData(1, 9)), CDbl(CadData(1, 11))})
+        z.Close()
+    End Sub
+
+    <Fact>
+    Public Sub FloorRectangle_SetResizesFromTheBasePoint()
+        Lines(2, 1, 1)
+        CadData(1, 3) = 3640 : CadData(2, 1) = 3640 : CadData(2, 3) = 3640 : CadData(2, 4) = 1820
+        For i = 1 To 2
+            CadData(i, 9) = 1
+        Next
+        SentakuKaku4Count = 1 : SentakuKaku3Count = 0 : Kijunten = 7
+        WWxx1 = 0 : WWxx2 = 3640 : WWyy1 = 0 : WWyy2 = 1820
+        Dim z = Open(0)
+        z.TextＸ方向長.Text = "2730"
+        z.TextＹ座標オフセット.Text = "910"
+        z.Button設定.PerformClick()
+        Assert.Equal({0, 910, 2730, 910, 2730, 2730}, {CInt(CadData(1, 1)), CInt(CadData(1, 2)), CInt(CadData(1, 3)), CInt(CadData(2, 2)), CInt(CadData(2, 3)), CInt(CadData(2, 4))})
         z.Close()
     End Sub
 
