@@ -316,6 +316,8 @@ Lable_kari_3:
         PrOffsetY = Math.Round(PrintDocument1.DefaultPageSettings.PrintableArea.Y * 0.254, 0)
         PrWidth = Math.Round(PrintDocument1.DefaultPageSettings.PrintableArea.Width * 0.254, 0)
         PrHeight = Math.Round(PrintDocument1.DefaultPageSettings.PrintableArea.Height * 0.254, 0)
+        ' Mono leaves PrintableArea empty: the whole sheet is taken, as for a PDF printer below.
+        If PrWidth = 0 Then PrWidth = Math.Round(PrintDocument1.DefaultPageSettings.PaperSize.Width * 0.254, 0) : PrHeight = Math.Round(PrintDocument1.DefaultPageSettings.PaperSize.Height * 0.254, 0)
 
         ' This replaces the driver's values with fixed A4 portrait millimetres. PDF printers get
         ' the whole 210 x 297 sheet. Other printers get a 5 mm margin on each side: 210 - 10 = 200
@@ -749,6 +751,7 @@ Lable_kari_4:
                     ' minus 5 mm on each side).
                     PrWidth = Math.Round(PrintDocument2.DefaultPageSettings.PrintableArea.Height * 0.254, 0)
                     PrHeight = Math.Round(PrintDocument2.DefaultPageSettings.PrintableArea.Width * 0.254, 0)
+                    If PrWidth = 0 Then PrWidth = Math.Round(PrintDocument2.DefaultPageSettings.PaperSize.Height * 0.254, 0) : PrHeight = Math.Round(PrintDocument2.DefaultPageSettings.PaperSize.Width * 0.254, 0)
 
                     If Me.Checkズレ修正.Checked = True Then
                         If InStr(Pinsatu, "PDF") > 0 Or InStr(Pinsatu, "pdf") > 0 Then
@@ -812,6 +815,7 @@ Lable_kari_4_A:
             PrOffsetY = Math.Round(PrintDocument3.DefaultPageSettings.PrintableArea.Y * 0.254, 0)
             PrWidth = Math.Round(PrintDocument3.DefaultPageSettings.PrintableArea.Height * 0.254, 0)
             PrHeight = Math.Round(PrintDocument3.DefaultPageSettings.PrintableArea.Width * 0.254, 0)
+            If PrWidth = 0 Then PrWidth = Math.Round(PrintDocument3.DefaultPageSettings.PaperSize.Height * 0.254, 0) : PrHeight = Math.Round(PrintDocument3.DefaultPageSettings.PaperSize.Width * 0.254, 0)
 
             If Me.Checkズレ修正.Checked = True Then
                 If InStr(Pinsatu, "PDF") > 0 Or InStr(Pinsatu, "pdf") > 0 Then
@@ -900,6 +904,7 @@ Lable_Print_dan_5:
             PrOffsetY = Math.Round(PrintDocument2.DefaultPageSettings.PrintableArea.Y * 0.254, 0)
             PrWidth = Math.Round(PrintDocument2.DefaultPageSettings.PrintableArea.Height * 0.254, 0)
             PrHeight = Math.Round(PrintDocument2.DefaultPageSettings.PrintableArea.Width * 0.254, 0)
+            If PrWidth = 0 Then PrWidth = Math.Round(PrintDocument2.DefaultPageSettings.PaperSize.Height * 0.254, 0) : PrHeight = Math.Round(PrintDocument2.DefaultPageSettings.PaperSize.Width * 0.254, 0)
 
             If Me.Check床倍率印刷.Checked = False Then
                 If Me.Checkズレ修正.Checked = True Then
@@ -968,6 +973,7 @@ Lable_kari_6:
                 PrOffsetY = Math.Round(PrintDocument3.DefaultPageSettings.PrintableArea.Y * 0.254, 0)
                 PrWidth = Math.Round(PrintDocument3.DefaultPageSettings.PrintableArea.Height * 0.254, 0)
                 PrHeight = Math.Round(PrintDocument3.DefaultPageSettings.PrintableArea.Width * 0.254, 0)
+                If PrWidth = 0 Then PrWidth = Math.Round(PrintDocument3.DefaultPageSettings.PaperSize.Height * 0.254, 0) : PrHeight = Math.Round(PrintDocument3.DefaultPageSettings.PaperSize.Width * 0.254, 0)
 
                 If Me.Checkズレ修正.Checked = True Then
                     If InStr(Pinsatu, "PDF") > 0 Or InStr(Pinsatu, "pdf") > 0 Then
@@ -1020,6 +1026,7 @@ Lable_kari_6_A:
                 PrOffsetY = Math.Round(PrintDocument3.DefaultPageSettings.PrintableArea.Y * 0.254, 0)
                 PrWidth = Math.Round(PrintDocument3.DefaultPageSettings.PrintableArea.Height * 0.254, 0)
                 PrHeight = Math.Round(PrintDocument3.DefaultPageSettings.PrintableArea.Width * 0.254, 0)
+                If PrWidth = 0 Then PrWidth = Math.Round(PrintDocument3.DefaultPageSettings.PaperSize.Height * 0.254, 0) : PrHeight = Math.Round(PrintDocument3.DefaultPageSettings.PaperSize.Width * 0.254, 0)
 
                 If Me.Checkズレ修正.Checked = True Then
                     If InStr(Pinsatu, "PDF") > 0 Or InStr(Pinsatu, "pdf") > 0 Then
