@@ -20,86 +20,89 @@ Public Class InsatuPreviewTests
     End Sub
 
     <Fact>
-    Public Sub PrintWindow_PreviewsEachSectionOfATwoStoreyPlan()
-        ' Two storeys, an 8 m x 6 m room on each, walls of ratio 2 on its outline, grid lines on the outline shown in the framing.
-        Dialogs.Answer(DialogResult.Yes)
-        Main.新規作成ToolStripMenuItem.PerformClick()
-        Main.Radio２階建.Checked = True
-        Dim pt = {0, 0, 8000, 0, 8000, 6000, 0, 6000}
-        For f = 1 To 2
-            Kaku4Count = f
-            For k = 0 To 3
-                Gyo(2, pt(2 * k), pt(2 * k + 1), pt((2 * k + 2) Mod 8), pt((2 * k + 3) Mod 8), "居間", 1, 7, f, f, 8)
-                Gyo(4, pt(2 * k), pt(2 * k + 1), pt((2 * k + 2) Mod 8), pt((2 * k + 3) Mod 8), 0, 2, 0, f, 2.0)
+    Public Sub PrintWindow_PreviewsEachSectionOfAOneAndATwoStoreyPlan()
+        For Each kai In {1, 2}
+            ' One storey, then two: an 8 m x 6 m room on each, walls of ratio 2 on its outline, grid lines on the outline shown in the framing.
+            Dialogs.Answer(DialogResult.Yes)
+            Main.新規作成ToolStripMenuItem.PerformClick()
+            If kai = 2 Then Main.Radio２階建.Checked = True
+            Dim pt = {0, 0, 8000, 0, 8000, 6000, 0, 6000}
+            For f = 1 To kai
+                Kaku4Count = f
+                For k = 0 To 3
+                    Gyo(2, pt(2 * k), pt(2 * k + 1), pt((2 * k + 2) Mod 8), pt((2 * k + 3) Mod 8), "居間", 1, 7, f, f, 8)
+                    Gyo(4, pt(2 * k), pt(2 * k + 1), pt((2 * k + 2) Mod 8), pt((2 * k + 3) Mod 8), 0, 2, 0, f, 2.0)
+                Next
             Next
-        Next
-        For Each r In {({1, 1, 0, 0, 1}), ({2, 1, 8000, 0, 2}), ({3, 2, 0, 0, 1}), ({4, 2, 0, 6000, 2})}
-            SinData(r(0), 0) = r(1) : SinData(r(0), 1) = r(2) : SinData(r(0), 2) = r(3) : SinData(r(0), 7) = 2 : SinData(r(0), 8) = 5 : SinData(r(0), 9) = r(4)
-        Next
-        SinCount = 4
-        Main.Text単位グリッド.Text = "910"
-        Main.Radio精算面積.Checked = True
-        For Each t In {Main.Text筋かい面Ｘ１, Main.Text筋かい面Ｙ１, Main.Text筋かい面Ｘ２, Main.Text筋かい面Ｙ２}
-            t.Text = "10"
-        Next
-        Dialogs.Answer()
-        Dialogs.CallRoutine(Main, "概要設定１")
-        Main.ToolStrip計算結果.PerformClick()
-        CyveVan.My.MyProject.Forms.keisan_kekka.Close()
+            For Each r In {({1, 1, 0, 0, 1}), ({2, 1, 8000, 0, 2}), ({3, 2, 0, 0, 1}), ({4, 2, 0, 6000, 2})}
+                SinData(r(0), 0) = r(1) : SinData(r(0), 1) = r(2) : SinData(r(0), 2) = r(3) : SinData(r(0), 7) = 2 : SinData(r(0), 8) = 5 : SinData(r(0), 9) = r(4)
+            Next
+            SinCount = 4
+            Main.Text単位グリッド.Text = "910"
+            Main.Radio精算面積.Checked = True
+            For Each t In {Main.Text筋かい面Ｘ１, Main.Text筋かい面Ｙ１, Main.Text筋かい面Ｘ２, Main.Text筋かい面Ｙ２}
+                t.Text = "10"
+            Next
+            Dialogs.Answer()
+            Dialogs.CallRoutine(Main, "概要設定１")
+            Main.ToolStrip計算結果.PerformClick()
+            CyveVan.My.MyProject.Forms.keisan_kekka.Close()
 
-        Dialogs.Answer(DialogResult.OK, DialogResult.OK)
-        Main.ToolStrip印刷.PerformClick()
-        Dim P = CyveVan.My.MyProject.Forms.insatu
-        P.Comboプリンター.SelectedIndex = P.Comboプリンター.Items.IndexOf("PDF")
-        P.Combo給紙.SelectedIndex = 0
-        Dim boxes = {P.Check表紙, P.Check目次印刷, P.Check設計概要, P.Check平面図, P.Check立面図, P.Check壁量計算, P.Check軸組Ｘ方向, P.Check軸組Ｙ方向, P.Check軸組斜め方向, P.CheckＮ値一覧, P.Check補足説明,
-                     P.Check性能概要, P.Check性能平面図, P.Check性能水平構面, P.Check性能床区画, P.Check性能壁仕様, P.Check性能壁量計算, P.Check性能水平構面仕様, P.Check性能耐力壁線, P.Check性能火打構面, P.Check性能胴差通し柱, P.Check直下率}
-        ' The page handlers, each run inside a catch that keeps what it throws. The plan pages call DoEvents: the helper's
-        ' timer, which repaints the preview, would start the document again inside its own page under Mono. It rests while
-        ' a document draws, and the preview closes once drawn.
-        Dim errs As New List(Of String)
-        Dim pages = 0
-        Dim field = GetType(Printing.PrintDocument).GetFields(BindingFlags.Instance Or BindingFlags.NonPublic).Single(Function(x) x.FieldType Is GetType(Printing.PrintPageEventHandler))
-        For Each d In {P.PrintDocument1, P.PrintDocument2, P.PrintDocument3}
-            Dim run = DirectCast(field.GetValue(d), Printing.PrintPageEventHandler)
-            field.SetValue(d, New Printing.PrintPageEventHandler(Sub(s, e)
-                                                                     Try
-                                                                         run(s, e)
-                                                                         pages += 1
-                                                                     Catch ex As Exception
-                                                                         errs.Add(ex.ToString())
-                                                                         e.HasMorePages = False
-                                                                     End Try
-                                                                 End Sub))
-            AddHandler d.BeginPrint, Sub() DirectCast(GetType(Dialogs).GetField("_Watch", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing), Timer).Stop()
-            AddHandler d.EndPrint, Sub() P.PrintPreviewDialog1.BeginInvoke(New Action(AddressOf P.PrintPreviewDialog1.Close))
-        Next
-        Dim Preview = Sub(b As Button, what As String)
-                          errs.Clear()
-                          pages = 0
-                          Dialogs.Answer(DialogResult.Yes)
-                          b.PerformClick()
-                          ' Mono's dialog keeps the pages it drew while it is shown again for the same document
-                          P.PrintPreviewDialog1.PrintPreviewControl.InvalidatePreview()
-                          Assert.True(pages > 0 And errs.Count = 0, what & ": " & pages & " pages " & String.Join(vbLf, errs.Concat(Dialogs.Texts)))
-                      End Sub
-        Dim shown = boxes.Where(Function(x) x.Enabled).ToList()
-        Assert.Equal(11, shown.Count)
-        For Each c In shown
-            For Each x In boxes
-                x.Checked = x Is c
+            Dialogs.Answer(DialogResult.OK, DialogResult.OK)
+            Main.ToolStrip印刷.PerformClick()
+            Dim P = CyveVan.My.MyProject.Forms.insatu
+            P.Comboプリンター.SelectedIndex = P.Comboプリンター.Items.IndexOf("PDF")
+            P.Combo給紙.SelectedIndex = 0
+            Dim boxes = {P.Check表紙, P.Check目次印刷, P.Check設計概要, P.Check平面図, P.Check立面図, P.Check壁量計算, P.Check軸組Ｘ方向, P.Check軸組Ｙ方向, P.Check軸組斜め方向, P.CheckＮ値一覧, P.Check補足説明,
+                         P.Check性能概要, P.Check性能平面図, P.Check性能水平構面, P.Check性能床区画, P.Check性能壁仕様, P.Check性能壁量計算, P.Check性能水平構面仕様, P.Check性能耐力壁線, P.Check性能火打構面, P.Check性能胴差通し柱, P.Check直下率}
+            ' The page handlers, each run inside a catch that keeps what it throws. The plan pages call DoEvents: the helper's
+            ' timer, which repaints the preview, would start the document again inside its own page under Mono. It rests while
+            ' a document draws, and the preview closes once drawn.
+            Dim errs As New List(Of String)
+            Dim pages = 0
+            Dim field = GetType(Printing.PrintDocument).GetFields(BindingFlags.Instance Or BindingFlags.NonPublic).Single(Function(x) x.FieldType Is GetType(Printing.PrintPageEventHandler))
+            For Each d In {P.PrintDocument1, P.PrintDocument2, P.PrintDocument3}
+                Dim run = DirectCast(field.GetValue(d), Printing.PrintPageEventHandler)
+                field.SetValue(d, New Printing.PrintPageEventHandler(Sub(s, e)
+                                                                         Try
+                                                                             run(s, e)
+                                                                             pages += 1
+                                                                         Catch ex As Exception
+                                                                             errs.Add(ex.ToString())
+                                                                             e.HasMorePages = False
+                                                                         End Try
+                                                                     End Sub))
+                AddHandler d.BeginPrint, Sub() DirectCast(GetType(Dialogs).GetField("_Watch", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing), Timer).Stop()
+                AddHandler d.EndPrint, Sub() P.PrintPreviewDialog1.BeginInvoke(New Action(AddressOf P.PrintPreviewDialog1.Close))
             Next
-            Preview(P.Buttonプレビュー, c.Text)
+            Dim Preview = Sub(b As Button, what As String)
+                              errs.Clear()
+                              pages = 0
+                              Dialogs.Answer(DialogResult.Yes)
+                              b.PerformClick()
+                              ' Mono's dialog keeps the pages it drew while it is shown again for the same document
+                              P.PrintPreviewDialog1.PrintPreviewControl.InvalidatePreview()
+                              Assert.True(pages > 0 And errs.Count = 0, what & ": " & pages & " pages " & String.Join(vbLf, errs.Concat(Dialogs.Texts)))
+                          End Sub
+            Dim shown = boxes.Where(Function(x) x.Enabled).ToList()
+            ' the walls-directly-below plan asks for two storeys
+            Assert.Equal(9 + kai, shown.Count)
+            For Each c In shown
+                For Each x In boxes
+                    x.Checked = x Is c
+                Next
+                Preview(P.Buttonプレビュー, c.Text)
+            Next
+            ' The plans on A3, as chosen with 平面図関連をＡ３印刷
+            For Each x In boxes
+                x.Checked = x Is P.Check平面図
+            Next
+            P.Check平面図Ａ３.Checked = True
+            Preview(P.ButtonプレビューＡ３, "A3")
+            ' Grade 1: no performance sheets, so no floor-rigidity preview
+            Assert.False(P.Buttonプレビュー床.Enabled)
+            P.Buttonキャンセル.PerformClick()
         Next
-        ' The plans on A3, as chosen with 平面図関連をＡ３印刷
-        For Each x In boxes
-            x.Checked = x Is P.Check平面図
-        Next
-        P.Check平面図Ａ３.Checked = True
-        Preview(P.ButtonプレビューＡ３, "A3")
-        ' Grade 1: no performance sheets, so no floor-rigidity preview
-        Assert.False(P.Buttonプレビュー床.Enabled)
-        P.Buttonキャンセル.PerformClick()
     End Sub
 
 End Class
