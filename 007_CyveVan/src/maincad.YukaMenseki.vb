@@ -157,6 +157,8 @@ Partial Public Class maincad
         Next kai
         '重心：上の階の床を含めて求め直す（２階建・３階建）
         YukaMensekiSantei2()
+        '性能表示の地震時・風圧時壁量（KabeRyoSantei の KabeRyoCheck が必要壁量とする）
+        Seino_YukaMensekiSantei()
 
         YukaMensekiSanteiCHK = True
     End Sub

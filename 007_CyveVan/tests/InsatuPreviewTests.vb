@@ -20,12 +20,14 @@ Public Class InsatuPreviewTests
     End Sub
 
     <Fact>
-    Public Sub PrintWindow_PreviewsEachSectionOfAOneAndATwoStoreyPlan()
-        For Each kai In {1, 2}
-            ' One storey, then two: an 8 m x 6 m room on each, walls of ratio 2 on its outline, grid lines on the outline shown in the framing.
+    Public Sub PrintWindow_PreviewsEachSectionOfAOneAndATwoStoreyPlan_AndThePerformanceSheets()
+        For Each pass In {1, 2, 3}
+            Dim kai = Math.Min(pass, 2)
+            ' One storey, then two, then two at seismic grade 2: an 8 m x 6 m room on each, walls of ratio 2 on its outline, grid lines on the outline shown in the framing.
             Dialogs.Answer(DialogResult.Yes)
             Main.新規作成ToolStripMenuItem.PerformClick()
             If kai = 2 Then Main.Radio２階建.Checked = True
+            If pass = 3 Then Main.Radio耐震等級２.Checked = True
             Dim pt = {0, 0, 8000, 0, 8000, 6000, 0, 6000}
             For f = 1 To kai
                 Kaku4Count = f
@@ -84,14 +86,25 @@ Public Class InsatuPreviewTests
                               P.PrintPreviewDialog1.PrintPreviewControl.InvalidatePreview()
                               Assert.True(pages > 0 And errs.Count = 0, what & ": " & pages & " pages " & String.Join(vbLf, errs.Concat(Dialogs.Texts)))
                           End Sub
+            ' Grade 2: the floor-rigidity sheets first, the window warns that no bearing-wall lines or floor zones are drawn
+            Assert.Equal(pass = 3, P.Buttonプレビュー床.Enabled)
+            If pass = 3 Then Preview(P.Buttonプレビュー床, "floor")
+            ' the walls-directly-below plan asks for two storeys; at grade 2 the performance sheets too
             Dim shown = boxes.Where(Function(x) x.Enabled).ToList()
-            ' the walls-directly-below plan asks for two storeys
-            Assert.Equal(9 + kai, shown.Count)
+            Assert.Equal({10, 11, 19}(pass - 1), shown.Count)
+            ' these three the window refuses without bearing-wall lines and floor zones
+            Dim refused = {P.Check性能水平構面仕様, P.Check性能耐力壁線, P.Check性能火打構面}
             For Each c In shown
                 For Each x In boxes
                     x.Checked = x Is c
                 Next
-                Preview(P.Buttonプレビュー, c.Text)
+                If refused.Contains(c) Then
+                    Dialogs.Answer()
+                    P.Buttonプレビュー.PerformClick()
+                    Assert.Contains(Dialogs.Texts, Function(t) t.Contains("入力されていないもの"))
+                Else
+                    Preview(P.Buttonプレビュー, c.Text)
+                End If
             Next
             ' The plans on A3, as chosen with 平面図関連をＡ３印刷
             For Each x In boxes
@@ -99,8 +112,6 @@ Public Class InsatuPreviewTests
             Next
             P.Check平面図Ａ３.Checked = True
             Preview(P.ButtonプレビューＡ３, "A3")
-            ' Grade 1: no performance sheets, so no floor-rigidity preview
-            Assert.False(P.Buttonプレビュー床.Enabled)
             P.Buttonキャンセル.PerformClick()
         Next
     End Sub
