@@ -33,6 +33,7 @@ Partial Public Class maincad
                     ItijiData(1, i) = CadData(WorkLine, i)
                     CadData(WorkLine, i) = 0
                 Next
+                ItijiDataCount = 1
             ElseIf WorkSentakuSyile = 8 Then '
                 If CadData(WorkLine, 0) <> 14 Then
                     WorkLine = 0  ''二重線以外は取消

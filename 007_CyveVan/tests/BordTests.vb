@@ -203,10 +203,12 @@ Public Class BordTests
         Main.RadioButton単線削除.Checked = True
         Klik(1820, 0)
         Assert.Equal(1820.0, CDbl(CadData(Rows(4).Single(), 2)))
+        Klik(1820, 0, MouseButtons.Right)
+        Assert.Equal(2, Rows(4).Count)
         Main.RadioButtonエリア削除.Checked = True
         Down(-455, 1365)
         Up(4095, 2275)
-        Assert.Empty(Rows(4))
+        Assert.Equal(0.0, CDbl(CadData(Rows(4).Single(), 2)))
     End Sub
 
     <Fact>
