@@ -152,11 +152,11 @@ Partial Public Class maincad
                 End If
             Case 33                                                     '耐力壁線の軸名
                 TairyokusenZokuHen()
-            Case 35                                                     '数値入力の位置
+            Case 35                                                     '数値入力の位置（形は属性編集の「入力」で決まり、続けて置ける）
+                If drawFlag = False Then Exit Sub
                 If WorkSentakuSyile <> 6 Then Situmei = Situmei1
-                drawFlag = True
                 YukaKabeSutiNyuryoku()
-                drawFlag = False
+                ptEnd.X = -500000
         End Select
     End Sub
 

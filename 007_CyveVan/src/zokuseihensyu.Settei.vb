@@ -22,6 +22,7 @@ Partial Public Class zokuseihensyu
             Else
                 SutiNyurokuData(20) = 0
             End If
+            Call 数値入力位置()
         ElseIf WorkSentakuSyile = 2 And WorkStyle = 6 Then         '任意軸名
             If SinWorkLine > 0 Then SinData(SinWorkLine, 18) = Text任意軸名.Text
         ElseIf (WorkSentakuSyile = 0 Or WorkSentakuSyile = 6 Or WorkSentakuSyile = 10) And SentakuKaku4Count > 0 Then

@@ -119,6 +119,27 @@ Public Class BordTests
     End Sub
 
     <Fact>
+    Public Sub NumericInput_TheEnteredFloorFollowsThePointer_EachClickPlacesOne()
+        Main.RadioButton床入力.Checked = True
+        Main.RadioButton数値入力.Checked = True
+        Dim z = CyveVan.My.MyProject.Forms.zokuseihensyu
+        z.TextＸ方向長.Text = "3640"
+        z.TextＹ方向長.Text = "2730"
+        z.Radio基準ＬＤ.Checked = True
+        Klik(0, 0)
+        Assert.Empty(Rows(2))
+        z.Button設定.PerformClick()
+        Assert.Equal(4, SutiNyurokuDataCount)
+        Assert.Equal(New Point(Int(3640 * scaleFactor), -Int(2730 * scaleFactor)), ptSakuzu(1))
+        Klik(910, 910)
+        Klik(5460, 910)
+        Assert.Equal(8, Rows(2).Count)
+        Assert.Equal({910.0, 910.0, 9100.0, 3640.0}, {Rows(2).Min(Function(i) CDbl(CadData(i, 1))), Rows(2).Min(Function(i) CDbl(CadData(i, 2))), _
+                                                    Rows(2).Max(Function(i) CDbl(CadData(i, 3))), Rows(2).Max(Function(i) CDbl(CadData(i, 4)))})
+        z.Close()
+    End Sub
+
+    <Fact>
     Public Sub Columns_SinglePlacesAnywhere_ThroughOnlyOnAColumn()
         Main.RadioButton柱入力.Checked = True
         Main.RadioButton単柱.Checked = True
