@@ -565,7 +565,7 @@ Partial Public Class maincad
             Next ix
         End If
 
-        If WorkSentakuSyile = 0 And WorkSentakuSyile = 6 And (WorkStyle = 4 Or WorkStyle = 5) Then
+        If (WorkSentakuSyile = 0 Or WorkSentakuSyile = 6 Or WorkSentakuSyile = 10) And (WorkStyle = 4 Or WorkStyle = 5) Then
             'データーを整理しないで計算する場合
         Else
             'データ整理

@@ -55,8 +55,6 @@ Partial Public Class maincad
 
         Select Case WorkStyle
             Case 0, 8 To 17, 20, 25 To 30, 34, 40 To 59                 '補助線・壁・梁・準耐力壁
-                ' 部屋線消去（7）と斜め軸芯（2）の補助線ボタンは別の道具
-                If WorkStyle = 0 And (WorkSentakuSyile = 2 Or WorkSentakuSyile = 7) Then Exit Sub
                 PointStyleSelect()
                 If drawFlag = False Then
                     始点設定(w1, h1)
@@ -65,12 +63,12 @@ Partial Public Class maincad
                     PY3 = WY
                     線入力()
                 End If
-            Case 3                                                      '四角床
+            Case 3, 300                                                 '四角床・表示座標範囲線
                 PointStyleSelect()
                 If drawFlag = False Then
                     始点設定(w1, h1)
                 ElseIf WX <> PX1 And WY <> PY1 Then
-                    四角床入力()
+                    If WorkStyle = 300 Then 境界線入力() Else 四角床入力()
                 End If
             Case 7                                                      '三角床
                 PointStyleSelect()
@@ -84,7 +82,7 @@ Partial Public Class maincad
                 End If
             Case 31                                                     '多角床・床剛性
                 If WorkSentakuSyile = 0 Or WorkSentakuSyile = 11 Then 多角点追加(w1, h1)
-            Case 19, 23, 24, 36                                         '単柱・通し柱・出隅柱・制震金具
+            Case 19, 23, 24, 36, 200                                    '単柱・通し柱・出隅柱・制震金具・入力接合金物
                 PointStyleSelect()
                 柱入力()
             Case 32                                                     '火打（種類・角・距離は OffsetBord）
@@ -93,7 +91,7 @@ Partial Public Class maincad
             Case 21, 22                                                 '通り芯・床区画
                 If WorkSentakuSyile = 2 Then
                     ToriSinSakusei()
-                ElseIf WorkSentakuSyile = 8 Then
+                ElseIf WorkSentakuSyile = 8 Or WorkSentakuSyile = 5 Then    '床区画・1/4床
                     多角点追加(w1, h1)
                 End If
             Case 1                                                      '単線削除
@@ -203,7 +201,7 @@ Partial Public Class maincad
             Group特筋かい.Enabled = True : Group壁仕様.Enabled = True : Panel筋かい表.Enabled = True
             戻るToolStripMenuItem.Enabled = False : ToolStrip戻る.Enabled = False
             ToolStripStatusLabel1.Text = Word1
-        ElseIf (WorkStyle = 31 Or WorkSentakuSyile = 8 Or WorkSentakuSyile = 12) And TakakuNyurokuChk Then    '閉じる前の点で確定
+        ElseIf (WorkStyle = 31 Or WorkSentakuSyile = 8 Or WorkSentakuSyile = 12 Or WorkSentakuSyile = 5) And TakakuNyurokuChk Then    '閉じる前の点で確定
             多角点追加(w1, h1)
             多角床入力()
         ElseIf (WorkStyle = 4 Or WorkStyle = 5) And IdoHukusyaChk Then '移動・複写の取消
@@ -221,6 +219,11 @@ Partial Public Class maincad
             TorisinColorHen()
         ElseIf WorkStyle = 33 Then
             TairyokusenColorHen()
+        ElseIf WorkStyle = 36 And HeikoHukusyaChk Then                 '制震金具の終了
+            SeisinKanamonoInput()
+        ElseIf WorkStyle = 6 And (WorkSentakuSyile = 0 Or WorkSentakuSyile = 6 Or WorkSentakuSyile = 10) Then
+            床数値移動()
+            Exit Sub
         End If
         drawFlag = False
         bDown = False
@@ -233,13 +236,17 @@ Partial Public Class maincad
     '----------------------------------------------------------------------
     Private Sub 線入力()
         drawFlag = False
+        If WorkStyle = 0 And WorkSentakuSyile = 2 Then                  '斜め軸芯
+            斜め軸芯入力()
+            Exit Sub
+        End If
         If LineCount = 1000 Then
             MessageBox.Show("ＤＡＴＡが、許容値に達しています。", "作図不能", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If
-        If WorkStyle = 0 Or WorkStyle = 20 Then                         '補助線・梁
+        If WorkStyle = 0 Or WorkStyle = 20 Then                         '補助線・部屋線消去・梁
             LineCount = LineCount + 1
-            CadData(LineCount, 0) = IIf(WorkStyle = 0, 1, 7)
+            CadData(LineCount, 0) = IIf(WorkStyle = 20, 7, IIf(WorkSentakuSyile = 7, 11, 1))
             LineNyuryoku()
             CadData(LineCount, 5) = 0
             CadData(LineCount, 6) = 1
@@ -266,7 +273,7 @@ Partial Public Class maincad
             End If
             KabeSeiri()
         End If
-        If 壁100誤差通知Chk And CadData(LineCount, 0) <> 1 Then 水平垂直線確認()
+        If 壁100誤差通知Chk And WorkStyle <> 0 Then 水平垂直線確認()
         HozonCHK = True
         ToolStrip戻る.Enabled = True
         戻るToolStripMenuItem.Enabled = True
@@ -397,6 +404,10 @@ Partial Public Class maincad
             Console.Beep()
             Exit Sub
         End If
+        If WorkSentakuSyile = 5 Then                                    '1/4床
+            四分床入力(n)
+            Exit Sub
+        End If
         If WorkSentakuSyile = 12 Then                                   '面積ライン（MensekiData は 0 行目から、種類 1 床・2 屋根・3 小屋裏・4 バルコニー）
             If MensekiCount + n > UBound(MensekiData) + 1 Then
                 Console.Beep()
@@ -487,6 +498,7 @@ Partial Public Class maincad
                 WY = WY + Fix(Val(Text属性移動Ｙ.Text) * 10) / 10
             Case 23 : Syurui = 8
             Case 24 : Syurui = 9
+            Case 200 : Syurui = 400                                     '入力接合金物
             Case Else : Syurui = 200                                    '制震金具（方向 DanperNo）
         End Select
         For i = 1 To LineCount
@@ -578,12 +590,19 @@ Partial Public Class maincad
     Private Sub 移動複写(ByVal w1 As Integer, ByVal h1 As Integer)
         Dim i As Integer
         Dim j As Integer
+        Dim Yuka As Boolean = (WorkSentakuSyile = 0 Or WorkSentakuSyile = 6 Or WorkSentakuSyile = 10)
+        Dim Bango As Integer
         bDown = False
         If IdoHukusyaChk = False Then
             If drawFlag = False Then Exit Sub
             PX3 = WX
             PY3 = WY
-            EriaSerch()
+            If Yuka Then                                                '床はクリックで持ち上げる
+                TansenSakujo()
+                TansenSakujoChk = False
+            Else
+                EriaSerch()
+            End If
             drawFlag = False
             If ItijiDataCount > 0 Then
                 IdoHukusyaChk = True
@@ -593,11 +612,26 @@ Partial Public Class maincad
         ElseIf drawFlag = False Then
             PointStyleSelect()
             始点設定(w1, h1)
+            ' 移動先の下書き（基準点からのずれ）
+            For i = 1 To Math.Min(ItijiDataCount, 50)
+                ptSakuzu(i * 2 - 2).X = Int((Val(ItijiData(i, 1)) - PX1) * scaleFactor)
+                ptSakuzu(i * 2 - 2).Y = -Int((Val(ItijiData(i, 2)) - PY1) * scaleFactor)
+                ptSakuzu(i * 2 - 1).X = Int((Val(ItijiData(i, 3)) - PX1) * scaleFactor)
+                ptSakuzu(i * 2 - 1).Y = -Int((Val(ItijiData(i, 4)) - PY1) * scaleFactor)
+            Next
+            KakudaiKaisu = 0
         Else
             PointStyleSelect()
             If LineCount + ItijiDataCount * IIf(WorkStyle = 5, 2, 1) > 1000 Then
                 MessageBox.Show("ＤＡＴＡが、許容値に達しています。", "作図不能", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
+            End If
+            If WorkStyle = 5 And Yuka Then                              '複写した床は新しい番号
+                Select Case ItijiData(1, 0)
+                    Case 2, 10, 21 : Kaku4Count = Kaku4Count + 1 : Bango = Kaku4Count
+                    Case 5, 51 : Kaku3Count = Kaku3Count + 1 : Bango = Kaku3Count
+                    Case 500 : TakakuYukaCount = TakakuYukaCount + 1 : Bango = TakakuYukaCount
+                End Select
             End If
             For i = 1 To ItijiDataCount
                 If WorkStyle = 5 Then                                   '複写元を戻す
@@ -614,6 +648,7 @@ Partial Public Class maincad
                     ItijiData(i, 12) = ItijiData(i, 12) + WX - PX1
                     ItijiData(i, 13) = ItijiData(i, 13) + WY - PY1
                 End If
+                If Bango > 0 Then ItijiData(i, 9) = Bango
             Next
             ToriyameIdoCopy()
             KabeSeiri()

@@ -297,6 +297,98 @@ Public Class BordTests
     End Sub
 
     <Fact>
+    Public Sub QuarterFloor_PolygonClosedByRightClickGoesToItsSideOfTheBuilding()
+        Main.RadioButton床面積入力.Checked = True
+        Main.RadioButtonＸ方向.Checked = True
+        MaxWidthY1(1) = 0
+        MaxWidthY2(1) = 7280
+        Klik(0, 5460)
+        Klik(3640, 5460)
+        Klik(3640, 7280)
+        Klik(0, 7280, MouseButtons.Right)
+        Assert.Equal(4, JusokuCount)
+        Assert.All(Enumerable.Range(1, 4), Sub(i) Assert.Equal({2, 3, 1}, {CInt(JusokuData(i, 0)), CInt(JusokuData(i, 9)), CInt(JusokuData(i, 8))}))
+        Assert.Equal({0.0, 7280.0, 0.0, 5460.0}, {CDbl(JusokuData(4, 1)), CDbl(JusokuData(4, 2)), CDbl(JusokuData(4, 3)), CDbl(JusokuData(4, 4))})
+        Assert.True(JusokuChk)
+    End Sub
+
+    <Fact>
+    Public Sub RoomEraseLinesAndSlantedAxes_TakeTheGuideLineButtonsTwoClicks()
+        Main.RadioButton部屋線消去.Checked = True
+        Main.RadioButton補助線.Checked = True
+        Klik(0, 0)
+        Klik(1820, 0)
+        Assert.Equal(1820.0, CDbl(CadData(Rows(11).Single(), 3)))
+        Assert.Empty(Rows(1))
+
+        Main.RadioButton通り芯入力.Checked = True
+        Main.RadioButton補助線.Checked = True
+        Klik(3640, 0)
+        Klik(0, 1820)
+        Assert.Equal(1, NanameSinCount)
+        Assert.Equal({3.0, 0.0, 1820.0, 3640.0, 0.0}, Enumerable.Range(0, 5).Select(Function(c) CDbl(NanameSinData(1, c))))
+    End Sub
+
+    <Fact>
+    Public Sub JointHardwareOnlyOnAColumn_DamperWindowEndsByRightClick()
+        Main.RadioButton柱入力.Checked = True
+        Main.RadioButton単柱.Checked = True
+        Klik(910, 910)
+        Main.RadioButton入接金物.Checked = True
+        Klik(2730, 910)
+        Assert.Empty(Rows(400))
+        Klik(910, 910)
+        Assert.Equal(910.0, CDbl(CadData(Rows(400).Single(), 1)))
+
+        Main.RadioButton制震金具.Checked = True
+        Dim o = CyveVan.My.MyProject.Forms.OffsetBord
+        Assert.True(o.Visible)
+        Klik(0, 0, MouseButtons.Right)
+        Assert.False(o.Visible)
+        Assert.Equal(6, WorkStyle)
+    End Sub
+
+    <Fact>
+    Public Sub BorderLine_TwoCornersMarkTheDisplayRange()
+        Main.RadioButton床入力.Checked = True
+        Main.RadioButton境界線.Checked = True
+        Klik(-1820, -910)
+        Klik(9100, 7280)
+        Assert.Equal(1000, CInt(KyokaiData(1, 0)))
+        Assert.Equal({9100.0, -910.0, 9100.0, 7280.0}, Enumerable.Range(1, 4).Select(Function(c) CDbl(KyokaiData(2, c))))
+        Assert.True(Main.表示座標範囲線削除ToolStripMenuItem.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub Floors_MoveAndCopyByClickingThem_NumericMoveByRightClickInSelect()
+        Main.RadioButton床入力.Checked = True
+        Main.RadioButton四角床.Checked = True
+        Klik(0, 0)
+        Klik(1820, 1820)
+        Main.RadioButton移動.Checked = True
+        Klik(910, 910)
+        Assert.True(IdoHukusyaChk)
+        Klik(0, 0)
+        Klik(0, 910)
+        Assert.Equal(910.0, Rows(2).Min(Function(i) CDbl(CadData(i, 2))))
+
+        Main.RadioButton複写.Checked = True
+        Klik(910, 1820)
+        Klik(0, 910)
+        Klik(3640, 910)
+        Assert.Equal(8, Rows(2).Count)
+        Assert.Equal(2, Rows(2).Select(Function(i) CInt(CadData(i, 9))).Distinct().Count())
+
+        Main.RadioButton選択.Checked = True
+        Klik(4550, 1820, MouseButtons.Right)
+        Assert.True(Main.Panel属性移動.Visible)
+        Main.Text属性移動Ｙ.Text = "-910"
+        Main.Button属性移動設定.PerformClick()
+        Assert.Equal({0.0, 910.0}, {Rows(2).Where(Function(i) CDbl(CadData(i, 1)) >= 3640).Min(Function(i) CDbl(CadData(i, 2))), _
+                                    Rows(2).Where(Function(i) CDbl(CadData(i, 1)) < 3640).Min(Function(i) CDbl(CadData(i, 2)))})
+    End Sub
+
+    <Fact>
     Public Sub TwoPointMove_ShiftsTheData_RightClickEndsTheMode()
         Main.RadioButton柱入力.Checked = True
         Main.RadioButton単柱.Checked = True
