@@ -390,6 +390,7 @@ Partial Public Class maincad
         TakakuY(TakakuCount) = WY
         TakakuCount = TakakuCount + 1
         始点設定(w1, h1)
+        ptTakaku(TakakuCount - 1) = ptStart                             '戻るで線の始点に戻す
     End Sub
 
     Private Sub 多角床入力()

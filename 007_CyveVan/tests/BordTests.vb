@@ -304,6 +304,9 @@ Public Class BordTests
         MaxWidthY2(1) = 7280
         Klik(0, 5460)
         Klik(3640, 5460)
+        Klik(1820, 910)
+        Dialogs.CallRoutine(Main, "前に戻る")
+        Assert.Equal(Args(3640, 5460, MouseButtons.Left).Location, ptStart)
         Klik(3640, 7280)
         Klik(0, 7280, MouseButtons.Right)
         Assert.Equal(4, JusokuCount)
