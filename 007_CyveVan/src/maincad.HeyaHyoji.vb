@@ -54,8 +54,8 @@ Partial Public Class maincad
             SitumeiHyoji = CadData(Re, 14)
             If 部屋名表示ToolStripMenuItem.Checked = False Or SitumeiHyoji = 1 Or Heyamei = "0" Then Continue For
 
-            '室名と面積（㎡）を図形の中央に
-            Moji = Heyamei & vbCrLf & Format((px.Take(n).Max() - px.Take(n).Min()) * (py.Take(n).Max() - py.Take(n).Min()) / 1000000, "0.00") & "㎡"
+            '室名と面積（㎡）を図形の中央に。室名がなければ面積だけ（空の１行目は Mono では文字枠の高さを狂わせ、面積が図形から離れる）
+            Moji = If(Heyamei = "", "", Heyamei & vbCrLf) & Format((px.Take(n).Max() - px.Take(n).Min()) * (py.Take(n).Max() - py.Take(n).Min()) / 1000000, "0.00") & "㎡"
             g.ScaleTransform(1, -1) 'Y軸反転
             myBrush = New SolidBrush(ColorTranslator.FromOle(RGB(51, 0, 204)))
             SizeSt = g.MeasureString(Moji, myFont, 3000, stringFormat)

@@ -162,21 +162,32 @@ Partial Public Class maincad
     End Sub
 
     ''' <summary>
-    ''' 行 i が床図形（種類・番号・階が同じ行の組）の最初の行なら、その頂点を順に px, py に入れて数を返す。
-    ''' 最初の行でなければ 0。
+    ''' 行 i が床図形（種類・番号・階が同じ行の組）の最初の行なら、その頂点を周の順に px, py に入れて数を返す。
+    ''' 最初の行でなければ 0。辺は終点から次の辺へつないでたどる（２点入力の四角床の辺は左・右・下・上の順で書かれる）。
     ''' </summary>
     Private Function YukaTen(ByVal i As Integer, ByVal px() As Double, ByVal py() As Double) As Integer
-        Dim j, n As Integer
+        Dim j, k, n As Integer
+        Dim Tukatta(LineCount) As Boolean
         For j = 1 To i - 1
             If CadData(j, 0) = CadData(i, 0) And CadData(j, 9) = CadData(i, 9) And CadData(j, 8) = CadData(i, 8) Then Return 0
         Next j
-        For j = i To LineCount
-            If CadData(j, 0) = CadData(i, 0) And CadData(j, 9) = CadData(i, 9) And CadData(j, 8) = CadData(i, 8) And n <= 20 Then
-                px(n) = CadData(j, 1) : py(n) = CadData(j, 2)
-                n = n + 1
+        px(0) = Val(CadData(i, 1)) : py(0) = Val(CadData(i, 2)) : px(1) = Val(CadData(i, 3)) : py(1) = Val(CadData(i, 4))
+        n = 1 : j = i + 1
+        Do While j <= LineCount And n < 20
+            If Tukatta(j) = False And CadData(j, 0) = CadData(i, 0) And CadData(j, 9) = CadData(i, 9) And CadData(j, 8) = CadData(i, 8) Then
+                For k = 0 To 2 Step 2
+                    If Val(CadData(j, 1 + k)) = px(n) And Val(CadData(j, 2 + k)) = py(n) Then
+                        Tukatta(j) = True
+                        If Val(CadData(j, 3 - k)) = px(0) And Val(CadData(j, 4 - k)) = py(0) Then Return n + 1
+                        n = n + 1 : px(n) = Val(CadData(j, 3 - k)) : py(n) = Val(CadData(j, 4 - k))
+                        j = i
+                        Exit For
+                    End If
+                Next k
             End If
-        Next j
-        Return n
+            j = j + 1
+        Loop
+        Return n + 1
     End Function
 
 End Class

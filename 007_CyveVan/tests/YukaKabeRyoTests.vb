@@ -200,18 +200,32 @@ Public Class YukaKabeRyoTests
     <Fact>
     Public Sub HeyaHyoji_FillsTheRoomsOfTheShownStoreyOnTheRedraw()
         Plan()
+        ' the room alone, its edges as two board clicks write them (left, right, bottom, top), no room name
+        LineCount = 4
+        Dim p = {0, 0, 0, 6000, 8000, 0, 8000, 6000, 0, 0, 8000, 0, 0, 6000, 8000, 6000}
+        For r = 1 To 4
+            For j = 1 To 4 : CadData(r, j) = p(4 * r + j - 5) : Next
+            CadData(r, 5) = ""
+        Next
         WorkSentakuSyile = 0
         Main.床入力時塗床表示ToolStripMenuItem.Checked = True
         Routine("GamenSaihyoji")
         Dim b = DirectCast(Main.main_bord.Image, Bitmap)
-        Dim Px = Function(x As Double, y As Double) b.GetPixel(CInt(b.Width / 2 + b.Width * GentenX + x * scaleFactor), CInt(b.Height / 2 + b.Height * GentenY - y * scaleFactor)).ToArgb()
-        Assert.Equal(Color.FromArgb(245, 255, 255).ToArgb(), Px(1000, 1000))
-        Assert.NotEqual(Color.FromArgb(245, 255, 255).ToArgb(), Px(-1000, 1000))
+        Dim Px = Function(x As Double, y As Double) b.GetPixel(CInt(b.Width / 2 + b.Width * GentenX + x * scaleFactor), CInt(b.Height / 2 + b.Height * GentenY - y * scaleFactor))
+        ' pixels within dx, dy board pixels of (x, y)
+        Dim Near = Function(x As Double, y As Double, dx As Integer, dy As Integer) From i In Enumerable.Range(-dx, 2 * dx + 1) From j In Enumerable.Range(-dy, 2 * dy + 1) Select Px(x + i / scaleFactor, y + j / scaleFactor)
+        Assert.Equal(Color.FromArgb(245, 255, 255).ToArgb(), Px(1000, 1000).ToArgb())
+        Assert.NotEqual(Color.FromArgb(245, 255, 255).ToArgb(), Px(-1000, 1000).ToArgb())
+        ' the outline on all four edges, the area label (blue, not the red centre mark) in the middle
+        For Each e In {({4000, 0}), ({4000, 6000}), ({0, 3000}), ({8000, 3000})}
+            Assert.Contains(Color.FromArgb(51, 0, 204).ToArgb(), Near(e(0), e(1), 1, 1).Select(Function(c) c.ToArgb()))
+        Next
+        Assert.Contains(Near(4000, 3000, 40, 15), Function(c) c.B > 150 And c.G < 150)
         ' the room is on 1F: the 2F view leaves it out
         Kaisu = 2
         Routine("GamenSaihyoji")
         b = DirectCast(Main.main_bord.Image, Bitmap)
-        Assert.NotEqual(Color.FromArgb(245, 255, 255).ToArgb(), Px(1000, 1000))
+        Assert.NotEqual(Color.FromArgb(245, 255, 255).ToArgb(), Px(1000, 1000).ToArgb())
         Kaisu = 1
     End Sub
 
