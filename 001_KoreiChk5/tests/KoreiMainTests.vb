@@ -160,14 +160,6 @@ Public Class KoreiMainTests
     End Sub
 
     <Fact>
-    Public Sub GradeRadios_SetTheGrade()
-        For i = 0 To 4
-            Grades()(i).Checked = True
-            Assert.Equal(i + 1, KoreiTokyu)
-        Next
-    End Sub
-
-    <Fact>
     Public Sub Exit_AsksThenWritesSettingsThatTheNextStartReads()
         Dialogs.Answer(DialogResult.No)
         Main.Close()

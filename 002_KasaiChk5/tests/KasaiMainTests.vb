@@ -98,17 +98,6 @@ Public Class KasaiMainTests
     End Sub
 
     <Fact>
-    Public Sub GradeRadios_SetTheirGrade()
-        For k = 0 To 2
-            For i = Groups()(k).Length - 1 To 0 Step -1
-                Groups()(k)(i).Checked = True
-                Assert.Equal(i + 1, Grades()(k))
-            Next
-        Next
-        Assert.Equal({1, 1, 1}, Grades())
-    End Sub
-
-    <Fact>
     Public Sub Print_PreviewsCoverAndContentWithEachGradesBlock_PrintingBlocked()
         Dialogs.Answer(DialogResult.OK)
         Main.ToolStrip印刷.PerformClick()

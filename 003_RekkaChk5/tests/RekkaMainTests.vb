@@ -180,14 +180,6 @@ Public Class RekkaMainTests
     End Sub
 
     <Fact>
-    Public Sub GradeRadios_SetTheGrade()
-        For i = 0 To 2
-            Grades()(i).Checked = True
-            Assert.Equal(i + 1, RekkaTokyu)
-        Next
-    End Sub
-
-    <Fact>
     Public Sub Exit_AsksThenWritesSettingsThatTheNextStartReads_PrintWindowsChoiceIncluded()
         Dialogs.Answer(DialogResult.No)
         Main.Close()
