@@ -211,9 +211,9 @@ Public Class KoreiMain
         DirCode = ""
         DirCode = SaveFileDialog1.FileName
         DATADRIVE = ""
-        Fp = SaveFileDialog1.FileName
-        ' This splits the chosen path at backslashes into folder and file name. For example,
-        ' "C:\a\b.ekbn" gives DATADRIVE "C:\a\" and Fp "b.ekbn".
+        Fp = Replace(SaveFileDialog1.FileName, "/", "\")
+        ' This splits the chosen path at backslashes (Mono's "/" turned into "\" above) into folder
+        ' and file name. For example, "C:\a\b.ekbn" gives DATADRIVE "C:\a\" and Fp "b.ekbn".
         For i = 0 To 10
             If (InStr(Fp, "\") > 0) Then
                 DATADRIVE = DATADRIVE & Microsoft.VisualBasic.Left(Fp, InStr(Fp, "\"))
@@ -388,7 +388,7 @@ Public Class KoreiMain
             Call FileSinki()
             Call data_read()
             DATADRIVE = ""
-            Fp = OpenFileDialog1.FileName
+            Fp = Replace(OpenFileDialog1.FileName, "/", "\")
 
             ' This uses the same folder/name split as savefile, so the next save dialog opens in
             ' the folder that was loaded from.

@@ -60,23 +60,29 @@ Public Class KoreiMainTests
     <Fact>
     Public Sub SaveThenRead_BringsBackEveryFieldAndTheGrade()
         YukoKigenChk2 = True
-        Dim path = (KihonFolder & "\試験.ekbn").Replace("/", "\")
+        Dim path = Directory.CreateDirectory(Environment.GetEnvironmentVariable("HOME") & "/物件").FullName & "/試験.ekbn"
         Main.Text工事名称.Text = "高齢者の家"
         Main.Text設計氏名.Text = "山田太郎"
         Main.Text設計事務所名２.Text = "二号"
         Main.Radio高齢者等級３.Checked = True
-        Main.SaveFileDialog1.FileName = path
-        Dialogs.CallRoutine(Main, "savefile")
-        Assert.True(File.Exists(path.Replace("\", "/")))
+        Dialogs.Answer()
+        Dialogs.Pick(Main.SaveFileDialog1, path)
+        Main.ToolStrip保存.PerformClick()
+        Assert.True(File.Exists(path))
 
-        Dialogs.CallRoutine(Main, "FileSinki")
-        Main.OpenFileDialog1.FileName = path
-        Dialogs.CallRoutine(Main, "data_read")
+        Dialogs.Answer(DialogResult.Yes)
+        Main.ToolStrip新規.PerformClick()
+        Dialogs.Answer()
+        Dialogs.Pick(Main.OpenFileDialog1, path)
+        Main.ToolStrip読込.PerformClick()
         Assert.Equal("高齢者の家", Main.Text工事名称.Text)
         Assert.Equal("山田太郎", Main.Text設計氏名.Text)
         Assert.Equal("二号", Main.Text設計事務所名２.Text)
         Assert.Equal(3, KoreiTokyu)
         Assert.True(Main.Radio高齢者等級３.Checked)
+        Assert.True(Main.GroupBox3.Enabled AndAlso Main.ToolStrip1.Enabled)
+        Assert.EndsWith("高齢者の家", Main.Text)
+        Assert.Empty(Dialogs.Texts)
     End Sub
 
     <Fact>

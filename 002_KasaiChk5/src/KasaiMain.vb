@@ -204,7 +204,7 @@ Public Class KasaiMain
 
         path = SaveFileDialog1.FileName
         DATADRIVE = ""
-        path1 = SaveFileDialog1.FileName
+        path1 = Replace(SaveFileDialog1.FileName, "/", "\")
         For ik = 0 To 10
             If InStr(path1, "\") <= 0 Then
                 Exit For
@@ -375,7 +375,7 @@ Public Class KasaiMain
             data_read()
 
             DATADRIVE = ""
-            path = OpenFileDialog1.FileName
+            path = Replace(OpenFileDialog1.FileName, "/", "\")
             For i = 0 To 10
                 If InStr(path, "\") <= 0 Then
                     Exit For

@@ -78,9 +78,11 @@ Public Class KasaiMainTests
         Main.Radio感知等級３.Checked = True
         Main.Radio耐火開口等級１.Checked = True
         Main.Radio耐火開口無等級４.Checked = True
-        Dim path = (KihonFolder & "\試験.ikbn").Replace("/", "\")
-        Main.SaveFileDialog1.FileName = path
-        Dialogs.CallRoutine(Main, "savefile")
+        Dim path = Directory.CreateDirectory(Environment.GetEnvironmentVariable("HOME") & "/物件").FullName & "/試験.ikbn"
+        Dialogs.Answer()
+        Dialogs.Pick(Main.SaveFileDialog1, path)
+        Main.ToolStrip保存.PerformClick()
+        Assert.True(File.Exists(path))
         Assert.Equal({3, 1, 4}, Grades())
 
         Dialogs.Answer(DialogResult.Yes)
@@ -88,13 +90,17 @@ Public Class KasaiMainTests
         Assert.All(boxes, Sub(b) Assert.Equal("", b.Text))
         Assert.Equal({1, 1, 1}, Grades())
 
-        Main.OpenFileDialog1.FileName = path
-        Dialogs.CallRoutine(Main, "data_read")
+        Dialogs.Answer()
+        Dialogs.Pick(Main.OpenFileDialog1, path)
+        Main.ToolStrip読込.PerformClick()
         For i = 0 To boxes.Count - 1
             Assert.Equal("火災" & i, boxes(i).Text)
         Next
         Assert.Equal({3, 1, 4}, Grades())
         Assert.True(Main.Radio感知等級３.Checked AndAlso Main.Radio耐火開口無等級４.Checked)
+        Assert.True(Main.GroupBox3.Enabled AndAlso Main.ToolStrip1.Enabled)
+        Assert.EndsWith(Main.Text工事名称.Text, Main.Text)
+        Assert.Empty(Dialogs.Texts)
     End Sub
 
     <Fact>

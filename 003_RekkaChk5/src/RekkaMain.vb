@@ -186,7 +186,7 @@ Public Class RekkaMain
         DirCode = ""
         DirCode = SaveFileDialog1.FileName
         DATADRIVE = ""
-        Fp = SaveFileDialog1.FileName
+        Fp = Replace(SaveFileDialog1.FileName, "/", "\")
         For i = 0 To 10
             If (InStr(Fp, "\") > 0) Then
                 DATADRIVE = DATADRIVE & Microsoft.VisualBasic.Left(Fp, InStr(Fp, "\"))
@@ -350,7 +350,7 @@ Public Class RekkaMain
             Call FileSinki()
             Call data_read()
             DATADRIVE = ""
-            Fp = OpenFileDialog1.FileName
+            Fp = Replace(OpenFileDialog1.FileName, "/", "\")
 
             For i = 0 To 10                                                     ' i = 0 To 9 から  2013/3/8
                 If (InStr(Fp, "\") > 0) Then

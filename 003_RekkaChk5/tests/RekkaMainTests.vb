@@ -68,25 +68,31 @@ Public Class RekkaMainTests
     <Fact>
     Public Sub SaveThenRead_BringsBackEveryFieldAndTheGrade()
         YukoKigenChk2 = True
-        Dim path = (KihonFolder & "\試験.rkbn").Replace("/", "\")
+        Dim path = Directory.CreateDirectory(Environment.GetEnvironmentVariable("HOME") & "/物件").FullName & "/試験.rkbn"
         Dim boxes = {Main.Text工事名称, Main.Text工事場所, Main.Text提出年月日, Main.Text設計郵便番号, Main.Text設計住所１, Main.Text設計住所２,
                      Main.Text設計事務所登録, Main.Text設計事務所名１, Main.Text設計事務所名２, Main.Text設計資格, Main.Text設計氏名, Main.Text設計電話番号}
         For i = 0 To 11
             boxes(i).Text = "劣化" & i
         Next
         Main.Radio劣化軽減等級２.Checked = True
-        Main.SaveFileDialog1.FileName = path
-        Dialogs.CallRoutine(Main, "savefile")
-        Assert.True(File.Exists(path.Replace("\", "/")))
+        Dialogs.Answer()
+        Dialogs.Pick(Main.SaveFileDialog1, path)
+        Main.ToolStrip保存.PerformClick()
+        Assert.True(File.Exists(path))
 
-        Dialogs.CallRoutine(Main, "FileSinki")
-        Main.OpenFileDialog1.FileName = path
-        Dialogs.CallRoutine(Main, "data_read")
+        Dialogs.Answer(DialogResult.Yes)
+        Main.ToolStrip新規.PerformClick()
+        Dialogs.Answer()
+        Dialogs.Pick(Main.OpenFileDialog1, path)
+        Main.ToolStrip読込.PerformClick()
         For i = 0 To 11
             Assert.Equal("劣化" & i, boxes(i).Text)
         Next
         Assert.Equal(2, RekkaTokyu)
         Assert.True(Main.Radio劣化軽減等級２.Checked)
+        Assert.True(Main.GroupBox3.Enabled AndAlso Main.ToolStrip1.Enabled)
+        Assert.EndsWith("劣化0", Main.Text)
+        Assert.Empty(Dialogs.Texts)
     End Sub
 
     <Fact>

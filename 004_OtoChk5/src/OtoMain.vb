@@ -259,8 +259,8 @@ Public Class OtoMain
 
         DB1 = SaveFileDialog1.FileName
         DATADRIVE = ""
-        atai = SaveFileDialog1.FileName
-        ' This splits the chosen path at up to 11 backslashes. For example, "C:\a\b.okbn" leaves
+        atai = Replace(SaveFileDialog1.FileName, "/", "\")
+        ' This splits the chosen path ("/" made "\" above) at up to 11 backslashes. For example, "C:\a\b.okbn" leaves
         ' DATADRIVE = "C:\a\" and atai = "b.okbn". Anything past the 11th backslash stays in atai.
         For atai2 = 0 To 10
             If InStr(atai, "\") > 0 Then
@@ -452,7 +452,7 @@ Public Class OtoMain
             data_read()
 
             DATADRIVE = ""
-            atai = OpenFileDialog1.FileName
+            atai = Replace(OpenFileDialog1.FileName, "/", "\")
             For atai2 = 0 To 10
                 If InStr(atai, "\") > 0 Then
                     DATADRIVE = DATADRIVE & Strings.Left(atai, InStr(atai, "\"))
