@@ -107,7 +107,7 @@ Partial Public Class BuzaiMain
 
         DATADRIVE = ""
         Dim fwork As String
-        fwork = SaveFileDialog1.FileName
+        fwork = Replace(SaveFileDialog1.FileName, "/", "\")
         '+++++++++++++  データのドライブとファイル名に分離
         For i = 0 To 10
             If InStr(fwork, "\") <= 0 Then Exit For

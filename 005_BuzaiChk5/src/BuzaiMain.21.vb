@@ -484,7 +484,7 @@ Partial Public Class BuzaiMain
 
 
             DATADRIVE = ""
-            fname = OpenFileDialog1.FileName
+            fname = Replace(OpenFileDialog1.FileName, "/", "\")
             ' Splits the path at each backslash, at most 11 times. The folder part goes to
             ' DATADRIVE and the last part to FileName. For example, "C:\Data\a.bkbn" gives
             ' DATADRIVE "C:\Data" and FileName "a.bkbn".

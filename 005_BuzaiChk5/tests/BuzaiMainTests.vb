@@ -102,14 +102,16 @@ Public Class BuzaiMainTests
         m.Radio基礎間隔３６４.Checked = True : m.Radio垂木無等級.Checked = True
         m.Radio木材算定多雪地区.Checked = True : m.Check根太断４５.Checked = False
         Dim before = Inputs(m) & Module1.Kaisu & Module1.Sekisetu & Module1.KisoKankaku & Module1.Neire
-        m.SaveFileDialog1.FileName = Module1.KihonFolder & "\試験.bkbn"
-        Dialogs.CallRoutine(m, "savefile")
+        Dim path = Directory.CreateDirectory(Environment.GetEnvironmentVariable("HOME") & "/データ").FullName & "/試験.bkbn"
+        Dialogs.Pick(m.SaveFileDialog1, path)
+        m.ToolStrip保存.PerformClick()
         Dialogs.Answer(DialogResult.Yes)
         m.ToolStrip新規.PerformClick()
         Assert.Equal("", m.Text工事名称.Text) : Assert.True(m.Radio建物立地一般.Checked)
-        m.OpenFileDialog1.FileName = m.SaveFileDialog1.FileName
-        Dialogs.CallRoutine(m, "data_read")
+        Dialogs.Pick(m.OpenFileDialog1, path)
+        m.ToolStrip読込.PerformClick()
         Assert.Equal(before, Inputs(m) & Module1.Kaisu & Module1.Sekisetu & Module1.KisoKankaku & Module1.Neire)
+        Assert.True(m.TabControl1.Enabled And m.ToolStrip1.Enabled) : Assert.Equal("試験.bkbn", Module1.FileName)
     End Sub
 
     <Fact>

@@ -359,7 +359,7 @@ Partial Public Class HikariMain
         FolderNow = SaveFileDialog1.FileName
 
         DATADRIVE = ""
-        FileNow = SaveFileDialog1.FileName
+        FileNow = Replace(SaveFileDialog1.FileName, "/", "\")
 
         ' The path is split at each backslash, up to 11 times. For "C:\a\b.dat", DATADRIVE becomes
         ' "C:\a\" and FileNow becomes "b.dat". A path with more backslashes keeps the rest in

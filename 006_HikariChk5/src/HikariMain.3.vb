@@ -235,7 +235,7 @@ Partial Public Class HikariMain
             data_read()
 
             DATADRIVE = ""
-            r = OpenFileDialog1.FileName
+            r = Replace(OpenFileDialog1.FileName, "/", "\")
             ' This splits the path at each backslash, for at most 11 separators. For example,
             ' C:\a\b.hkbn gives DATADRIVE C:\a and FileName b.hkbn. Any further separators stay in
             ' FileName.

@@ -127,12 +127,14 @@ Public Class HikariMainTests
         main.Text工事名称.Text = "光視邸"
         AddRoom("和室", "3.64", "2.73", "１階")
         AddWindow("南側", "1.5", "2", "1")
-        main.SaveFileDialog1.FileName = Environment.GetEnvironmentVariable("HOME") & "\光視.hkbn"
-        Dialogs.CallRoutine(main, "savefile")
+        Dim path = IO.Directory.CreateDirectory(Environment.GetEnvironmentVariable("HOME") & "/データ").FullName & "/光視.hkbn"
+        Dialogs.Pick(main.SaveFileDialog1, path)
+        main.ToolStrip保存.PerformClick()
         Fresh()
         Assert.Equal("", main.Text工事名称.Text)
-        main.OpenFileDialog1.FileName = main.SaveFileDialog1.FileName
-        Dialogs.CallRoutine(main, "data_read")
+        Dialogs.Pick(main.OpenFileDialog1, path)
+        main.ToolStrip読込.PerformClick()
+        Assert.True(main.TabControl1.Enabled And main.ToolStrip1.Enabled) : Assert.Equal("光視.hkbn", Module1.FileName)
         Assert.Equal("光視邸", main.Text工事名称.Text)
         Assert.Equal({"和室", "１階"}, {Module1.Yuka(1, 0), Module1.Yuka(1, 4)})
         Assert.Equal("9.93", main.Label床面積合計.Text)

@@ -446,7 +446,7 @@ Partial Public Class KukiMain
             ' DATADRIVE is rebuilt from the chosen path, so the next open starts in that folder.
             DATADRIVE = ""
 
-            r = OpenFileDialog1.FileName
+            r = Replace(OpenFileDialog1.FileName, "/", "\")
 
             ' Each pass moves one folder plus its "\" from r into DATADRIVE, e.g. "C:\data\a.ukbn"
             ' gives DATADRIVE "C:\data\" and r "a.ukbn".

@@ -162,7 +162,7 @@ Public Class KukiMainTests
     <Fact>
     Public Sub SaveThenRead_BringsBackChoicesResultsAndTheirEnabling()
         YukoKigenChk2 = True
-        Dim path = (KihonFolder & "\試験.ukbn").Replace("/", "\")
+        Dim path = Directory.CreateDirectory(Environment.GetEnvironmentVariable("HOME") & "/データ").FullName & "/試験.ukbn"
         Main.Text工事名称.Text = "空気の家"
         Main.Check内装材ロ.Checked = True
         Main.Check合板使用.Checked = True
@@ -175,13 +175,14 @@ Public Class KukiMainTests
         Main.Radio気密住機械排気隙間２.Checked = True
         Main.Text気密住機械排気天井高.Text = "2.5"
         Main.Button気密住機械排気計算.PerformClick()
-        Main.SaveFileDialog1.FileName = path
-        Dialogs.CallRoutine(Main, "savefile")
-        Assert.True(File.Exists(path.Replace("\", "/")))
+        Dialogs.Pick(Main.SaveFileDialog1, path)
+        Main.ToolStrip保存.PerformClick()
+        Assert.True(File.Exists(path))
 
         Dialogs.CallRoutine(Main, "FileSinki")
-        Main.OpenFileDialog1.FileName = path
-        Dialogs.CallRoutine(Main, "data_read")
+        Dialogs.Pick(Main.OpenFileDialog1, path)
+        Main.ToolStrip読込.PerformClick()
+        Assert.True(Main.TabControl1.Enabled And Main.ToolStrip1.Enabled) : Assert.Equal("試験.ukbn", FileName)
         Assert.Equal("空気の家", Main.Text工事名称.Text)
         Assert.True(Main.Radio合板３.Checked AndAlso Main.Radio合板３.Enabled)
         Assert.Equal(4, Gohan(2))

@@ -311,7 +311,7 @@ Partial Public Class NetuMain
         FullPathfile = ""
         FullPathfile = SaveFileDialog1.FileName                         '全フルパスをセーブ先に保管。
         DATADRIVE = ""
-        DriList = SaveFileDialog1.FileName
+        DriList = Replace(SaveFileDialog1.FileName, "/", "\")
         ' Splits the chosen path into folder and file name. Example: "C:\a\b\x.dat" gives
         ' DATADRIVE "C:\a\b\" and DriList "x.dat".
         For idx = 0 To 10

@@ -268,7 +268,7 @@ Partial Public Class NetuMain
             FileSinki()
             Call data_read()
             DATADRIVE = ""
-            SUPPL = OpenFileDialog1.FileName
+            SUPPL = Replace(OpenFileDialog1.FileName, "/", "\")
             Dim D As Integer = 0
             ' Splits the chosen path at each backslash into folder and file name. Example:
             ' "C:\data\a.nkbn" gives DATADRIVE "C:\data" and FileName "a.nkbn". At most 11

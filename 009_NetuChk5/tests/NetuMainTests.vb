@@ -171,7 +171,7 @@ Public Class NetuMainTests
     <Fact>
     Public Sub SaveThenRead_BringsBackEveryFieldAndChoice()
         YukoKigenChk2 = True
-        Dim path = (KihonFolder & "\試験.nkbn").Replace("/", "\")
+        Dim path = Directory.CreateDirectory(Environment.GetEnvironmentVariable("HOME") & "/データ").FullName & "/試験.nkbn"
         Main.Text工事名称.Text = "温熱の家"
         Main.Text設計氏名.Text = "山田太郎"
         Main.Text設計事務所名２.Text = "二号"
@@ -179,13 +179,14 @@ Public Class NetuMainTests
         Main.Radio等級４.Checked = True
         Main.Radio外張断熱工法.Checked = True
         Main.Radio壁５.Checked = True
-        Main.SaveFileDialog1.FileName = path
-        Dialogs.CallRoutine(Main, "savefile")
-        Assert.True(File.Exists(path.Replace("\", "/")))
+        Dialogs.Pick(Main.SaveFileDialog1, path)
+        Main.ToolStrip保存.PerformClick()
+        Assert.True(File.Exists(path))
 
         Dialogs.CallRoutine(Main, "FileSinki")
-        Main.OpenFileDialog1.FileName = path
-        Dialogs.CallRoutine(Main, "data_read")
+        Dialogs.Pick(Main.OpenFileDialog1, path)
+        Main.ToolStrip読込.PerformClick()
+        Assert.True(Main.TabControl1.Enabled And Main.ToolStrip1.Enabled) : Assert.Equal("試験.nkbn", FileName)
         Assert.Equal("温熱の家", Main.Text工事名称.Text)
         Assert.Equal("山田太郎", Main.Text設計氏名.Text)
         Assert.Equal("二号", Main.Text設計事務所名２.Text)
