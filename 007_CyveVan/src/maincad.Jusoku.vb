@@ -59,7 +59,7 @@ Partial Public Class maincad
 
             '側端部分の床面積（床面積に算入する床、小屋裏物置等は JusokuKoyauraMenseki の値を加える）と、その上の階の床
             For i = 1 To LineCount
-                If (CadData(i, 0) <> 2 And CadData(i, 0) <> 5) Then Continue For
+                If (CadData(i, 0) <> 2 And CadData(i, 0) <> 5 And CadData(i, 0) <> 500) Then Continue For
                 f = Val(CadData(i, 8))
                 If f < kai Or f > 3 Then Continue For
                 Select Case CadData(i, 5) & ""

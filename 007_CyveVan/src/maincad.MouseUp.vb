@@ -579,7 +579,7 @@ Partial Public Class maincad
                 単線選択()
             Case Else
                 TansenSentaku()
-                If WWorkLine = 0 And (WorkSentakuSyile = 0 Or WorkSentakuSyile = 6 Or WorkSentakuSyile = 10) Then YukaSentaku2()
+                If WWorkLine = 0 And (WorkSentakuSyile = 0 Or WorkSentakuSyile = 6 Or WorkSentakuSyile = 10) Then YukaSentaku2() : If SentakuZumiChk = False Then YukaSentaku()
         End Select
         ' 何も選ばれていなければ属性編集は開かない
         属性編集()

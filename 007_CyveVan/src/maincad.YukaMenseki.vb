@@ -6,7 +6,7 @@ Partial Public Class maincad
 
     '*********************************************************************************
     '     床面積算定
-    '     床（2:四角形, 5:三角形）、小屋裏物置・太陽光Ｐ（10）を階ごとに集計し、
+    '     床（2:四角形, 5:三角形, 500:多角形）、小屋裏物置・太陽光Ｐ（10）を階ごとに集計し、
     '     床面積一覧、重心、地震時・風圧時の必要壁量を求める
     '*********************************************************************************
     Private Sub YukaMensekiSantei()
@@ -35,7 +35,7 @@ Partial Public Class maincad
         Next i
 
         For i = 1 To LineCount
-            If CadData(i, 0) <> 2 And CadData(i, 0) <> 5 And CadData(i, 0) <> 10 Then Continue For
+            If CadData(i, 0) <> 2 And CadData(i, 0) <> 5 And CadData(i, 0) <> 10 And CadData(i, 0) <> 500 Then Continue For
             kai = Val(CadData(i, 8))
             If kai < 1 Or kai > 3 Then Continue For
 
@@ -97,13 +97,15 @@ Partial Public Class maincad
                 End Select
             End If
 
-            '床面積一覧（0:幅 1:奥行/三角形の頂点 2:重心X 3:重心Y 4:面積 5:種類 6:面積×X 7:面積×Y 8:室名 9:集計区分）
+            '床面積一覧（0:幅 1:奥行/三角形・多角形の頂点 2:重心X 3:重心Y 4:面積 5:種類 6:面積×X 7:面積×Y 8:室名 9:集計区分）
             If YukaMaisu(kai) >= 100 Then Continue For
             YukaMaisu(kai) = YukaMaisu(kai) + 1
             Dim Gyo(9) As Object
-            If CadData(i, 0) = 5 Then
-                Gyo(0) = 0
-                Gyo(1) = "(" & px(0) / 1000 & "," & py(0) / 1000 & ")(" & px(1) / 1000 & "," & py(1) / 1000 & ")(" & px(2) / 1000 & "," & py(2) / 1000 & ")"
+            If CadData(i, 0) = 5 Or CadData(i, 0) = 500 Then
+                Gyo(0) = 0 : Gyo(1) = ""
+                For j = 0 To n - 1
+                    Gyo(1) = Gyo(1) & "(" & px(j) / 1000 & "," & py(j) / 1000 & ")"
+                Next j
             Else
                 Gyo(0) = X2 - X1
                 Gyo(1) = Y2 - Y1

@@ -273,6 +273,20 @@ Public Class BordTests
     End Sub
 
     <Fact>
+    Public Sub Select_OpensTheAttributeEditorOnAFloorOfTwoClicks()
+        Main.RadioButton床入力.Checked = True
+        Main.RadioButton四角床.Checked = True
+        Klik(0, 0)
+        Klik(1820, 1820)
+        Main.RadioButton選択.Checked = True
+        Klik(910, 910)
+        Dim z = CyveVan.My.MyProject.Forms.zokuseihensyu
+        Assert.True(z.Visible)
+        Assert.All(Rows(2), Sub(i) Assert.Equal(5, CInt(CadData(i, 7))))
+        z.Close()
+    End Sub
+
+    <Fact>
     Public Sub GuideLines_DrawExtendJoin_RightClickGivesTheMenusBack()
         Main.RadioButton壁入力.Checked = True
         Main.RadioButton補助線.Checked = True

@@ -75,6 +75,26 @@ Public Class YukaKabeRyoTests
     End Sub
 
     <Fact>
+    Public Sub Results_APolygonFloorCountsInTheAreaAndTheSideParts()
+        Plan()
+        ' an L-shaped polygon floor (kind 500) right of the room: 4 m x 2 m + 2 m x 4 m = 16 m2
+        TakakuYukaCount = 1
+        Dim p = {8000, 0, 12000, 0, 12000, 2000, 10000, 2000, 10000, 6000, 8000, 6000}
+        For j = 0 To 5
+            Gyo(500, p(2 * j), p(2 * j + 1), p((2 * j + 2) Mod 12), p((2 * j + 3) Mod 12), "居間", 1, 7, 1, 1, 8)
+        Next
+        Main.ToolStrip計算結果.PerformClick()
+        Dim k = CyveVan.My.MyProject.Forms.keisan_kekka
+        ' 48 + 16 = 64 m2 x 11 cm/m2
+        Assert.Equal(64.0, CDbl(SumYukaMenseki(1)))
+        Assert.Equal("704.00", k.ListView6.Items(0).SubItems(3).Text)
+        Assert.Equal("(8,0)(12,0)(12,2)(10,2)(10,6)(8,6)", YukaSyuturyokuData1(2, 1))
+        ' the building reaches x = 12 m: the right side part x >= 9000 holds 3 x 2 + 1 x 4 = 10 m2 of the polygon, 110 cm
+        Assert.Equal(110.0, CDbl(HituyoKabe1P4Y(1, 1)))
+        k.Close()
+    End Sub
+
+    <Fact>
     Public Sub YukaMensekiSantei_ListsEachFloorWithItsCentroid_BalconyApart_TriangleByItsVertices()
         Plan()
         ' a balcony 2 m x 1 m (shape 2) and a triangle (kind 5) of 4 m x 3 m / 2 = 6 m2
