@@ -1243,6 +1243,7 @@ Partial Public Class maincad
 
                 JusokuBalconyMenseki()
                 JusokuBal3Menseki()
+                JusokuKAIBETUMenseki()
 
                 ' Each ratio is provided over required, truncated (not rounded) to two decimals
                 ' with Fix, and 0 when the required amount is 0. For example, 3.456 / 2 = 1.728,

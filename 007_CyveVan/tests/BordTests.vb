@@ -316,6 +316,24 @@ Public Class BordTests
     End Sub
 
     <Fact>
+    Public Sub QuarterFloor_EnteringTheModeShowsTheRatiosOfTheDrawnPlan()
+        Main.RadioButton床入力.Checked = True
+        Main.RadioButton四角床.Checked = True
+        Klik(0, 0)
+        Klik(7280, 5460)
+        Main.RadioButton壁入力.Checked = True
+        Main.RadioButton壁20.Checked = True
+        Klik(0, 0)
+        Klik(7280, 0)
+        Main.RadioButton壁10.Checked = True
+        Klik(0, 5460)
+        Klik(7280, 5460)
+        Main.RadioButton床面積入力.Checked = True
+        ' lower side part 7.28 m x 1.365 m = 9.93 m2 x 11 cm/m2 = 109.23 cm: 1456 cm of walls below, 728 above
+        Assert.Equal({"13.32", "6.66"}, {Main.Label壁量Ｘ.Text, Main.Label壁量Ｙ.Text})
+    End Sub
+
+    <Fact>
     Public Sub RoomEraseLinesAndSlantedAxes_TakeTheGuideLineButtonsTwoClicks()
         Main.RadioButton部屋線消去.Checked = True
         Main.RadioButton補助線.Checked = True
