@@ -1136,7 +1136,7 @@ Partial Public Class maincad
         PrintLine(fileNO, buf)
         DXF_Hakidasi2()
 
-
+        buf = "壁長"
         DXF_Hakidasi1()
         PrintLine(fileNO, " 10")
         PrintLine(fileNO, dInjiLeft + 4900)

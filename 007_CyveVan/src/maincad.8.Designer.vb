@@ -612,6 +612,7 @@ Partial Class maincad
         'List風圧
         '
         Me.List風圧.FormattingEnabled = True
+        Me.List風圧.Items.AddRange(New Object() {"50", "51", "52", "53", "54", "55", "56", "57", "58", "59", "60", "61", "62", "63", "64", "65", "66", "67", "68", "69", "70", "71", "72", "73", "74", "75"})
         Me.List風圧.ItemHeight = 12
         Me.List風圧.Location = New System.Drawing.Point(11, 12)
         Me.List風圧.Name = "List風圧"

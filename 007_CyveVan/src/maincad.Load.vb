@@ -50,6 +50,7 @@ Partial Public Class maincad
             地耐力環境設定ファイル()
         End If
         Call 読込記録読込()
+        Call 履歴リスト読込()
         '新しい図面の状態で始める（各Ｃｈｅｃｋ５の Load の FileSinki と同じ）。初めの表示倍率は 新規作成操作 と同じ
         FileNew()
         scaleFactor = HyojunBairitu * 0.005 + 0.023

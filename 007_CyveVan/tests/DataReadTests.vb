@@ -106,6 +106,18 @@ Public Class DataReadTests
     End Sub
 
     <Fact>
+    Public Sub History_NextStartShowsTheOpenedPlan()
+        Dim path = Plan("rireki.kkbn")
+        History({path}, MouseButtons.Left)
+        Cad.Close()
+        Main = Cad.Start()
+        Assert.True(Main.読込履歴ToolStripMenuItem.Enabled)
+        Assert.True(Main.読込履歴01ToolStripMenuItem.Available)
+        Assert.Equal(path, Main.読込履歴01ToolStripMenuItem.Text)
+        Assert.False(Main.読込履歴02ToolStripMenuItem.Available)
+    End Sub
+
+    <Fact>
     Public Sub Lock_HeldByAnotherPc_OpensReadOnly_SameNameSaveRefused_ThisPcTakesItOver()
         Dim path = Plan("lock.kkbn")
         Dim lock = KihonFolder & "\lock.$kbn"

@@ -42,6 +42,15 @@ Public Class MaincadTests
     End Sub
 
     <Fact>
+    Public Sub WindPressure_ListHolds50To75_StoredValueSelected_ChoiceReachesTheSettings()
+        Assert.Equal(Enumerable.Range(50, 26).Select(Function(i) CStr(i)), Main.List風圧.Items.Cast(Of Object).Select(Function(o) o.ToString))
+        Assert.Equal(KankyoSettei(90), Main.List風圧.SelectedItem.ToString)
+        Main.List風圧.SelectedIndex = Main.List風圧.FindStringExact("63")
+        Main.ToolStrip１階.PerformClick()
+        Assert.Equal(63.0, CDbl(HuatuRyoku))
+    End Sub
+
+    <Fact>
     Public Sub Trial_SaveIsRefused()
         Dialogs.Answer(DialogResult.OK)
         Main.ToolStrip保存.PerformClick()
