@@ -94,6 +94,25 @@ Public Class SpecialWallAndMenuTests
     End Sub
 
     <Fact>
+    Public Sub SpecialWallTab_ListsTheNoticeRatings_ADoubleClickFillsTheSpec()
+        ' the copy the program restores from beside CyveVan.exe (the test host's StartupPath is its own folder)
+        File.Copy(Path.GetDirectoryName(New Uri(GetType(maincad).Assembly.CodeBase).LocalPath) & "/昭和56年建告第1100号.txt", KihonFolder & "/昭和56年建告第1100号.txt", True)
+        SpecialWallTab()
+        Dialogs.Answer()
+        Dialogs.CallRoutine(Main.TabControl1, "OnClick", EventArgs.Empty)
+        Assert.Empty(Dialogs.Texts)
+        Assert.True(Main.List告示壁倍率.Items.Count > 0)
+
+        Main.Button特殊仕倍Ａ.PerformClick()
+        Main.List告示壁倍率.SelectedIndex = 0
+        Dialogs.CallRoutine(Main.List告示壁倍率, "OnDoubleClick", EventArgs.Empty)
+        Assert.Equal("構造用ﾊﾟｰﾃｨｸﾙﾎﾞｰﾄﾞ JIS A5908-2015 建告第1100号第1第1号", Main.Text壁仕要素１.Text)
+        Assert.Equal("N50 外周@75以下 その他@150以下", Main.Text壁仕要素２.Text)
+        Assert.Equal("4.30", Main.Text壁仕倍率１.Text)
+        Main.Button壁仕様戻る.PerformClick()
+    End Sub
+
+    <Fact>
     Public Sub QuarterFloorTopDelete_RemovesOnlyTheTopZones()
         JusokuCount = 2
         For Each row In {New Object() {1, 3}, New Object() {2, 2}}
