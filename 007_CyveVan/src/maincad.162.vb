@@ -1298,10 +1298,10 @@ aakuninss3:
         If FileChk = 2 Then
             shkc = SaveFileDialog1.FileName
             DATADRIVE = ""
-            ' The chosen path is split at each backslash into the folder, kept without its
-            ' trailing backslash, and the bare file name. For example, "C:\a\b.kkbn" gives
-            ' DATADRIVE "C:\a" and FileName "b.kkbn".
-            path2 = SaveFileDialog1.FileName
+            ' The chosen path is split at each backslash (or "/", as Mono's dialog gives) into the
+            ' folder, kept without its trailing backslash, and the bare file name. For example,
+            ' "C:\a\b.kkbn" gives DATADRIVE "C:\a" and FileName "b.kkbn".
+            path2 = Microsoft.VisualBasic.Replace(SaveFileDialog1.FileName, "/", "\")
             ' At most 11 separators are consumed. With a deeper path the remaining folders stay in
             ' FileName.
             For io = 0 To 10
@@ -1313,8 +1313,8 @@ aakuninss3:
                 End If
             Next
 
-            ' The path must contain at least one backslash. Otherwise Len(DATADRIVE) - 1 is -1 and
-            ' Left raises an exception.
+            ' The path must contain at least one backslash or "/". Otherwise Len(DATADRIVE) - 1 is
+            ' -1 and Left raises an exception.
             DATADRIVE = Microsoft.VisualBasic.Left(DATADRIVE, Len(DATADRIVE) - 1)
             FileName = path2
 
@@ -1342,7 +1342,7 @@ aakuninss3:
             ' the other modes.
             shkc = SaveFileDialog1.FileName
             K2DATADRIVE = ""
-            path2 = SaveFileDialog1.FileName
+            path2 = Microsoft.VisualBasic.Replace(SaveFileDialog1.FileName, "/", "\")
             For io = 0 To 10
                 If InStr(path2, "\") > 0 Then
                     K2DATADRIVE = K2DATADRIVE & Microsoft.VisualBasic.Left(path2, InStr(path2, "\"))

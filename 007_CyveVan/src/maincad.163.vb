@@ -1527,7 +1527,7 @@ PROCOK6:
 
                     WallstatDRIVE = ""
 
-                    ltmp3 = SaveFileDialog1.FileName
+                    ltmp3 = Replace(SaveFileDialog1.FileName, "/", "\")
 
                     ' Each pass moves one leading "dir\" segment into WallstatDRIVE, up to 11
                     ' segments. For example, "C:\a\b\plan.dat" leaves "plan.dat" in ltmp3 and

@@ -515,7 +515,7 @@ Partial Public Class maincad
             Dim starPos1 As Integer
             DATADRIVE = ""
 
-            dataname = OpenFileDialog1.FileName
+            dataname = Replace(OpenFileDialog1.FileName, "/", "\")
             RirekiName = OpenFileDialog1.FileName
             ' Rebuilds the folder part of the path, up to 11 levels. The trailing backslash is
             ' dropped, so "C:\work\a.kkbn" gives "C:\work".

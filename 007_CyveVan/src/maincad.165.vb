@@ -124,7 +124,7 @@ Partial Public Class maincad
             ' Rebuilds the chosen file's folder into DXFDRIVE, so the next DXF dialog opens there.
             ' Each pass appends everything up to and including the next "\".
             DXFDRIVE = ""
-            KonoFile = OpenFileDialog1.FileName
+            KonoFile = Replace(OpenFileDialog1.FileName, "/", "\")
             i = 0
             Do
                 If InStr(KonoFile, "\") > 0 Then

@@ -109,7 +109,7 @@ Partial Public Class maincad
         ' follows the last separator found. Only 11 separators are handled, so for deeper paths
         ' aDir still holds part of the folder.
         DXFDRIVE = ""
-        aDir = SaveFileDialog1.FileName
+        aDir = Replace(SaveFileDialog1.FileName, "/", "\")
         For I = 0 To 10
             If InStr(aDir, "\") > 0 Then
                 DXFDRIVE = DXFDRIVE & Strings.Left(aDir, InStr(aDir, "\"))
@@ -120,8 +120,8 @@ Partial Public Class maincad
 
         Next
 
-        ' Drops the trailing backslash. The path must contain at least one backslash; otherwise
-        ' Len is 0 and Strings.Left gets -1, which throws ArgumentException.
+        ' Drops the trailing backslash. The path must contain at least one backslash or "/";
+        ' otherwise Len is 0 and Strings.Left gets -1, which throws ArgumentException.
         DXFDRIVE = Strings.Left(DXFDRIVE, Len(DXFDRIVE) - 1)
 
         ' When the Templates folder exists and FozonHenkoChk is False, the file is written there

@@ -180,7 +180,7 @@ Partial Public Class maincad
         TimerHozonChk = False
         HozonTime = 0
         DATADRIVE = ""
-        strTempFilePath = ListBox1.Items(0).ToString
+        strTempFilePath = Replace(ListBox1.Items(0).ToString, "/", "\")
         RirekiName = ListBox1.Items(0).ToString()
         ' Moves everything up to the last backslash into DATADRIVE, and the remainder becomes
         ' FileName. For example, C:\a\b.kkbn gives DATADRIVE C:\a and FileName b.kkbn. At most 11
@@ -193,8 +193,8 @@ Partial Public Class maincad
                 Exit For
             End If
         Next j
-        ' Drops the trailing backslash. This needs at least one backslash in the path, because
-        ' Left raises an error on a negative length.
+        ' Drops the trailing backslash. This needs at least one backslash or "/" in the path,
+        ' because Left raises an error on a negative length.
         DATADRIVE = Microsoft.VisualBasic.Left(DATADRIVE, Len(DATADRIVE) - 1)
         FileName = strTempFilePath
         読込リスト作成()

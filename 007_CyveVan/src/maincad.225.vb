@@ -308,10 +308,10 @@ Partial Public Class maincad
                 TimerHozonChk = False
                 HozonTime = 0
                 DATADRIVE = ""
-                R_TMP = RirekiName
-                ' The path is split at each "\". For example, "C:\a\b\x.kkb" gives DATADRIVE
-                ' "C:\a\b" and FileName "x.kkb". At most 11 separators are consumed, so anything
-                ' beyond that stays in FileName.
+                R_TMP = Replace(RirekiName, "/", "\")
+                ' The path is split at each "\" or "/". For example, "C:\a\b\x.kkb" gives
+                ' DATADRIVE "C:\a\b" and FileName "x.kkb". At most 11 separators are consumed, so
+                ' anything beyond that stays in FileName.
                 For m1 = 0 To 10 '階層は、11まで
                     If InStr(R_TMP, "\") > 0 Then
                         DATADRIVE = DATADRIVE & Microsoft.VisualBasic.Left(R_TMP, InStr(R_TMP, "\"))

@@ -66,12 +66,20 @@ Public Class DataReadTests
     End Sub
 
     <Fact>
-    Public Sub History_OpensASavedPlan_EveryArrayAndSettingBack_LockedByThisPc()
-        Dim path = Plan("plan.kkbn")
-        File.Delete(KihonFolder & "\plan.$kbn")
+    Public Sub Open_APlanInAnotherFolder_EveryArrayAndSettingBack_LockedByThisPc()
+        ' a "/" path, as Mono's dialog gives it, in a folder other than the one the dialog starts in
+        Dim folder = Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.Personal) & "/図面").FullName
+        Dim path = folder & "/plan.kkbn"
+        File.Copy(Plan("plan.kkbn"), path, True)
+        File.Delete(folder & "/plan.$kbn")
         Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.Templates))
-        History({path}, MouseButtons.Left)
+        Dialogs.Answer()
+        Pick(path)
+        Main.開くToolStripMenuItem.PerformClick()
         Assert.Empty(Dialogs.Texts)
+        Assert.True(Main.ファイルToolStripMenuItem.Enabled And Main.ToolStrip1.Enabled And Main.TabControl1.Enabled)
+        Assert.Equal("壁Ｃｈｅｃｋ５　　　試験邸", Main.Text)
+        Assert.Equal(folder, DATADRIVE.Replace("\", "/"))
 
         For Each bl In Blocks()
             For Each rc In Cells(bl)
@@ -90,7 +98,7 @@ Public Class DataReadTests
         Assert.Equal({3, 4}, {TakakuYukaCount, Kaku3Count})
         Assert.Equal({7.0, 9.0}, {CDbl(YaneYukaJuryo(7)), CDbl(KyokaiData(4, 4))})
         Assert.False(HozonCHK)
-        Assert.Equal(My.Computer.Name, File.ReadAllLines(KihonFolder & "\plan.$kbn")(0))
+        Assert.Equal(My.Computer.Name, File.ReadAllLines(folder & "/plan.$kbn")(0))
         Assert.True(HAYAIMONOGATI)
         Assert.Equal("試験邸", File.ReadAllLines(Environment.GetFolderPath(Environment.SpecialFolder.Templates) & "/TorvetixWORKCHK.DAT")(0))
 
@@ -102,7 +110,7 @@ Public Class DataReadTests
 
         ' closing releases the lock
         Cad.Close()
-        Assert.False(File.Exists(KihonFolder & "\plan.$kbn"))
+        Assert.False(File.Exists(folder & "/plan.$kbn"))
     End Sub
 
     <Fact>
@@ -173,7 +181,7 @@ Public Class DataReadTests
         Assert.Equal(KihonFolder, shown)
         Assert.Equal("\x", TaihiDRIVE)
         Assert.Equal("既定邸", Main.Text工事名称.Text)
-        Assert.Equal(KihonFolder, DATADRIVE)
+        Assert.Equal(KihonFolder.Replace("/", "\"), DATADRIVE)
     End Sub
 
     <Fact>
