@@ -195,8 +195,7 @@ Public Class InsatuTests
         ' Behind the check: the routine the export runs for the file chosen.
         Dim file = Path.Combine(Path.GetTempPath(), "w16_one_wall.dxf")
         If IO.File.Exists(file) Then IO.File.Delete(file)
-        ' The program splits the chosen path at "\", as the Windows dialog gives it.
-        Main.SaveFileDialog1.FileName = file.Replace("/", "\")
+        Main.SaveFileDialog1.FileName = file
         CadData(1, 0) = 4 : CadData(1, 1) = 0 : CadData(1, 2) = 0 : CadData(1, 3) = 1820 : CadData(1, 4) = 0
         CadData(1, 8) = 1 : CadData(1, 9) = 2.5 : CadData(1, 10) = 3
         LineCount = 1
