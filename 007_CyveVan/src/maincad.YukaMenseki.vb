@@ -8,13 +8,16 @@ Partial Public Class maincad
     '     床面積算定
     '     床（2:四角形, 5:三角形, 500:多角形）、小屋裏物置・太陽光Ｐ（10）を階ごとに集計し、
     '     床面積一覧、重心、地震時・風圧時の必要壁量を求める
+    '     壁量用床面積＝その階の床（Bal・OH・ポーチ・吹抜を含む）＋算入する小屋裏物置＋太陽光Ｐ×TaiyoPanelRitu
+    '     床属性（15列） 0:床面積・重心計算共考慮 1:床面積考慮・重心計算考慮なし（下階へ渡さない）
+    '       2:床面積・重心計算共考慮なし（考慮無床面積、この階の重心だけ DSub。外面線で仮計算のときは床面積に含める）
     '*********************************************************************************
     Private Sub YukaMensekiSantei()
         Dim i, j, k, kai, n As Integer
         Dim px(20), py(20) As Double
         Dim Menseki, A2, Cx, Cy, c As Double
         Dim Nama As String
-        Dim Koyaura(3), KoyauraH(3), Sumi, X1, X2, Y1, Y2 As Double
+        Dim Koyaura(3), KoyauraH(3), Heya(3), Taiyo(3), Ritu, Sumi, X1, X2, Y1, Y2 As Double
         Dim Hani(3), Sanyu As Boolean
 
         For i = 0 To 3
@@ -25,7 +28,12 @@ Partial Public Class maincad
             JisinjiKabeRyo(i) = 0 : HuatujiKabeRyoX(i) = 0 : HuatujiKabeRyoY(i) = 0
             MaxWidthX1(i) = 0 : MaxWidthX2(i) = 0 : MaxWidthY1(i) = 0 : MaxWidthY2(i) = 0
             Koyaura(i) = 0 : KoyauraH(i) = 0 : Hani(i) = False
+            SumKoyauraSakujoMenseki(i) = 0 : SumKoryoMenseki(i) = 0 : SumKoryoHoseiMenseki(i) = 0
+            SumYukaMensekiSub(i) = 0 : SumNXSub(i) = 0 : SumNYSub(i) = 0
+            SumYukaMensekiDSub(i) = 0 : SumNXDSub(i) = 0 : SumNYDSub(i) = 0
+            重床面積(i) = 0 : 重太陽Ｐ面積(i) = 0 : Heya(i) = 0 : Taiyo(i) = 0
         Next i
+        If YaneSyurui = 0 Then Ritu = TaiyoPanelRitu1 / 100 Else If YaneSyurui = 1 Then Ritu = TaiyoPanelRitu2 / 100
         For i = 0 To 100
             For j = 0 To 9
                 YukaSyuturyokuData1(i, j) = 0
@@ -64,6 +72,8 @@ Partial Public Class maincad
             If CadData(i, 0) = 10 Then
                 If Val(CadData(i, 15)) = 1 Then
                     Nama = "太陽光Ｐ"
+                    Taiyo(kai) = Taiyo(kai) + Fix(Math.Abs(A2) / 2 * Ritu / 100) / 10000
+                    重太陽Ｐ面積(kai) = 重太陽Ｐ面積(kai) + Menseki
                 Else
                     '小屋裏物置：水平投影面積と高さ
                     Nama = "小屋裏物置"
@@ -83,10 +93,7 @@ Partial Public Class maincad
                     Case "吹抜"
                         SumHukiMenseki(kai) = SumHukiMenseki(kai) + Menseki
                     Case Else
-                        Sanyu = True
-                        SumYukaMenseki(kai) = SumYukaMenseki(kai) + Menseki
-                        SumNX(kai) = SumNX(kai) + Menseki * Cx / 1000
-                        SumNY(kai) = SumNY(kai) + Menseki * Cy / 1000
+                        Heya(kai) = Heya(kai) + Menseki
                         '建物の範囲（四分割法・偏心率用）
                         If Hani(kai) = False Then
                             MaxWidthX1(kai) = X1 : MaxWidthX2(kai) = X2 : MaxWidthY1(kai) = Y1 : MaxWidthY2(kai) = Y2
@@ -95,6 +102,24 @@ Partial Public Class maincad
                         MaxWidthX1(kai) = Math.Min(MaxWidthX1(kai), X1) : MaxWidthX2(kai) = Math.Max(MaxWidthX2(kai), X2)
                         MaxWidthY1(kai) = Math.Min(MaxWidthY1(kai), Y1) : MaxWidthY2(kai) = Math.Max(MaxWidthY2(kai), Y2)
                 End Select
+                If Nama <> "Bal" Then 重床面積(kai) = 重床面積(kai) + Menseki
+                If Val(CadData(i, 15)) = 2 Then SumKoryoMenseki(kai) = SumKoryoMenseki(kai) + Menseki
+                If Val(CadData(i, 15)) = 2 And YukamensekiKoryoChk = False Then
+                    SumYukaMensekiDSub(kai) = SumYukaMensekiDSub(kai) + Menseki
+                    SumNXDSub(kai) = SumNXDSub(kai) + Menseki * Cx / 1000
+                    SumNYDSub(kai) = SumNYDSub(kai) + Menseki * Cy / 1000
+                Else
+                    SumYukaMenseki(kai) = SumYukaMenseki(kai) + Menseki
+                    SumNX(kai) = SumNX(kai) + Menseki * Cx / 1000
+                    SumNY(kai) = SumNY(kai) + Menseki * Cy / 1000
+                End If
+                '下階の重心算定に加える床（属性0）
+                If Val(CadData(i, 15)) = 0 Then
+                    Sanyu = True
+                    SumYukaMensekiSub(kai) = SumYukaMensekiSub(kai) + Menseki
+                    SumNXSub(kai) = SumNXSub(kai) + Menseki * Cx / 1000
+                    SumNYSub(kai) = SumNYSub(kai) + Menseki * Cy / 1000
+                End If
             End If
 
             '床面積一覧（0:幅 1:奥行/三角形・多角形の頂点 2:重心X 3:重心Y 4:面積 5:種類 6:面積×X 7:面積×Y 8:室名 9:集計区分）
@@ -113,7 +138,7 @@ Partial Public Class maincad
             Gyo(2) = Fix(Cx) : Gyo(3) = Fix(Cy) : Gyo(4) = Menseki : Gyo(5) = CadData(i, 0)
             Gyo(6) = Fix(Menseki * Cx) / 1000 : Gyo(7) = Fix(Menseki * Cy) / 1000
             Gyo(8) = Nama
-            '9: 2=床面積・重心に算入, 1=算入しない
+            '9: 2=下階の重心算定に加える, 1=加えない
             If Sanyu Then Gyo(9) = 2 Else Gyo(9) = 1
             For j = 0 To 9
                 Select Case kai
@@ -125,15 +150,24 @@ Partial Public Class maincad
         Next i
 
         For kai = 1 To 3
-            SumKoyauraMenseki(kai) = Koyaura(kai)
+            重ＢＡＬ面積(kai) = SumBalMenseki(kai) : 重小屋裏面積(kai) = Koyaura(kai)
             '小屋裏物置：その階の床面積の1/8を超える場合、高さ/2.1を乗じた面積を加える（平12建告1351号）
-            If Koyaura(kai) > SumYukaMenseki(kai) / 8 Then
+            If Koyaura(kai) > Heya(kai) / 8 Then
                 KoyauraMenseki(kai) = Fix(KoyauraH(kai) * 100) / 100
             End If
 
             If SumYukaMenseki(kai) > 0 Then
                 JusinX(kai) = Fix(SumNX(kai) * 1000 / SumYukaMenseki(kai))
                 JusinY(kai) = Fix(SumNY(kai) * 1000 / SumYukaMenseki(kai))
+            End If
+            '小屋裏物置等（重心には入らないので YukaMensekiSantei2 が KoyauraSakujoMenseki を差し引く）
+            SumKoyauraMenseki(kai) = KoyauraMenseki(kai) + Taiyo(kai)
+            KoyauraSakujoMenseki(kai) = SumKoyauraMenseki(kai)
+            SumYukaMenseki(kai) = SumYukaMenseki(kai) + SumKoyauraMenseki(kai)
+            SumYukaMensekiB(kai) = SumYukaMenseki(kai)
+            '考慮無置換面積：上の階の考慮無床面積 ×（1－上の階の係数／この階の係数）
+            If YukamensekiKoryoChk = True And kai < 3 Then
+                If SumKoryoMenseki(kai + 1) > 0 Then SumKoryoHoseiMenseki(kai) = SumKoryoMenseki(kai + 1) * (1 - JisinRyoku(kai + 1) / JisinRyoku(kai))
             End If
 
             '地震時必要壁量 = 床面積 × 係数(cm/㎡)、風圧時必要壁量 = 見付面積 × 係数(cm/㎡)
@@ -142,7 +176,7 @@ Partial Public Class maincad
             Else
                 Sumi = SumYukaMenseki(kai)
             End If
-            JisinjiKabeRyo(kai) = Fix((Sumi + KoyauraMenseki(kai)) * JisinRyoku(kai) * 100 + 0.9) / 100
+            JisinjiKabeRyo(kai) = Fix(Sumi * JisinRyoku(kai) * 100 + 0.9) / 100
             If Radio簡易計算.Checked = True Then
                 HuatujiKabeRyoX(kai) = Fix(KaniMitukeMensekiX(kai) * Val(HuatuRyoku) * 100) / 100
                 HuatujiKabeRyoY(kai) = Fix(KaniMitukeMensekiY(kai) * Val(HuatuRyoku) * 100) / 100
@@ -152,11 +186,6 @@ Partial Public Class maincad
             End If
         Next kai
 
-        '下階の重心算定に加える各階の床（すべて加える）と、この階だけに加える分（なし）
-        For kai = 1 To 3
-            SumYukaMensekiSub(kai) = SumYukaMenseki(kai) : SumNXSub(kai) = SumNX(kai) : SumNYSub(kai) = SumNY(kai)
-            SumYukaMensekiDSub(kai) = 0 : SumNXDSub(kai) = 0 : SumNYDSub(kai) = 0
-        Next kai
         '重心：上の階の床を含めて求め直す（２階建・３階建）
         YukaMensekiSantei2()
         '性能表示の地震時・風圧時壁量（KabeRyoSantei の KabeRyoCheck が必要壁量とする）

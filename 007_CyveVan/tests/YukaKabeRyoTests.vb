@@ -43,6 +43,21 @@ Public Class YukaKabeRyoTests
         Gaiyo()
     End Sub
 
+    ' A rectangle of kind 2 (floor) or 10 (attic; solar panel with c15 = 1) on storey kai, outline g; c15 is a floor's attribute.
+    Private Sub Shikaku(ByVal kind As Integer, ByVal x1 As Integer, ByVal y1 As Integer, ByVal x2 As Integer, ByVal y2 As Integer, ByVal name As Object, ByVal kai As Integer, ByVal g As Integer, Optional ByVal c15 As Integer = 0)
+        Dim p = {x1, y1, x2, y1, x2, y2, x1, y2}
+        For k = 0 To 3
+            Gyo(kind, p(2 * k), p(2 * k + 1), p((2 * k + 2) Mod 8), p((2 * k + 3) Mod 8), name, 1, 7, kai, g, 8, 0, 0, 0, 0, c15)
+        Next
+    End Sub
+
+    ' The tabs, the 床面積 tab clicked as a user does.
+    Private Sub FloorTab()
+        Main.ToolStrip概要.PerformClick()
+        Main.TabControl1.SelectedIndex = 2
+        Dialogs.CallRoutine(Main.TabControl1, "OnClick", EventArgs.Empty)
+    End Sub
+
     Private Sub Gaiyo()
         Routine("概要設定１")
     End Sub
@@ -95,7 +110,7 @@ Public Class YukaKabeRyoTests
     End Sub
 
     <Fact>
-    Public Sub YukaMensekiSantei_ListsEachFloorWithItsCentroid_BalconyApart_TriangleByItsVertices()
+    Public Sub YukaMensekiSantei_ListsEachFloorWithItsCentroid_BalconyInAndApart_TriangleByItsVertices()
         Plan()
         ' a balcony 2 m x 1 m (shape 2) and a triangle (kind 5) of 4 m x 3 m / 2 = 6 m2
         Kaku4Count = 2
@@ -108,14 +123,90 @@ Public Class YukaKabeRyoTests
         Gyo(5, 8000, 3000, 8000, 0, "", 1, 7, 1, 1, 8)
         Routine("YukaMensekiSantei")
         Assert.Equal(3, YukaMaisu(1))
-        Assert.Equal(54.0, CDbl(SumYukaMenseki(1)))
+        Assert.Equal(56.0, CDbl(SumYukaMenseki(1)))
         Assert.Equal(2.0, CDbl(SumBalMenseki(1)))
         Assert.Equal({8000.0, 6000.0, 4000.0, 3000.0, 48.0}, Enumerable.Range(0, 5).Select(Function(j) CDbl(YukaSyuturyokuData1(1, j))))
         Assert.Equal("(8,0)(12,0)(8,3)", YukaSyuturyokuData1(3, 1))
-        ' centre of gravity: (48 x 4 + 6 x 9.333) / 54 m, balcony left out
-        Assert.Equal(Fix((48 * 4000.0 + 6 * 28000 / 3) / 54), CDbl(JusinX(1)), 0)
+        ' centre of gravity: (48 x 4 + 2 x 1 + 6 x 9.333) / 56 m, balcony taken in
+        Assert.Equal(Fix((48 * 4000.0 + 2 * 1000 + 6 * 28000 / 3) / 56), CDbl(JusinX(1)), 0)
         Assert.Equal({0, 12000, 0, 6000}, {MaxWidthX1(1), MaxWidthX2(1), MaxWidthY1(1), MaxWidthY2(1)}.Select(Function(v) CInt(v)))
         Assert.True(YukaMensekiSanteiCHK)
+    End Sub
+
+    <Fact>
+    Public Sub FloorAreaTab_BreakdownShowsTheDrawnArea_AnEntryPutBackTurnsTheOverrideOff()
+        Plan()
+        FloorTab()
+        Assert.Equal("48.0000", Main.LabelＤＦ１階床面積.Text)
+        Assert.Equal(48D, Main.Numeric１階床面積.Value)
+        Assert.Equal("48.00", Main.Label１階申請床.Text)
+        Main.Numeric１階床面積.Value = 48.02D
+        Assert.True(TyokuYukaMensekiChk)
+        Main.Numeric１階床面積.Value = 48D
+        Assert.False(TyokuYukaMensekiChk)
+    End Sub
+
+    <Fact>
+    Public Sub Results_SeismicAreaHoldsPorchCountedAtticAndPanels_AsTheProductPrinted()
+        Plan()
+        ' a porch 2 m x 1 m; an attic 4 m x 2 m (over 48 / 8), h 1.05 m: 8 x 1.05 / 2.1 = 4 m2; a solar panel 2 m x 2 m at 50 %: 2 m2
+        TaiyoPanelRitu1 = 50
+        Shikaku(2, 0, -1000, 2000, 0, "ポーチ", 1, 2)
+        Shikaku(10, 0, 0, 4000, 2000, 1.05, 1, 3)
+        Shikaku(10, 4000, 0, 6000, 2000, 0, 1, 4, 1)
+        Main.ToolStrip計算結果.PerformClick()
+        Dim k = CyveVan.My.MyProject.Forms.keisan_kekka
+        ' (48 + 2 + 4 + 2) m2 x 11 cm/m2
+        Assert.Equal("56.00㎡ ×　11.000", k.ListView6.Items(0).SubItems(2).Text)
+        Assert.Equal("616.00", k.ListView6.Items(0).SubItems(3).Text)
+        ' centre of gravity with the porch: (48 x 3 - 2 x 0.5) / 50 m
+        Assert.Equal("2.860", k.ListView6.Items(3).SubItems(2).Text.Trim())
+        ' the attic and panel amount: in the 小屋裏物置等 sums, taken back out of the centroid
+        Assert.Equal(6.0, CDbl(SumKoyauraMenseki(1) + SumKoyauraSakujoMenseki(1)))
+        Assert.Equal(6.0, CDbl(KoyauraSakujoMenseki(1)))
+        k.Close()
+    End Sub
+
+    <Fact>
+    Public Sub FloorAreaTab_FloorAttributes_UnconsideredAreaApartOrSubstitutedWhenTicked()
+        Plan()
+        Main.Radio２階建.Checked = True
+        Gaiyo()
+        OmomiChk = False
+        ' 2F: a room 4 m x 6 m (attribute 0), 2 m x 2 m at x 4..6 m (1: area only), 2 m x 2 m at x 6..8 m (2: neither)
+        Shikaku(2, 0, 0, 4000, 6000, "洋室", 2, 2)
+        Shikaku(2, 4000, 0, 6000, 2000, "納戸", 2, 3, 1)
+        Shikaku(2, 6000, 0, 8000, 2000, "納戸", 2, 4, 2)
+        FloorTab()
+        Assert.Equal({"28.0000", "4.0000"}, {Main.LabelＤＦ２階床面積.Text, Main.LabelＤＦ２階考無床.Text})
+        Assert.True(Main.Check考慮無床面有.Enabled)
+        ' 2F centroid: all three (24 x 2 + 4 x 5 + 4 x 7) / 32 m; 1F takes in only the room: (48 x 4 + 24 x 2) / 72 m
+        Assert.Equal({3333, 3000}, {JusinX(1), JusinX(2)}.Select(Function(v) CInt(v)))
+        Assert.Equal(420.0, CDbl(JisinjiKabeRyo(2)))
+        ' ticked: 2F's area holds it and deducts it; 1F takes 4 x (1 - 15 / 29)
+        Main.Check考慮無床面有.Checked = True
+        Assert.Equal({"32.0000", "28.00", "1.9310", "49.93"}, {Main.LabelＤＦ２階床面積.Text, Main.Label２階申請床.Text, Main.LabelＤＦ１階考無置換床.Text, Main.Label１階申請床.Text})
+    End Sub
+
+    <Fact>
+    Public Sub WeightTab_AreaButtonsTakeTheDrawnFloorsBalconyAtticAndPanel()
+        Plan()
+        Main.Radio２階建.Checked = True
+        Gaiyo()
+        ' 2F: a room 4 m x 6 m, an attic 2 m x 1 m, a solar panel 2 m x 2 m; 1F: a balcony 2 m x 1 m
+        Shikaku(2, 0, 0, 4000, 6000, "洋室", 2, 2)
+        Shikaku(2, 0, 6000, 2000, 7000, "Bal", 1, 3)
+        Shikaku(10, 0, 0, 2000, 1000, 1.4, 2, 4)
+        Shikaku(10, 2000, 0, 4000, 2000, 0, 2, 5, 1)
+        FloorTab()
+        Main.TabControl1.SelectedIndex = 6
+        Dialogs.Answer()
+        For Each b In {Main.Button床面積計算1, Main.Button床面積計算2, Main.Buttonバル床面積計算1, Main.Button小屋裏面積計算1, Main.Button太陽Ｐ面積計算1}
+            b.PerformClick()
+        Next
+        ' no outline lines: the top row takes 2F's floor, the next 1F's; the balcony, attic and panel as drawn
+        Assert.Equal({"24.00", "48.00", "2.00", "2.00", "4.00"}, {Main.Text床面積1.Text, Main.Text床面積2.Text, Main.Textバル面積1.Text, Main.Text小屋裏面積1.Text, Main.Text太陽Ｐ面積1.Text})
+        Assert.DoesNotContain(Dialogs.Texts, Function(t) t.Contains("されていません。"))
     End Sub
 
     <Fact>
