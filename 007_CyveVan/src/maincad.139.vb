@@ -15,6 +15,7 @@ Partial Public Class maincad
             TyokaKabeRituX(i) = 0
             TyokaKabeRituY(i) = 0
         Next
+        NanameKabeUMU = False
         If Kaidate = 0 Then
             Exit Sub
         End If
@@ -22,6 +23,12 @@ Partial Public Class maincad
         If LineCount = 0 Then
             Exit Sub
         End If
+
+        ' Walls neither exactly level nor exactly plumb are skipped below; 耐力壁配置確認 then
+        ' notes that their 直下率 is not computed.
+        For i = 1 To LineCount
+            If CadData(i, 0) = 4 And CadData(i, 1) <> CadData(i, 3) And CadData(i, 2) <> CadData(i, 4) Then NanameKabeUMU = True
+        Next
 
         Dim Sum As Object = 0
         Dim Sum2 As Object = 0

@@ -802,6 +802,9 @@ Partial Public Class maincad
                             End If
                         End If
 
+                        ' 数値入力の壁（SutiNyurokuData(5)：0～9 倍率、10 特殊壁、11～30 特殊Ａ～Ｔ）を盤面の WorkStyle にして求める
+                        筋かい種類算定(IIf(SutiNyurokuData(5) = 10, 34, SutiNyurokuData(5) + IIf(SutiNyurokuData(5) > 10, 29, 8)))
+
                         CadData(LineCount, 5) = 0                   ' 標準筋かい壁長
                         CadData(LineCount, 6) = 2                   ' 種類 (0) 床 (1), 筋かい (2), 柱 (3), 筋かいラインのみ
                         CadData(LineCount, 7) = KabeColor           ' 色情報

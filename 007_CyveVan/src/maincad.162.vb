@@ -1042,6 +1042,7 @@ kakuninss3:
         Else
             JibanSyubetuKeisuChk = 0
         End If
+        WJibanSyubetuKeisuChk = JibanSyubetuKeisuChk
         DataB(35010) = JibanSyubetuKeisuChk
         DataB(35011) = Seino_YaneSyurui ' 0: 本体ボタン以外, 1: 本体ボタン
         '35013:枠組壁工法について

@@ -230,6 +230,7 @@ Partial Public Class maincad
         Else
             JibanSyubetuKeisuChk = 0
         End If
+        WJibanSyubetuKeisuChk = JibanSyubetuKeisuChk
 
         '　高さの設定
         If Val(Text階高平家.Text) > 100.0# Then

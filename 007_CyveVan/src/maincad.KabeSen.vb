@@ -99,53 +99,26 @@ Partial Public Class maincad
         LineNyuryoku()
 
         ' Coordinates are compared after truncating to one decimal, so 100.04 and 100.09
-        ' count as equal. SujikaiHoko is 1 when the start is lower on the main axis. For
-        ' example, PX1 = 100 and PX3 = 50 on one Y gives column 12 = 1 and SujikaiHoko =
-        ' 2.
+        ' count as equal.
         If Fix(PY1 * 10) / 10 = Fix(PY3 * 10) / 10 Then '始点、終点の方向
-            If PX1 < PX3 Then
-                SujikaiHoko = 1
-            Else
-                SujikaiHoko = 2
-            End If
             CadData(LineCount, 12) = 1
         ElseIf Fix(PX1 * 10) / 10 = Fix(PX3 * 10) / 10 Then
-            If PY1 < PY3 Then
-                SujikaiHoko = 1
-            Else
-                SujikaiHoko = 2
-            End If
             CadData(LineCount, 12) = 2
         ElseIf Math.Abs(PX1 - PX3) >= Math.Abs(PY1 - PY3) Then
-            If PX1 < PX3 Then
-                SujikaiHoko = 1
-            Else
-                SujikaiHoko = 2
-            End If
             CadData(LineCount, 12) = 3
         Else
-            If PY1 < PY3 Then
-                SujikaiHoko = 1
-            Else
-                SujikaiHoko = 2
-            End If
             CadData(LineCount, 12) = 4
         End If
         CadData(LineCount, 5) = 0
         CadData(LineCount, 6) = 2
         CadData(LineCount, 8) = Kaisu
+        筋かい種類算定(WorkStyle)
+        CadData(LineCount, 10) = SujikaiSyurui2
         If WorkStyle = 34 Or (WorkStyle > 39 And WorkStyle < 60) Then
             CadData(LineCount, 7) = 20
             CadData(LineCount, 9) = KabeBairitu
             CadData(LineCount, 13) = KabeBairitu2
-            CadData(LineCount, 10) = 30
-            If WorkStyle = 34 Then
-                CadData(LineCount, 15) = 0
-            Else
-                ' Column 15 holds 1 to 20 for user walls (KabeYoso row + 1) and 0 for the
-                ' special wall.
-                CadData(LineCount, 15) = WorkStyle - 39
-            End If
+            CadData(LineCount, 15) = SujikaiSyurui3
             ' For the reverse direction, brace types 1, 4 and 7 are stored as 2, 5 and 8.
             ' Every other type is stored unchanged.
             If SujikaiHoko = 1 Then
@@ -164,36 +137,64 @@ Partial Public Class maincad
         Else
             CadData(LineCount, 7) = WorkStyle + 2
             CadData(LineCount, 9) = KabeBairitu
-            ' Column 10 comes from KabeBairitu through fixed values, compared exactly.
-            ' Ratios 4 and 5 both give 3. For ratio 3.5, and for any ratio not listed,
-            ' SujikaiHoko picks between the two values.
-            If KabeBairitu = 0.5 Then
-                CadData(LineCount, 10) = 20
-            ElseIf KabeBairitu = 2.5 Then
-                CadData(LineCount, 10) = 4
-            ElseIf KabeBairitu = 3.5 Then
-                If SujikaiHoko = 1 Then
-                    CadData(LineCount, 10) = 5
-                Else
-                    CadData(LineCount, 10) = 6
-                End If
-            ElseIf KabeBairitu = 4 Then
-                CadData(LineCount, 10) = 3
-            ElseIf KabeBairitu = 4.5 Then
-                CadData(LineCount, 10) = 7
-            ElseIf KabeBairitu = 5 Then
-                CadData(LineCount, 10) = 3
-            Else
-                If SujikaiHoko = 1 Then
-                    CadData(LineCount, 10) = 1
-                Else
-                    CadData(LineCount, 10) = 2
-                End If
-            End If
         End If
         Return True
 1120:
         Return False
     End Function
+
+    '----------------------------------------------------------------------
+    '　機能：筋かいの向き（SujikaiHoko）と種類（SujikaiSyurui2 = CadData 10 列、SujikaiSyurui3 = 15 列）
+    '　引数：Kabe = 盤面の壁の WorkStyle（8～17 倍率の壁、34 特殊壁、40～59 ユーザーの壁）
+    '　備考：壁線書込と数値入力（YukaKabeSutiNyuryoku）の共通部分。方向（12 列）は書込済
+    '----------------------------------------------------------------------
+    Private Sub 筋かい種類算定(ByVal Kabe As Integer)
+        ' SujikaiHoko is 1 when the start is lower on the main axis, X for directions 1 and 3,
+        ' Y for 2 and 4. For example, PX1 = 100 and PX3 = 50 on one Y gives column 12 = 1 and
+        ' SujikaiHoko = 2.
+        If CadData(LineCount, 12) = 1 Or CadData(LineCount, 12) = 3 Then
+            SujikaiHoko = IIf(PX1 < PX3, 1, 2)
+        Else
+            SujikaiHoko = IIf(PY1 < PY3, 1, 2)
+        End If
+        If Kabe = 34 Or (Kabe > 39 And Kabe < 60) Then
+            SujikaiSyurui2 = 30
+            If Kabe = 34 Then
+                SujikaiSyurui3 = 0
+            Else
+                ' Column 15 holds 1 to 20 for user walls (KabeYoso row + 1) and 0 for the
+                ' special wall.
+                SujikaiSyurui3 = Kabe - 39
+            End If
+        Else
+            SujikaiSyurui3 = 0
+            ' Column 10 comes from KabeBairitu through fixed values, compared exactly.
+            ' Ratios 4 and 5 both give 3. For ratio 3.5, and for any ratio not listed,
+            ' SujikaiHoko picks between the two values.
+            If KabeBairitu = 0.5 Then
+                SujikaiSyurui2 = 20
+            ElseIf KabeBairitu = 2.5 Then
+                SujikaiSyurui2 = 4
+            ElseIf KabeBairitu = 3.5 Then
+                If SujikaiHoko = 1 Then
+                    SujikaiSyurui2 = 5
+                Else
+                    SujikaiSyurui2 = 6
+                End If
+            ElseIf KabeBairitu = 4 Then
+                SujikaiSyurui2 = 3
+            ElseIf KabeBairitu = 4.5 Then
+                SujikaiSyurui2 = 7
+            ElseIf KabeBairitu = 5 Then
+                SujikaiSyurui2 = 3
+            Else
+                If SujikaiHoko = 1 Then
+                    SujikaiSyurui2 = 1
+                Else
+                    SujikaiSyurui2 = 2
+                End If
+            End If
+        End If
+    End Sub
 
 End Class

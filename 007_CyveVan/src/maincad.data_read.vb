@@ -730,6 +730,7 @@ Partial Public Class maincad
         Seino_WYaneSyurui = Seino_YaneSyurui
         WTaiHuTokyu = TaiHuTokyu
         WKijunHusoku = KijunHusoku
+        WJibanSyubetuKeisuChk = JibanSyubetuKeisuChk
 
         TabControl1.Visible = True
         TabControl1.SelectedTab = TabControl1.TabPages.Item(0)

@@ -140,6 +140,22 @@ Public Class BordTests
     End Sub
 
     <Fact>
+    Public Sub NumericInput_AWallTakesItsBraceTypeAndSpecialWallAsAClickedOne()
+        Main.RadioButton壁入力.Checked = True
+        Main.RadioButton数値入力.Checked = True
+        Dim z = CyveVan.My.MyProject.Forms.zokuseihensyu
+        z.RadioButton特殊B.Checked = True
+        z.Button設定.PerformClick()
+        Klik(0, 0)
+        z.RadioButton壁25.Checked = True
+        z.Button設定.PerformClick()
+        Klik(0, 910)
+        ' column 10: 30 for a special wall, 4 for ratio 2.5; column 15: special wall B's number
+        Assert.Equal({30, 2, 4, 0}, Rows(4).SelectMany(Function(i) {CInt(CadData(i, 10)), CInt(CadData(i, 15))}))
+        z.Close()
+    End Sub
+
+    <Fact>
     Public Sub Columns_SinglePlacesAnywhere_ThroughOnlyOnAColumn()
         Main.RadioButton柱入力.Checked = True
         Main.RadioButton単柱.Checked = True

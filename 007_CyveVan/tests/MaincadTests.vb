@@ -51,6 +51,18 @@ Public Class MaincadTests
     End Sub
 
     <Fact>
+    Public Sub DxfDrawingButton_KeepsTheGroundTypeFactorTheSummaryTookFromItsBox()
+        Main.Radio耐震等級２.Checked = True
+        Main.Check性能耐震地盤種別.Checked = True
+        Main.ToolStrip１階.PerformClick()
+        Main.ToolStrip概要.PerformClick()
+        Main.Radio精算面積.Checked = True
+        Main.ButtonＤＸＦ図面.PerformClick()
+        Assert.True(DXF_HyojiChk)
+        Assert.Equal(1, CInt(JibanSyubetuKeisuChk))
+    End Sub
+
+    <Fact>
     Public Sub Trial_SaveIsRefused()
         Dialogs.Answer(DialogResult.OK)
         Main.ToolStrip保存.PerformClick()

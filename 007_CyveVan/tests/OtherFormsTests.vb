@@ -68,6 +68,17 @@ Public Class OtherFormsTests
     End Sub
 
     <Fact>
+    Public Sub SankozuSansyo_WallLayout_NotesThatADiagonalWallHasNoRatio()
+        ' one wall on floor 2, from (0, 0) to (1820, 910)
+        Kaidate = 1 : Kaisu = 2 : LineCount = 1
+        CadData(1, 0) = 4 : CadData(1, 1) = 0 : CadData(1, 2) = 0 : CadData(1, 3) = 1820 : CadData(1, 4) = 910 : CadData(1, 8) = 2
+        Main.耐力壁配置確認ToolStripMenuItem.PerformClick()
+        Dim s = CyveVan.My.MyProject.Forms.SankozuSansyo
+        Assert.True(s.Label隅部注意書.Visible)
+        s.Close()
+    End Sub
+
+    <Fact>
     Public Sub SankozuSansyo_AxisNames_SetAppliesAndBackLeavesThem()
         SinCount = 2
         SinData(1, 0) = 1 : SinData(1, 1) = 0 : SinData(1, 9) = "1" : SinData(1, 18) = ""
