@@ -57,7 +57,7 @@ Partial Public Class maincad
             If MaxWidthX1(kai) = MaxWidthX2(kai) Or MaxWidthY1(kai) = MaxWidthY2(kai) Then Continue For
             JusokuObi(kai, Obi)
 
-            '側端部分の床面積（床面積に算入する床、小屋裏物置等は JusokuKoyauraMenseki の値を加える）と、その上の階の床
+            '側端部分の床面積（床面積に算入する床、小屋裏物置等は JusokuKoyauraMenseki、バルコニーは JusokuBalconyMenseki・JusokuBal3Menseki の値を加える）と、その上の階の床
             For i = 1 To LineCount
                 If (CadData(i, 0) <> 2 And CadData(i, 0) <> 5 And CadData(i, 0) <> 500) Then Continue For
                 f = Val(CadData(i, 8))
@@ -80,7 +80,7 @@ Partial Public Class maincad
                 Next s
             Next i
             For s = 0 To 3
-                MaxTakakuMenseki(kai, s) = Fix(MaxTakakuMenseki(kai, s) * 100 + 0.001) / 100 + JusikuKoyaMenseki(kai, s)
+                MaxTakakuMenseki(kai, s) = Fix(MaxTakakuMenseki(kai, s) * 100 + 0.001) / 100 + JusikuKoyaMenseki(kai, s) + JusikuBalMenseki(kai, s)
                 If kai = 1 Then MaxTakakuMenseki(kai, s) = MaxTakakuMenseki(kai, s) + JusikuKoyaMensekiTA1(2, s) + JusikuKoyaMensekiTA1(3, s)
                 If kai = 2 Then MaxTakakuMenseki(kai, s) = MaxTakakuMenseki(kai, s) + JusikuKoyaMensekiTA2(3, s)
             Next s

@@ -218,6 +218,25 @@ Public Class YukaKabeRyoTests
     End Sub
 
     <Fact>
+    Public Sub QuarterMode_BalconiesCountInTheSidePartsAtFourTenths()
+        Plan()
+        ' an L: a 4 m x 2 m room over the left of the top edge, a balcony (Bal) as large in the notch
+        Kaku4Count = 3
+        For Each r In {({0, 2, "洋室"}), ({4000, 3, "Bal"})}
+            Dim p = {r(0), 6000, r(0) + 4000, 6000, r(0) + 4000, 8000, r(0), 8000}
+            For k = 0 To 3
+                Gyo(2, p(2 * k), p(2 * k + 1), p((2 * k + 2) Mod 8), p((2 * k + 3) Mod 8), r(2), 1, 7, 1, r(1), 8)
+            Next
+        Next
+        ' off the outline panel, the board redrawn as after drawing, then the 1/4 mode
+        Main.ToolStrip概要.Checked = False
+        Routine("GamenSaihyoji")
+        Main.RadioButton床面積入力.Checked = True
+        ' upper side part y >= 6000: the room 8 m2 + the balcony 8 m2 x 0.4 = 11.2 m2 x 11 = 123.2 cm; the wall at y = 6000 gives 1600 cm
+        Assert.Equal("12.98", Main.Label壁量Ｙ.Text)
+    End Sub
+
+    <Fact>
     Public Sub HeyaHyoji_FillsTheRoomsOfTheShownStoreyOnTheRedraw()
         Plan()
         ' the room alone, its edges as two board clicks write them (left, right, bottom, top), no room name
