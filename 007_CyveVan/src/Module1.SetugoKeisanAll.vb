@@ -17,6 +17,12 @@ Partial Module Module1
         Dim i As Integer
         Dim Sumi1, Sumi2 As Boolean
 
+        '出隅柱（CadData 種類9）の入力が有れば隅角部指定（SetugoDesumi）
+        SumiKakuChk = False
+        For i = 1 To LineCount
+            If CadData(i, 0) = 9 Then SumiKakuChk = True
+        Next
+
         For i = 1 To KenkokuSetugoCount
             KenkokuSetugo1(i, 6) = Math.Abs(Val(KenkokuSetugo1(i, 2)) - Val(KenkokuSetugo1(i, 4)))
             KenkokuSetugo2(i, 6) = Math.Abs(Val(KenkokuSetugo2(i, 2)) - Val(KenkokuSetugo2(i, 4)))

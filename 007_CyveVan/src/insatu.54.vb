@@ -580,15 +580,15 @@ Partial Public Class insatu
         FontSize = 9
         MyFont = New Font(InsatuFont, FontSize, FontStyle.Regular)
         InjiTop = InjiTop + 4
-        ' The area totals are printed without the /1000 scaling applied to the row values. The
-        ' last total in each half is divided by 1,000,000, as in the rows.
+        ' The wall totals are printed as they are, Σ(L·y) divided by 1000 to the rows' unit and the
+        ' last total in each half divided by 1,000,000, as in the rows.
         W = Format(SumKabeRyoX(MMkai), "0.00")
         mSize = g.MeasureString(W, MyFont, 1000, StringF)
         postision = (PLeft + 44) - mSize.Width
         jj = InjiTop - mSize.Height / 2
         g.DrawString(W, MyFont, Brushes.Black, postision, jj)
 
-        W = Format(SumKabeRyoKyoriX(MMkai), "0.000")
+        W = Format(SumKabeKryoriX(MMkai) / 1000, "0.000")
         mSize = g.MeasureString(W, MyFont, 1000, StringF)
         postision = (PLeft + 62) - mSize.Width
         jj = InjiTop - mSize.Height / 2
@@ -605,7 +605,7 @@ Partial Public Class insatu
         postision = (PLeft + 134) - mSize.Width
         jj = InjiTop - mSize.Height / 2
         g.DrawString(W, MyFont, Brushes.Black, postision, jj)
-        W = Format(SumKabeRyoKyoriY(MMkai), "0.000")
+        W = Format(SumKabeKryoriY(MMkai) / 1000, "0.000")
         mSize = g.MeasureString(W, MyFont, 1000, StringF)
         postision = (PLeft + 152) - mSize.Width
         jj = InjiTop - mSize.Height / 2

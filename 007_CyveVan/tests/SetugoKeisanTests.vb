@@ -129,7 +129,6 @@ Public Class SetugoKeisanTests
         Line(4, 0, 0, 0, 1820) : CadData(LineCount, 9) = 2.5
         Line(4, 0, 0, 0, 1820) : CadData(LineCount, 9) = 2.5 : CadData(LineCount, 8) = 2
         Line(9, 0, 1820, 0, 0)
-        SumiKakuChk = True
         Main.ToolStrip１階.PerformClick()
         Dialogs.Answer(DialogResult.OK, DialogResult.OK)
         Main.ToolStripＹ方向軸組.PerformClick()

@@ -143,6 +143,40 @@ Public Class YukaKabeRyoTests
     End Sub
 
     <Fact>
+    Public Sub WallSheet_PrintsTheSumOfLTimesYThatKabeRyoSanteiFilled()
+        Plan()
+        Main.ToolStrip計算結果.PerformClick()
+        CyveVan.My.MyProject.Forms.keisan_kekka.Close()
+        ' the wall sheet alone previewed, then its first page drawn again as the preview drew it, with the Σ(L·y) figures given
+        Dialogs.Answer(DialogResult.OK, DialogResult.OK)
+        Main.ToolStrip印刷.PerformClick()
+        Dim P = CyveVan.My.MyProject.Forms.insatu
+        P.Comboプリンター.SelectedIndex = P.Comboプリンター.Items.IndexOf("PDF")
+        P.Combo給紙.SelectedIndex = 0
+        For Each x In {P.Check表紙, P.Check目次印刷, P.Check設計概要, P.Check平面図, P.Check立面図, P.Check壁量計算, P.Check軸組Ｘ方向, P.Check軸組Ｙ方向, P.Check軸組斜め方向, P.CheckＮ値一覧, P.Check補足説明}
+            x.Checked = x Is P.Check壁量計算
+        Next
+        Dialogs.Answer(DialogResult.Yes)
+        P.Buttonプレビュー.PerformClick()
+        Dim Page = Function(x As Double, y As Double)
+                       SumKabeKryoriX(1) = x : SumKabeKryoriY(1) = y
+                       P.PrintDocument1.PrintController = New Printing.PreviewPrintController
+                       P.PrintDocument1.Print()
+                       Using m As New IO.MemoryStream
+                           DirectCast(P.PrintDocument1.PrintController, Printing.PreviewPrintController).GetPreviewPageInfo()(0).Image.Save(m, Imaging.ImageFormat.Png)
+                           Return m.ToArray()
+                       End Using
+                   End Function
+        Dim kx = SumKabeKryoriX(1), ky = SumKabeKryoriY(1)
+        Dim shown = Page(kx, ky)
+        ' 0.4 more is under the printed 0.001 once divided by 1000; either figure at 0 shows
+        Assert.Equal(shown, Page(kx + 0.4, ky + 0.4))
+        Assert.NotEqual(shown, Page(0, ky))
+        Assert.NotEqual(shown, Page(kx, 0))
+        P.Buttonキャンセル.PerformClick()
+    End Sub
+
+    <Fact>
     Public Sub KabeRyoSantei_DiagonalWallCountsInBothDirections_UpperStoreyApart()
         Plan()
         ' a 2F diagonal wall 3 m x 4 m (5 m long), ratio 1: X share 5000 x 0.36 = 1800 mm, Y share 3200 mm
