@@ -234,6 +234,40 @@ Public Class YukaKabeRyoTests
     End Sub
 
     <Fact>
+    Public Sub WallSheet_PrintsTheSumOfLTimesYThatKabeRyoSanteiFilled()
+        Plan()
+        Main.ToolStrip計算結果.PerformClick()
+        CyveVan.My.MyProject.Forms.keisan_kekka.Close()
+        ' the wall sheet alone previewed, then its first page drawn again as the preview drew it, with the Σ(L·y) figures given
+        Dialogs.Answer(DialogResult.OK, DialogResult.OK)
+        Main.ToolStrip印刷.PerformClick()
+        Dim P = CyveVan.My.MyProject.Forms.insatu
+        P.Comboプリンター.SelectedIndex = P.Comboプリンター.Items.IndexOf("PDF")
+        P.Combo給紙.SelectedIndex = 0
+        For Each x In {P.Check表紙, P.Check目次印刷, P.Check設計概要, P.Check平面図, P.Check立面図, P.Check壁量計算, P.Check軸組Ｘ方向, P.Check軸組Ｙ方向, P.Check軸組斜め方向, P.CheckＮ値一覧, P.Check補足説明}
+            x.Checked = x Is P.Check壁量計算
+        Next
+        Dialogs.Answer(DialogResult.Yes)
+        P.Buttonプレビュー.PerformClick()
+        Dim Page = Function(x As Double, y As Double)
+                       SumKabeKryoriX(1) = x : SumKabeKryoriY(1) = y
+                       P.PrintDocument1.PrintController = New Printing.PreviewPrintController
+                       P.PrintDocument1.Print()
+                       Using m As New IO.MemoryStream
+                           DirectCast(P.PrintDocument1.PrintController, Printing.PreviewPrintController).GetPreviewPageInfo()(0).Image.Save(m, Imaging.ImageFormat.Png)
+                           Return m.ToArray()
+                       End Using
+                   End Function
+        Dim kx = SumKabeKryoriX(1), ky = SumKabeKryoriY(1)
+        Dim shown = Page(kx, ky)
+        ' 0.4 more is under the printed 0.001 once divided by 1000; either figure at 0 shows
+        Assert.Equal(shown, Page(kx + 0.4, ky + 0.4))
+        Assert.NotEqual(shown, Page(0, ky))
+        Assert.NotEqual(shown, Page(kx, 0))
+        P.Buttonキャンセル.PerformClick()
+    End Sub
+
+    <Fact>
     Public Sub KabeRyoSantei_DiagonalWallCountsInBothDirections_UpperStoreyApart()
         Plan()
         ' a 2F diagonal wall 3 m x 4 m (5 m long), ratio 1: X share 5000 x 0.36 = 1800 mm, Y share 3200 mm
@@ -306,6 +340,25 @@ Public Class YukaKabeRyoTests
         Assert.Equal({8.0, 0, 6.0, 0}, Enumerable.Range(0, 4).Select(Function(s) CDbl(JusikuKoyaMenseki(1, s))))
         Routine("JusokuKAIBETUMenseki")
         Assert.Equal(12 + 8.0, CDbl(MaxTakakuMenseki(1, 0)))
+    End Sub
+
+    <Fact>
+    Public Sub QuarterMode_BalconiesCountInTheSidePartsAtFourTenths()
+        Plan()
+        ' an L: a 4 m x 2 m room over the left of the top edge, a balcony (Bal) as large in the notch
+        Kaku4Count = 3
+        For Each r In {({0, 2, "洋室"}), ({4000, 3, "Bal"})}
+            Dim p = {r(0), 6000, r(0) + 4000, 6000, r(0) + 4000, 8000, r(0), 8000}
+            For k = 0 To 3
+                Gyo(2, p(2 * k), p(2 * k + 1), p((2 * k + 2) Mod 8), p((2 * k + 3) Mod 8), r(2), 1, 7, 1, r(1), 8)
+            Next
+        Next
+        ' off the outline panel, the board redrawn as after drawing, then the 1/4 mode
+        Main.ToolStrip概要.Checked = False
+        Routine("GamenSaihyoji")
+        Main.RadioButton床面積入力.Checked = True
+        ' upper side part y >= 6000: the room 8 m2 + the balcony 8 m2 x 0.4 = 11.2 m2 x 11 = 123.2 cm; the wall at y = 6000 gives 1600 cm
+        Assert.Equal("12.98", Main.Label壁量Ｙ.Text)
     End Sub
 
     <Fact>
