@@ -20,6 +20,8 @@ Partial Module Module1
         For i = 1 To KenkokuSetugoCount
             KenkokuSetugo1(i, 6) = Math.Abs(Val(KenkokuSetugo1(i, 2)) - Val(KenkokuSetugo1(i, 4)))
             KenkokuSetugo2(i, 6) = Math.Abs(Val(KenkokuSetugo2(i, 2)) - Val(KenkokuSetugo2(i, 4)))
+            'Ｎ値が特殊壁倍率＞５（CadData 13列）を取った（設計概要の特殊壁倍率＞５の対応）
+            If Math.Max(Math.Max(Val(KenkokuSetugo1(i, 2)), Val(KenkokuSetugo1(i, 4))), Math.Max(Val(KenkokuSetugo2(i, 2)), Val(KenkokuSetugo2(i, 4)))) > 5 Then Nchi50upChk = True
         Next
 
         '筋かい補正（２階、その中で１階）

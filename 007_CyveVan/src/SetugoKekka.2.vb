@@ -97,6 +97,7 @@ Partial Public Class SetugoKekka
                 Next ix
                 maincad.ProgressBar進捗.Value = 10
 
+                Nchi50upChk = False
                 Call ZahyoSantei()
 
                 maincad.Label進捗.Text = "Ｘ方向接合金物Ｎ値計算"

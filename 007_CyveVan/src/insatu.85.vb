@@ -33,6 +33,7 @@ Partial Public Class insatu
                 Next Y
             Next X
 
+            Nchi50upChk = False
             Call ZahyoSantei()
             Call XhokoJiku()
             Call YhokoJiku()

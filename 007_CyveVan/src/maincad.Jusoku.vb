@@ -18,7 +18,7 @@ Partial Public Class maincad
         Dim px(20), py(20) As Double
         Dim Obi(3, 3, 1) As Double
         Dim Tbl(,) As Object
-        Dim Ryo, Keisu As Double
+        Dim Ryo, Keisu, Bai As Double
         Dim Ue, f As Integer
 
         For kai = 0 To 3
@@ -31,6 +31,7 @@ Partial Public Class maincad
                 JusokuRituX(kai, s) = 0 : JusokuRituY(kai, s) = 0
             Next s
         Next kai
+        ReDim Jusoku50upChk(2)
         For s = 0 To 3
             JusikuKaiMenseki1(0, s) = 0 : JusikuKaiMenseki1(1, s) = 0 : JusikuKaiMenseki2(0, s) = 0 : JusikuKaiMenseki2(1, s) = 0
         Next s
@@ -105,14 +106,17 @@ Partial Public Class maincad
                 For i = 1 To 100
                     If Val(Tbl(i, 1)) = 0 Then Exit For
                     If Tbl(i, 0) < Obi(kai, s, 0) Or Tbl(i, 0) > Obi(kai, s, 1) Then Continue For
-                    Ryo = Fix(Tbl(i, 1) * Tbl(i, 2) * 10) / 100
+                    '特殊壁で充足率を５超の倍率で算定する場合は入力倍率（11列）
+                    Bai = Tbl(i, 1)
+                    If TokusyuKabeJkeisanChk = True And Tbl(i, 11) > Tbl(i, 1) Then Bai = Tbl(i, 11) : Jusoku50upChk(kai - 1) = True
+                    Ryo = Fix(Bai * Tbl(i, 2) * 10) / 100
                     Select Case s
                         Case 0 : SumKabe1P4Y(kai, 0) = SumKabe1P4Y(kai, 0) + Ryo
                         Case 1 : SumKabe1P4Y(kai, 1) = SumKabe1P4Y(kai, 1) + Ryo
                         Case 2 : SumKabe1P4X(kai, 0) = SumKabe1P4X(kai, 0) + Ryo
                         Case 3 : SumKabe1P4X(kai, 1) = SumKabe1P4X(kai, 1) + Ryo
                     End Select
-                    JusokuGyo(kai, s, Tbl(i, 0), Tbl(i, 1), Tbl(i, 2), Ryo, Tbl(i, 7))
+                    JusokuGyo(kai, s, Tbl(i, 0), Bai, Tbl(i, 2), Ryo, Tbl(i, 7), Tbl(i, 13))
                 Next i
             Next s
 
@@ -183,8 +187,8 @@ Partial Public Class maincad
         Obi(kai, 3, 0) = MaxWidthY2(kai) - D : Obi(kai, 3, 1) = MaxWidthY2(kai)
     End Sub
 
-    ''' <summary>側端部分の壁一覧に１行加える（0:座標 1:倍率 2:長さ 3:壁量 4:色）。</summary>
-    Private Sub JusokuGyo(ByVal kai As Integer, ByVal s As Integer, ByVal Zahyo As Object, ByVal Bai As Object, ByVal L As Object, ByVal Ryo As Double, ByVal Iro As Object)
+    ''' <summary>側端部分の壁一覧に１行加える（0:座標 1:倍率 2:長さ 3:壁量 4:色 5:特殊壁の番号 1～20（A～T））。</summary>
+    Private Sub JusokuGyo(ByVal kai As Integer, ByVal s As Integer, ByVal Zahyo As Object, ByVal Bai As Object, ByVal L As Object, ByVal Ryo As Double, ByVal Iro As Object, ByVal Bango As Object)
         Dim Tbl(,) As Object = Nothing
         Dim i As Integer
         Select Case kai * 10 + s
@@ -204,7 +208,7 @@ Partial Public Class maincad
         For i = 1 To 99
             If Val(Tbl(i, 1)) = 0 Then Exit For
         Next i
-        Tbl(i, 0) = Zahyo : Tbl(i, 1) = Bai : Tbl(i, 2) = L : Tbl(i, 3) = Ryo : Tbl(i, 4) = Iro
+        Tbl(i, 0) = Zahyo : Tbl(i, 1) = Bai : Tbl(i, 2) = L : Tbl(i, 3) = Ryo : Tbl(i, 4) = Iro : Tbl(i, 5) = Bango
     End Sub
 
     ''' <summary>

@@ -11,11 +11,12 @@ Partial Public Class maincad
     '*********************************************************************************
     Private Sub KabeRyoSantei()
         Dim i, kai, ii As Integer
-        Dim Nagasa, Lx, Ly, Bairitu As Double
+        Dim Nagasa, Lx, Ly, Bairitu, RyoX, RyoY As Double
 
         For i = 0 To 3
             SumKabeRyoX(i) = 0 : SumKabeRyoY(i) = 0
             SumKabeRyoX1(i) = 0 : SumKabeRyoY1(i) = 0
+            SumKabeRyo50upX(i) = 0 : SumKabeRyo50upY(i) = 0
             SumKabeKryoriX(i) = 0 : SumKabeKryoriY(i) = 0
             SumKabeNejiriX(i) = 0 : SumKabeNejiriY(i) = 0
             KabeMaisuDataX(i) = 0 : KabeMaisuDataY(i) = 0
@@ -24,6 +25,7 @@ Partial Public Class maincad
             HensinKyoriX(i) = 0 : HensinKyoriY(i) = 0
             HensinRituX(i) = 0 : HensinRituY(i) = 0
         Next i
+        ReDim Bairiitu50upChk(2)
         For i = 0 To 100
             For ii = 0 To 15
                 KabeSyuturyokuData1X(i, ii) = 0 : KabeSyuturyokuData1Y(i, ii) = 0
@@ -54,9 +56,12 @@ Partial Public Class maincad
         Next i
 
         For kai = 1 To 3
+            '偏心の壁量（特殊壁で偏心を５超の倍率で算定する場合は [ ] の壁量）
+            RyoX = SumKabeRyoX(kai) : RyoY = SumKabeRyoY(kai)
+            If TokusyuKabeHkeisanChk = True Then RyoX = SumKabeRyo50upX(kai) : RyoY = SumKabeRyo50upY(kai)
             '剛心（Ｘ方向の壁はＹ座標、Ｙ方向の壁はＸ座標を腕とする）
-            If SumKabeRyoX(kai) <> 0 Then GosinY(kai) = Fix(SumKabeKryoriX(kai) / SumKabeRyoX(kai))
-            If SumKabeRyoY(kai) <> 0 Then GosinX(kai) = Fix(SumKabeKryoriY(kai) / SumKabeRyoY(kai))
+            If RyoX <> 0 Then GosinY(kai) = Fix(SumKabeKryoriX(kai) / RyoX)
+            If RyoY <> 0 Then GosinX(kai) = Fix(SumKabeKryoriY(kai) / RyoY)
 
             '捩れ集計
             For ii = 1 To KabeMaisuDataX(kai)
@@ -68,8 +73,8 @@ Partial Public Class maincad
 
             KyoyoHensinKyoriX(kai) = 5000
             KyoyoHensinKyoriY(kai) = 5000
-            If SumKabeRyoX(kai) <> 0 Then DanryokuHankeiX(kai) = Fix(Math.Sqrt((SumKabeNejiriX(kai) + SumKabeNejiriY(kai)) / SumKabeRyoX(kai)))
-            If SumKabeRyoY(kai) <> 0 Then DanryokuHankeiY(kai) = Fix(Math.Sqrt((SumKabeNejiriX(kai) + SumKabeNejiriY(kai)) / SumKabeRyoY(kai)))
+            If RyoX <> 0 Then DanryokuHankeiX(kai) = Fix(Math.Sqrt((SumKabeNejiriX(kai) + SumKabeNejiriY(kai)) / RyoX))
+            If RyoY <> 0 Then DanryokuHankeiY(kai) = Fix(Math.Sqrt((SumKabeNejiriX(kai) + SumKabeNejiriY(kai)) / RyoY))
 
             '偏心率 = 偏心距離 / 弾力半径（壁のない階は０）
             If SumKabeRyoX(kai) <> 0 Or SumKabeRyoY(kai) <> 0 Then
@@ -93,33 +98,38 @@ Partial Public Class maincad
 
     ''' <summary>
     ''' 壁量一覧に１行加え、合計に計上する。Hoko 1:Ｘ方向（腕はＹ） 2:Ｙ方向（腕はＸ）
-    ''' 0:座標 1:倍率 2:長さ 3:壁量 4:Ｌ・座標 5:剛心からの距離 6:ねじり 7:色 11:入力倍率
-    ''' 壁倍率は５を上限とする（令46条）。特殊壁で偏心を５超の倍率で算定する場合は SumKabeRyo のみ入力倍率。
+    ''' 0:座標 1:倍率 2:長さ 3:壁量 4:Ｌ・座標 5:剛心からの距離 6:ねじり 7:色 11:入力倍率（特殊壁の５超・Ｎ値用の倍率 CadData 13列） 13:特殊壁の番号 1～20（A～T）
+    ''' 壁倍率は５を上限とする（令46条）。入力倍率の壁量は SumKabeRyo50up に計上し、特殊壁で偏心を５超の倍率で算定する場合は偏心に用いる。
     ''' </summary>
     Private Sub KabeGyoTuika(ByVal i As Integer, ByVal kai As Integer, ByVal Hoko As Integer, ByVal L As Double, ByVal Bairitu As Double, ByVal Ude As Double, ByVal Kaisi As Double)
-        Dim Ryo, Ryo1 As Double
+        Dim Ryo, Ryo1, Ryo50, Bairitu2 As Double
         Dim Gyo As Integer
 
+        Bairitu2 = Math.Max(Bairitu, Val(CadData(i, 13)))
         Ryo1 = Fix(Math.Min(Bairitu, 5) * L * 10) / 100
-        If TokusyuKabeHkeisanChk = True Then Ryo = Fix(Bairitu * L * 10) / 100 Else Ryo = Ryo1
+        Ryo50 = Fix(Bairitu2 * L * 10) / 100
+        If TokusyuKabeHkeisanChk = True Then Ryo = Ryo50 Else Ryo = Ryo1
+        If TokusyuKabeHkeisanChk = True And Bairitu2 > Math.Min(Bairitu, 5) Then Bairiitu50upChk(kai - 1) = True
 
         If Hoko = 1 Then
             SumKabeRyoX1(kai) = SumKabeRyoX1(kai) + Ryo1
-            SumKabeRyoX(kai) = SumKabeRyoX(kai) + Ryo
+            SumKabeRyoX(kai) = SumKabeRyoX(kai) + Ryo1
+            SumKabeRyo50upX(kai) = SumKabeRyo50upX(kai) + Ryo50
             SumKabeKryoriX(kai) = SumKabeKryoriX(kai) + Fix(Ryo * Ude)
             If KabeMaisuDataX(kai) >= 100 Then Exit Sub
             KabeMaisuDataX(kai) = KabeMaisuDataX(kai) + 1
             Gyo = KabeMaisuDataX(kai)
         Else
             SumKabeRyoY1(kai) = SumKabeRyoY1(kai) + Ryo1
-            SumKabeRyoY(kai) = SumKabeRyoY(kai) + Ryo
+            SumKabeRyoY(kai) = SumKabeRyoY(kai) + Ryo1
+            SumKabeRyo50upY(kai) = SumKabeRyo50upY(kai) + Ryo50
             SumKabeKryoriY(kai) = SumKabeKryoriY(kai) + Fix(Ryo * Ude)
             If KabeMaisuDataY(kai) >= 100 Then Exit Sub
             KabeMaisuDataY(kai) = KabeMaisuDataY(kai) + 1
             Gyo = KabeMaisuDataY(kai)
         End If
 
-        Dim Atai() As Object = {Ude, Math.Min(Bairitu, 5), L, Ryo, Fix(Ryo * Ude) / 1000, 0, 0, CadData(i, 7), Kaisi, 0, 0, Bairitu, 0, 0, 0, 0}
+        Dim Atai() As Object = {Ude, Math.Min(Bairitu, 5), L, Ryo1, Fix(Ryo * Ude) / 1000, 0, 0, CadData(i, 7), Kaisi, 0, 0, Bairitu2, 0, Val(CadData(i, 15)), 0, 0}
         Dim Tbl(,) As Object = KabeHyo(kai, Hoko)
         For ii As Integer = 0 To 15
             Tbl(Gyo, ii) = Atai(ii)
@@ -138,11 +148,13 @@ Partial Public Class maincad
         End Select
     End Function
 
-    ''' <summary>剛心からの距離(5)と ねじり剛性 壁量×距離^2(6) を行に入れ、階・方向の合計に加える。</summary>
+    ''' <summary>剛心からの距離(5)と ねじり剛性 壁量×距離^2(6) を行に入れ、階・方向の合計に加える。特殊壁で偏心を５超の倍率で算定する場合は入力倍率(11)の壁量。</summary>
     Private Sub KabeNejiri(ByVal kai As Integer, ByVal Hoko As Integer, ByVal Gyo As Integer, ByVal Gosin As Double)
         Dim Tbl(,) As Object = KabeHyo(kai, Hoko)
+        Dim Ryo As Double = Tbl(Gyo, 3)
+        If TokusyuKabeHkeisanChk = True Then Ryo = Fix(Tbl(Gyo, 11) * Tbl(Gyo, 2) * 10) / 100
         Tbl(Gyo, 5) = Tbl(Gyo, 0) - Gosin
-        Tbl(Gyo, 6) = Fix(Tbl(Gyo, 3) * Tbl(Gyo, 5) ^ 2 / 1000) * 1000
+        Tbl(Gyo, 6) = Fix(Ryo * Tbl(Gyo, 5) ^ 2 / 1000) * 1000
         If Hoko = 1 Then
             SumKabeNejiriX(kai) = SumKabeNejiriX(kai) + Tbl(Gyo, 6)
         Else

@@ -102,6 +102,76 @@ Public Class InsatuTests
         Assert.False(P.Visible)
     End Sub
 
+    ' An 8 m x 6 m room, walls of ratio 2 on its outline, grid lines x = 8000 and y = 0; the right wall special wall A (ratio 5, 7 over 5)
+    ' as the board writes it.
+    Private Sub TokusyuPlan()
+        Dialogs.Answer(DialogResult.Yes)
+        Main.新規作成ToolStripMenuItem.PerformClick()
+        Kaku4Count = 1
+        Dim pt = {0, 0, 8000, 0, 8000, 6000, 0, 6000}
+        For k = 0 To 3
+            For Each r In {New Object() {2, pt(2 * k), pt(2 * k + 1), pt((2 * k + 2) Mod 8), pt((2 * k + 3) Mod 8), "居間", 1, 7, 1, 1, 8},
+                           New Object() {4, pt(2 * k), pt(2 * k + 1), pt((2 * k + 2) Mod 8), pt((2 * k + 3) Mod 8), 0, 2, 20, 1, If(k = 1, 5.0, 2.0), 30, 0, 0, If(k = 1, 7.0, 0), 0, If(k = 1, 1, 0)}}
+                LineCount += 1
+                For j = 0 To r.Length - 1 : CadData(LineCount, j) = r(j) : Next
+            Next
+        Next
+        SinData(1, 0) = 1 : SinData(1, 1) = 8000 : SinData(2, 0) = 2 : SinData(2, 2) = 0
+        For r = 1 To 2 : SinData(r, 7) = 2 : SinData(r, 8) = 5 : SinData(r, 9) = 1 : Next
+        SinCount = 2
+        KabeYoso(0, 6) = 5.0 : KabeYoso(0, 8) = 7.0
+        Dialogs.Answer()
+        Dialogs.CallRoutine(Main, "概要設定１")
+        Main.ToolStrip計算結果.PerformClick()
+        CyveVan.My.MyProject.Forms.keisan_kekka.Close()
+    End Sub
+
+    ' Previews the sections named and gives what each page ends on: the last text drawn, a tab, and how far down it got.
+    Private Function Pages(ByVal ParamArray names() As String) As List(Of String)
+        Dialogs.Answer(DialogResult.OK, DialogResult.OK)
+        Main.ToolStrip印刷.PerformClick()
+        P.Comboプリンター.SelectedIndex = P.Comboプリンター.Items.IndexOf("PDF")
+        P.Combo給紙.SelectedIndex = 0
+        For Each c In P.Controls.Cast(Of Control).SelectMany(Function(x) x.Controls.Cast(Of Control)).OfType(Of CheckBox)
+            c.Checked = names.Contains(c.Name)
+        Next
+        Dim ends As New List(Of String)
+        AddHandler P.PrintDocument1.PrintPage, Sub() ends.Add(Field("W") & vbTab & Field("InjiTop"))
+        Dialogs.Answer(DialogResult.Yes)
+        P.Buttonプレビュー.PerformClick()
+        P.Buttonキャンセル.PerformClick()
+        Return ends
+    End Function
+
+    <Fact>
+    Public Sub WallQuantityPages_NoteThatASpecialWallOverFiveCountsInEccentricityAndSideParts()
+        TokusyuPlan()
+        ' All three 特殊壁 options on: the ratio over 5 for the N values, the eccentricity and the side parts.
+        TokusyuKabeHkeisanChk = True : TokusyuKabeJkeisanChk = True : TokusyuKabeNkeisanChk = True
+        Dim ends = Pages("Check壁量計算", "Check偏心率", "Check壁率比")
+        ' The wall table ends on the note under its [ ] totals, the Y side parts on theirs.
+        Assert.Contains(ends, Function(e) e.StartsWith("[]付壁量及びA～T付数値は、特殊壁倍率>5を採用し偏心率を算定する" & vbTab))
+        Assert.Contains(ends, Function(e) e.StartsWith("A～T付数値は、特殊壁倍率>5を採用し充足率を算定する" & vbTab))
+    End Sub
+
+    <Fact>
+    Public Sub DesignOutline_TakesTheSpecialWallBlockWhereTheNValuesTakeARatioOverFive()
+        TokusyuPlan()
+        TokusyuKabeNkeisanChk = True
+        Dim Gaiyo = Function(bai As Double, nti As Boolean)
+                        KabeYoso(0, 8) = bai : CadData(4, 13) = bai
+                        If nti Then
+                            Main.Button接合金物一覧.PerformClick()
+                            CyveVan.My.MyProject.Forms.SetugoKekka.Close()
+                        End If
+                        Return CSng(Pages("Check設計概要")(0).Split(vbTab)(1))
+                    End Function
+        ' The N values take 7 on the right wall: the outline gains its two-row block on ratios over 5; with 0, not. Worked out
+        ' by the print window, or before it by the N値 list.
+        Dim Ue = Gaiyo(7.0, False)
+        Assert.Equal({Ue - 10, Ue, Ue - 10}, {Gaiyo(0, False), Gaiyo(7.0, False), Gaiyo(0, True)})
+    End Sub
+
     <Fact>
     Public Sub FloorAreaTable_DrawsTheRowsAndPrintsTheTotal()
         Field("MMkai") = 1

@@ -143,6 +143,28 @@ Public Class YukaKabeRyoTests
     End Sub
 
     <Fact>
+    Public Sub Results_SpecialWallOverFive_MarkedAndCountedWithItsRatioWhereTheOptionsSayItCounts()
+        For Each tokusyu In {True, False}
+            Plan()
+            ' the right wall as the board writes special wall A (KabeYoso row 0) with 7 over 5: ratio 5, kind 30, 7, number 1
+            CadData(LineCount, 9) = 5.0 : CadData(LineCount, 10) = 30 : CadData(LineCount, 13) = 7.0 : CadData(LineCount, 15) = 1
+            TokusyuKabeHkeisanChk = tokusyu : TokusyuKabeJkeisanChk = tokusyu
+            Main.ToolStrip計算結果.PerformClick()
+            Dim k = CyveVan.My.MyProject.Forms.keisan_kekka
+            Dim migi = k.ListView2.Items.Cast(Of ListViewItem)().Single(Function(r) r.SubItems(1).Text = "8.000")
+            ' Y walls 1200 + 5 x 600 = 4200 cm; [1200 + 7 x 600 = 5400] with the ratio over 5
+            Assert.Equal("4200.00", k.Label19.Text)
+            Assert.Equal(5400.0, CDbl(SumKabeRyo50upY(1)))
+            ' with 特殊壁 偏心率/充足率 on: the row marked A, rigidity centre 4200 x 8000 / 5400; the right side part 7 x 600
+            Assert.Equal(tokusyu, migi.SubItems(5).Text.StartsWith("A"))
+            Assert.Equal(If(tokusyu, 6222, 5714), CInt(GosinX(1)))
+            Assert.Equal({tokusyu, tokusyu}, {Bairiitu50upChk(0), Jusoku50upChk(0)})
+            Assert.Equal({If(tokusyu, 7.0, 5.0), 1.0, If(tokusyu, 4200.0, 3000.0)}, {CDbl(KabeJusokuData1RY(1, 1)), CDbl(KabeJusokuData1RY(1, 5)), CDbl(SumKabe1P4Y(1, 1))})
+            k.Close()
+        Next
+    End Sub
+
+    <Fact>
     Public Sub KabeRyoSantei_DiagonalWallCountsInBothDirections_UpperStoreyApart()
         Plan()
         ' a 2F diagonal wall 3 m x 4 m (5 m long), ratio 1: X share 5000 x 0.36 = 1800 mm, Y share 3200 mm
