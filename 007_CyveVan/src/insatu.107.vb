@@ -148,6 +148,66 @@ ProcChk2End:
             End If
         End If
 
+        If 偏心率出力(g, False) = False Then Exit Sub
+        If PTypeChk <> 1 Then
+            If Dir(Application.StartupPath & "\Ka5HspCk2.exe", FileAttribute.Normal) <> "" Then
+                For Each p In System.Diagnostics.Process.GetProcesses()
+                    If p.ProcessName = "Ka5HspCk2" Then
+                        Exit Sub
+                    End If
+                Next
+            ElseIf Dir(Application.StartupPath & "\Ka5HspCk3.exe", FileAttribute.Normal) <> "" Then
+                For Each p In System.Diagnostics.Process.GetProcesses()
+                    If p.ProcessName = "Ka5HspCk3" Then
+                        Exit Sub
+                    End If
+                Next
+            ElseIf Dir(Application.StartupPath & "\Ka5HspCk1.exe", FileAttribute.Normal) <> "" Then
+                For Each p In System.Diagnostics.Process.GetProcesses()
+                    If p.ProcessName = "Ka5HspCk1" Then
+                        Exit Sub
+                    End If
+                Next
+            Else
+                W = GetSetting(RG1REED, RG2REED, RG3REED, "")
+                If W <> "" Then
+                    '　復号化
+                    Dim bytBase As Byte() = Convert.FromBase64String(W)
+                    W = System.Text.Encoding.UTF8.GetString(bytBase)
+                    If Strings.Left(W, 5) = abcKbPw Or Strings.Left(W, 5) = RbcKbPw Then
+                        If Strings.Right(W, 3) = abdKbPw Or Strings.Right(W, 3) = RbdKbPw Or Strings.Right(W, 3) = abeKbPw Then
+                            Exit Sub
+                        End If
+                    End If
+                End If
+            End If
+            Close()
+        End If
+        Exit Sub
+PrintErr:
+        fontsize1 = 72
+        myFont = New Font("ＭＳ ゴシック", fontsize1, FontStyle.Bold)
+        W = "Print Error"
+        sizeF = g.MeasureString(W, myFont, 5000, sft)
+        x1 = 105 - sizeF.Width / 2
+        y1 = PTop + 140 - sizeF.Height / 2
+        g.DrawString(W, myFont, Brushes.Silver, x1, y1)
+
+    End Sub
+
+    ''' <summary>偏心率算定の用紙（階ごとに67mm）を描く。Seino が True のときは性能表示の値（Seino_）で、重心は共通。印刷エラーのときは False。</summary>
+    Private Function 偏心率出力(ByVal g As System.Drawing.Graphics, ByVal Seino As Boolean) As Boolean
+        Dim myFont As System.Drawing.Font
+        Dim fontsize1 As Single
+        Dim p1 As Integer
+        Dim PenB As New Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))
+        Dim x1, y1 As Single
+        Dim sft As New System.Drawing.StringFormat()
+        Dim sizeF As SizeF
+        fontsize1 = 9
+        myFont = New Font(InsatuFont, fontsize1, FontStyle.Regular)
+        On Error GoTo PrintErr
+
         'タイトル行
         '１ 階 偏 心 率 計 算
         PenB.Width = 0.1
@@ -157,11 +217,11 @@ ProcChk2End:
             fontsize1 = 12
             myFont = New Font(InsatuFont, fontsize1, FontStyle.Regular)
             If p1 = 1 Then
-                W = "１ 階 偏 心 率 計 算"
+                W = IIf(Seino, "１ 階 性 能 表 示 偏 心 率 計 算", "１ 階 偏 心 率 計 算")
             ElseIf p1 = 2 Then
-                W = "２ 階 偏 心 率 計 算"
+                W = IIf(Seino, "２ 階 性 能 表 示 偏 心 率 計 算", "２ 階 偏 心 率 計 算")
             ElseIf p1 = 3 Then
-                W = "３ 階 偏 心 率 計 算"
+                W = IIf(Seino, "３ 階 性 能 表 示 偏 心 率 計 算", "３ 階 偏 心 率 計 算")
             End If
             sizeF = g.MeasureString(W, myFont, 1000, sft)
             x1 = PLeft + (180 - sizeF.Width) / 2
@@ -173,7 +233,7 @@ ProcChk2End:
             InjiWW1 = InjiTop
             g.DrawLine(PenB, PLeft, InjiTop, PLeft + 181, InjiTop)
             InjiTop = InjiTop + 3
-            W = "施行令８２条の６ 偏心率計算"
+            W = IIf(Seino, "性能表示 偏心率計算", "施行令８２条の６ 偏心率計算")
             sizeF = g.MeasureString(W, myFont, 1000, sft)
             x1 = PLeft + (180 - sizeF.Width) / 2
             y1 = InjiTop - sizeF.Height / 2
@@ -241,7 +301,7 @@ ProcChk2End:
             x1 = PLeft + 5
             y1 = InjiTop - sizeF.Height / 2
             g.DrawString(W, myFont, Brushes.Black, x1, y1)
-            W = Format(GosinY(p1) / 1000, "0.000")
+            W = Format(IIf(Seino, Seino_GosinY(p1), GosinY(p1)) / 1000, "0.000")
             W = Space(10 - Len(W)) & W
             sizeF = g.MeasureString(W, myFont, 1000, sft)
             x1 = PLeft + 80 - sizeF.Width
@@ -260,7 +320,7 @@ ProcChk2End:
             x1 = PLeft + 96
             y1 = InjiTop - sizeF.Height / 2
             g.DrawString(W, myFont, Brushes.Black, x1, y1)
-            W = Format(GosinX(p1) / 1000, "0.000")
+            W = Format(IIf(Seino, Seino_GosinX(p1), GosinX(p1)) / 1000, "0.000")
             W = Space(10 - Len(W)) & W
             sizeF = g.MeasureString(W, myFont, 1000, sft)
             x1 = PLeft + 170 - sizeF.Width
@@ -283,7 +343,7 @@ ProcChk2End:
             x1 = PLeft + 5
             y1 = InjiTop - sizeF.Height / 2
             g.DrawString(W, myFont, Brushes.Black, x1, y1)
-            W = Format(HensinKyoriX(p1) / 1000, "0.000")
+            W = Format(IIf(Seino, Seino_HensinKyoriX(p1), HensinKyoriX(p1)) / 1000, "0.000")
             W = Space(10 - Len(W)) & W
             sizeF = g.MeasureString(W, myFont, 1000, sft)
             x1 = PLeft + 80 - sizeF.Width
@@ -302,7 +362,7 @@ ProcChk2End:
             x1 = PLeft + 96
             y1 = InjiTop - sizeF.Height / 2
             g.DrawString(W, myFont, Brushes.Black, x1, y1)
-            W = Format(HensinKyoriY(p1) / 1000, "0.000")
+            W = Format(IIf(Seino, Seino_HensinKyoriY(p1), HensinKyoriY(p1)) / 1000, "0.000")
             W = Space(10 - Len(W)) & W
             sizeF = g.MeasureString(W, myFont, 1000, sft)
             x1 = PLeft + 170 - sizeF.Width
@@ -330,7 +390,7 @@ ProcChk2End:
             g.DrawString(W, myFont, Brushes.Black, x1, y1)
             fontsize1 = 9
             myFont = New Font(InsatuFont, fontsize1, FontStyle.Regular)
-            W = Format((SumKabeNejiriX(p1) + SumKabeNejiriY(p1)) / 1000000, "0.000")
+            W = Format(IIf(Seino, Seino_SumKabeNejiriX(p1) + Seino_SumKabeNejiriY(p1), SumKabeNejiriX(p1) + SumKabeNejiriY(p1)) / 1000000, "0.000")
             If Len(W) < 10 Then
                 W = Space(10 - Len(W)) & W
             End If
@@ -348,7 +408,7 @@ ProcChk2End:
             x1 = PLeft + 5
             y1 = InjiTop - sizeF.Height / 2
             g.DrawString(W, myFont, Brushes.Black, x1, y1)
-            W = Format(DanryokuHankeiX(p1) / 1000, "0.000")
+            W = Format(IIf(Seino, Seino_DanryokuHankeiX(p1), DanryokuHankeiX(p1)) / 1000, "0.000")
             W = Space(10 - Len(W)) & W
             sizeF = g.MeasureString(W, myFont, 1000, sft)
             x1 = PLeft + 80 - sizeF.Width
@@ -367,7 +427,7 @@ ProcChk2End:
             x1 = PLeft + 96
             y1 = InjiTop - sizeF.Height / 2
             g.DrawString(W, myFont, Brushes.Black, x1, y1)
-            W = Format(DanryokuHankeiY(p1) / 1000, "0.000")
+            W = Format(IIf(Seino, Seino_DanryokuHankeiY(p1), DanryokuHankeiY(p1)) / 1000, "0.000")
             W = Space(10 - Len(W)) & W
             sizeF = g.MeasureString(W, myFont, 1000, sft)
             x1 = PLeft + 170 - sizeF.Width
@@ -381,7 +441,7 @@ ProcChk2End:
             x1 = PLeft + 5
             y1 = InjiTop - sizeF.Height / 2
             g.DrawString(W, myFont, Brushes.Black, x1, y1)
-            W = Format(Fix(HensinRituX(p1) * 100 + 0.9) / 100, "0.00") '2013/04/02 四捨五入にするため"0.00"に変更
+            W = Format(Fix(IIf(Seino, Seino_HensinRituX(p1), HensinRituX(p1)) * 100 + 0.9) / 100, "0.00") '2013/04/02 四捨五入にするため"0.00"に変更
             W = W & "*"
             W = Space(10 - Len(W)) & W
             sizeF = g.MeasureString(W, myFont, 1000, sft)
@@ -394,7 +454,7 @@ ProcChk2End:
             x1 = PLeft + 96
             y1 = InjiTop - sizeF.Height / 2
             g.DrawString(W, myFont, Brushes.Black, x1, y1)
-            W = Format(Fix(HensinRituY(p1) * 100 + 0.9) / 100, "0.00") '2013/04/02 四捨五入にするため"0.00"に変更
+            W = Format(Fix(IIf(Seino, Seino_HensinRituY(p1), HensinRituY(p1)) * 100 + 0.9) / 100, "0.00") '2013/04/02 四捨五入にするため"0.00"に変更
             W = W & "*"
             W = Space(10 - Len(W)) & W
             sizeF = g.MeasureString(W, myFont, 1000, sft)
@@ -409,41 +469,7 @@ ProcChk2End:
             g.DrawLine(PenB, PLeft + 91, InjiWW2, PLeft + 91, InjiTop)
             Reng = Reng + 1
         Next
-        If PTypeChk <> 1 Then
-            If Dir(Application.StartupPath & "\Ka5HspCk2.exe", FileAttribute.Normal) <> "" Then
-                For Each p In System.Diagnostics.Process.GetProcesses()
-                    If p.ProcessName = "Ka5HspCk2" Then
-                        Exit Sub
-                    End If
-                Next
-            ElseIf Dir(Application.StartupPath & "\Ka5HspCk3.exe", FileAttribute.Normal) <> "" Then
-                For Each p In System.Diagnostics.Process.GetProcesses()
-                    If p.ProcessName = "Ka5HspCk3" Then
-                        Exit Sub
-                    End If
-                Next
-            ElseIf Dir(Application.StartupPath & "\Ka5HspCk1.exe", FileAttribute.Normal) <> "" Then
-                For Each p In System.Diagnostics.Process.GetProcesses()
-                    If p.ProcessName = "Ka5HspCk1" Then
-                        Exit Sub
-                    End If
-                Next
-            Else
-                W = GetSetting(RG1REED, RG2REED, RG3REED, "")
-                If W <> "" Then
-                    '　復号化
-                    Dim bytBase As Byte() = Convert.FromBase64String(W)
-                    W = System.Text.Encoding.UTF8.GetString(bytBase)
-                    If Strings.Left(W, 5) = abcKbPw Or Strings.Left(W, 5) = RbcKbPw Then
-                        If Strings.Right(W, 3) = abdKbPw Or Strings.Right(W, 3) = RbdKbPw Or Strings.Right(W, 3) = abeKbPw Then
-                            Exit Sub
-                        End If
-                    End If
-                End If
-            End If
-            Close()
-        End If
-        Exit Sub
+        Return True
 PrintErr:
         fontsize1 = 72
         myFont = New Font("ＭＳ ゴシック", fontsize1, FontStyle.Bold)
@@ -452,6 +478,6 @@ PrintErr:
         x1 = 105 - sizeF.Width / 2
         y1 = PTop + 140 - sizeF.Height / 2
         g.DrawString(W, myFont, Brushes.Silver, x1, y1)
-
-    End Sub
+        Return False
+    End Function
 End Class
