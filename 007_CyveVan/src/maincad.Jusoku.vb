@@ -23,7 +23,7 @@ Partial Public Class maincad
 
         For kai = 0 To 3
             For s = 0 To 3
-                MaxTakakuMenseki(kai, s) = 0
+                MaxTakakuMenseki(kai, s) = 0 : JusokuTakakuMenseki(kai, s) = 0 : TakakuMenseki(kai, s) = 0
             Next s
             For s = 0 To 1
                 SumKabe1P4X(kai, s) = 0 : SumKabe1P4Y(kai, s) = 0
@@ -80,8 +80,22 @@ Partial Public Class maincad
                     End If
                 Next s
             Next i
+            '充足率計算用エリア（四分床入力：JusokuData の１行が多角形の１辺、8列 階、9列 側端部分の番号）の面積
+            n = 0
+            For i = 1 To JusokuCount
+                If Val(JusokuData(i, 8)) <> kai Then Continue For
+                px(n) = Val(JusokuData(i, 1)) : py(n) = Val(JusokuData(i, 2)) : n = n + 1
+                If (Val(JusokuData(i, 3)) = px(0) And Val(JusokuData(i, 4)) = py(0)) Or n > 20 Then
+                    s = Val(JusokuData(i, 9))
+                    TakakuMenseki(kai, s) = TakakuMenseki(kai, s) + ObiMenseki(px, py, n, 0, Double.MinValue, Double.MaxValue) / 1000000
+                    n = 0
+                End If
+            Next i
+            '床の部分（JusokuTakakuMenseki）、エリアを入力した図面（JusokuChk）はエリアの面積（TakakuMenseki）に、小屋裏物置等・バルコニーを加える
             For s = 0 To 3
-                MaxTakakuMenseki(kai, s) = Fix(MaxTakakuMenseki(kai, s) * 100 + 0.001) / 100 + JusikuKoyaMenseki(kai, s) + JusikuBalMenseki(kai, s)
+                JusokuTakakuMenseki(kai, s) = Fix(MaxTakakuMenseki(kai, s) * 100 + 0.001) / 100
+                TakakuMenseki(kai, s) = Fix(TakakuMenseki(kai, s) * 100 + 0.001) / 100
+                MaxTakakuMenseki(kai, s) = IIf(JusokuChk, TakakuMenseki(kai, s), JusokuTakakuMenseki(kai, s)) + JusikuKoyaMenseki(kai, s) + JusikuBalMenseki(kai, s)
                 If kai = 1 Then MaxTakakuMenseki(kai, s) = MaxTakakuMenseki(kai, s) + JusikuKoyaMensekiTA1(2, s) + JusikuKoyaMensekiTA1(3, s)
                 If kai = 2 Then MaxTakakuMenseki(kai, s) = MaxTakakuMenseki(kai, s) + JusikuKoyaMensekiTA2(3, s)
             Next s

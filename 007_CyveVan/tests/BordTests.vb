@@ -119,6 +119,40 @@ Public Class BordTests
     End Sub
 
     <Fact>
+    Public Sub QuarterFloor_DrawnAreasStandInForTheSideParts_DeletedTheAutomaticOnesComeBack()
+        Main.RadioButton床入力.Checked = True
+        Main.RadioButton四角床.Checked = True
+        Klik(0, 0)
+        Klik(7280, 5460)
+        Main.RadioButton壁入力.Checked = True
+        Main.RadioButton壁20.Checked = True
+        Klik(0, 0)
+        Klik(7280, 0)
+        Main.RadioButton壁10.Checked = True
+        Klik(0, 5460)
+        Klik(7280, 5460)
+        ' drawn: below a rectangle 7.28 m x 2.73 m = 19.87 m2 (218.57 cm), above a triangle 7.28 m x 1.82 m / 2 = 6.62 m2 (72.82 cm)
+        Main.RadioButton床面積入力.Checked = True
+        Klik(0, 0)
+        Klik(7280, 0)
+        Klik(7280, 2730)
+        Klik(0, 2730, MouseButtons.Right)
+        Klik(0, 5460)
+        Klik(7280, 5460)
+        Klik(0, 3640, MouseButtons.Right)
+        Main.RadioButton床入力.Checked = True
+        Main.RadioButton床面積入力.Checked = True
+        Assert.Equal({19.87, 6.62}, {CDbl(TakakuMenseki(1, 2)), CDbl(TakakuMenseki(1, 3))})
+        Assert.Equal({"6.66", "9.99"}, {Main.Label壁量Ｘ.Text, Main.Label壁量Ｙ.Text})
+        ' both deleted: the automatic lower and upper parts, 9.93 m2 each
+        Dialogs.Answer(DialogResult.Yes)
+        Main.全削除ToolStripMenuItem.PerformClick()
+        Main.RadioButton床入力.Checked = True
+        Main.RadioButton床面積入力.Checked = True
+        Assert.Equal({"13.32", "6.66"}, {Main.Label壁量Ｘ.Text, Main.Label壁量Ｙ.Text})
+    End Sub
+
+    <Fact>
     Public Sub NumericInput_TheEnteredFloorFollowsThePointer_EachClickPlacesOne()
         Main.RadioButton床入力.Checked = True
         Main.RadioButton数値入力.Checked = True

@@ -478,4 +478,21 @@ Public Class YukaKabeRyoTests
         Assert.Equal(1392.0, CDbl(JisinjiKabeRyo(1)))
     End Sub
 
+    <Fact>
+    Public Sub FloorAreaTab_AfterTheQuarterMode_TheSidePartBoxesShowTheAreasTheResultsUse()
+        Plan()
+        ' the 8 m x 6 m room, above it a room 4 m x 2 m (left) and a balcony as large (right): the building is 8 m x 8 m
+        Shikaku(2, 0, 6000, 4000, 8000, "洋室", 1, 2)
+        Shikaku(2, 4000, 6000, 8000, 8000, "Bal", 1, 3)
+        Kaku4Count = 3
+        Main.ToolStrip概要.Checked = False
+        Routine("GamenSaihyoji")
+        Main.RadioButton床面積入力.Checked = True
+        FloorTab()
+        ' 上 y >= 6000: 8 m2 + the balcony 8 m2 x 0.4; 下 y <= 2000: 16 m2; 左 x <= 2000: 16 m2; 右 x >= 6000: 12 m2 + 4 m2 x 0.4
+        Dim Box = {Main.Numeric１階壁率面積左, Main.Numeric１階壁率面積右, Main.Numeric１階壁率面積下, Main.Numeric１階壁率面積上}
+        Assert.Equal({16D, 13.6D, 16D, 11.2D}, Box.Select(Function(b) b.Value))
+        Assert.Equal(Enumerable.Range(0, 4).Select(Function(s) CDec(MaxTakakuMenseki(1, s))), Box.Select(Function(b) b.Value))
+    End Sub
+
 End Class
