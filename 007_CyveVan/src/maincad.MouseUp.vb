@@ -102,6 +102,9 @@ Partial Public Class maincad
                     HariSakujo()
                 ElseIf WorkSentakuSyile = 13 Then
                     単線削除()
+                ElseIf WorkSentakuSyile = 5 Then                        '1/4床（最後の１つを消せば JusokuChk も落とす）
+                    JusokuSakujo()
+                    If JusokuCount = 0 Then JusokuChk = False
                 Else
                     TansenSakujo()
                 End If

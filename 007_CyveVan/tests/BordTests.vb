@@ -454,4 +454,22 @@ Public Class BordTests
         Assert.True(Main.ファイルToolStripMenuItem.Enabled)
     End Sub
 
+    <Fact>
+    Public Sub QuarterFloor_TheDeleteToolRemovesTheClickedArea_TheLastOneClearsTheDrawnAreasFlag()
+        Main.RadioButton床面積入力.Checked = True
+        Main.RadioButtonＸ方向.Checked = True
+        MaxWidthY1(1) = 0
+        MaxWidthY2(1) = 7280
+        Klik(0, 5460)
+        Klik(3640, 5460)
+        Klik(3640, 7280)
+        Klik(0, 7280, MouseButtons.Right)
+        Assert.Equal(4, JusokuCount)
+        Main.RadioButton単線削除.Checked = True
+        Klik(1820, 7280)
+        Assert.Equal(0, JusokuCount)
+        Assert.All(Enumerable.Range(1, 4), Sub(i) Assert.Equal(0, CInt(JusokuData(i, 0))))
+        Assert.False(JusokuChk)
+    End Sub
+
 End Class
