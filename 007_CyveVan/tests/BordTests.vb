@@ -119,7 +119,7 @@ Public Class BordTests
     End Sub
 
     <Fact>
-    Public Sub QuarterFloor_DrawnAreasStandInForTheSideParts_DeletedTheAutomaticOnesComeBack()
+    Public Sub QuarterFloor_DrawnAreasStandInForTheSideParts_DeletedWithTheToolTheAutomaticOnesComeBack()
         Main.RadioButton床入力.Checked = True
         Main.RadioButton四角床.Checked = True
         Klik(0, 0)
@@ -144,9 +144,13 @@ Public Class BordTests
         Main.RadioButton床面積入力.Checked = True
         Assert.Equal({19.87, 6.62}, {CDbl(TakakuMenseki(1, 2)), CDbl(TakakuMenseki(1, 3))})
         Assert.Equal({"6.66", "9.99"}, {Main.Label壁量Ｘ.Text, Main.Label壁量Ｙ.Text})
-        ' both deleted: the automatic lower and upper parts, 9.93 m2 each
-        Dialogs.Answer(DialogResult.Yes)
-        Main.全削除ToolStripMenuItem.PerformClick()
+        ' both deleted with the 1/4床削除 tool: the automatic lower and upper parts, 9.93 m2 each
+        Main.RadioButton単線削除.Checked = True
+        Klik(3640, 2730)
+        Assert.True(JusokuChk)
+        Klik(3640, 5460)
+        Assert.Equal(0, JusokuCount)
+        Assert.False(JusokuChk)
         Main.RadioButton床入力.Checked = True
         Main.RadioButton床面積入力.Checked = True
         Assert.Equal({"13.32", "6.66"}, {Main.Label壁量Ｘ.Text, Main.Label壁量Ｙ.Text})
@@ -486,24 +490,6 @@ Public Class BordTests
         Klik(0, 0, MouseButtons.Right)
         Assert.False(DXF_IdoChk)
         Assert.True(Main.ファイルToolStripMenuItem.Enabled)
-    End Sub
-
-    <Fact>
-    Public Sub QuarterFloor_TheDeleteToolRemovesTheClickedArea_TheLastOneClearsTheDrawnAreasFlag()
-        Main.RadioButton床面積入力.Checked = True
-        Main.RadioButtonＸ方向.Checked = True
-        MaxWidthY1(1) = 0
-        MaxWidthY2(1) = 7280
-        Klik(0, 5460)
-        Klik(3640, 5460)
-        Klik(3640, 7280)
-        Klik(0, 7280, MouseButtons.Right)
-        Assert.Equal(4, JusokuCount)
-        Main.RadioButton単線削除.Checked = True
-        Klik(1820, 7280)
-        Assert.Equal(0, JusokuCount)
-        Assert.All(Enumerable.Range(1, 4), Sub(i) Assert.Equal(0, CInt(JusokuData(i, 0))))
-        Assert.False(JusokuChk)
     End Sub
 
 End Class
