@@ -23,9 +23,9 @@ Partial Public Class maincad
                 '特殊壁の場合
                 If CadData(WorkLine, 15) = 0 Then
                     zokuseihensyu.RadioButton特殊壁.Checked = True
-                    ' Val turns the stored value into a number before formatting, so 3 shows as
-                    ' "3.0" and 2.5 shows as "2.5".
-                    zokuseihensyu.TextBox1.Text = Format(Val(CadData(WorkLine, 9)), "0.0")
+                    ' Val turns the stored value into a number before formatting. Two decimals, as
+                    ' the ratio is stored and as the dialog shows a selected wall's: 2.25 stays 2.25.
+                    zokuseihensyu.TextBox1.Text = Format(Val(CadData(WorkLine, 9)), "0.00")
                     ' Brace codes pair up on one button: 1 and 2 both mean 30, 4 and 5 mean 45,
                     ' and 7 and 8 mean 90. Codes 3, 6 and 9 pick the 2 variants. A code above 9
                     ' checks nothing.

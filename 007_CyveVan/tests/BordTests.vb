@@ -80,6 +80,41 @@ Public Class BordTests
     End Sub
 
     <Fact>
+    Public Sub NumericInput_SpecLoadTicked_AClickedWallGivesItsRatioOrSpecialWallToTheDialog_NoWallPlaced()
+        Main.RadioButton壁入力.Checked = True
+        Main.RadioButton壁25.Checked = True
+        Klik(0, 0)
+        Klik(1820, 0)
+        Main.RadioButton特殊壁.Checked = True
+        Main.Text特壁倍率.Text = "2.25"
+        Klik(0, 1820)
+        Klik(1820, 1820)
+        Main.RadioButton数値入力.Checked = True
+        Dim z = CyveVan.My.MyProject.Forms.zokuseihensyu
+        z.RadioButton特殊A.Checked = True
+        z.TextＸ方向長.Text = "1820"
+        z.Radio基準ＬＭ.Checked = True
+        z.Button設定.PerformClick()
+        Klik(3640, 0)
+        Dim walls = LineCount
+        z.Check仕様読込.Checked = True
+        Klik(910, 0)
+        Assert.True(z.RadioButton壁25.Checked)
+        Assert.False(z.Check仕様読込.Checked)
+        Assert.Equal(walls, LineCount)
+        z.Check仕様読込.Checked = True
+        Klik(4550, 0)
+        Assert.True(z.RadioButton特殊A.Checked)
+        ' a 特殊壁 gives its ratio as stored, to two decimals
+        z.Check仕様読込.Checked = True
+        Klik(910, 1820)
+        Assert.True(z.RadioButton特殊壁.Checked)
+        Assert.Equal("2.25", z.TextBox1.Text)
+        Assert.Equal(walls, LineCount)
+        z.Close()
+    End Sub
+
+    <Fact>
     Public Sub Floors_SquareTriangleAndPolygon_CarryTheRoomPickedFromTheList()
         Main.RadioButton床入力.Checked = True
         Main.List室名一覧.SelectedIndex = Main.List室名一覧.Items.IndexOf("玄関")
