@@ -12,6 +12,7 @@ Partial Public Class maincad
         Dim i As Integer
         Dim ii As Integer
         Dim ZZ As Integer
+        Dim Kabe As Integer
         ' This becomes True once the overlap-check block has run for this input, so the later
         ' block neither repeats the check nor asks again.
         Dim 面積集計訂正BOOL As Boolean = False
@@ -773,10 +774,12 @@ Partial Public Class maincad
                     PX3 = WX + WWxx2
                     PY3 = WY + WWyy2
 
+                    ' 数値入力の壁（SutiNyurokuData(5)：0～9 倍率、10 特殊壁、11～30 特殊Ａ～Ｔ）を盤面の WorkStyle にして求める
+                    Kabe = IIf(SutiNyurokuData(5) = 10, 34, SutiNyurokuData(5) + IIf(SutiNyurokuData(5) > 10, 29, 8))
 
                     If LineCount = 1000 Then
                         MessageBox.Show("ＤＡＴＡが、許容値に達しています。", "作図不能", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                    Else
+                    ElseIf 壁倍率算定(Kabe, SutiNyurokuData(14)) Then      ' 特殊壁は入力した倍率（壁倍率エラーは書き込まない）
                         LineCount = LineCount + 1
 
                         CadData(LineCount, 0) = 4
@@ -802,8 +805,7 @@ Partial Public Class maincad
                             End If
                         End If
 
-                        ' 数値入力の壁（SutiNyurokuData(5)：0～9 倍率、10 特殊壁、11～30 特殊Ａ～Ｔ）を盤面の WorkStyle にして求める
-                        筋かい種類算定(IIf(SutiNyurokuData(5) = 10, 34, SutiNyurokuData(5) + IIf(SutiNyurokuData(5) > 10, 29, 8)))
+                        筋かい種類算定(Kabe)
 
                         CadData(LineCount, 5) = 0                   ' 標準筋かい壁長
                         CadData(LineCount, 6) = 2                   ' 種類 (0) 床 (1), 筋かい (2), 柱 (3), 筋かいラインのみ

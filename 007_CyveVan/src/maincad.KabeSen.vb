@@ -7,18 +7,20 @@ Partial Public Class maincad
     Inherits System.Windows.Forms.Form
 
     '----------------------------------------------------------------------
-    '　機能：壁の書込（PX1,PY1 から PX3,PY3 の壁を CadData に追加）
-    'return：False = 壁倍率エラーで書き込まない
-    '　備考：数値入力（線分等属性移動設定）と盤面クリックの共通部分
+    '　機能：特殊壁・ユーザーの壁の倍率（KabeBairitu、KabeBairitu2）と筋かい（SujikaiSyurui）
+    '　引数：Kabe = 盤面の壁の WorkStyle（34 特殊壁、40～59 ユーザーの壁）
+    '　　　　Bairitu = 特殊壁の倍率（盤面は Text特壁倍率、数値入力は SutiNyurokuData(14)）
+    'return：False = 壁倍率エラー
+    '　備考：壁線書込と数値入力（YukaKabeSutiNyuryoku）の共通部分
     '----------------------------------------------------------------------
-    Private Function 壁線書込() As Boolean
+    Private Function 壁倍率算定(ByVal Kabe As Integer, ByRef Bairitu As Object) As Boolean
         Dim A As Single
 
         ' Standard walls (WorkStyle 8 to 17) set neither KabeBairitu nor SujikaiSyurui
         ' here; the values already held are used.
-        If WorkStyle = 34 Or (WorkStyle > 39 And WorkStyle < 60) Then '特殊壁又はユーザーの壁
-            If WorkStyle = 34 Then
-                A = Val(Text特壁倍率.Text)
+        If Kabe = 34 Or (Kabe > 39 And Kabe < 60) Then '特殊壁又はユーザーの壁
+            If Kabe = 34 Then
+                A = Val(Bairitu)
                 ' Val returns 0 for blank or non-numeric text, so both cases land here.
                 ' GoTo 1120 writes no record and leaves the typed offsets in place.
                 If A = 0 Then
@@ -56,41 +58,55 @@ Partial Public Class maincad
                     "もう一度、入力してください。", "壁倍率エラー", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     GoTo 1120
                 End If
-                ' Values above 5.0 are clamped, and the text box is rewritten to match
+                ' Values above 5.0 are clamped, and the typed ratio is rewritten to match
                 ' before the ratio is stored.
-                If Val(Text特壁倍率.Text) > 5.0 Then
+                If Val(Bairitu) > 5.0 Then
                     MessageBox.Show("壁倍率は、5.0迄です。" & Chr(13) & Chr(13) & _
                     "壁倍率を、5.0とします。", "壁倍率エラー", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                    Text特壁倍率.Text = "5.0"
+                    Bairitu = "5.0"
                     A = 5.0
                 End If
                 ' Truncates to two decimals. The +0.01 stops a product lying just under a
                 ' whole number from dropping a step: 229.9999 + 0.01 = 230.0099, Fix gives
                 ' 230, and the ratio is 2.30 rather than 2.29.
                 KabeBairitu = Fix(A * 100 + 0.01) / 100
+                ' The plain special wall has no ratio over 5 (capped at 5.0 above).
+                KabeBairitu2 = 0
             Else
                 ' WorkStyle 40 to 59 selects KabeYoso rows 0 to 19. Column 6 of the row is
                 ' the ratio.
-                KabeBairitu = Val(KabeYoso(WorkStyle - 40, 6))
+                KabeBairitu = Val(KabeYoso(Kabe - 40, 6))
                 ' The second ratio comes from column 8 when TokusyuKabeNkeisanChk is on,
                 ' column 8 exceeds 5.0 and column 9 is 0. It comes from column 13 when
                 ' column 9 is 1 and column 13 exceeds column 6. Otherwise it is 0.
-                If (TokusyuKabeNkeisanChk = True And Val(KabeYoso(WorkStyle - 40, 8)) > 5.0) And Val(KabeYoso(WorkStyle - 40, 9)) = 0 Then
-                    KabeBairitu2 = Val(KabeYoso(WorkStyle - 40, 8))
-                ElseIf ((Val(KabeYoso(WorkStyle - 40, 9)) = 1 And Val(KabeYoso(WorkStyle - 40, 6)) < Val(KabeYoso(WorkStyle - 40, 13)))) Then
-                    KabeBairitu2 = Val(KabeYoso(WorkStyle - 40, 13))
+                If (TokusyuKabeNkeisanChk = True And Val(KabeYoso(Kabe - 40, 8)) > 5.0) And Val(KabeYoso(Kabe - 40, 9)) = 0 Then
+                    KabeBairitu2 = Val(KabeYoso(Kabe - 40, 8))
+                ElseIf ((Val(KabeYoso(Kabe - 40, 9)) = 1 And Val(KabeYoso(Kabe - 40, 6)) < Val(KabeYoso(Kabe - 40, 13)))) Then
+                    KabeBairitu2 = Val(KabeYoso(Kabe - 40, 13))
                 Else
                     KabeBairitu2 = 0
                 End If
                 ' SujikaiSyurui is overwritten from column 7, and blank or negative values
                 ' become 0. The value then stays for the walls that follow.
-                If Val(KabeYoso(WorkStyle - 40, 7)) > 0 Then '筋かいがあった場合
-                    SujikaiSyurui = Val(KabeYoso(WorkStyle - 40, 7))
+                If Val(KabeYoso(Kabe - 40, 7)) > 0 Then '筋かいがあった場合
+                    SujikaiSyurui = Val(KabeYoso(Kabe - 40, 7))
                 Else
                     SujikaiSyurui = 0
                 End If
             End If
         End If
+        Return True
+1120:
+        Return False
+    End Function
+
+    '----------------------------------------------------------------------
+    '　機能：壁の書込（PX1,PY1 から PX3,PY3 の壁を CadData に追加）
+    'return：False = 壁倍率エラーで書き込まない
+    '　備考：数値入力（線分等属性移動設定）と盤面クリックの共通部分
+    '----------------------------------------------------------------------
+    Private Function 壁線書込() As Boolean
+        If Not 壁倍率算定(WorkStyle, Text特壁倍率.Text) Then Return False
 
         ' As with the guide line, columns 5 to 15 below are written after LineNyuryoku, so
         ' they take precedence.
@@ -139,8 +155,6 @@ Partial Public Class maincad
             CadData(LineCount, 9) = KabeBairitu
         End If
         Return True
-1120:
-        Return False
     End Function
 
     '----------------------------------------------------------------------

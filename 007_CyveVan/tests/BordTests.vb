@@ -155,6 +155,69 @@ Public Class BordTests
         z.Close()
     End Sub
 
+    ' special wall A (KabeYoso row 0): ratio 5.0, brace type 4, 7.0 for the N values (counted with 特殊壁 Ｎ値計算 on)
+    Private Sub SpecialWallA()
+        KabeYoso(0, 6) = 5.0 : KabeYoso(0, 7) = 4 : KabeYoso(0, 8) = 7.0
+        TokusyuKabeNkeisanChk = True
+    End Sub
+
+    <Fact>
+    Public Sub NumericInput_SpecialWallTakesTheTypedRatio_SpecialATheRatiosOfItsRow()
+        SpecialWallA()
+        ' a floor for the results
+        Main.RadioButton床入力.Checked = True
+        Main.RadioButton四角床.Checked = True
+        Klik(0, 0)
+        Klik(1820, 910)
+        Main.RadioButton壁入力.Checked = True
+        Main.RadioButton数値入力.Checked = True
+        Dim z = CyveVan.My.MyProject.Forms.zokuseihensyu
+        z.RadioButtonＸ方向.Checked = True
+        z.Radio基準ＬＭ.Checked = True
+        z.TextＸ方向長.Text = "1820"
+        z.RadioButton特殊壁.Checked = True
+        z.TextBox1.Text = "3.3"
+        z.Button設定.PerformClick()
+        Klik(0, 0)
+        z.RadioButton特殊A.Checked = True
+        z.Button設定.PerformClick()
+        Klik(0, 910)
+        z.Close()
+        ' columns 9, 11, 13: the typed 3.3 with no ratio over 5; A's 5.0, brace 4 and 7.0
+        Assert.Equal({3.3, 0, 0, 5.0, 4, 7.0}, Rows(4).SelectMany(Function(i) {CDbl(CadData(i, 9)), CDbl(CadData(i, 11)), CDbl(CadData(i, 13))}))
+        ' as saved and shown again: the trial edition shows no results of changed input
+        HozonCHK = False
+        Dialogs.CallRoutine(Main, "GamenSaihyoji")
+        Dialogs.Answer()
+        Main.ToolStrip計算結果.PerformClick()
+        Dim k = CyveVan.My.MyProject.Forms.keisan_kekka
+        ' 1820 mm x 3.3 = 600.60 cm, x 5.0 = 910.00 cm
+        Assert.Equal({"3.30", "600.60", "5.00", "910.00"}, k.ListView1.Items.Cast(Of ListViewItem)().SelectMany(Function(r) {r.SubItems(2).Text, r.SubItems(4).Text}))
+        k.Close()
+    End Sub
+
+    <Fact>
+    Public Sub SpecialWall_ClickedAfterASpecialAOverFive_HasNoRatioOverFive()
+        SpecialWallA()
+        Main.RadioButton壁入力.Checked = True
+        Main.RadioButton特殊A.Checked = True
+        Klik(0, 0)
+        Klik(1820, 0)
+        Main.RadioButton特殊壁.Checked = True
+        Main.Text特壁倍率.Text = "3.3"
+        Klik(0, 910)
+        Klik(1820, 910)
+        Assert.Equal({7.0, 0.0}, Rows(4).Select(Function(i) CDbl(CadData(i, 13))))
+        HozonCHK = False
+        Dialogs.CallRoutine(Main, "GamenSaihyoji")
+        Dialogs.Answer()
+        Main.ToolStrip計算結果.PerformClick()
+        Assert.True(CyveVan.My.MyProject.Forms.keisan_kekka.Visible)
+        ' with the ratios over 5: A 1820 x 7 = 1274 cm, the special wall its own 600.6 (not 1274)
+        Assert.Equal(1874.6, CDbl(SumKabeRyo50upX(1)), 2)
+        CyveVan.My.MyProject.Forms.keisan_kekka.Close()
+    End Sub
+
     <Fact>
     Public Sub Columns_SinglePlacesAnywhere_ThroughOnlyOnAColumn()
         Main.RadioButton柱入力.Checked = True
