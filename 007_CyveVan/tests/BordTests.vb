@@ -166,8 +166,10 @@ Public Class BordTests
         Main.RadioButton壁10.Checked = True
         Klik(0, 5460)
         Klik(7280, 5460)
-        ' drawn: below a rectangle 7.28 m x 2.73 m = 19.87 m2 (218.57 cm), above a triangle 7.28 m x 1.82 m / 2 = 6.62 m2 (72.82 cm)
         Main.RadioButton床面積入力.Checked = True
+        ' entering the mode shows the automatic ratios: lower side part 7.28 m x 1.365 m = 9.93 m2 x 11 cm/m2 = 109.23 cm: 1456 cm of walls below, 728 above
+        Assert.Equal({"13.32", "6.66"}, {Main.Label壁量Ｘ.Text, Main.Label壁量Ｙ.Text})
+        ' drawn: below a rectangle 7.28 m x 2.73 m = 19.87 m2 (218.57 cm), above a triangle 7.28 m x 1.82 m / 2 = 6.62 m2 (72.82 cm)
         Klik(0, 0)
         Klik(7280, 0)
         Klik(7280, 2730)
@@ -179,7 +181,7 @@ Public Class BordTests
         Main.RadioButton床面積入力.Checked = True
         Assert.Equal({19.87, 6.62}, {CDbl(TakakuMenseki(1, 2)), CDbl(TakakuMenseki(1, 3))})
         Assert.Equal({"6.66", "9.99"}, {Main.Label壁量Ｘ.Text, Main.Label壁量Ｙ.Text})
-        ' both deleted with the 1/4床削除 tool: the automatic lower and upper parts, 9.93 m2 each
+        ' both deleted with the 1/4床削除 tool: the automatic ratios again
         Main.RadioButton単線削除.Checked = True
         Klik(3640, 2730)
         Assert.True(JusokuChk)
@@ -479,24 +481,6 @@ Public Class BordTests
         Assert.All(Enumerable.Range(1, 4), Sub(i) Assert.Equal({2, 3, 1}, {CInt(JusokuData(i, 0)), CInt(JusokuData(i, 9)), CInt(JusokuData(i, 8))}))
         Assert.Equal({0.0, 7280.0, 0.0, 5460.0}, {CDbl(JusokuData(4, 1)), CDbl(JusokuData(4, 2)), CDbl(JusokuData(4, 3)), CDbl(JusokuData(4, 4))})
         Assert.True(JusokuChk)
-    End Sub
-
-    <Fact>
-    Public Sub QuarterFloor_EnteringTheModeShowsTheRatiosOfTheDrawnPlan()
-        Main.RadioButton床入力.Checked = True
-        Main.RadioButton四角床.Checked = True
-        Klik(0, 0)
-        Klik(7280, 5460)
-        Main.RadioButton壁入力.Checked = True
-        Main.RadioButton壁20.Checked = True
-        Klik(0, 0)
-        Klik(7280, 0)
-        Main.RadioButton壁10.Checked = True
-        Klik(0, 5460)
-        Klik(7280, 5460)
-        Main.RadioButton床面積入力.Checked = True
-        ' lower side part 7.28 m x 1.365 m = 9.93 m2 x 11 cm/m2 = 109.23 cm: 1456 cm of walls below, 728 above
-        Assert.Equal({"13.32", "6.66"}, {Main.Label壁量Ｘ.Text, Main.Label壁量Ｙ.Text})
     End Sub
 
     <Fact>
