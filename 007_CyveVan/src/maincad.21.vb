@@ -384,7 +384,7 @@ Partial Public Class maincad
             Exit Sub
         End If
         ' 仕様読込のクリックは MouseUp で受ける（ラバーバンド等は始めない）
-        If SiyoYomikomiChk = True AndAlso zokuseihensyu.Visible Then Exit Sub
+        If SiyoYomikomiChk = True Then Exit Sub
         ' After showing zokuseihensyu1 the method does not return, so the button handling below
         ' still runs for the same click.
         If FromZokuseiHensyu1 = 1 And GenTenSousaCHK = True Then

@@ -32,8 +32,7 @@ Partial Public Class maincad
         ElseIf e.Button <> MouseButtons.Left Then
             Exit Sub
         End If
-        ' 閉じた属性編集に残った SiyoYomikomiChk では読まない（次の選択で開くときに戻る）
-        If SiyoYomikomiChk = True AndAlso zokuseihensyu.Visible Then    '仕様読込：指示した壁の仕様を属性編集へ読むだけ
+        If SiyoYomikomiChk = True Then    '仕様読込：指示した壁の仕様を属性編集へ読むだけ
             壁仕様読込()
             Exit Sub
         End If

@@ -198,6 +198,7 @@ Partial Public Class zokuseihensyu
         SentakuKaku3Count = 0
         SentakuTakakuYukaCount = 0
         ZokuseiHensyuFormChk = False
+        Check仕様読込.Checked = False    '仕様読込は閉じると外れる（SiyoYomikomiChk も戻る）
 
         If WorkStyle = 112 Then
             IdoHukusyaChk = False

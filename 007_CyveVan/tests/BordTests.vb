@@ -115,6 +115,28 @@ Public Class BordTests
     End Sub
 
     <Fact>
+    Public Sub Select_AfterTheDialogEndedWithSpecLoadTicked_OpensOnTheClickedWall()
+        Main.RadioButton壁入力.Checked = True
+        Main.RadioButton壁25.Checked = True
+        Klik(0, 0)
+        Klik(1820, 0)
+        Main.RadioButton選択.Checked = True
+        Klik(910, 0)
+        CyveVan.My.MyProject.Forms.zokuseihensyu.Check仕様読込.Checked = True
+        CyveVan.My.MyProject.Forms.zokuseihensyu.Button終了.PerformClick()
+        Klik(910, 0)
+        Dim z = CyveVan.My.MyProject.Forms.zokuseihensyu
+        Dialogs.CallRoutine(z, "Timer1_Tick", z, EventArgs.Empty)
+        Assert.True(z.Visible)
+        Assert.True(z.RadioButton壁25.Checked)
+        Assert.False(z.Check仕様読込.Checked)
+        z.Button設定.PerformClick()
+        Dim r = Rows(4).Single()
+        Assert.Equal({0.0, 0.0, 1820.0, 0.0, 2.5}, {CadData(r, 1), CadData(r, 2), CadData(r, 3), CadData(r, 4), CDbl(CadData(r, 9))})
+        z.Close()
+    End Sub
+
+    <Fact>
     Public Sub Floors_SquareTriangleAndPolygon_CarryTheRoomPickedFromTheList()
         Main.RadioButton床入力.Checked = True
         Main.List室名一覧.SelectedIndex = Main.List室名一覧.Items.IndexOf("玄関")
