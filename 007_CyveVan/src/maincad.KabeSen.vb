@@ -13,7 +13,7 @@ Partial Public Class maincad
     'return：False = 壁倍率エラー
     '　備考：壁線書込と数値入力（YukaKabeSutiNyuryoku）の共通部分
     '----------------------------------------------------------------------
-    Private Function 壁倍率算定(ByVal Kabe As Integer, ByRef Bairitu As Object) As Boolean
+    Friend Function 壁倍率算定(ByVal Kabe As Integer, ByRef Bairitu As Object) As Boolean
         Dim A As Single
 
         ' Standard walls (WorkStyle 8 to 17) set neither KabeBairitu nor SujikaiSyurui

@@ -77,18 +77,21 @@ Partial Public Class zokuseihensyu
             If WorkSentakuSyile = 1 Or WorkSentakuSyile = 4 Or WorkSentakuSyile = 9 Or WorkSentakuSyile = 12 Then Call Okisa()
             If WorkSentakuSyile = 1 And CadData(WWorkLine, 0) = 4 Then      '壁倍率
                 n = KabeTag()
+                If n >= 30 Then CadData(WWorkLine, 13) = 0 : CadData(WWorkLine, 15) = Math.Max(n - 40, 0) '13 列（２階の倍率）は特殊Ａ～Ｔのみ、15 列は特殊Ａ～Ｔの番号
                 If n >= 30 And n < 40 Then
                     CadData(WWorkLine, 9) = KabeBairitu
                     CadData(WWorkLine, 7) = KabeColor
+                    syu = If(CadData(WWorkLine, 10) = 2 Or CadData(WWorkLine, 10) = 6 Or CadData(WWorkLine, 10) = 30 And Val(CadData(WWorkLine, 11)) Mod 3 = 2, 2, 1)
+                    CadData(WWorkLine, 10) = Choose(n - 29, 20, syu, syu, syu, 4, syu, syu + 4, 3, 7, 3) '筋かい種類算定 の 10 列（syu は元の行の筋かいの向き）
                 ElseIf n >= 40 Then                                         '特殊壁（15 列：0 任意倍率、1～20 特殊Ａ～Ｔ）
                     CadData(WWorkLine, 10) = 30
-                    CadData(WWorkLine, 15) = n - 40
                     CadData(WWorkLine, 7) = 20
                     If n = 40 Then                                          '任意倍率は壁線入力と同じく小数２桁
                         CadData(WWorkLine, 9) = Fix(Val(TextBox1.Text) * 100 + 0.01) / 100
-                    Else                                                    '特殊Ａ～Ｔは KabeYoso の倍率（6 列）と筋かい（7 列）
-                        CadData(WWorkLine, 9) = Val(KabeYoso(n - 41, 6))
-                        CadData(WWorkLine, 11) = Math.Max(Val(KabeYoso(n - 41, 7)), 0)
+                    Else                                                    '特殊Ａ～Ｔは盤面の壁と同じく 壁倍率算定 の倍率・２階の倍率・筋かい（盤面の SujikaiSyurui は戻す）
+                        syu = SujikaiSyurui : maincad.壁倍率算定(n - 1, Nothing)
+                        CadData(WWorkLine, 9) = KabeBairitu : CadData(WWorkLine, 13) = KabeBairitu2
+                        CadData(WWorkLine, 11) = SujikaiSyurui : SujikaiSyurui = syu
                     End If
                 End If
                 If Radio筋かい変更有.Checked Then                           '筋かい：Radio特壁筋かい と同じ番号、向き（1/2,4/5,7/8）はそのまま

@@ -243,6 +243,34 @@ Public Class ZokuseihensyuTests
     End Sub
 
     <Fact>
+    Public Sub Wall_SetChangingASpecialAToARatioOrAPlainSpecialWall_LeavesTheRowAsDrawn()
+        Main.ToolStrip概要.Checked = False         ' the plan shown
+        KabeYoso(0, 6) = 5.0 : KabeYoso(0, 7) = 4 : KabeYoso(0, 8) = 7.0 : TokusyuKabeNkeisanChk = True   ' 特殊A: 5, 7 for N値
+        Main.RadioButton壁入力.Checked = True
+        Main.RadioButton特殊A.Checked = True
+        For Each p In {New Point(100, 100), New Point(300, 100), New Point(100, 200), New Point(300, 200)}   ' two 特殊A walls drawn on the board
+            Dialogs.CallRoutine(Main, "main_bord_MouseDown", Main.main_bord, New MouseEventArgs(MouseButtons.Left, 1, p.X, p.Y, 0))
+            Dialogs.CallRoutine(Main, "main_bord_MouseUp", Main.main_bord, New MouseEventArgs(MouseButtons.Left, 1, p.X, p.Y, 0))
+        Next
+        Assert.Equal({2, 7.0, 7.0}, {LineCount, CDbl(CadData(1, 13)), CDbl(CadData(2, 13))})
+        WWorkLine = 1
+        Dim z = Open(1)
+        z.RadioButton壁25.Checked = True
+        z.Button設定.PerformClick()
+        Assert.Equal({2.5, 4.0, 0.0, 0.0}, {CDbl(CadData(1, 9)), CDbl(CadData(1, 10)), CDbl(CadData(1, 13)), CDbl(CadData(1, 15))})
+        WWorkLine = 2
+        z = Open(1)
+        z.RadioButton特殊壁.Checked = True
+        z.TextBox1.Text = "2.25"
+        z.Button設定.PerformClick()
+        Assert.Equal({2.25, 30.0, 0.0, 0.0}, {CDbl(CadData(2, 9)), CDbl(CadData(2, 10)), CDbl(CadData(2, 13)), CDbl(CadData(2, 15))})
+        z.RadioButton特殊A.Checked = True
+        z.Button設定.PerformClick()
+        Assert.Equal({5.0, 4.0, 7.0, 1.0}, {CDbl(CadData(2, 9)), CDbl(CadData(2, 11)), CDbl(CadData(2, 13)), CDbl(CadData(2, 15))})
+        z.Close()
+    End Sub
+
+    <Fact>
     Public Sub FloorRectangle_SetResizesFromTheBasePoint()
         Lines(2, 1, 1)
         CadData(1, 3) = 3640 : CadData(2, 1) = 3640 : CadData(2, 3) = 3640 : CadData(2, 4) = 1820
