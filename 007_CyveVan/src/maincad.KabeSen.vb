@@ -11,7 +11,7 @@ Partial Public Class maincad
     '　引数：Kabe = 盤面の壁の WorkStyle（34 特殊壁、40～59 ユーザーの壁）
     '　　　　Bairitu = 特殊壁の倍率（盤面は Text特壁倍率、数値入力は SutiNyurokuData(14)）
     'return：False = 壁倍率エラー
-    '　備考：壁線書込と数値入力（YukaKabeSutiNyuryoku）の共通部分
+    '　備考：壁線書込と数値入力（YukaKabeSutiNyuryoku）、属性編集の設定（特殊Ａ～Ｔ）の共通部分
     '----------------------------------------------------------------------
     Friend Function 壁倍率算定(ByVal Kabe As Integer, ByRef Bairitu As Object) As Boolean
         Dim A As Single
