@@ -776,6 +776,7 @@ Partial Public Class maincad
 
                     ' 数値入力の壁（SutiNyurokuData(5)：0～9 倍率、10 特殊壁、11～30 特殊Ａ～Ｔ）を盤面の WorkStyle にして求める
                     Kabe = IIf(SutiNyurokuData(5) = 10, 34, SutiNyurokuData(5) + IIf(SutiNyurokuData(5) > 10, 29, 8))
+                    If Kabe = 34 Then SujikaiSyurui = Choose(SutiNyurokuData(15) + 1, 0, 1, 3, 4, 6, 7, 9)     ' 特殊壁は画面の筋かい（盤面の特壁筋と同じ番号）
 
                     If LineCount = 1000 Then
                         MessageBox.Show("ＤＡＴＡが、許容値に達しています。", "作図不能", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)

@@ -272,6 +272,29 @@ Public Class BordTests
     End Sub
 
     <Fact>
+    Public Sub NumericInput_SpecialWallTakesTheBraceTickedInTheDialog()
+        SpecialWallA()
+        Main.RadioButton壁入力.Checked = True
+        Main.RadioButton数値入力.Checked = True
+        Dim z = CyveVan.My.MyProject.Forms.zokuseihensyu
+        z.RadioButtonＸ方向.Checked = True
+        z.Radio基準ＬＭ.Checked = True
+        z.TextＸ方向長.Text = "1820"
+        z.RadioButton特殊A.Checked = True
+        z.Button設定.PerformClick()
+        Klik(0, 0)
+        ' 3.0, the least ratio the 壁倍率エラー checks allow with a 90 brace
+        z.RadioButton特殊壁.Checked = True
+        z.TextBox1.Text = "3.0"
+        z.Radio筋かい90.Checked = True
+        z.Button設定.PerformClick()
+        Klik(0, 910)
+        z.Close()
+        ' column 11: A's brace 4 from its row, then the dialog's 90 numbered as the board's 特壁筋90 (7)
+        Assert.Equal({4.0, 7.0}, Rows(4).Select(Function(i) CDbl(CadData(i, 11))))
+    End Sub
+
+    <Fact>
     Public Sub SpecialWall_ClickedAfterASpecialAOverFive_HasNoRatioOverFive()
         SpecialWallA()
         Main.RadioButton壁入力.Checked = True
