@@ -115,28 +115,6 @@ Public Class BordTests
     End Sub
 
     <Fact>
-    Public Sub Select_AfterTheDialogEndedWithSpecLoadTicked_OpensOnTheClickedWall()
-        Main.RadioButton壁入力.Checked = True
-        Main.RadioButton壁25.Checked = True
-        Klik(0, 0)
-        Klik(1820, 0)
-        Main.RadioButton選択.Checked = True
-        Klik(910, 0)
-        CyveVan.My.MyProject.Forms.zokuseihensyu.Check仕様読込.Checked = True
-        CyveVan.My.MyProject.Forms.zokuseihensyu.Button終了.PerformClick()
-        Klik(910, 0)
-        Dim z = CyveVan.My.MyProject.Forms.zokuseihensyu
-        Dialogs.CallRoutine(z, "Timer1_Tick", z, EventArgs.Empty)
-        Assert.True(z.Visible)
-        Assert.True(z.RadioButton壁25.Checked)
-        Assert.False(z.Check仕様読込.Checked)
-        z.Button設定.PerformClick()
-        Dim r = Rows(4).Single()
-        Assert.Equal({0.0, 0.0, 1820.0, 0.0, 2.5}, {CadData(r, 1), CadData(r, 2), CadData(r, 3), CadData(r, 4), CDbl(CadData(r, 9))})
-        z.Close()
-    End Sub
-
-    <Fact>
     Public Sub Floors_SquareTriangleAndPolygon_CarryTheRoomPickedFromTheList()
         Main.RadioButton床入力.Checked = True
         Main.List室名一覧.SelectedIndex = Main.List室名一覧.Items.IndexOf("玄関")
@@ -259,7 +237,7 @@ Public Class BordTests
     End Sub
 
     <Fact>
-    Public Sub NumericInput_SpecialWallTakesTheTypedRatio_SpecialATheRatiosOfItsRow()
+    Public Sub NumericInput_SpecialWallTakesTheTypedRatioAndBrace_SpecialATheRatiosOfItsRow()
         SpecialWallA()
         ' a floor for the results
         Main.RadioButton床入力.Checked = True
@@ -272,48 +250,26 @@ Public Class BordTests
         z.RadioButtonＸ方向.Checked = True
         z.Radio基準ＬＭ.Checked = True
         z.TextＸ方向長.Text = "1820"
-        z.RadioButton特殊壁.Checked = True
-        z.TextBox1.Text = "3.3"
-        z.Button設定.PerformClick()
-        Klik(0, 0)
         z.RadioButton特殊A.Checked = True
         z.Button設定.PerformClick()
         Klik(0, 910)
+        z.RadioButton特殊壁.Checked = True
+        z.TextBox1.Text = "3.3"
+        z.Radio筋かい90.Checked = True
+        z.Button設定.PerformClick()
+        Klik(0, 0)
         z.Close()
-        ' columns 9, 11, 13: the typed 3.3 with no ratio over 5; A's 5.0, brace 4 and 7.0
-        Assert.Equal({3.3, 0, 0, 5.0, 4, 7.0}, Rows(4).SelectMany(Function(i) {CDbl(CadData(i, 9)), CDbl(CadData(i, 11)), CDbl(CadData(i, 13))}))
+        ' columns 9, 11, 13: A's 5.0, brace 4 and 7.0; the typed 3.3 with the dialog's 90 numbered as the board's 特壁筋90 (7), no ratio over 5
+        Assert.Equal({5.0, 4, 7.0, 3.3, 7, 0}, Rows(4).SelectMany(Function(i) {CDbl(CadData(i, 9)), CDbl(CadData(i, 11)), CDbl(CadData(i, 13))}))
         ' as saved and shown again: the trial edition shows no results of changed input
         HozonCHK = False
         Dialogs.CallRoutine(Main, "GamenSaihyoji")
         Dialogs.Answer()
         Main.ToolStrip計算結果.PerformClick()
         Dim k = CyveVan.My.MyProject.Forms.keisan_kekka
-        ' 1820 mm x 3.3 = 600.60 cm, x 5.0 = 910.00 cm
-        Assert.Equal({"3.30", "600.60", "5.00", "910.00"}, k.ListView1.Items.Cast(Of ListViewItem)().SelectMany(Function(r) {r.SubItems(2).Text, r.SubItems(4).Text}))
+        ' 1820 mm x 5.0 = 910.00 cm, x 3.3 = 600.60 cm
+        Assert.Equal({"5.00", "910.00", "3.30", "600.60"}, k.ListView1.Items.Cast(Of ListViewItem)().SelectMany(Function(r) {r.SubItems(2).Text, r.SubItems(4).Text}))
         k.Close()
-    End Sub
-
-    <Fact>
-    Public Sub NumericInput_SpecialWallTakesTheBraceTickedInTheDialog()
-        SpecialWallA()
-        Main.RadioButton壁入力.Checked = True
-        Main.RadioButton数値入力.Checked = True
-        Dim z = CyveVan.My.MyProject.Forms.zokuseihensyu
-        z.RadioButtonＸ方向.Checked = True
-        z.Radio基準ＬＭ.Checked = True
-        z.TextＸ方向長.Text = "1820"
-        z.RadioButton特殊A.Checked = True
-        z.Button設定.PerformClick()
-        Klik(0, 0)
-        ' 3.0, the least ratio the 壁倍率エラー checks allow with a 90 brace
-        z.RadioButton特殊壁.Checked = True
-        z.TextBox1.Text = "3.0"
-        z.Radio筋かい90.Checked = True
-        z.Button設定.PerformClick()
-        Klik(0, 910)
-        z.Close()
-        ' column 11: A's brace 4 from its row, then the dialog's 90 numbered as the board's 特壁筋90 (7)
-        Assert.Equal({4.0, 7.0}, Rows(4).Select(Function(i) CDbl(CadData(i, 11))))
     End Sub
 
     <Fact>
@@ -458,7 +414,7 @@ Public Class BordTests
     End Sub
 
     <Fact>
-    Public Sub Select_OpensTheAttributeEditorOnTheClickedWall()
+    Public Sub Select_OpensTheAttributeEditorOnTheClickedWall_AlsoAfterItEndedWithSpecLoadTicked()
         Main.RadioButton壁入力.Checked = True
         Main.RadioButton壁10.Checked = True
         Klik(0, 0)
@@ -468,6 +424,17 @@ Public Class BordTests
         Dim z = CyveVan.My.MyProject.Forms.zokuseihensyu
         Assert.True(z.Visible)
         Assert.Equal(5, CInt(CadData(Rows(4).Single(), 7)))
+        z.Check仕様読込.Checked = True
+        z.Button終了.PerformClick()
+        Klik(910, 0)
+        z = CyveVan.My.MyProject.Forms.zokuseihensyu
+        Dialogs.CallRoutine(z, "Timer1_Tick", z, EventArgs.Empty)
+        Assert.True(z.Visible)
+        Assert.True(z.RadioButton壁10.Checked)
+        Assert.False(z.Check仕様読込.Checked)
+        z.Button設定.PerformClick()
+        Dim r = Rows(4).Single()
+        Assert.Equal({0.0, 0.0, 1820.0, 0.0, 1.0}, {CadData(r, 1), CadData(r, 2), CadData(r, 3), CadData(r, 4), CDbl(CadData(r, 9))})
         z.Close()
     End Sub
 
