@@ -31,6 +31,7 @@ Partial Public Class insatu
 
         p.Width = 0.1
 
+        InjiFont.Dispose()
         Fsize = 9
         InjiFont = New Font(InsatuFont, Fsize, FontStyle.Regular)
 
@@ -331,6 +332,10 @@ Partial Public Class insatu
 
         g.DrawLine(p, PLeft, InjiWW1, PLeft, InjiTop)
         g.DrawLine(p, PLeft + 180, InjiWW1, PLeft + 180, InjiTop)
+
+        p.Dispose()
+        InjiFont.Dispose()
+        InjiStringFormat.Dispose()
 
     End Sub
 
