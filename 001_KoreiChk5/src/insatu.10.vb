@@ -32,6 +32,7 @@ Partial Public Class insatu
 
         'Font
         wKeisu = 9
+        hfont.Dispose()
         hfont = New Font(InsatuFont, wKeisu, FontStyle.Regular)
 
         '項目名
@@ -177,6 +178,9 @@ Partial Public Class insatu
         g.DrawLine(kei, PLeft, InjiWW1, PLeft, InjiTop)
         g.DrawLine(kei, PLeft + 180, InjiWW1, PLeft + 180, InjiTop)
 
+        kei.Dispose()
+        hfont.Dispose()
+        wSR.Dispose()
 
     End Sub
 End Class
