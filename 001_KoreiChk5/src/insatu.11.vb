@@ -32,6 +32,7 @@ Partial Class insatu
         Hs = 9
         ' This 9 pt font is the one used for all drawing. 9 pt is about 3.2 mm tall (9 / 72 ×
         ' 25.4), which fits the 4 mm line pitch used below.
+        Fnt.Dispose()
         Fnt = New Font(InsatuFont, Hs, FontStyle.Regular)
 
         '  文字列の大きさを取得
@@ -361,6 +362,10 @@ Partial Class insatu
         g.DrawLine(P2, PLeft, InjiTop, PLeft + 180, InjiTop)
         g.DrawLine(P2, PLeft, InjiWW1, PLeft, InjiTop)
         g.DrawLine(P2, PLeft + 180, InjiWW1, PLeft + 180, InjiTop)
+
+        P2.Dispose()
+        Fnt.Dispose()
+        f.Dispose()
 
     End Sub
 
