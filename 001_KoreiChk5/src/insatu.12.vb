@@ -22,6 +22,7 @@ Partial Public Class insatu
         ' Draw the text and the surrounding rectangle.
         myPen.Width = 0.1
         myFontSize = 9.0
+        myFont.Dispose()
         myFont = New System.Drawing.Font(InsatuFont, myFontSize, FontStyle.Regular)
         ' Measures one line of the 9 pt font. Its height is the only part used for the
         ' left-aligned paragraph lines.
@@ -612,5 +613,8 @@ Partial Public Class insatu
         g.DrawLine(myPen, pleft, InjiWW1, pleft, InjiTop)
         g.DrawLine(myPen, pleft + 180, InjiWW1, pleft + 180, InjiTop)
 
+        myStringFormat.Dispose()
+        myFont.Dispose()
+        myPen.Dispose()
     End Sub
 End Class
