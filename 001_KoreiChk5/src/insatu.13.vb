@@ -181,5 +181,10 @@ Partial Public Class insatu
 		' InjiTop is left on this closing line, not advanced past it.
 		g.DrawLine(myPen, CSng(PLeft + 180), InjiWW1, CSng(PLeft + 180), InjiTop)
 		
+		myPen.Dispose()
+		myFont.Dispose()
+		myFontK.Dispose()
+		myStringFormat.Dispose()
+		
 	End Sub
 End Class
