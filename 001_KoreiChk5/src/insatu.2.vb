@@ -159,6 +159,7 @@ Partial Public Class insatu
 
         W = DATEprint
         mojisize = 8
+        moji.Dispose()
         moji = New System.Drawing.Font(InsatuFont, mojisize, System.Drawing.FontStyle.Regular)
         Mx = PLeft
         ' The date stamp is printed 10 mm above the top margin.
@@ -191,6 +192,7 @@ Partial Public Class insatu
         g.DrawRectangle(mojiPen, paintRect)
 
         mojisize = 20
+        moji.Dispose()
         moji = New System.Drawing.Font(InsatuFont, mojisize, System.Drawing.FontStyle.Regular)
         W = "高齢者の配慮"
         ' A layout width of 5000 mm keeps the title on one line so it can be centred.
@@ -203,6 +205,7 @@ Partial Public Class insatu
             System.Drawing.Brushes.Black, Mx, My)
 
         mojisize = 10.5
+        moji.Dispose()
         moji = New System.Drawing.Font(InsatuFont, mojisize, System.Drawing.FontStyle.Regular)
         W = "高齢者Ｃｈｅｃｋ５　ver" + VERSION
         szBox = g.MeasureString(W, moji, 5000, Mojistyle)
@@ -212,6 +215,7 @@ Partial Public Class insatu
             System.Drawing.Brushes.Black, Mx, My)
 
         mojisize = 15
+        moji.Dispose()
         moji = New System.Drawing.Font(InsatuFont, mojisize, System.Drawing.FontStyle.Regular)
         W = Komoku(0)
         szBox = g.MeasureString(W, moji, 5000, Mojistyle)
@@ -253,6 +257,7 @@ Partial Public Class insatu
         InjiTop = PTop + 90
         InjiTop = InjiTop + 20
         mojisize = 10.5
+        moji.Dispose()
         moji = New System.Drawing.Font(InsatuFont, mojisize, System.Drawing.FontStyle.Regular)
         If Komoku(9) <> "" Then
             W = Komoku(9)
@@ -412,6 +417,10 @@ Partial Public Class insatu
             g.DrawString(W, moji, _
                 System.Drawing.Brushes.Black, Mx, My)
         End If
+
+        moji.Dispose()
+        mojiPen.Dispose()
+        Mojistyle.Dispose()
 
     End Sub
 
