@@ -450,6 +450,7 @@ Partial Public Class insatu
         W = DATEprint
 
         PrSize = 8
+        fnt.Dispose()
         fnt = New Font(InsatuFont, PrSize, FontStyle.Regular)
 
         Xp = PLeft
@@ -466,6 +467,7 @@ Partial Public Class insatu
             Brushes.Black, Xp, Yp) '  ByVal text As String, ByVal font As Font, ByVal brush As Brush, ByVal x! , ByVal y! )
 
         PrSize = 10.5
+        fnt.Dispose()
         fnt = New Font(InsatuFont, PrSize, FontStyle.Regular)
 
         ' PrintMaisu goes up by one for each checklist page drawn, so the page number counts those
@@ -484,6 +486,7 @@ Partial Public Class insatu
         If YukoKigenChk2 = False Then
             PrSize = 72
             ' The watermark always uses ＭＳ ゴシック, whatever font the user chose.
+            fnt.Dispose()
             fnt = New Font("ＭＳ ゴシック", PrSize, FontStyle.Bold)
 
             W = "体験版"
@@ -519,6 +522,7 @@ Partial Public Class insatu
 
 
         PrSize = 12
+        fnt.Dispose()
         fnt = New Font(InsatuFont, PrSize, FontStyle.Regular)
         W = "高齢者の配慮"
         Size1 = g.MeasureString(W, fnt, 5000, fmt)
@@ -530,6 +534,10 @@ Partial Public Class insatu
 
         ' This marks the body's start 15 mm below PTop, under the heading drawn at PTop + 5.
         InjiTop = PTop + 15
+
+        fnt.Dispose()
+        fmt.Dispose()
+        pen1.Dispose()
 
 
     End Sub
