@@ -20,6 +20,7 @@ Partial Public Class insatu
         InjiTop += 5
 
         MyFontsize = 9
+        MyFont.Dispose()
         MyFont = New Font(InsatuFont, MyFontsize, FontStyle.Regular)
         W = "*"
         ' One line height is measured once, after the unit change. Each Wy subtracts half of it,
@@ -267,6 +268,9 @@ Partial Public Class insatu
         g.DrawLine(pn, PLeft, InjiWW1, PLeft, InjiTop)         '縦線１
         g.DrawLine(pn, PLeft + 180, InjiWW1, PLeft + 180, InjiTop)         '縦線２
 
+        pn.Dispose()
+        MyFont.Dispose()
+        sf.Dispose()
     End Sub
 
 
