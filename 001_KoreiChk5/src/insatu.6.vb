@@ -23,6 +23,7 @@ Partial Public Class insatu
         g.PageUnit = GraphicsUnit.Millimeter                                                            'ミリメートル指定
         myPen.Width = 0.1                                                                               'クレヨンの太さ
         fontSize = 9                                                                                    '印刷フォントサイズ
+        fnt.Dispose()
         fnt = New Font(InsatuFont, fontSize, FontStyle.Regular)
         W = "*"
         ' A one-character reference measurement. Only its Height is used, as the line height for
@@ -548,6 +549,9 @@ Partial Public Class insatu
         g.DrawLine(myPen, PLeft, InjiTop, PLeft + 180, InjiTop)                                                 '表下の横線
         g.DrawLine(myPen, PLeft, InjiWW1, PLeft, InjiTop)                                                '表左縦線
         g.DrawLine(myPen, PLeft + 180, InjiWW1, PLeft + 180, InjiTop)                                                '表右縦線
+        myPen.Dispose()
+        fnt.Dispose()
+        sf.Dispose()
 
     End Sub
 
