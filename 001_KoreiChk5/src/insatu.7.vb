@@ -17,6 +17,7 @@ Partial Public Class insatu
         g.PageUnit = GraphicsUnit.Millimeter
         PN.Width = 0.1
         '********************************************
+        FF.Dispose()
         FF = New Font(InsatuFont, 9, FontStyle.Regular)
         W = "*"
         ' The height of one 9-point character is used as the line height. Subtracting half of it
@@ -166,5 +167,8 @@ Partial Public Class insatu
         g.DrawLine(PN, PLeft, InjiTop, PLeft + 180, InjiTop)
         g.DrawLine(PN, PLeft, InjiWW1, PLeft, InjiTop)
         g.DrawLine(PN, PLeft + 180, InjiWW1, PLeft + 180, InjiTop)
+        PN.Dispose()
+        FF.Dispose()
+        sf.Dispose()
     End Sub
 End Class
