@@ -28,6 +28,7 @@ Partial Public Class insatu
         ' The width is in page units, which gives a 0.1 mm hairline.
         hPen.Width = 0.1
         fontPt = 9
+        insFont.Dispose()
         ' The Font constructor sizes in points, so this stays 9 pt even though PageUnit is
         ' millimetres.
         insFont = New Font(InsatuFont, fontPt, FontStyle.Regular)
@@ -301,6 +302,9 @@ Partial Public Class insatu
         g.DrawLine(hPen, CSng(PLeft), InjiTop, CSng(PLeft + 180), InjiTop)
         g.DrawLine(hPen, CSng(PLeft), InjiWW1, CSng(PLeft), InjiTop)
         g.DrawLine(hPen, CSng(PLeft + 180), InjiWW1, CSng(PLeft + 180), InjiTop)
+        insFont.Dispose()
+        strFormat.Dispose()
+        hPen.Dispose()
     End Sub
 
 End Class
