@@ -21,6 +21,7 @@ Partial Public Class insatu
         g.PageUnit = GraphicsUnit.Millimeter
         p.Width = 0.1
 
+        Hu.Dispose()
         FontHeight = 9
         Hu = New Font(InsatuFont, FontHeight, FontStyle.Regular)
         W = "*"
@@ -283,7 +284,7 @@ Partial Public Class insatu
         sz1 = g.MeasureString(W, Hu, 5000, drawFormat)
         Layout1X = PLeft + 35 - sz1.Width / 2 : Layout1Y = InjiTop - sz1.Height / 2
         g.DrawString(W, Hu, Brushes.Black, Layout1X, Layout1Y)
-        W = "６５０mm ≦ 窓台の高さ ＜ 　７５０mm"
+        W = "６５０mm ≦ 窓台の高さ ＜ 　８００mm"
         sz1 = g.MeasureString(W, Hu, 5000, drawFormat)
         Layout1X = PLeft + 78 - sz1.Width / 2 : Layout1Y = InjiTop - sz1.Height / 2
         g.DrawString(W, Hu, Brushes.Black, Layout1X, Layout1Y)
@@ -474,6 +475,10 @@ Partial Public Class insatu
         ' enclosing the notes and both tables.
         g.DrawLine(p, PLeft, InjiWW1, PLeft, InjiTop)
         g.DrawLine(p, PLeft + 180, InjiWW1, PLeft + 180, InjiTop)
+
+        Hu.Dispose()
+        drawFormat.Dispose()
+        p.Dispose()
 
     End Sub
 
