@@ -162,6 +162,37 @@ Public Class KoreiMainTests
         Dialogs.Answer(DialogResult.Yes, DialogResult.OK)
         s.Button削除.PerformClick()
         Assert.EndsWith("/ 1", s.Label登録数.Text)
+        Dialogs.Answer(DialogResult.Yes)
+        s.Button削除.PerformClick()
+        s.Buttonキャンセル.PerformClick()
+        Dialogs.Answer(DialogResult.Yes)
+        Main.ToolStrip新規.PerformClick()
+        Main.Button設計者選択.PerformClick()
+        Assert.Equal("0 / 0", KoreiChk5.My.MyProject.Forms.sekeisya.Label登録数.Text)
+        KoreiChk5.My.MyProject.Forms.sekeisya.Buttonキャンセル.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub Designer_ShowsAFullListOfAHundred()
+        Dim list(1000) As String
+        For i = 0 To 99
+            list(i * 10 + 7) = "設計者" & i
+        Next
+        File.Delete(KihonFolder & "/設計者.dat")
+        FileOpen(1, KihonFolder & "/設計者.dat", OpenMode.Binary, OpenAccess.Write)
+        FilePut(1, list)
+        FileClose(1)
+        Dialogs.Answer(DialogResult.Yes)
+        Main.ToolStrip新規.PerformClick()
+        Main.Button設計者選択.PerformClick()
+        Dim s = KoreiChk5.My.MyProject.Forms.sekeisya
+        Assert.Equal("1 / 100", s.Label登録数.Text)
+        s.Button次頁.PerformClick()
+        Assert.Equal("設計者1", s.Text氏名.Text)
+        s.Text氏名.Text = "新人"
+        Dialogs.Answer(DialogResult.Yes)
+        s.Button登録.PerformClick()
+        Assert.Equal("2 / 100", s.Label登録数.Text)
         s.Buttonキャンセル.PerformClick()
     End Sub
 
