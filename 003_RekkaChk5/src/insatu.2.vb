@@ -139,10 +139,9 @@ Partial Public Class insatu
     Private Sub 給紙選択_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Combo給紙.SelectedIndexChanged
         Dim i As Integer
         For i = 0 To 給紙SUBList.Items.Count - 1
-            ' The first entry whose text contains the selected name wins, so a tray name that is
-            ' part of an earlier tray's name selects that earlier entry. Index i matches the combo
+            ' The entry at the combo's selected index is chosen. Index i matches the combo
             ' only because both lists were filled in the same order.
-            If InStr(給紙SUBList.Items(i).ToString, Combo給紙.SelectedItem) > 0 Then
+            If i = Combo給紙.SelectedIndex Then
                 給紙SUBList.SelectedIndex = i
                 Exit For
             End If
@@ -182,6 +181,7 @@ Partial Public Class insatu
             PTop = 10
         End If
         W = DATEprint
+        fnt.Dispose()
         fnt = New Font(InsatuFont, 8, FontStyle.Regular)
         ' The date is printed 10mm above PTop, in the top margin.
         g.DrawString(W, fnt, System.Drawing.Brushes.Black, CSng(PLeft), CSng(PTop - 10))
@@ -210,6 +210,7 @@ Partial Public Class insatu
         pen.Width = 0.1
         g.DrawRectangle(pen, Rect)
         'タイトル
+        fnt.Dispose()
         fnt = New Font(InsatuFont, 20, FontStyle.Regular)
         W = "劣　化　軽　減"
         sizeF = g.MeasureString(W, fnt, 5000, sf)
@@ -217,12 +218,14 @@ Partial Public Class insatu
         ' 60. Vertically it is centred on PTop + 40, inside the frame that spans PTop + 30 to 59.
         g.DrawString(W, fnt, System.Drawing.Brushes.Black, CSng(PLeft + (180 - sizeF.Width) / 2), CSng((PTop + 40) - (sizeF.Height / 2)))
         'タイトル２（バージョン）
+        fnt.Dispose()
         fnt = New Font(InsatuFont, 10.5, FontStyle.Regular)
         W = "劣化Ｃｈｅｃｋ５　ver" & VERSION
         sizeF = g.MeasureString(W, fnt, 5000, sf)
         g.DrawString(W, fnt, System.Drawing.Brushes.Black, CSng(PLeft + (180 - sizeF.Width) / 2), CSng((PTop + 50) - (sizeF.Height / 2)))
 
         'タイトル枠の下の文字作成
+        fnt.Dispose()
         fnt = New Font(InsatuFont, 15, FontStyle.Regular)
         W = Komoku(0)
         sizeF = g.MeasureString(W, fnt, 5000, sf)
@@ -259,16 +262,17 @@ Partial Public Class insatu
         InjiTop += 20       'Ｙ座標の初期化
 
         '----項目9の表示
+        fnt.Dispose()
         fnt = New Font(InsatuFont, 10.5, FontStyle.Regular)
         If Komoku(9) <> "" Then
             W = Komoku(9)
             sizeF = g.MeasureString(W, fnt, 5000, sf)
             g.DrawString(W, fnt, System.Drawing.Brushes.Black, CSng(PLeft + (180 - sizeF.Width) / 2), InjiTop)
             InjiTop += 5
-            Rect.X = PLeft + (180 - sizeF.Width + 10) / 2
+            Rect.X = PLeft + (180 - (sizeF.Width + 10)) / 2
             Rect.Y = InjiTop
             Rect.Width = sizeF.Width + 10
-            Rect.Height = 0
+            Rect.Height = 1
             g.FillRectangle(System.Drawing.Brushes.Black, Rect)
             InjiTop += 10
         End If
@@ -279,10 +283,10 @@ Partial Public Class insatu
             sizeF = g.MeasureString(W, fnt, 5000, sf)
             g.DrawString(W, fnt, System.Drawing.Brushes.Black, CSng(PLeft + (180 - sizeF.Width) / 2), InjiTop)
             InjiTop += 5
-            Rect.X = PLeft + (180 - sizeF.Width + 10) / 2
+            Rect.X = PLeft + (180 - (sizeF.Width + 10)) / 2
             Rect.Y = InjiTop
             Rect.Width = sizeF.Width + 10
-            Rect.Height = 0
+            Rect.Height = 1
             g.FillRectangle(System.Drawing.Brushes.Black, Rect)
         End If
 
@@ -392,6 +396,10 @@ Partial Public Class insatu
             sizeF = g.MeasureString(W, fnt, 1000, sf)
             g.DrawString(W, fnt, System.Drawing.Brushes.Black, CSng(PLeft + 75), CSng(PTop + InjiTop))
         End If
+
+        fnt.Dispose()
+        pen.Dispose()
+        sf.Dispose()
 
     End Sub
 

@@ -217,4 +217,41 @@ Public Class RekkaMainTests
         Assert.False(File.Exists(templates & "/SeinoWORKCHK.DAT"))
     End Sub
 
+    <Fact>
+    Public Sub PrintWindow_TrayWhoseNameIsPartOfAnEarlierOneIsTheOneChosen()
+        Dim p = OpenPrintWindow()
+        p.給紙SUBList.Items.Clear()
+        p.Combo給紙.Items.Clear()
+        For Each name In {"Tray 10", "Tray 1"}
+            p.給紙SUBList.Items.Add(New Printing.PaperSource With {.SourceName = name})
+            p.Combo給紙.Items.Add(name)
+        Next
+        p.Combo給紙.SelectedIndex = 1
+        Assert.Equal(1, p.給紙SUBList.SelectedIndex)
+        p.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Print_CoverUnderlinesTheDateAndTheSiteCentredLikeTheName()
+        Main.Text提出年月日.Text = "令和6年4月1日"
+        Main.Text工事場所.Text = "東京都新宿区"
+        Dim p = OpenPrintWindow()
+        Dialogs.Answer()
+        p.Buttonプレビュー.PerformClick()
+        Dim preview As New Printing.PreviewPrintController
+        p.PrintDocument1.PrintController = preview
+        p.PrintDocument1.Print()
+        Dim cover = CType(preview.GetPreviewPageInfo()(0).Image, Bitmap)
+        p.Close()
+        ' Rows holding one unbroken dark run of 100 px or more: the title frame, the name's double
+        ' underline and, below 40 % of the page, the underlines of the date and the site.
+        Dim rows As New List(Of Tuple(Of Integer, Integer))
+        For y = 0 To cover.Height - 1
+            Dim xs = Enumerable.Range(0, cover.Width).Where(Function(x) cover.GetPixel(x, y).GetBrightness() < 0.5).ToList()
+            If xs.Count >= 100 AndAlso xs.Last() - xs.First() + 1 = xs.Count Then rows.Add(Tuple.Create(y, (xs.First() + xs.Last()) \ 2))
+        Next
+        Assert.True(rows.Where(Function(r) r.Item1 > cover.Height * 0.4).Count() >= 6)
+        Assert.All(rows, Sub(r) Assert.InRange(r.Item2, rows(0).Item2 - 8, rows(0).Item2 + 8))
+    End Sub
+
 End Class
