@@ -356,6 +356,7 @@ STOP10:
 
         W = DATEprint
         FONTsize = 8
+        FONT.Dispose()
         FONT = New System.Drawing.Font(InsatuFont, FONTsize, System.Drawing.FontStyle.Regular)
         posX = PLeft
         posY = PTop - 10
@@ -368,6 +369,7 @@ STOP10:
 
 
         FONTsize = 10.5
+        FONT.Dispose()
         FONT = New System.Drawing.Font(InsatuFont, FONTsize, System.Drawing.FontStyle.Regular)
         W = "- " & PrintMaisu
         ' Each page drawn through KeisanBordHyo takes the next number. The count resets only where
@@ -381,6 +383,7 @@ STOP10:
 
         If YukoKigenChk2 = False Then
             FONTsize = 72
+            FONT.Dispose()
             FONT = New System.Drawing.Font("ＭＳ ゴシック", FONTsize, System.Drawing.FontStyle.Bold)
             W = "体験版"
             sizeRECT = g.MeasureString(W, FONT, 5000, stringFormat)
@@ -403,6 +406,7 @@ STOP10:
             g.DrawString(W, FONT, Brushes.Silver, posX, posY)
         End If
         FONTsize = 12
+        FONT.Dispose()
         FONT = New System.Drawing.Font(InsatuFont, FONTsize, System.Drawing.FontStyle.Regular)
         W = "劣　化　軽　減"
         sizeRECT = g.MeasureString(W, FONT, 5000, stringFormat)
@@ -415,6 +419,9 @@ STOP10:
         ' InjiTop is the shared vertical cursor. The following Keisan methods read it and add to
         ' it, so KeisanBordHyo must run first on every page.
         InjiTop = PTop + 15
+        FONT.Dispose()
+        Pn.Dispose()
+        stringFormat.Dispose()
     End Sub
 
     Private Sub KeisanBordHyo1(g As Drawing.Graphics)
@@ -431,6 +438,7 @@ STOP10:
         Pn.Width = 0.1
 
         FONTsize = 9
+        FONT.Dispose()
         FONT = New System.Drawing.Font(InsatuFont, FONTsize, System.Drawing.FontStyle.Regular)
         W = "*"
         ' "*" is measured only to get one line height. Text is then placed half a line above
@@ -476,6 +484,9 @@ STOP10:
         g.DrawLine(Pn, PLeft + 180, InjiWW1, PLeft + 180, InjiTop)
         ' The column divider sits 60 mm in, between the label at +10 and the value at +70.
         g.DrawLine(Pn, PLeft + 60, InjiWW1, PLeft + 60, InjiTop)
+        FONT.Dispose()
+        Pn.Dispose()
+        stringFormat.Dispose()
 
     End Sub
 
@@ -493,6 +504,7 @@ STOP10:
         Pn.Width = 0.1
 
         FONTsize = 9
+        FONT.Dispose()
         FONT = New System.Drawing.Font(InsatuFont, FONTsize, System.Drawing.FontStyle.Regular)
         ' A 5 mm gap is left after the previous table before this heading.
         InjiTop = InjiTop + 5
@@ -545,6 +557,9 @@ STOP10:
 
         g.DrawLine(Pn, PLeft, InjiWW1, PLeft, InjiTop)
         g.DrawLine(Pn, PLeft + 180, InjiWW1, PLeft + 180, InjiTop)
+        FONT.Dispose()
+        Pn.Dispose()
+        stringFormat.Dispose()
     End Sub
 
 End Class
