@@ -20,6 +20,7 @@ Partial Class insatu
         g.PageUnit = GraphicsUnit.Millimeter
         pen.Width = 0.1
         fs = 9
+        f.Dispose()
         f = New Font(InsatuFont, fs, FontStyle.Regular)
         ' s keeps the height of one 9 pt line; each row is drawn at InjiTop minus half that
         ' height, so InjiTop marks the vertical centre of the text.
@@ -251,6 +252,10 @@ Partial Class insatu
         g.DrawLine(pen, PLeft, InjiTop, PLeft + 180, InjiTop)
         g.DrawLine(pen, PLeft, InjiWW1, PLeft, InjiTop)
         g.DrawLine(pen, PLeft + 180, InjiWW1, PLeft + 180, InjiTop)
+
+        sf.Dispose()
+        f.Dispose()
+        pen.Dispose()
 
     End Sub
 
