@@ -150,6 +150,11 @@ Partial Class insatu
         g.DrawLine(Pw1, PLeft, InjiWW1, PLeft, InjiTop)
         g.DrawLine(Pw1, PLeft + 180, InjiWW1, PLeft + 180, InjiTop)
 
+        Pw1.Dispose()
+        InjiFont.Dispose()
+        InjiFont1.Dispose()
+        strf.Dispose()
+
     End Sub
     ''' <summary>
     ''' Draws the boxed structural-material rules with the same layout. It has 12 rows, so the box
@@ -270,6 +275,11 @@ Partial Class insatu
         g.DrawLine(Pw1, PLeft, InjiTop, PLeft + 180, InjiTop)
         g.DrawLine(Pw1, PLeft, InjiWW1, PLeft, InjiTop)
         g.DrawLine(Pw1, PLeft + 180, InjiWW1, PLeft + 180, InjiTop)
+
+        Pw1.Dispose()
+        InjiFont.Dispose()
+        InjiFont1.Dispose()
+        strf.Dispose()
 
     End Sub
 
