@@ -22,6 +22,7 @@ Partial Public Class insatu
         g.PageUnit = GraphicsUnit.Millimeter
         pen.Width = 0.1
         t = 9.0
+        font.Dispose()
         font = New System.Drawing.Font(InsatuFont, t, FontStyle.Regular)
 
         ' InjiTop is a field shared by the page-section routines, so the call order decides where
@@ -212,6 +213,9 @@ Partial Public Class insatu
         ' This closes the outer box from the rule under the heading down to the current bottom.
         g.DrawLine(pen, PLeft, InjiWW1, PLeft, InjiTop)
         g.DrawLine(pen, PLeft + 180, InjiWW1, PLeft + 180, InjiTop)
+        pen.Dispose()
+        font.Dispose()
+        sf.Dispose()
 
     End Sub
 
@@ -233,6 +237,7 @@ Partial Public Class insatu
         g.PageUnit = GraphicsUnit.Millimeter
         pen.Width = 0.1
         t = 9.0
+        font.Dispose()
         font = New System.Drawing.Font(InsatuFont, t, FontStyle.Regular)
 
         InjiTop = InjiTop + 5
@@ -341,6 +346,9 @@ Partial Public Class insatu
         ' box.
         g.DrawLine(pen, PLeft, InjiWW1, PLeft, InjiTop)
         g.DrawLine(pen, PLeft + 180, InjiWW1, PLeft + 180, InjiTop)
+        pen.Dispose()
+        font.Dispose()
+        sf.Dispose()
 
     End Sub
 
