@@ -244,6 +244,11 @@ Partial Public Class insatu
         g.DrawLine(myPen, PLeft, InjiTop, PLeft + 180, InjiTop)
         g.DrawLine(myPen, PLeft, InjiWW1, PLeft, InjiTop)
         g.DrawLine(myPen, PLeft + 180, InjiWW1, PLeft + 180, InjiTop)
+
+        myPen.Dispose()
+        InjiFont.Dispose()
+        InjFont1.Dispose()
+        sf.Dispose()
     End Sub
 
 
@@ -379,6 +384,11 @@ Partial Public Class insatu
         g.DrawLine(myPen, PLeft, InjiTop, PLeft + 180, InjiTop)
         g.DrawLine(myPen, PLeft, InjiWW1, PLeft, InjiTop)
         g.DrawLine(myPen, PLeft + 180, InjiWW1, PLeft + 180, InjiTop)
+
+        myPen.Dispose()
+        InjiFont.Dispose()
+        InjFont1.Dispose()
+        sf.Dispose()
 
     End Sub
 
