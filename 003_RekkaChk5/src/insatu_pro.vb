@@ -28,6 +28,7 @@ Partial Public Class insatu
         p.Width = 0.1
 
         height = 9
+        Font5.Dispose()
         Font5 = New Font(InsatuFont, height, FontStyle.Regular)
 
         ' Leaves 3.5 mm above the outer top rule and 3.5 mm below it to the first text centre. The
@@ -334,6 +335,10 @@ Partial Public Class insatu
 
         g.DrawLine(p, PLeft, InjiWW1, PLeft, InjiTop)
         g.DrawLine(p, PLeft + 180, InjiWW1, PLeft + 180, InjiTop)
+
+        p.Dispose()
+        Font5.Dispose()
+        s.Dispose()
 
     End Sub
 
