@@ -273,7 +273,7 @@ Public Class OtoMain
         ' This drops the trailing backslash, so the folder is kept as "C:\a".
         DATADRIVE = Strings.Left(DATADRIVE, Len(DATADRIVE) - 1)
 
-        FileName = atai
+        FileName = Path.GetFileName(atai)
         ' Any existing destination file is removed before the new one is written.
         DB11 = Dir(DB1, FileAttribute.Normal)
         If DB11 = "" Then
@@ -316,6 +316,7 @@ Public Class OtoMain
         If Dir(tmp, FileAttribute.Normal) = "" Then
             Cursor.Current = Cursors.Default
             MessageBox.Show("ファイルがありません。", "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
         End If
 
         FileOpen(1, OpenFileDialog1.FileName, OpenMode.Binary, OpenAccess.Read)
@@ -393,9 +394,9 @@ Public Class OtoMain
 
     Private Sub ToolStrip印刷_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStrip印刷.Click
 
-        Text = "音Ｃｈｅｃｋ５ ver" & VERSION & "　　" & Komoku(0)
-
         Call HyosiKomoku()
+
+        Text = "音Ｃｈｅｃｋ５ ver" & VERSION & "　　" & Komoku(0)
 
         ' Input and the toolbar are disabled while insatu is shown. This handler does not
         ' re-enable them.

@@ -124,14 +124,34 @@ Public Class OtoMainTests
     End Sub
 
     <Fact>
+    Public Sub Save_IntoADeepFolderWritesTheFile_AndReadOfAVanishedFileStops()
+        YukoKigenChk2 = True
+        Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.Templates))
+        Dim path = Directory.CreateDirectory(Environment.GetEnvironmentVariable("HOME") & "/1/2/3/4/5/6/7/8/9/10/11/12").FullName & "/深い.okbn"
+        Dialogs.Answer()
+        Dialogs.Pick(Main.SaveFileDialog1, path)
+        Main.ToolStrip保存.PerformClick()
+        Assert.True(File.Exists(path))
+
+        File.Delete(path)
+        Main.OpenFileDialog1.FileName = path
+        Dialogs.Answer()
+        Dialogs.CallRoutine(Main, "data_read")
+        Assert.Contains(Dialogs.Texts, Function(t) t.Contains("ファイルがありません"))
+        Assert.False(File.Exists(path))
+    End Sub
+
+    <Fact>
     Public Sub SideRadios_SetTheirGrade_AndPrintTakesTheLowestAsOverall()
         Main.Radio東開口３.Checked = True
         Main.Radio南開口２.Checked = True
         Main.Radio西開口３.Checked = True
         Main.Radio北開口３.Checked = True
         Assert.Equal({3, 2, 3, 3}, {HigasiTokyu, MinamiTokyu, NisiTokyu, KitaTokyu})
+        Main.Text工事名称.Text = "印刷の家"
         PrintWindow().Close()
         Assert.Equal(2, ZentaiTokyu)
+        Assert.EndsWith("印刷の家", Main.Text)
     End Sub
 
     <Fact>
