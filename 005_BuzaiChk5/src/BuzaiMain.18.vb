@@ -173,7 +173,7 @@ Partial Public Class BuzaiMain
                     DosasiHyo42(3, 1) = "13,201"
 
                     DosasiHyo42(0, 2) = "3.640(c)(d)"
-                    DosasiHyo42(1, 2) = "120X30"
+                    DosasiHyo42(1, 2) = "120X330"
                     DosasiHyo42(2, 2) = "120X360"
                     DosasiHyo42(3, 2) = "18,550"
 

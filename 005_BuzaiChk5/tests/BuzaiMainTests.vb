@@ -59,9 +59,10 @@ Public Class BuzaiMainTests
     <Fact>
     Public Sub Calculation_ModulePicksThe91Or100Tables()
         Dim m = Fresh()
-        m.Radioベタ基礎.Checked = True
+        m.Radioベタ基礎.Checked = True : m.Radioスレート葺.Checked = True
         Dialogs.CallRoutine(m, "KeisanKekka")
-        Assert.Equal("2.73以下", Module1.SurabuHyo(0, 0))
+        Assert.Equal("2.73以下", Module1.SurabuHyo(0, 0)) : Assert.Equal("3.74", Module1.NetaHyo1(2, 5))
+        Assert.Equal("120X330", Module1.DosasiHyo42(1, 2))
         m.RadioＭ１００.Checked = True
         Dialogs.CallRoutine(m, "KeisanKekka")
         Assert.Equal("3.00以下", Module1.SurabuHyo(0, 0))
@@ -152,6 +153,8 @@ Public Class BuzaiMainTests
         Assert.Equal(7, PreviewPages(m))
         m.Radio建物立地２階.Checked = True
         Assert.Equal(10, PreviewPages(m))
+        m.Check全頁表示.Checked = False
+        Assert.Equal(3, PreviewPages(m))
     End Sub
 
     <Fact>
