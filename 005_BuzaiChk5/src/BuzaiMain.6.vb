@@ -156,7 +156,7 @@ Partial Public Class BuzaiMain
             '通し柱45X75   	2.18	2.34	2.43	1.75
             '通し柱45X90   	2.62	2.81	2.92	2.10
             '通し柱45X105	3.06	3.27	3.41	2.45
-            '通し柱45X120	3.50	3.48	3.90	2.80
+            '通し柱45X120	3.50	3.74	3.90	2.80
 
             NetaHyo1(0, 0) = "45 X 45" : NetaHyo1(1, 0) = "1.31" : NetaHyo1(2, 0) = "1.40" : NetaHyo1(3, 0) = "1.46" : NetaHyo1(4, 0) = "1.04"
             ' Rows go from depth 45 to 120 in steps of 15, and column 1 grows in proportion to
@@ -165,7 +165,7 @@ Partial Public Class BuzaiMain
             NetaHyo1(0, 2) = "45 X 75" : NetaHyo1(1, 2) = "2.18" : NetaHyo1(2, 2) = "2.34" : NetaHyo1(3, 2) = "2.43" : NetaHyo1(4, 2) = "1.75"
             NetaHyo1(0, 3) = "45 X 90" : NetaHyo1(1, 3) = "2.62" : NetaHyo1(2, 3) = "2.81" : NetaHyo1(3, 3) = "2.92" : NetaHyo1(4, 3) = "2.10"
             NetaHyo1(0, 4) = "45 X 105" : NetaHyo1(1, 4) = "3.06" : NetaHyo1(2, 4) = "3.27" : NetaHyo1(3, 4) = "3.41" : NetaHyo1(4, 4) = "2.45"
-            NetaHyo1(0, 5) = "45 X 120" : NetaHyo1(1, 5) = "3.50" : NetaHyo1(2, 5) = "3.48" : NetaHyo1(3, 5) = "3.90" : NetaHyo1(4, 5) = "2.80"
+            NetaHyo1(0, 5) = "45 X 120" : NetaHyo1(1, 5) = "3.50" : NetaHyo1(2, 5) = "3.74" : NetaHyo1(3, 5) = "3.90" : NetaHyo1(4, 5) = "2.80"
 
             '短期用
             'NetaHyo2(,)　短期用
