@@ -45,6 +45,7 @@ Partial Public Class insatu
 		'材料表以外の表示は、すべてページ設定に合わせる。
 		W = DATEprint
 		fStr = 8
+		Fnt.Dispose()
 		Fnt = New Font(InsatuFont, fStr, FontStyle.Regular)
 		x = PLeft 'プリンタオフセット補正
 		' The header sits 10 mm above PTop, in the top margin, so it stays clear of the title and
@@ -59,6 +60,7 @@ Partial Public Class insatu
 		g.DrawString(W, Fnt, Brushes.Black, x, h)
 
 		fStr = 10.5
+		Fnt.Dispose()
 		Fnt = New Font(InsatuFont, fStr, FontStyle.Regular)
 		W = "- 9"
 		fSize = g.MeasureString(W, Fnt, 1000, strFormat)
@@ -72,6 +74,7 @@ Partial Public Class insatu
 		' not move the marks sideways.
 		If YukoKigenChk2 = False Then
 			fStr = 72
+			Fnt.Dispose()
 			Fnt = New Font("ＭＳ ゴシック", fStr, FontStyle.Bold)
 			W = "体験版"
 			fSize = g.MeasureString(W, Fnt, 5000, strFormat)
@@ -94,6 +97,7 @@ Partial Public Class insatu
 
 		'フォント設定
 		fStr = 12
+		Fnt.Dispose()
 		Fnt = New Font(InsatuFont, fStr, FontStyle.Regular)
 
 		W = "§１０　胴差（１・２階開口部位置不一致）"
@@ -109,6 +113,7 @@ Partial Public Class insatu
 		InjiTop = PTop + 20
 
 		fStr = 9
+		Fnt.Dispose()
 		Fnt = New Font(InsatuFont, fStr, FontStyle.Regular)
 		' The height of "*" serves as the line height for vertically centring every text line down
 		' to the table header. Re-measuring fSize with another string before then would shift
@@ -483,6 +488,10 @@ Partial Public Class insatu
 		x = PLeft + 180 - fSize.Width
 		h = InjiTop - fSize.Height / 2
 		g.DrawString(W, Fnt, Brushes.Black, x, h)
+
+		Fnt.Dispose()
+		objPen.Dispose()
+		strFormat.Dispose()
 	End Sub
 #End Region
 End Class
