@@ -29,17 +29,17 @@ Partial Public Class insatu
             PTop = 10
         End If
         W = DATEprint
-        fs = 8 : f = New Font(Module1.InsatuFont, fs, FontStyle.Regular)
+        f.Dispose() : fs = 8 : f = New Font(Module1.InsatuFont, fs, FontStyle.Regular)
         x = PLeft : h = PTop - 10 : g.DrawString(W, f, Brushes.Black, x, h)
         W = Komoku(0)
         x = PLeft : h = PTop - 7 : g.DrawString(W, f, Brushes.Black, x, h)
-        fs = 10.5 : f = New Font(Module1.InsatuFont, fs, FontStyle.Regular)
+        f.Dispose() : fs = 10.5 : f = New Font(Module1.InsatuFont, fs, FontStyle.Regular)
         ' The page number is right-aligned at 175 mm from PLeft.
         W = "- 10" : Dim sz As SizeF = g.MeasureString(W, f, 1000, sf)
         x = PLeft + 175 - sz.Width : h = PTop - 10 : g.DrawString(W, f, Brushes.Black, x, h)
         '体験版
         If YukoKigenChk2 = False Then
-            fs = 72 : f = New Font("ＭＳ ゴシック", fs, FontStyle.Bold)
+            f.Dispose() : fs = 72 : f = New Font("ＭＳ ゴシック", fs, FontStyle.Bold)
             W = "体験版" : sz = g.MeasureString(W, f, 5000, sf)
             ' Centred on a fixed 105 mm from the page origin, not on PLeft. The five copies sit 50
             ' mm apart, from PTop+40 to PTop+240.
@@ -49,14 +49,14 @@ Partial Public Class insatu
             x = 105 - sz.Width / 2 : h = PTop + 190 - sz.Height / 2 : g.DrawString(W, f, Brushes.Silver, x, h)
             x = 105 - sz.Width / 2 : h = PTop + 240 - sz.Height / 2 : g.DrawString(W, f, Brushes.Silver, x, h)
         End If
-        fs = 12 : f = New Font(Module1.InsatuFont, fs, FontStyle.Regular)
+        f.Dispose() : fs = 12 : f = New Font(Module1.InsatuFont, fs, FontStyle.Regular)
         W = "§１０　胴差（１・２階開口部位置不一致）"
         sz = g.MeasureString(W, f, 5000, sf)
         ' The title is centred within the 180 mm table width.
         x = PLeft + (180 - sz.Width) / 2 : h = PTop + 5 : g.DrawString(W, f, Brushes.Black, x, h)
         Hei.Width = 0.1
         InjiTop = PTop + 20
-        fs = 9 : f = New Font(Module1.InsatuFont, fs, FontStyle.Regular)
+        f.Dispose() : fs = 9 : f = New Font(Module1.InsatuFont, fs, FontStyle.Regular)
         W = "*"
         ' Only the height of "*" is kept, to centre each following text line on InjiTop. sz is not
         ' remeasured until the table header.
@@ -368,6 +368,7 @@ Partial Public Class insatu
         sz = g.MeasureString(W, f, 5000, sf)
         x = PLeft + 180 - sz.Width : h = InjiTop - (sz.Height / 2)
         g.DrawString(W, f, Brushes.Black, x, h)
+        f.Dispose() : Hei.Dispose() : sf.Dispose()
     End Sub
 
 End Class
