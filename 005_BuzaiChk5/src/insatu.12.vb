@@ -86,6 +86,10 @@ Partial Public Class insatu
         Next CCC
 
 
+        PrintDocument1.DefaultPageSettings.PaperSize = 用紙選択List.SelectedItem
+        PrintDocument1.DefaultPageSettings.Landscape = False
+        PrintDocument1.DefaultPageSettings.PaperSource = 給紙SUBList.SelectedItem
+
         PrOffsetX = 0
         PrOffsetY = 0
         '   ○印刷可能範囲を1/100インチからミリ単位へ変換 
@@ -94,11 +98,6 @@ Partial Public Class insatu
         PrOffsetY = Math.Round(PrintDocument1.DefaultPageSettings.PrintableArea.Y * 0.254, 0)
         PrWidth = Math.Round(PrintDocument1.DefaultPageSettings.PrintableArea.Width * 0.254, 0)
         PrHeight = Math.Round(PrintDocument1.DefaultPageSettings.PrintableArea.Height * 0.254, 0)
-
-
-        PrintDocument1.DefaultPageSettings.PaperSize = 用紙選択List.SelectedItem
-        PrintDocument1.DefaultPageSettings.Landscape = False
-        PrintDocument1.DefaultPageSettings.PaperSource = 給紙SUBList.SelectedItem
         ' PrintPage depends on these counters, so every preview starts at the cover and its first
         ' page.
         INSATUNO = 1
@@ -247,7 +246,10 @@ HYOUSI:
         ' HasMorePages may be True only if a later section will print; otherwise the run ends on a
         ' page with nothing drawn. Each label below repeats this test for the sections after it,
         ' so a new or moved section has to be added to every such test.
-        If Check設計概要.Checked = False And Check部材表.Checked = False Then
+        If Check設計概要.Checked = False And (Check部材表.Checked = False Or _
+            (BuzaiMain.Check表示基礎.Checked = False And BuzaiMain.Check表示根太小梁.Checked = False _
+            And BuzaiMain.Check表示大梁垂木.Checked = False And BuzaiMain.Check表示母屋小屋梁.Checked = False _
+            And BuzaiMain.Check表示軒桁.Checked = False And BuzaiMain.Check表示胴差.Checked = False)) Then
             ' Resetting to 1 lets the next run, such as the print button in the preview, start
             ' again at the cover.
             INSATUNO = 1
@@ -266,7 +268,10 @@ GAIYOU:
         Exit Sub
 GAIYOU2:
         概要作成２(e.Graphics)
-        If Check部材表.Checked = False Then
+        If Check部材表.Checked = False Or _
+            (BuzaiMain.Check表示基礎.Checked = False And BuzaiMain.Check表示根太小梁.Checked = False _
+            And BuzaiMain.Check表示大梁垂木.Checked = False And BuzaiMain.Check表示母屋小屋梁.Checked = False _
+            And BuzaiMain.Check表示軒桁.Checked = False And BuzaiMain.Check表示胴差.Checked = False) Then
             INSATUNO = 1
             INSATUKURUKAESI = 1
             e.HasMorePages = False
