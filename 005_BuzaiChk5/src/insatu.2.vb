@@ -27,11 +27,13 @@ Partial Public Class insatu
         If PrOffsetY <= 5 Then PTop = 15 - PrOffsetY Else PTop = 10
         W = DATEprint
         myFontSize = 8
+        myFont.Dispose()
         myFont = New Drawing.Font(Module1.InsatuFont, myFontSize, FontStyle.Regular)
         g.DrawString(W, myFont, Brushes.Black, PLeft, PTop - 10)
         W = Komoku(0)
         g.DrawString(W, myFont, Brushes.Black, PLeft, PTop - 7)
         myFontSize = 10.5
+        myFont.Dispose()
         myFont = New Drawing.Font(Module1.InsatuFont, myFontSize, FontStyle.Regular)
         W = "- 1"
         HaichiSize = g.MeasureString(W, myFont, 1000, HaichiFont)
@@ -41,6 +43,7 @@ Partial Public Class insatu
         ' Draws the watermark only when YukoKigenChk2 is False.
         If YukoKigenChk2 = False Then
             myFontSize = 72
+            myFont.Dispose()
             myFont = New Drawing.Font("ＭＳ ゴシック", myFontSize, FontStyle.Bold)
             W = "体験版"
             HaichiSize = g.MeasureString(W, myFont, 5000, HaichiFont)
@@ -54,12 +57,14 @@ Partial Public Class insatu
             g.DrawString(W, myFont, Brushes.Silver, 105 - HaichiSize.Width / 2, PTop + 240 - HaichiSize.Height / 2)
         End If
         myFontSize = 12
+        myFont.Dispose()
         myFont = New Drawing.Font(Module1.InsatuFont, myFontSize, FontStyle.Regular)
         W = "設 計 概 要"
         HaichiSize = g.MeasureString(W, myFont, 5000, HaichiFont)
         ' Centres the heading within the 180 mm ruled width: PLeft + (180 − width) / 2.
         g.DrawString(W, myFont, Brushes.Black, PLeft + (180 - HaichiSize.Width) / 2, PTop + 5)
         myFontSize = 9
+        myFont.Dispose()
         myFont = New Drawing.Font(Module1.InsatuFont, myFontSize, FontStyle.Regular)
 
         W = "*"
@@ -113,8 +118,10 @@ Partial Public Class insatu
         g.DrawString(W, myFont, Brushes.Black, PLeft + 50, InjiTop - HaichiSize.Height / 2)
         InjiTop = InjiTop + 3.5
         W = "一般地及び多雪区域の平家建の場合、２４ｃｍ以上"
+        g.DrawString(W, myFont, Brushes.Black, PLeft + 55, InjiTop - HaichiSize.Height / 2)
         InjiTop = InjiTop + 3.5
         W = "多雪区域の２階建の場合、４５ｃｍ以上"
+        g.DrawString(W, myFont, Brushes.Black, PLeft + 55, InjiTop - HaichiSize.Height / 2)
         InjiTop = InjiTop + 3.5
         W = "基礎の立上り"
         g.DrawString(W, myFont, Brushes.Black, PLeft + 50, InjiTop - HaichiSize.Height / 2)
@@ -337,5 +344,8 @@ Partial Public Class insatu
         ' final rule.
         g.DrawLine(p, PLeft, InjiWW1, PLeft, InjiTop)
         g.DrawLine(p, PLeft + 180, InjiWW1, PLeft + 180, InjiTop)
+        myFont.Dispose()
+        HaichiFont.Dispose()
+        p.Dispose()
     End Sub
 End Class
