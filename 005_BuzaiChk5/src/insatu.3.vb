@@ -41,6 +41,7 @@ Partial Class insatu
 
 
         W = DATEprint
+        Fnt3.Dispose()
         FontSize = 8
         Fnt3 = New System.Drawing.Font(InsatuFont, FontSize, FontStyle.Regular)
         X1 = PLeft
@@ -54,6 +55,7 @@ Partial Class insatu
         Y1 = PTop - 7
         g.DrawString(W, Fnt3, Brushes.Black, X1, Y1)
 
+        Fnt3.Dispose()
         FontSize = 10.5
         Fnt3 = New System.Drawing.Font(InsatuFont, FontSize, FontStyle.Regular)
 
@@ -70,6 +72,7 @@ Partial Class insatu
         If YukoKigenChk2 = False Then
             ' The watermark is drawn before any body text, so the black text and rules are painted
             ' over the silver text. Moving this block later would hide the table under it.
+            Fnt3.Dispose()
             FontSize = 72
             Fnt3 = New System.Drawing.Font("ＭＳ ゴシック", FontSize, FontStyle.Bold)
             W = "体験版"
@@ -96,6 +99,7 @@ Partial Class insatu
         End If
 
 
+        Fnt3.Dispose()
         FontSize = 12
         Fnt3 = New System.Drawing.Font(InsatuFont, FontSize, FontStyle.Regular)
 
@@ -109,6 +113,7 @@ Partial Class insatu
 
 
 
+        Fnt3.Dispose()
         FontSize = 9
         Fnt3 = New System.Drawing.Font(InsatuFont, FontSize, FontStyle.Regular)
         ' mS is measured once from a single 9-point character and then reused for every line below
@@ -544,6 +549,10 @@ Partial Class insatu
         ' heading row.
         g.DrawLine(pn, PLeft, InjiWW1, PLeft, InjiTop)
         g.DrawLine(pn, PLeft + 180, InjiWW1, PLeft + 180, InjiTop)
+
+        Fnt3.Dispose()
+        pn.Dispose()
+        sf.Dispose()
 
 
     End Sub
