@@ -61,6 +61,7 @@ Partial Public Class insatu
         ' The date and Komoku(0) are drawn 10 and 7 mm above PTop, inside the top margin.
         W = DATEprint
         Bsize = 8
+        ft.Dispose()
         ft = New System.Drawing.Font(InsatuFont, Bsize, Drawing.FontStyle.Regular)
         g.DrawString(W, ft, Brushes.Black, PLeft, PTop - 10)
 
@@ -68,6 +69,7 @@ Partial Public Class insatu
         g.DrawString(W, ft, Brushes.Black, PLeft, PTop - 7)
 
         Bsize = 10.5
+        ft.Dispose()
         ft = New System.Drawing.Font(InsatuFont, Bsize, Drawing.FontStyle.Regular)
         W = "- 3"
         strSize = g.MeasureString(W, ft, 1000, str)
@@ -80,6 +82,7 @@ Partial Public Class insatu
         ' The five copies are 50 mm apart, from PTop + 40 to PTop + 240.
         If YukoKigenChk2 = False Then
             Bsize = 72
+            ft.Dispose()
             ft = New System.Drawing.Font("ＭＳ ゴシック", Bsize, Drawing.FontStyle.Bold)
             W = "体験版"
             strSize = g.MeasureString(W, ft, 5000, str)
@@ -101,6 +104,7 @@ Partial Public Class insatu
         End If
 
         Bsize = 12
+        ft.Dispose()
         ft = New System.Drawing.Font(InsatuFont, Bsize, Drawing.FontStyle.Regular)
 
         ''見出し
@@ -115,6 +119,7 @@ Partial Public Class insatu
 
         P2.Width = 0.1
         Bsize = 9
+        ft.Dispose()
         ft = New System.Drawing.Font(InsatuFont, Bsize, Drawing.FontStyle.Regular)
 
         ' Any KisoGata other than "布基礎" takes the mat branch.
@@ -1011,7 +1016,7 @@ Partial Public Class insatu
 
         W = "補強筋"
         strSize = g.MeasureString(W, ft, 5000, str)
-        X = PLeft + 97 - strSize.Width / 2
+        X = PLeft + 99 - strSize.Width / 2
         Y = InjiTop - strSize.Height / 2
         g.DrawString(W, ft, Brushes.Black, X, Y)
         X = PLeft + 135 - strSize.Width / 2
@@ -1114,6 +1119,10 @@ Partial Public Class insatu
         X = PLeft + 180 - strSize.Width
         Y = InjiTop - strSize.Height / 2
         g.DrawString(W, ft, Brushes.Black, X, Y)
+
+        ft.Dispose()
+        P2.Dispose()
+        str.Dispose()
 
     End Sub
 
