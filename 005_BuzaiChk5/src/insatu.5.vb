@@ -44,6 +44,7 @@ Partial Public Class insatu
         W = DATEprint
 
         FS = 8
+        Fnt.Dispose()
         Fnt = New Font(InsatuFont, FS, FontStyle.Regular)
 
         Xpos = PLeft
@@ -58,6 +59,7 @@ Partial Public Class insatu
         g.DrawString(W, Fnt, Brushes.Black, Xpos, Ypos)
 
         FS = 10.5
+        Fnt.Dispose()
         Fnt = New Font(InsatuFont, FS, FontStyle.Regular)
 
         W = "- 4"
@@ -74,6 +76,7 @@ Partial Public Class insatu
         ' with the margin. The five copies step down 50 mm from PTop+40.
         If YukoKigenChk2 = False Then
             FS = 72
+            Fnt.Dispose()
             Fnt = New Font("ＭＳ ゴシック", FS, FontStyle.Bold)
 
             W = "体験版"
@@ -104,6 +107,7 @@ Partial Public Class insatu
 
 
         FS = 12
+        Fnt.Dispose()
         Fnt = New Font(InsatuFont, FS, FontStyle.Regular)
 
         W = "§２　根　太"
@@ -119,6 +123,7 @@ Partial Public Class insatu
         InjiTop = PTop + 12
 
         FS = 9
+        Fnt.Dispose()
         Fnt = New Font(InsatuFont, FS, FontStyle.Regular)
 
         W = "*"
@@ -383,7 +388,7 @@ Partial Public Class insatu
             Next I
 
             ' Rule separating this group from the next, 3.5 mm below its last row.
-            If BuzaiMain.Check根太３０３.Checked = True Then
+            If BuzaiMain.Check根太４５５.Checked = True Then
                 InjiTop += 3.5
                 g.DrawLine(PEN, PLeft, InjiTop, PLeft + 180, InjiTop)
             End If
@@ -499,6 +504,7 @@ Partial Public Class insatu
         InjiTop += 9
 
         FS = 12
+        Fnt.Dispose()
         Fnt = New Font(InsatuFont, FS, FontStyle.Regular)
 
         W = "§３　床の小梁"
@@ -510,6 +516,7 @@ Partial Public Class insatu
 
 
         FS = 9
+        Fnt.Dispose()
         Fnt = New Font(InsatuFont, FS, FontStyle.Regular)
 
         InjiTop += 6
@@ -830,6 +837,10 @@ Partial Public Class insatu
         Ypos = InjiTop - stringSize10.Height / 2
         Xpos = PLeft + 180 - stringSize10.Width
         g.DrawString(W, Fnt, Brushes.Black, Xpos, Ypos)
+
+        Fnt.Dispose()
+        PEN.Dispose()
+        myFormat.Dispose()
 
     End Sub
 
