@@ -47,6 +47,7 @@ Partial Class insatu
 
         ''ヘッダー
         W = DATEprint
+        fnt.Dispose()
         myFontSize = 8
         fnt = New Font(InsatuFont, myFontSize, FontStyle.Regular)
 
@@ -58,6 +59,7 @@ Partial Class insatu
         YY = PTop - 7
         g.DrawString(W, fnt, Brushes.Black, XX, YY)
 
+        fnt.Dispose()
         myFontSize = 10.5
         fnt = New Font(InsatuFont, myFontSize, FontStyle.Regular)
         W = "- 5"
@@ -71,6 +73,7 @@ Partial Class insatu
         ' copies are centred on x = 105 mm, 50 mm apart vertically.
         If YukoKigenChk2 = False Then
             '体験版印字
+            fnt.Dispose()
             myFontSize = 72
             fnt = New Font("ＭＳ ゴシック", myFontSize, FontStyle.Bold)
             W = "体験版"
@@ -101,6 +104,7 @@ Partial Class insatu
         pn.Width = 0.1
 
         '表題
+        fnt.Dispose()
         myFontSize = 12
         fnt = New Font(InsatuFont, myFontSize, FontStyle.Regular)
         W = "§４　床の大梁"
@@ -110,6 +114,7 @@ Partial Class insatu
         g.DrawString(W, fnt, Brushes.Black, XX, YY)
 
         InjiTop = PTop + 12
+        fnt.Dispose()
         myFontSize = 9
         fnt = New Font(InsatuFont, myFontSize, FontStyle.Regular)
         ' "*" is measured only to get a line height. That sz.Height centres every following
@@ -383,6 +388,7 @@ Partial Class insatu
         g.DrawString(W, fnt, Brushes.Black, XX, YY)
 
         InjiTop = InjiTop + 10
+        fnt.Dispose()
         myFontSize = 12
         fnt = New Font(InsatuFont, myFontSize, FontStyle.Regular)
         W = "§５　垂　木"
@@ -393,6 +399,7 @@ Partial Class insatu
 
 
         InjiTop = InjiTop + 7
+        fnt.Dispose()
         myFontSize = 9
         fnt = New Font(InsatuFont, myFontSize, FontStyle.Regular)
         ' Re-measures the line height, because sz was last set by the centred section title.
@@ -696,5 +703,8 @@ Partial Class insatu
         g.DrawLine(pn, PLeft + 148, InjiWW2, PLeft + 148, InjiTop)
         g.DrawLine(pn, PLeft + 82, InjiWW2, PLeft + 180, InjiWW2)
         g.DrawLine(pn, PLeft + 82, InjiWW3, PLeft + 148, InjiWW3)
+        fnt.Dispose()
+        pn.Dispose()
+        myRect.Dispose()
     End Sub
 End Class
