@@ -44,6 +44,7 @@ Partial Public Class insatu
         W = DATEprint
 
         mFontSize = 8.0 '文字サイズ 
+        prFont.Dispose()
         prFont = New Font(InsatuFont, mFontSize, FontStyle.Regular)
 
         mojiLeft = PLeft
@@ -59,6 +60,7 @@ Partial Public Class insatu
         '----
 
 
+        prFont.Dispose()
         mFontSize = 10.5
         prFont = New Font(InsatuFont, mFontSize, FontStyle.Regular)
         W = "- 6"
@@ -76,6 +78,7 @@ Partial Public Class insatu
 
             ' The watermark is drawn five times, 50 mm apart from PTop + 40 to PTop + 240. Each
             ' copy is centred on its point by subtracting half the measured width and height.
+            prFont.Dispose()
             mFontSize = 72
             prFont = New Font("ＭＳ ゴシック", mFontSize, FontStyle.Bold)
 
@@ -112,6 +115,7 @@ Partial Public Class insatu
         '//////////////////////////////////////////////////////////////////////
         p.Width = 0.1
 
+        prFont.Dispose()
         mFontSize = 12.0
         prFont = New Font(InsatuFont, mFontSize, FontStyle.Regular)
 
@@ -125,6 +129,7 @@ Partial Public Class insatu
         '----------------
         InjiTop = PTop + 12
 
+        prFont.Dispose()
         mFontSize = 9.0
         prFont = New Font(InsatuFont, mFontSize, FontStyle.Regular)
         ' "*" is measured only for its height. That sz then vertically centres every condition
@@ -383,7 +388,7 @@ Partial Public Class insatu
 
         ' These short rules span only 100–180, boxing the section-size header apart from the left
         ' columns.
-        g.DrawLine(p, PLeft + 100, InjiWW1, PLeft + 180, InjiWW1)
+        g.DrawLine(p, PLeft + 100, InjiWW2, PLeft + 180, InjiWW2)
         g.DrawLine(p, PLeft + 100, InjiWW3, PLeft + 180, InjiWW3)
 
 
@@ -401,6 +406,7 @@ Partial Public Class insatu
         '*****************************************
 
         InjiTop = InjiTop + 10
+        prFont.Dispose()
         mFontSize = 12.0
         prFont = New Font(InsatuFont, mFontSize, FontStyle.Regular)
 
@@ -412,6 +418,7 @@ Partial Public Class insatu
 
         InjiTop = InjiTop + 7
 
+        prFont.Dispose()
         mFontSize = 9.0
         prFont = New Font(InsatuFont, mFontSize, FontStyle.Regular)
         W = "*"
@@ -763,6 +770,9 @@ Partial Public Class insatu
         mojitop = InjiTop - sz.Height / 2
         g.DrawString(W, prFont, Brushes.Black, mojiLeft, mojitop)
 
+        prFont.Dispose()
+        strFormat.Dispose()
+        p.Dispose()
     End Sub
 
 
