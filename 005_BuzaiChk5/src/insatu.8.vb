@@ -31,6 +31,7 @@ Partial Class insatu
 
         W = DATEprint
         Fsitei = 8
+        fnt.Dispose()
         fnt = New Font(InsatuFont, Fsitei, FontStyle.Regular)
         g.DrawString(W, fnt, Brushes.Black, PLeft, PTop - 10)
 
@@ -39,6 +40,7 @@ Partial Class insatu
 
         'フォント設定
         Fsitei = 10.5
+        fnt.Dispose()
         fnt = New Font(InsatuFont, Fsitei, FontStyle.Regular)
 
         '----- 頁番号表示 -----
@@ -49,6 +51,7 @@ Partial Class insatu
         '----- 「体験版」文字 -----
         If (YukoKigenChk2 = False) Then
             Fsitei = 72
+            fnt.Dispose()
             fnt = New Font("ＭＳ ゴシック", Fsitei, FontStyle.Bold)
             W = "体験版"
             size1 = g.MeasureString(W, fnt, 5000, sf)
@@ -63,6 +66,7 @@ Partial Class insatu
 
         'タイトル名
         Fsitei = 12
+        fnt.Dispose()
         fnt = New Font(InsatuFont, Fsitei, FontStyle.Regular)
         W = "§８　軒　桁"
         size1 = g.MeasureString(W, fnt, 5000, sf)
@@ -75,6 +79,7 @@ Partial Class insatu
         'サブタイトル「設計条件」と「建設地」
         '---------------------------------
         Fsitei = 9
+        fnt.Dispose()
         fnt = New Font(InsatuFont, Fsitei, FontStyle.Regular)
         ' "*" is measured only to get a line height. That size1 centres every design-condition
         ' line vertically until it is re-measured at the table header.
@@ -327,6 +332,9 @@ Partial Class insatu
         size1 = g.MeasureString(W, fnt, 5000, sf)
         ' The footnote is right-aligned to the table's right edge.
         g.DrawString(W, fnt, Brushes.Black, PLeft + 180 - size1.Width, InjiTop - size1.Height / 2)
+        fnt.Dispose()
+        p2.Dispose()
+        sf.Dispose()
 
     End Sub
 
