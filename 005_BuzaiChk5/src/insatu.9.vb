@@ -48,6 +48,7 @@ Partial Public Class insatu
 
         W = DATEprint
         Size1 = 8
+        Font1.Dispose()
         Font1 = New Font(InsatuFont, Size1, FontStyle.Regular)
         h = PLeft
         v = PTop - 10
@@ -62,6 +63,7 @@ Partial Public Class insatu
         g.DrawString(W, Font1, Brushes.Black, h, v)
 
         Size1 = 10.5
+        Font1.Dispose()
         Font1 = New Font(InsatuFont, Size1, FontStyle.Regular)
         W = "- 8"
 
@@ -76,6 +78,7 @@ Partial Public Class insatu
         ' over them.
         If YukoKigenChk2 = False Then
             Size1 = 72
+            Font1.Dispose()
             Font1 = New Font("ＭＳ ゴシック", Size1, FontStyle.Bold)
 
 
@@ -108,6 +111,7 @@ Partial Public Class insatu
         End If
 
         Size1 = 12
+        Font1.Dispose()
         Font1 = New Font(InsatuFont, Size1, FontStyle.Regular)
         W = "§９　胴差（１・２階開口部位置一致）"
 
@@ -121,6 +125,7 @@ Partial Public Class insatu
 
 
         Size1 = 9
+        Font1.Dispose()
         Font1 = New Font(InsatuFont, Size1, FontStyle.Regular)
         W = "*"
 
@@ -697,6 +702,10 @@ Partial Public Class insatu
         v = InjiTop - sz0.Height / 2
         g.DrawString(W, Font1, Brushes.Black, h, v)
 
+
+        Font1.Dispose()
+        p1.Dispose()
+        sf.Dispose()
 
     End Sub
 
