@@ -200,6 +200,7 @@ Partial Public Class insatu
 
         W = DATEprint '日付
         Width = 8
+        FONT.Dispose()
         FONT = New Font(InsatuFont, Width, FontStyle.Regular)
         X = PLeft
         ' The date sits 10 mm above the top margin: PTop 15 puts it at 5.
@@ -240,6 +241,7 @@ Partial Public Class insatu
         g.DrawRectangle(Pen, Rectan)
 
         Width = 20
+        FONT.Dispose()
         FONT = New Font(InsatuFont, Width, FontStyle.Regular)
         W = "横架材及び基礎のスパン表"
         Dim sz As SizeF = g.MeasureString(W, FONT, 5000, sf)
@@ -251,6 +253,7 @@ Partial Public Class insatu
         g.DrawString(W, FONT, Brushes.Black, X, Y)
 
         Width = 10.5
+        FONT.Dispose()
         FONT = New Font(InsatuFont, Width, FontStyle.Regular)
         W = "部材Ｃｈｅｃｋ５　ver" & VERSION
         sz = g.MeasureString(W, FONT, 5000, sf)
@@ -262,6 +265,7 @@ Partial Public Class insatu
 
         'タイトル
         Width = 15
+        FONT.Dispose()
         FONT = New Font(InsatuFont, Width, FontStyle.Regular)
         W = Komoku(0)
         sz = g.MeasureString(W, FONT, 5000, sf)
@@ -308,6 +312,7 @@ Partial Public Class insatu
         InjiTop = InjiTop + 20
 
         Width = 10.5
+        FONT.Dispose()
         FONT = New Font(InsatuFont, Width, FontStyle.Regular)
 
         'タイトル2
@@ -320,10 +325,10 @@ Partial Public Class insatu
             g.DrawString(W, FONT, Brushes.Black, X, Y)
             InjiTop = InjiTop + 5
 
-            Rectan.X = PLeft + ((180 - sz.Width + 10) / 2)
+            Rectan.X = PLeft + ((180 - (sz.Width + 10)) / 2)
             Rectan.Y = InjiTop
             Rectan.Width = sz.Width + 10
-            Rectan.Height = 0
+            Rectan.Height = 1
             '描画
             g.FillRectangle(Brushes.Black, Rectan)
 
@@ -339,10 +344,10 @@ Partial Public Class insatu
             '描画
             g.DrawString(W, FONT, Brushes.Black, X, Y)
             InjiTop = InjiTop + 5
-            Rectan.X = PLeft + ((180 - sz.Width + 10) / 2)
+            Rectan.X = PLeft + ((180 - (sz.Width + 10)) / 2)
             Rectan.Y = InjiTop
             Rectan.Width = sz.Width + 10
-            Rectan.Height = 0
+            Rectan.Height = 1
             '描画
             g.FillRectangle(Brushes.Black, Rectan)
 
@@ -492,6 +497,9 @@ Partial Public Class insatu
             '描画
             g.DrawString(W, FONT, Brushes.Black, X, Y)
         End If
+        FONT.Dispose()
+        Pen.Dispose()
+        sf.Dispose()
     End Sub
 
 
