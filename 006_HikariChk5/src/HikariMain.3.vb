@@ -19,9 +19,11 @@ Partial Public Class HikariMain
         ' The program does not stop here when the file is missing after the message, so the open
         ' is still tried.
         FileOpen(1, OpenFileDialog1.FileName, OpenMode.Binary, OpenAccess.Read)
-        FileGet(1, kTemp)
-
-        FileClose(1)
+        Try
+            FileGet(1, kTemp)
+        Finally
+            FileClose(1)
+        End Try
 
         ' Slots 8 and 9 hold the second address and office-name lines, and slots 10 to 19 fill
         ' Komoku(0) to Komoku(9).

@@ -132,6 +132,10 @@ Public Class HikariMainTests
         main.ToolStrip保存.PerformClick()
         Fresh()
         Assert.Equal("", main.Text工事名称.Text)
+        ' 壊れたファイルの読込みに失敗しても、次の読込みはできる
+        IO.File.WriteAllText(path & ".bad", "壊")
+        main.OpenFileDialog1.FileName = path & ".bad"
+        Assert.ThrowsAny(Of Exception)(Function() Dialogs.CallRoutine(main, "data_read"))
         Dialogs.Pick(main.OpenFileDialog1, path)
         main.ToolStrip読込.PerformClick()
         Assert.True(main.TabControl1.Enabled And main.ToolStrip1.Enabled) : Assert.Equal("光視.hkbn", Module1.FileName)
