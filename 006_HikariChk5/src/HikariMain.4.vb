@@ -66,6 +66,7 @@ Partial Public Class HikariMain
                 Yuka(YukaIndex, 2) = Val(Text部屋寸法２.Text)
                 Yuka(YukaIndex, 3) = Fix(Yuka(YukaIndex, 1) * Yuka(YukaIndex, 2) * 100) / 100
                 Yuka(YukaIndex, 4) = Combo階数.Text
+                Label床面積.Text = Format(Yuka(YukaIndex, 3), "0.00")
 
                 YukaMenseki = 0
                 For i = 1 To YukaCount
@@ -110,7 +111,7 @@ Partial Public Class HikariMain
                 Next i
 
                 If YukaIndex > YukaCount Then
-                    YukaIndex = YukaCount
+                    YukaIndex = YukaCount + 1
                 End If
 
                 If YukaCount = 0 Then
