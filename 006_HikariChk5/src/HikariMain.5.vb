@@ -87,6 +87,9 @@ Partial Public Class HikariMain
             If MessageBox.Show("削除します。" & vbCr & vbCr & "よろしいですか？", "開口部の面積ＤＡＴＡ", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then
                 Exit Sub
             Else
+                If MadoCount = 0 Then
+                    Exit Sub
+                End If
                 ' The row is blanked and the table is then compacted, so after the loops the
                 ' filled rows are 1..MadoCount again.
                 MadoCount -= 1
@@ -123,9 +126,10 @@ Partial Public Class HikariMain
                         Mado(row, col) = aaa(row * 10 + col)
                     Next
                 Next
-                ' This keeps the current index inside 1..MadoCount after the list has shrunk.
+                ' This keeps the current index at most one past MadoCount after the list has
+                ' shrunk, so the step back below lands inside 1..MadoCount.
                 If MadoIndex > MadoCount Then
-                    MadoIndex = MadoCount
+                    MadoIndex = MadoCount + 1
                 End If
                 ' With no rows left, the inputs are cleared and the index is set to 0.
                 If MadoCount = 0 Then

@@ -106,6 +106,31 @@ Public Class HikariMainTests
     End Sub
 
     <Fact>
+    Public Sub DeletingTheLastRowShowsTheOneBefore_UpdateShowsTheNewArea_NoWindowToDelete()
+        main.TabControl1.SelectedTab = main.TabPage3
+        Dialogs.Answer(DialogResult.Yes)
+        main.Button窓面積削除.PerformClick()
+        Assert.Equal(0, Module1.MadoCount)
+        For Each d In {"東側", "南側", "西側"}
+            AddRoom(d & "室", "2", "3", "１階")
+            AddWindow(d, "1", "1", "1")
+        Next
+        Dialogs.Answer(DialogResult.Yes)
+        main.Button窓面積削除.PerformClick()
+        Assert.Equal("南側", main.Combo窓位置.Text)
+        Assert.Equal("2 / 2", main.Label窓登録数.Text)
+        main.TabControl1.SelectedTab = main.TabPage2
+        Dialogs.Answer(DialogResult.Yes)
+        main.Button床面積削除.PerformClick()
+        Assert.Equal("南側室", main.Combo面積居室名.Text)
+        Assert.Equal("2 / 2", main.Label登録数.Text)
+        main.Text部屋寸法１.Text = "4"
+        Dialogs.Answer(DialogResult.Yes)
+        main.Button床面積更新.PerformClick()
+        Assert.Equal("12.00", main.Label床面積.Text)
+    End Sub
+
+    <Fact>
     Public Sub Windows_AreasCutToTwoDecimals_PercentagesCutToWholes_BadDirectionRefused()
         AddWindow("東側", "1.25", "0.85", "2")
         Assert.Equal(2.12, Module1.HigasiMadoMenseki, 6)
