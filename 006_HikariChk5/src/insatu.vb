@@ -183,10 +183,10 @@ Public Class insatu
 
         Dim i As Integer
         For i = 0 To (給紙SUBList.Items.Count - 1) Step 1
-            ' This is a substring match with the first hit winning. Names that contain another
-            ' name, such as "Tray 10" and "Tray 1", resolve to whichever is listed first. With no
-            ' hit, 給紙SUBList keeps its current selection.
-            If InStr(給紙SUBList.Items(i).ToString, Combo給紙.SelectedItem) > 0 Then
+            ' Combo給紙 lists the names in the same order as 給紙SUBList, so the entry at the
+            ' combo's index is the chosen tray. With no selection, 給紙SUBList keeps its current
+            ' selection.
+            If i = Combo給紙.SelectedIndex Then
                 給紙SUBList.SelectedIndex = i
                 Exit For
             End If
@@ -225,6 +225,7 @@ Public Class insatu
         ' The stamp sits 10 mm above PTop; with PTop 10 it lands at y = 0.
         W = DATEprint
         FontSize = 8
+        myFont.Dispose()
         myFont = New Font(InsatuFont, FontSize, FontStyle.Regular)
         myX = PLeft
         myY = PTop - 10
@@ -254,6 +255,7 @@ Public Class insatu
         g.DrawRectangle(myPen, rect)
 
         FontSize = 20
+        myFont.Dispose()
         myFont = New Font(InsatuFont, FontSize, FontStyle.Regular)
         W = "光　視　環　境"
 
@@ -265,6 +267,7 @@ Public Class insatu
         g.DrawString(W, myFont, Brushes.Black, myX, myY)
 
         FontSize = 10.5
+        myFont.Dispose()
         myFont = New Font(InsatuFont, FontSize, FontStyle.Regular)
         W = "光視Ｃｈｅｃｋ５　ver" & VERSION
         stringSize = g.MeasureString(W, myFont, 5000, myStringFormat)
@@ -273,6 +276,7 @@ Public Class insatu
         g.DrawString(W, myFont, Brushes.Black, myX, myY)
 
         FontSize = 15
+        myFont.Dispose()
         myFont = New Font(InsatuFont, FontSize, FontStyle.Regular)
         W = Komoku(0)
         stringSize = g.MeasureString(W, myFont, 5000, myStringFormat)
@@ -313,6 +317,7 @@ Public Class insatu
         InjiTop = PTop + 90
         InjiTop = InjiTop + 20
         FontSize = 10.5
+        myFont.Dispose()
         myFont = New Font(InsatuFont, FontSize, FontStyle.Regular)
         If Komoku(9) <> "" Then
             W = Komoku(9)
@@ -458,7 +463,9 @@ Public Class insatu
             g.DrawString(W, myFont, Brushes.Black, myX, myY)
         End If
 
-
+        myFont.Dispose()
+        myPen.Dispose()
+        myStringFormat.Dispose()
     End Sub
 
     ''' <summary>
@@ -902,6 +909,7 @@ Public Class insatu
 
         W = DATEprint
         FontSize = 8
+        myFont.Dispose()
         myFont = New Font(InsatuFont, FontSize, FontStyle.Regular)
         myX = PLeft
         myY = PTop - 10
@@ -913,6 +921,7 @@ Public Class insatu
         g.DrawString(W, myFont, Brushes.Black, myX, myY)
 
         FontSize = 10.5
+        myFont.Dispose()
         myFont = New Font(InsatuFont, FontSize, FontStyle.Regular)
         ' The number is drawn before it is incremented, so the first table sheet shows "- 1"; the
         ' cover carries no number.
@@ -927,6 +936,7 @@ Public Class insatu
         ' x = 105 mm, half the 210 mm A4 width, regardless of PLeft.
         If Not YukoKigenChk2 = True Then
             FontSize = 72
+            myFont.Dispose()
             myFont = New Font("ＭＳ ゴシック", FontSize, FontStyle.Bold)
             W = "体験版"
             stringSize = g.MeasureString(W, myFont, 5000, myStringFormat)
@@ -953,6 +963,7 @@ Public Class insatu
         End If
 
         FontSize = 12
+        myFont.Dispose()
         myFont = New Font(InsatuFont, FontSize, FontStyle.Regular)
         W = "光　視　環　境"
 
@@ -963,6 +974,9 @@ Public Class insatu
 
         InjiTop = PTop + 15
 
+        myFont.Dispose()
+        myPen.Dispose()
+        myStringFormat.Dispose()
     End Sub
     ''' <summary>
     ''' Floor area table. Each row is a rule, 3.5 mm down to the text centre, then 3.5 mm down to
@@ -985,6 +999,7 @@ Public Class insatu
         myPen.Width = 0.1
 
         FontSize = 9
+        myFont.Dispose()
         myFont = New Font(InsatuFont, FontSize, FontStyle.Regular)
         W = "*"
         Dim stringSize As SizeF = g.MeasureString(W, myFont, 1000, myStringFormat)
@@ -998,7 +1013,7 @@ Public Class insatu
         InjiTop = InjiTop + 4
         ' With Radio合計面積 checked, only the total row is printed.
         If HikariMain.Radio合計面積.Checked Then
-
+            InjiWW1 = InjiTop
 
         Else
             InjiWW1 = InjiTop
@@ -1158,6 +1173,9 @@ Public Class insatu
             g.DrawLine(myPen, PLeft + 140, InjiWW3, PLeft + 140, InjiTop)
         End If
 
+        myFont.Dispose()
+        myPen.Dispose()
+        myStringFormat.Dispose()
     End Sub
     ''' <summary>
     ''' Window area table by direction (東, 南, 西, 北, 真上), then the grand total. Each block lists its
@@ -1178,6 +1196,7 @@ Public Class insatu
 
         myPen.Width = 0.1
         FontSize = 9
+        myFont.Dispose()
         myFont = New Font(InsatuFont, FontSize, FontStyle.Regular)
         W = "方位別窓面積"
         Dim stringSize As SizeF = g.MeasureString(W, myFont, 5000, myStringFormat)
@@ -1596,6 +1615,9 @@ Public Class insatu
         g.DrawLine(myPen, PLeft + 120, InjiWW2, PLeft + 120, InjiTop - 7)
         g.DrawLine(myPen, PLeft + 150, InjiWW1, PLeft + 150, InjiTop)
 
+        myFont.Dispose()
+        myPen.Dispose()
+        myStringFormat.Dispose()
     End Sub
     ''' <summary>
     ''' Ratio tables: the overall opening ratio (window total over floor total) and each direction's
@@ -1614,6 +1636,7 @@ Public Class insatu
 
         myPen.Width = 0.1
         FontSize = 9
+        myFont.Dispose()
         myFont = New Font(InsatuFont, FontSize, FontStyle.Regular)
         W = "単純開口率"
         Dim stringSize As SizeF = g.MeasureString(W, myFont, 5000, myStringFormat)
@@ -1865,6 +1888,9 @@ Public Class insatu
         myY = InjiTop - (stringSize.Height / 2)
         g.DrawString(W, myFont, Brushes.Black, myX, myY)
 
+        myFont.Dispose()
+        myPen.Dispose()
+        myStringFormat.Dispose()
     End Sub
 
 End Class

@@ -172,7 +172,9 @@ Public Class HikariMainTests
         Assert.Equal(1, Module1.MinamiMadoCount)
     End Sub
 
-    ' 印刷画面を開いてプリンター PDF でプレビューし、頁数を数えて閉じる
+    Private Sheet As Bitmap
+
+    ' 印刷画面を開いてプリンター PDF でプレビューし、頁数を数え、表の頁の絵を Sheet に残して閉じる
     Private Function PreviewPages() As Integer
         Dialogs.Answer(DialogResult.OK)
         main.ToolStrip印刷.PerformClick()
@@ -186,9 +188,14 @@ Public Class HikariMainTests
         Dialogs.Answer()
         p.Buttonプレビュー.PerformClick()
         Assert.False(Dialogs.Previews.Single().Controls.OfType(Of ToolBar)().Single().Buttons(0).Enabled)
+        Dim counted = pages
+        Dim preview As New Printing.PreviewPrintController
+        p.PrintDocument1.PrintController = preview
+        p.PrintDocument1.Print()
+        Sheet = CType(preview.GetPreviewPageInfo()(1).Image, Bitmap)
         p.Buttonキャンセル.PerformClick()
         Assert.True(main.TabControl1.Enabled)
-        Return pages
+        Return counted
     End Function
 
     <Fact>
@@ -215,6 +222,8 @@ Public Class HikariMainTests
         main.Text床面積合計.Text = "50"
         PreviewPages()
         Assert.Equal(50.0, Module1.YukaMenseki)
+        ' 合計だけの表でも外枠の縦線は表の上の罫線から引かれ、用紙の上端 3〜15 mm には縦線がない
+        Assert.False(Enumerable.Range(0, Sheet.Width).Any(Function(x) Enumerable.Range(Sheet.Height \ 100, Sheet.Height \ 25).All(Function(y) Sheet.GetPixel(x, y).GetBrightness() < 0.5)))
     End Sub
 
     <Fact>
