@@ -20,6 +20,7 @@ Partial Public Class insatu
         Dim SoftName As String
         Dim ChkDate As Date
         Dim ProFind As Boolean
+        Dim KyoyoMen As Double
 
         FontSise = 9
         WKfond = New Font(InsatuFont, FontSise, FontStyle.Regular)
@@ -280,6 +281,7 @@ Partial Public Class insatu
                 g.DrawLine(pn, CSng(PLeft), InjiTop, CSng(PLeft + 180), InjiTop)
             Else
                 FontSise = 12
+                WKfond.Dispose()
                 WKfond = New Font(InsatuFont, FontSise, FontStyle.Regular)
                 W = "火 打 構 面"
                 WWID = g.MeasureString(W, WKfond, 5000, SFormat)
@@ -293,6 +295,7 @@ Partial Public Class insatu
 
             InjiTop += 3.5
             FontSise = 9
+            WKfond.Dispose()
             WKfond = New Font(InsatuFont, FontSise, FontStyle.Regular)
             W = "１　階"
             WWID = g.MeasureString(W, WKfond, 3000, SFormat)
@@ -365,6 +368,7 @@ Partial Public Class insatu
             g.DrawString(W, WKfond, Brushes.Black, WPX, WPY)
 
             FontSise = 8
+            WKfond.Dispose()
             WKfond = New Font(InsatuFont, FontSise, FontStyle.Regular)
             For d = 0 To 8
                 If d = 0 Then
@@ -478,6 +482,7 @@ Partial Public Class insatu
             Next d
 
             FontSise = 9
+            WKfond.Dispose()
             WKfond = New Font(InsatuFont, FontSise, FontStyle.Regular)
 
             InjiTop += 3.5
@@ -512,7 +517,8 @@ Partial Public Class insatu
                         If maincad.任意軸名ToolStripMenuItem.Checked = True Then
                             If Val(YukaBairituKeisan1X(i, 0)) > 0 Then
                                 ' When several entries match, the last one wins. When none
-                                ' matches, W keeps the text it already held.
+                                ' matches, W stays empty.
+                                W = ""
                                 For v5 = 1 To SinCount
                                     If SinData(v5, 0) = 2 And SinData(v5, 9) = Val(YukaBairituKeisan1X(i, 0)) Then
                                         W = SinData(v5, 18)
@@ -621,6 +627,7 @@ Partial Public Class insatu
                                 End If
                             End If
 
+                            KyoyoMen = Val(W)
                             W = Space(10 - Len(W)) & W
                             WPX = (PLeft + 140) - (g.MeasureString(W, WKfond, 3000, SFormat)).Width
                             WPY = ((InjiTop + 4) + (kx * 8)) - (g.MeasureString(W, WKfond, 3000, SFormat)).Height / 2
@@ -635,12 +642,12 @@ Partial Public Class insatu
                                 g.DrawString(W, WKfond, Brushes.Black, WPX, WPY)
                             End If
 
-                            ' "OK" appears only when the brace count is nonzero and the spec
-                            ' number is positive. No numeric comparison is done here.
+                            ' "OK" appears only when the brace count is nonzero, the spec
+                            ' number is positive and column (8) is at least column (6).
                             If YukaBairituKeisan1X(i, 5) = 0 Then
                                 W = ""
                             Else
-                                If Val(YukaBairituKeisan1X(i, 7)) > 0 Then
+                                If Val(YukaBairituKeisan1X(i, 7)) > 0 And KyoyoMen >= Val(YukaBairituKeisan1X(i, 6)) Then
                                     W = "OK"
                                 Else
                                     W = ""
@@ -702,6 +709,7 @@ Partial Public Class insatu
                     If YukaBairituKeisan1Y(i, 1) = (Val(ListBox1.Items(d).ToString) - 500000) / 10 Then
                         If maincad.任意軸名ToolStripMenuItem.Checked = True Then
                             If Val(YukaBairituKeisan1Y(i, 0)) > 0 Then
+                                W = ""
                                 For v5 = 1 To SinCount
                                     If SinData(v5, 0) = 1 And SinData(v5, 9) = Val(YukaBairituKeisan1Y(i, 0)) Then
                                         W = SinData(v5, 18)
@@ -795,6 +803,7 @@ Partial Public Class insatu
                                 End If
                             End If
 
+                            KyoyoMen = Val(W)
                             W = Space(10 - Len(W)) & W
                             WPX = (PLeft + 140) - (g.MeasureString(W, WKfond, 3000, SFormat)).Width
                             WPY = ((InjiTop + 4) + (kx * 8)) - (g.MeasureString(W, WKfond, 3000, SFormat)).Height / 2
@@ -810,7 +819,7 @@ Partial Public Class insatu
                             If YukaBairituKeisan1Y(i, 5) = 0 Then
                                 W = ""
                             Else
-                                If Val(YukaBairituKeisan1Y(i, 7)) > 0 Then
+                                If Val(YukaBairituKeisan1Y(i, 7)) > 0 And KyoyoMen >= Val(YukaBairituKeisan1Y(i, 6)) Then
                                     W = "OK"
                                 Else
                                     W = ""
@@ -856,6 +865,7 @@ Partial Public Class insatu
             Next d
             g.DrawLine(pn, CSng(PLeft + 180), InjiWW1, CSng(PLeft + 180), InjiTop)
 
+            WKfond.Dispose()
             WKfond = New Font(InsatuFont, 8, FontStyle.Regular)
             W = "＊"
             ' Only the height of "＊" is used, to centre the notes 3 and 6 units below the table.
@@ -873,6 +883,9 @@ Partial Public Class insatu
                 g.DrawString(W, WKfond, Brushes.Black, WPX, WPY)
             End If
         End If
+        pn.Dispose()
+        br1.Dispose()
+        WKfond.Dispose()
 
         ' After drawing, the method returns quietly only when the check still passes. In every
         ' other case the form is closed.
