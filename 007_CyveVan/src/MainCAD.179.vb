@@ -214,11 +214,11 @@ Partial Public Class maincad
                         PrintLine(fileNO, dMojiH)
                         PrintLine(fileNO, "  1")               ' 文字
                         PrintLine(fileNO, moji1)
+                        DXF_Hakidasi2()
                     End If
                     ' dMojiH is set to 250 for every type-10 row here, attic or not. The rest of
                     ' this row and all later rows use height 250, whatever the value was on entry.
                     dMojiH = 250
-                    DXF_Hakidasi2()
                     DXF_Hakidasi1()
                     moji1 = Format(YukaSyuturyokuData3(i, 0) / 1000, "##0.000")
                     If Len(moji1) < 9 Then
