@@ -162,4 +162,14 @@ Public Class MaincadTests
         Assert.Equal("0123", lines(11))
     End Sub
 
+    ' 柱の両側とも筋かい 40～43：倍率4 (4.5) 同士は α＝4、倍率4.5 と 2 なら 2
+    <Fact>
+    Public Sub BraceCorrection_LargeBracesOfCodes40To43AtBothEndsCount()
+        KenkokuSetugoCount = 2
+        KenkokuSetugo2(1, 2) = 4 : KenkokuSetugo2(1, 3) = 41 : KenkokuSetugo2(1, 4) = 4 : KenkokuSetugo2(1, 5) = 40
+        KenkokuSetugo2(2, 2) = 4.5 : KenkokuSetugo2(2, 3) = 43 : KenkokuSetugo2(2, 4) = 2 : KenkokuSetugo2(2, 5) = 40
+        SetugoKeisanAllahosei2()
+        Assert.Equal({4.0, 2.0}, {CDbl(KenkokuSetugo2(1, 7)), CDbl(KenkokuSetugo2(2, 7))})
+    End Sub
+
 End Class
