@@ -39,8 +39,9 @@ Partial Module Module1
                     ' A blank or "0" field 14 stops the search for this section without taking a
                     ' row. Later records with the same section number are not tried.
                     If temp3 = "0" Or temp3 = "" Then Exit For
-                    ' A field 14 with no marker takes no new row. The code below then still writes
-                    ' columns 11 to 21 of the current row, which is the previous row or row 0.
+                    ' A field 14 with no marker takes no new row and also stops the search for
+                    ' this section.
+                    If InStr(temp3, "◇") <= 0 Then Exit For
                     If InStr(temp3, "◇") > 0 Then
                         sc += 1
                         ' Rows stop at 20 to match the table's first bound. On the 21st entry the
@@ -135,6 +136,7 @@ LOOPEND1:
                 If CadData(ci, 9) = i And CadData(ci, 0) = 14 And CadData(ci, 6) = 2 And CadData(ci, 8) = 1 Then
                     temp3 = CadData(ci, 14)
                     If temp3 = "0" Or temp3 = "" Then Exit For
+                    If InStr(temp3, "◇") <= 0 Then Exit For
                     If InStr(temp3, "◇") > 0 Then
                         sc += 1
                         If sc > 20 Then GoTo LOOPEND2
@@ -201,6 +203,7 @@ LOOPEND1:
         Next i
 LOOPEND2:
         ' This count covers both upper-floor passes, because sc is not reset between them.
+        If sc > 20 Then sc = 20
         YukaBaiHojoCount1 = sc  '上の床の枯率保護の数
 
         ' With Kaidate = 0 only the upper floor exists, so the lower-floor table keeps its cleared
@@ -218,6 +221,7 @@ LOOPEND2:
                 If CadData(ci, 9) = i And CadData(ci, 0) = 14 And CadData(ci, 6) = 1 And CadData(ci, 8) = 2 Then
                     temp3 = CadData(ci, 14)
                     If temp3 = "0" Or temp3 = "" Then Exit For
+                    If InStr(temp3, "◇") <= 0 Then Exit For
                     If InStr(temp3, "◇") > 0 Then
                         sc += 1
                         If sc > 20 Then GoTo LOOPEND3
@@ -290,6 +294,7 @@ LOOPEND3:
                 If CadData(ci, 9) = i And CadData(ci, 0) = 14 And CadData(ci, 6) = 2 And CadData(ci, 8) = 2 Then
                     temp3 = CadData(ci, 14)
                     If temp3 = "0" Or temp3 = "" Then Exit For
+                    If InStr(temp3, "◇") <= 0 Then Exit For
                     If InStr(temp3, "◇") > 0 Then
                         sc += 1
                         If sc > 20 Then GoTo LOOPEND4
@@ -357,6 +362,7 @@ LOOPEND3:
 LOOPEND4:
         ' This count covers both lower-floor passes, because sc is reset only once, before the
         ' first of them.
+        If sc > 20 Then sc = 20
         YukaBaiHojoCount2 = sc  '下の床の枯率保護の数
     End Sub
 
