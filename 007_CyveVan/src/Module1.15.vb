@@ -220,7 +220,7 @@ EXIT_G:
             End If
         Else
             ' With the flag set, the middle band ends at 3.75 m² instead of 3.3 m². A type of 3 or
-            ' more changes neither output, so both keep their earlier values.
+            ' more takes codes 21 to 29 too: with the flag, those cover wooden braces as well.
             If HiutiBangoIN < 3 Then
                 If HiutiMenseki <= 2.5 Then
                     If HiutiBangoIN = 0 Then '⇒部屋サイズが2.00～2.5㎡
@@ -250,6 +250,44 @@ EXIT_G:
                         HiutiBangoOUT = 27
                         HiutiYukaBairitu = 0.24
                     ElseIf HiutiBangoIN = 1 Then
+                        HiutiBangoOUT = 28
+                        HiutiYukaBairitu = 0.18
+                    Else
+                        HiutiBangoOUT = 29
+                        HiutiYukaBairitu = 0.15
+                    End If
+                Else
+                    HiutiBangoOUT = ""
+                    HiutiYukaBairitu = 0
+                End If
+            Else
+                If HiutiMenseki <= 2.5 Then
+                    If HiutiBangoIN = 3 Then         '⇒部屋サイズが2.00～2.5㎡
+                        HiutiBangoOUT = 21
+                        HiutiYukaBairitu = 0.8
+                    ElseIf HiutiBangoIN = 4 Then
+                        HiutiBangoOUT = 22
+                        HiutiYukaBairitu = 0.6
+                    Else
+                        HiutiBangoOUT = 23
+                        HiutiYukaBairitu = 0.5
+                    End If
+                ElseIf HiutiMenseki <= 3.75 Then     '2.50㎡を超える 3.75㎡以下
+                    If HiutiBangoIN = 3 Then
+                        HiutiBangoOUT = 24
+                        HiutiYukaBairitu = 0.48
+                    ElseIf HiutiBangoIN = 4 Then
+                        HiutiBangoOUT = 25
+                        HiutiYukaBairitu = 0.36
+                    Else
+                        HiutiBangoOUT = 26
+                        HiutiYukaBairitu = 0.3
+                    End If
+                ElseIf HiutiMenseki <= 5 Then
+                    If HiutiBangoIN = 3 Then
+                        HiutiBangoOUT = 27
+                        HiutiYukaBairitu = 0.24
+                    ElseIf HiutiBangoIN = 4 Then
                         HiutiBangoOUT = 28
                         HiutiYukaBairitu = 0.18
                     Else
