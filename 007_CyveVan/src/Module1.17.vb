@@ -19,6 +19,7 @@ Partial Module Module1
         Dim c, d, f, g As Integer
         Dim Renkabehyoji As Integer
         Dim Naganzyo As Integer
+        Dim Tyusyutu() As Boolean
 
         ' These flags only decide whether each warning message is shown after a merge loop.
         Renkabehyoji = 0
@@ -57,16 +58,18 @@ Partial Module Module1
             ' JikuHyoji is 1 for the X passes and 2 for the Y passes, and is set before
             ' WidthSantei is called.
             JikuHyoji = 1
+            ReDim Tyusyutu(SinCount)
             '壁線抽出
             c = 0
 
             For d = 0 To maincad.ListBox2.Items.Count - 1
-                ' Every axis row within SakuzuGosa of a listed position is taken. Column 8 value 5
+                ' Every axis row within SakuzuGosa of a listed position is taken, once only. Column 8 value 5
                 ' is accepted by both the floor-1 and floor-2 passes.
                 For f = 1 To SinCount
                     'X軸芯にあたっているかチェックし無ければ抽出する
                     If SinData(f, 0) = 2 _
                     And (SinData(f, 8) = 1 Or SinData(f, 8) = 5) _
+                    And Not Tyusyutu(f) _
                     And SinData(f, 2) >= ((Val(maincad.ListBox2.Items(d).ToString) - 500000) / 10 - SakuzuGosa) _
                     And SinData(f, 2) <= ((Val(maincad.ListBox2.Items(d).ToString) - 500000) / 10 + SakuzuGosa) Then
 
@@ -75,6 +78,7 @@ Partial Module Module1
                         ' after that call; keep this order.
                         YTori = SinData(f, 9)
                         WidthSantei()
+                        Tyusyutu(f) = True
                         ' Table columns are: 0 line id, 1 whole-number position, 2 type-4 sum, 3
                         ' type-41 sum, and 4 the total of 2 and 3. Then 5 is the length in tenths
                         ' of drawing units, 6 the required amount, 7 and 9 the class, 8 the merged
@@ -134,6 +138,7 @@ Partial Module Module1
 
             ' KabeSenCount1X bounds every later loop over this table.
             KabeSenCount1X = c
+            ReDim Tyusyutu(SinCount)
 
 
 
@@ -150,12 +155,14 @@ Partial Module Module1
                     'X軸芯にあたっているかチェックし無ければ抽出する
                     If SinData(f, 0) = 2 _
                     And (SinData(f, 8) = 2 Or SinData(f, 8) = 5) _
+                    And Not Tyusyutu(f) _
                     And SinData(f, 2) >= ((Val(maincad.ListBox2.Items(d).ToString) - 500000) / 10 - SakuzuGosa) _
                     And SinData(f, 2) <= ((Val(maincad.ListBox2.Items(d).ToString) - 500000) / 10 + SakuzuGosa) Then
 
 
                         YTori = SinData(f, 9)
                         WidthSantei()
+                        Tyusyutu(f) = True
                         TairyokuKabeSen2X(c, 0) = SinData(f, 9)                           '区別信号
                         TairyokuKabeSen2X(c, 1) = Fix(SinData(f, 2))                      '位置信号
 
@@ -217,6 +224,7 @@ Partial Module Module1
         '存在壁線リストボックスが空白でない場合処理する
         If maincad.ListBox2.Items.Count <> 0 Then
             JikuHyoji = 2
+            ReDim Tyusyutu(SinCount)
             '壁線抽出
             c = 0
 
@@ -225,6 +233,7 @@ Partial Module Module1
                     'Y軸芯にあたっているかチェックし無ければ抽出する
                     If SinData(f, 0) = 1 _
                     And (SinData(f, 8) = 1 Or SinData(f, 8) = 5) _
+                    And Not Tyusyutu(f) _
                     And SinData(f, 1) >= ((Val(maincad.ListBox2.Items(d).ToString) - 500000) / 10 - SakuzuGosa) _
                     And SinData(f, 1) <= ((Val(maincad.ListBox2.Items(d).ToString) - 500000) / 10 + SakuzuGosa) Then
 
@@ -233,6 +242,7 @@ Partial Module Module1
                         ' YWidth1 and YWidth2.
                         XTori = SinData(f, 9)
                         WidthSantei()
+                        Tyusyutu(f) = True
                         TairyokuKabeSen1Y(c, 0) = SinData(f, 9)                           '区別信号
                         TairyokuKabeSen1Y(c, 1) = Fix(SinData(f, 1))                      '位置信号
 
@@ -277,6 +287,7 @@ Partial Module Module1
             Next
 
             KabeSenCount1Y = c
+            ReDim Tyusyutu(SinCount)
 
             c = 0
 
@@ -286,12 +297,14 @@ Partial Module Module1
                     'Y軸芯にあたっているかチェックし無ければ抽出する
                     If SinData(f, 0) = 1 _
                     And (SinData(f, 8) = 2 Or SinData(f, 8) = 5) _
+                    And Not Tyusyutu(f) _
                     And SinData(f, 1) >= ((Val(maincad.ListBox2.Items(d).ToString) - 500000) / 10 - SakuzuGosa) _
                     And SinData(f, 1) <= ((Val(maincad.ListBox2.Items(d).ToString) - 500000) / 10 + SakuzuGosa) Then
 
 
                         XTori = SinData(f, 9)
                         WidthSantei()
+                        Tyusyutu(f) = True
                         TairyokuKabeSen2Y(c, 0) = SinData(f, 9)                           '区別信号
                         TairyokuKabeSen2Y(c, 1) = Fix(SinData(f, 1))                      '位置信号
 

@@ -172,4 +172,15 @@ Public Class MaincadTests
         Assert.Equal({4.0, 2.0}, {CDbl(KenkokuSetugo2(1, 7)), CDbl(KenkokuSetugo2(2, 7))})
     End Sub
 
+    ' Ｙ＝0 のＸ方向通り芯が１階と２階に１本ずつ：どちらの階も壁線は１本
+    <Fact>
+    Public Sub WallLines_AnAxisOnEachFloorAtOnePositionGivesOneLinePerFloor()
+        SinCount = 2
+        For i = 1 To 2
+            SinData(i, 0) = 2 : SinData(i, 1) = 0 : SinData(i, 2) = 0 : SinData(i, 3) = 3640 : SinData(i, 4) = 0 : SinData(i, 8) = i : SinData(i, 9) = i
+        Next
+        TairyokukabeSantei()
+        Assert.Equal({1, 1}, {CInt(KabeSenCount1X), CInt(KabeSenCount2X)})
+    End Sub
+
 End Class
