@@ -41,10 +41,14 @@ Partial Module Module1
                             TyokkaZahyo(0) = 1
                             Exit For
 
-                        ElseIf CadData(KariCount, 1) >= TyokkaZahyo(1) - SakuzuGosa _
+                        ElseIf (CadData(KariCount, 1) >= TyokkaZahyo(1) - SakuzuGosa _
                         And CadData(KariCount, 3) >= TyokkaZahyo(1) - SakuzuGosa _
                         And CadData(KariCount, 1) <= TyokkaZahyo(3) + SakuzuGosa _
-                        And CadData(KariCount, 3) <= TyokkaZahyo(3) + SakuzuGosa Then
+                        And CadData(KariCount, 3) <= TyokkaZahyo(3) + SakuzuGosa) _
+                        Or (CadData(KariCount, 1) >= TyokkaZahyo(3) - SakuzuGosa _
+                        And CadData(KariCount, 3) >= TyokkaZahyo(3) - SakuzuGosa _
+                        And CadData(KariCount, 1) <= TyokkaZahyo(1) + SakuzuGosa _
+                        And CadData(KariCount, 3) <= TyokkaZahyo(1) + SakuzuGosa) Then
 
                             TyokkaZahyo(0) = 1
                             Exit For
@@ -59,10 +63,14 @@ Partial Module Module1
                         Exit For
 
                         'a点の場合
-                    ElseIf CadData(KariCount, 1) >= TyokkaZahyo(3) - SakuzuGosa _
+                    ElseIf (CadData(KariCount, 1) >= TyokkaZahyo(3) - SakuzuGosa _
                         And CadData(KariCount, 3) >= TyokkaZahyo(3) - SakuzuGosa _
                         And CadData(KariCount, 1) <= TyokkaZahyo(1) + SakuzuGosa _
-                        And CadData(KariCount, 3) <= TyokkaZahyo(1) + SakuzuGosa Then
+                        And CadData(KariCount, 3) <= TyokkaZahyo(1) + SakuzuGosa) _
+                        Or (CadData(KariCount, 1) >= TyokkaZahyo(1) - SakuzuGosa _
+                        And CadData(KariCount, 3) >= TyokkaZahyo(1) - SakuzuGosa _
+                        And CadData(KariCount, 1) <= TyokkaZahyo(3) + SakuzuGosa _
+                        And CadData(KariCount, 3) <= TyokkaZahyo(3) + SakuzuGosa) Then
 
                         TyokkaZahyo(0) = 1
                         Exit For
@@ -95,10 +103,14 @@ Partial Module Module1
                             TyokkaZahyo(0) = 1
                             Exit For
 
-                        ElseIf CadData(KariCount, 2) >= TyokkaZahyo(2) - SakuzuGosa _
+                        ElseIf (CadData(KariCount, 2) >= TyokkaZahyo(2) - SakuzuGosa _
                         And CadData(KariCount, 4) >= TyokkaZahyo(2) - SakuzuGosa _
                         And CadData(KariCount, 2) <= TyokkaZahyo(4) + SakuzuGosa _
-                        And CadData(KariCount, 4) <= TyokkaZahyo(4) + SakuzuGosa Then
+                        And CadData(KariCount, 4) <= TyokkaZahyo(4) + SakuzuGosa) _
+                        Or (CadData(KariCount, 2) >= TyokkaZahyo(4) - SakuzuGosa _
+                        And CadData(KariCount, 4) >= TyokkaZahyo(4) - SakuzuGosa _
+                        And CadData(KariCount, 2) <= TyokkaZahyo(2) + SakuzuGosa _
+                        And CadData(KariCount, 4) <= TyokkaZahyo(2) + SakuzuGosa) Then
 
                             TyokkaZahyo(0) = 1
                             Exit For
@@ -113,10 +125,14 @@ Partial Module Module1
                         Exit For
 
                         'a点の場合
-                    ElseIf CadData(KariCount, 2) >= TyokkaZahyo(4) - SakuzuGosa _
+                    ElseIf (CadData(KariCount, 2) >= TyokkaZahyo(4) - SakuzuGosa _
                         And CadData(KariCount, 4) >= TyokkaZahyo(4) - SakuzuGosa _
                         And CadData(KariCount, 2) <= TyokkaZahyo(2) + SakuzuGosa _
-                        And CadData(KariCount, 4) <= TyokkaZahyo(2) + SakuzuGosa Then
+                        And CadData(KariCount, 4) <= TyokkaZahyo(2) + SakuzuGosa) _
+                        Or (CadData(KariCount, 2) >= TyokkaZahyo(2) - SakuzuGosa _
+                        And CadData(KariCount, 4) >= TyokkaZahyo(2) - SakuzuGosa _
+                        And CadData(KariCount, 2) <= TyokkaZahyo(4) + SakuzuGosa _
+                        And CadData(KariCount, 4) <= TyokkaZahyo(4) + SakuzuGosa) Then
 
                         TyokkaZahyo(0) = 1
                         Exit For

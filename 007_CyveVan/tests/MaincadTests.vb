@@ -183,4 +183,17 @@ Public Class MaincadTests
         Assert.Equal({1, 1}, {CInt(KabeSenCount1X), CInt(KabeSenCount2X)})
     End Sub
 
+    ' ２階の壁 0→1820 の直下に、右から左へ引いた短い１階の壁 1820→910 (縦も同じ)
+    <Fact>
+    Public Sub WallBelow_AShorterWallDrawnTheOtherWayCounts()
+        LineCount = 2
+        CadData(1, 0) = 4 : CadData(1, 1) = 1820 : CadData(1, 2) = 0 : CadData(1, 3) = 910 : CadData(1, 4) = 0 : CadData(1, 8) = 1
+        CadData(2, 0) = 4 : CadData(2, 1) = 0 : CadData(2, 2) = 1820 : CadData(2, 3) = 0 : CadData(2, 4) = 910 : CadData(2, 8) = 1
+        For Each p In {New Single() {0, 0, 0, 1820, 0, 2}, New Single() {0, 0, 0, 0, 1820, 2}}
+            TyokkaZahyo = p
+            TyokkaKabeHantei()
+            Assert.Equal(1.0!, TyokkaZahyo(0))
+        Next
+    End Sub
+
 End Class
