@@ -183,13 +183,13 @@ Partial Module Module1
                             ' hold text, and a cell that does not start with a number counts as 0
                             ' before the offset is added. With SetugoTenX = 3, cells (2,0), (3,0)
                             ' and (4,0) move.
-                            Hyo3Kekka1(XDa + 2, 0) = Val(Hyo3Kekka1(XDa + 2, 0)) + GentenIDOX
                             Hyo3Kekka2(XDa + 2, 0) = Val(Hyo3Kekka1(XDa + 2, 0)) + GentenIDOX
+                            Hyo3Kekka1(XDa + 2, 0) = Val(Hyo3Kekka1(XDa + 2, 0)) + GentenIDOX
                         Next
                         '接合点数 = Y 単位 0<=Y<= SetugoTenY - 1
                         For YDa = 0 To SetugoTenY - 1 Step 1
-                            Hyo3Kekka1(0, YDa + 2) = Val(Hyo3Kekka1(0, YDa + 2)) + GentenIDOY
                             Hyo3Kekka2(0, YDa + 2) = Val(Hyo3Kekka1(0, YDa + 2)) + GentenIDOY
+                            Hyo3Kekka1(0, YDa + 2) = Val(Hyo3Kekka1(0, YDa + 2)) + GentenIDOY
                         Next
                     End If
                     ''選択面積

@@ -196,4 +196,15 @@ Public Class MaincadTests
         Next
     End Sub
 
+    ' 全階の原点移動 (背景非表示、１階)：接合表の座標は２階の表も１回だけ動く
+    <Fact>
+    Public Sub OriginMove_AllFloors_MovesTheFloor2JointTableOnce()
+        Main.バックデータ表示ToolStripMenuItem.Checked = False
+        GenTenIDO_AllCHK = True : Kaisu = 1 : SetugoTenX = 1 : SetugoTenY = 1
+        Hyo3Kekka1(2, 0) = 900 : Hyo3Kekka1(0, 2) = 1820
+        GentenIDOX = 100 : GentenIDOY = 200
+        GentenIDOALL()
+        Assert.Equal({1000.0, 1000.0, 2020.0, 2020.0}, {CDbl(Hyo3Kekka1(2, 0)), CDbl(Hyo3Kekka2(2, 0)), CDbl(Hyo3Kekka1(0, 2)), CDbl(Hyo3Kekka2(0, 2))})
+    End Sub
+
 End Class
