@@ -272,8 +272,8 @@ Partial Module Module1
                                     End If
                                 End If
                             Next
-                            If LHead <> "有" And (KenkokuSetugo1(i, 1) < YWidth2(0) - SakuzuGosa Or _
-                               KenkokuSetugo1(i, 1) > YWidth2(1) + SakuzuGosa) Then
+                            If LHead <> "有" And (KenkokuSetugo1(i, 16) < YWidth2(0) - SakuzuGosa Or _
+                               KenkokuSetugo1(i, 16) > YWidth2(1) + SakuzuGosa) Then
                                 KenkokuSetugo1(i, 9) = 0.6
                             End If
                         Else
@@ -281,8 +281,8 @@ Partial Module Module1
                         End If
                     End If
                 Else
-                    If LHead <> "有" And (KenkokuSetugo1(i, 1) < YWidth2(0) - SakuzuGosa Or _
-                        KenkokuSetugo1(i, 1) > YWidth2(1) + SakuzuGosa) Then
+                    If LHead <> "有" And (KenkokuSetugo1(i, 16) < YWidth2(0) - SakuzuGosa Or _
+                        KenkokuSetugo1(i, 16) > YWidth2(1) + SakuzuGosa) Then
                         KenkokuSetugo1(i, 9) = 0.6
                     ElseIf L1HasiraCHK = False And LHead = "有" And KenkokuSetugo2(i, 9) = 0.4 Then
                         KenkokuSetugo1(i, 9) = 1.2

@@ -207,4 +207,14 @@ Public Class MaincadTests
         Assert.Equal({1000.0, 1000.0, 2020.0, 2020.0}, {CDbl(Hyo3Kekka1(2, 0)), CDbl(Hyo3Kekka2(2, 0)), CDbl(Hyo3Kekka1(0, 2)), CDbl(Hyo3Kekka2(0, 2))})
     End Sub
 
+    ' ななめ軸組 (方向4)：第1面材 Y 0～3640、第2面材 Y 0～1820。柱 (X 910, Y 2730) は第2面材の外なので L1＝0.6
+    <Fact>
+    Public Sub DiagonalFraming_Direction4_JointOutsideTheSecondPanelInYTakes06()
+        NTori = 1 : NanameSinData(1, 0) = 4 : KenkokuSetugoCount = 1
+        YWidth1(0) = 0 : YWidth1(1) = 3640 : YWidth2(0) = 0 : YWidth2(1) = 1820
+        KenkokuSetugo1(1, 1) = 910 : KenkokuSetugo1(1, 16) = 2730 : KenkokuSetugo2(1, 16) = 2730
+        NanameL()
+        Assert.Equal(0.6, CDbl(KenkokuSetugo1(1, 9)))
+    End Sub
+
 End Class
