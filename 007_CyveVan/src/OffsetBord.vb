@@ -82,8 +82,9 @@ Public Class OffsetBord
             GroupBox7.Top = 86
             ' Setting Text raises TextChanged, which runs 火打設定 and rereads both boxes into
             ' OsetHiuti. The corner and type buttons are not yet checked at this point.
+            Dim hiutiYText As String = Format(OsetHiuti(1), "0.0")
             Text火打Ｘ距離.Text = Format(OsetHiuti(0), "0.0")      '150section(A)で記憶している値を参照
-            Text火打Ｙ距離.Text = Format(OsetHiuti(1), "0.0")
+            Text火打Ｙ距離.Text = hiutiYText
             If HiutiNO = 0 Then                                     'Ａ：壁開始位置     Ｂ:壁終了位置
                 Radio火打右上.Checked = True
                 Radio火打右上.FlatStyle = FlatStyle.Popup

@@ -586,4 +586,15 @@ Public Class BordTests
         Assert.True(Main.ファイルToolStripMenuItem.Enabled)
     End Sub
 
+    <Fact>
+    Public Sub Hiuchi_WindowOpensWithTheRememberedOffsets()
+        OsetHiuti(0) = 30 : OsetHiuti(1) = 40
+        Main.RadioButton床剛性.Checked = True
+        Main.RadioButton火打.Checked = True
+        Dim o = CyveVan.My.MyProject.Forms.OffsetBord
+        Assert.Equal({"30.0", "40.0"}, {o.Text火打Ｘ距離.Text, o.Text火打Ｙ距離.Text})
+        Assert.Equal(40.0, CDbl(OsetHiuti(1)))
+        o.Close()
+    End Sub
+
 End Class
