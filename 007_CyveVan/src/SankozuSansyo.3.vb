@@ -378,7 +378,9 @@ EXTE2:
 
             If SinData(k, 0) = 1 Then
 
-                maincad.ListBox2.Items.Add(SinData(k, 1) * 10 + 500000)
+                If Not maincad.ListBox2.Items.Contains(SinData(k, 1) * 10 + 500000) Then
+                    maincad.ListBox2.Items.Add(SinData(k, 1) * 10 + 500000)
+                End If
 
             End If
 
@@ -402,7 +404,9 @@ EXTE2:
 
             If SinData(k, 0) = 2 Then
 
-                maincad.ListBox2.Items.Add(SinData(k, 2) * 10 + 500000)
+                If Not maincad.ListBox2.Items.Contains(SinData(k, 2) * 10 + 500000) Then
+                    maincad.ListBox2.Items.Add(SinData(k, 2) * 10 + 500000)
+                End If
 
             End If
 

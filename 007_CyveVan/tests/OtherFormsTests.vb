@@ -135,4 +135,43 @@ Public Class OtherFormsTests
         k.Close()
     End Sub
 
+    <Fact>
+    Public Sub BearingWallLineEdit_DiagonalAxisBeyondTheTableWarnsAsAnotherDirection()
+        Kaisu = 1 : WWorkLine = 1 : FromZokuseiHensyu1 = 2 : GaisyuSinChk = True
+        SinData(1, 0) = 1 : SinData(1, 1) = 910 : SinData(1, 3) = 910 : SinData(1, 9) = 1 : SinData(1, 5) = 0
+        MaxWidthY2(1) = 9100
+        LineCount = 1
+        CadData(1, 0) = 4 : CadData(1, 1) = 910 : CadData(1, 3) = 910
+        Dim z = CyveVan.My.MyProject.Forms.zokuseihensyu1
+        z.Show()
+        z.Text通り芯座標.Text = "910"
+        z.Text耐力壁通.Text = "2"
+        z.Text斜め軸番号１.Text = "25"
+        Dialogs.Answer(DialogResult.OK)
+        z.ButtonＯＫ.PerformClick()
+        Assert.Contains(Dialogs.Texts, Function(t) t.Contains("( 25 )"))
+        Assert.False(z.Visible)
+        Assert.Equal(0, CInt(SinData(1, 20)))
+    End Sub
+
+    ' Ｘ0 に通り芯が２本 (番号は同じＸ1)：一覧に各１行、付けた名前が残る
+    <Fact>
+    Public Sub SankozuSansyo_AxisNames_TwoLinesAtOneCoordinateKeepTheirName()
+        SinCount = 2
+        For i = 1 To 2
+            SinData(i, 0) = 1 : SinData(i, 1) = 0 : SinData(i, 9) = "1" : SinData(i, 18) = ""
+        Next
+        Main.通芯任意一括ToolStripMenuItem.PerformClick()
+        Dim s = CyveVan.My.MyProject.Forms.SankozuSansyo
+        s.DataGridView任意Ｘ.Rows(0).Cells(1).Value = "い"
+        s.DataGridView任意Ｘ.Rows(1).Cells(1).Value = "い"
+        s.Button設定.PerformClick()
+        Assert.Equal({"い", "い"}, {CStr(SinData(1, 18)), CStr(SinData(2, 18))})
+        ' 座標変更の一覧も各１行
+        Main.通芯座標一括ToolStripMenuItem.PerformClick()
+        s = CyveVan.My.MyProject.Forms.SankozuSansyo
+        Assert.Equal(2, s.DataGridView任意Ｘ.Rows.Count)
+        s.Button戻る.PerformClick()
+    End Sub
+
 End Class
