@@ -446,59 +446,59 @@ Partial Public Class SankozuSansyo
             Next
             GoTo SankoFormLabel
 
-' The fixed indexes 39–44 assume exactly 39 rows (0–38) are already in the list. Row 39 is a blank
-' spacer, and the custom entries show as numbers 41–45.
+' Each row below is filled as the last item in the list. After the standard rows a blank
+' spacer is added, and the custom entries show as numbers 41–45.
 TokushuLabel:
             ListView3.Items.Add("")
-            ListView3.Items(39).SubItems.Add(" ")
-            ListView3.Items(39).SubItems.Add(" ")
-            ListView3.Items(39).SubItems.Add(" ")
+            ListView3.Items(ListView3.Items.Count - 1).SubItems.Add(" ")
+            ListView3.Items(ListView3.Items.Count - 1).SubItems.Add(" ")
+            ListView3.Items(ListView3.Items.Count - 1).SubItems.Add(" ")
 
             ListView3.Items.Add("")
-            ListView3.Items(40).SubItems.Add("41")
-            ListView3.Items(40).SubItems.Add(TokuYukaSiyo(0, 0))
+            ListView3.Items(ListView3.Items.Count - 1).SubItems.Add("41")
+            ListView3.Items(ListView3.Items.Count - 1).SubItems.Add(TokuYukaSiyo(0, 0))
             ' Val returns 0 for empty or non-numeric text, so those ratings, and ratings of 0 or
             ' below, show as a blank cell.
             If Val(TokuYukaSiyo(0, 1)) > 0 Then
-                ListView3.Items(40).SubItems.Add(Format(Val(TokuYukaSiyo(0, 1)), "0.00"))
+                ListView3.Items(ListView3.Items.Count - 1).SubItems.Add(Format(Val(TokuYukaSiyo(0, 1)), "0.00"))
             Else
-                ListView3.Items(40).SubItems.Add(" ")
+                ListView3.Items(ListView3.Items.Count - 1).SubItems.Add(" ")
             End If
 
             ListView3.Items.Add("")
-            ListView3.Items(41).SubItems.Add("42")
-            ListView3.Items(41).SubItems.Add(TokuYukaSiyo(1, 0))
+            ListView3.Items(ListView3.Items.Count - 1).SubItems.Add("42")
+            ListView3.Items(ListView3.Items.Count - 1).SubItems.Add(TokuYukaSiyo(1, 0))
             If Val(TokuYukaSiyo(1, 1)) > 0 Then
-                ListView3.Items(41).SubItems.Add(Format(Val(TokuYukaSiyo(1, 1)), "0.00"))
+                ListView3.Items(ListView3.Items.Count - 1).SubItems.Add(Format(Val(TokuYukaSiyo(1, 1)), "0.00"))
             Else
-                ListView3.Items(41).SubItems.Add(" ")
+                ListView3.Items(ListView3.Items.Count - 1).SubItems.Add(" ")
             End If
 
             ListView3.Items.Add("")
-            ListView3.Items(42).SubItems.Add("43")
-            ListView3.Items(42).SubItems.Add(TokuYukaSiyo(2, 0))
+            ListView3.Items(ListView3.Items.Count - 1).SubItems.Add("43")
+            ListView3.Items(ListView3.Items.Count - 1).SubItems.Add(TokuYukaSiyo(2, 0))
             If Val(TokuYukaSiyo(2, 1)) > 0 Then
-                ListView3.Items(42).SubItems.Add(Format(Val(TokuYukaSiyo(2, 1)), "0.00"))
+                ListView3.Items(ListView3.Items.Count - 1).SubItems.Add(Format(Val(TokuYukaSiyo(2, 1)), "0.00"))
             Else
-                ListView3.Items(42).SubItems.Add(" ")
+                ListView3.Items(ListView3.Items.Count - 1).SubItems.Add(" ")
             End If
 
             ListView3.Items.Add("")
-            ListView3.Items(43).SubItems.Add("44")
-            ListView3.Items(43).SubItems.Add(TokuYukaSiyo(3, 0))
+            ListView3.Items(ListView3.Items.Count - 1).SubItems.Add("44")
+            ListView3.Items(ListView3.Items.Count - 1).SubItems.Add(TokuYukaSiyo(3, 0))
             If Val(TokuYukaSiyo(3, 1)) > 0 Then
-                ListView3.Items(43).SubItems.Add(Format(Val(TokuYukaSiyo(3, 1)), "0.00"))
+                ListView3.Items(ListView3.Items.Count - 1).SubItems.Add(Format(Val(TokuYukaSiyo(3, 1)), "0.00"))
             Else
-                ListView3.Items(43).SubItems.Add(" ")
+                ListView3.Items(ListView3.Items.Count - 1).SubItems.Add(" ")
             End If
 
             ListView3.Items.Add("")
-            ListView3.Items(44).SubItems.Add("45")
-            ListView3.Items(44).SubItems.Add(TokuYukaSiyo(4, 0))
+            ListView3.Items(ListView3.Items.Count - 1).SubItems.Add("45")
+            ListView3.Items(ListView3.Items.Count - 1).SubItems.Add(TokuYukaSiyo(4, 0))
             If Val(TokuYukaSiyo(4, 1)) > 0 Then
-                ListView3.Items(44).SubItems.Add(Format(Val(TokuYukaSiyo(4, 1)), "0.00"))
+                ListView3.Items(ListView3.Items.Count - 1).SubItems.Add(Format(Val(TokuYukaSiyo(4, 1)), "0.00"))
             Else
-                ListView3.Items(44).SubItems.Add(" ")
+                ListView3.Items(ListView3.Items.Count - 1).SubItems.Add(" ")
             End If
 
         End If
