@@ -28,7 +28,9 @@ Partial Public Class SetugoKekka
         If PictureBox1.Height < 10 Then Exit Sub
 
         Dim bmp As New System.Drawing.Bitmap(PictureBox1.Width, PictureBox1.Height)
+        Dim oldImage As Image = PictureBox1.Image
         PictureBox1.Image = bmp
+        If oldImage IsNot Nothing Then oldImage.Dispose()
         Dim g As Graphics = Graphics.FromImage(PictureBox1.Image)
         g.TextRenderingHint = System.Drawing.Text.TextRenderingHint.AntiAliasGridFit
         ' This is the top of the first legend line. Every later element is placed by adding to
@@ -188,6 +190,7 @@ Altura1:
                     End If
 
                     If Tatamiritu = "有" Then
+                        Pen1.Dispose()
                         Pen1 = New Pen(ColorTranslator.FromOle(RGB(0, 0, 255)))
                         ' The frame is inset from the cell border: 4 px on the left, 3 px on the
                         ' right and 2 px at top and bottom. This keeps it clear of the grid lines.
@@ -212,6 +215,7 @@ Altura1:
                     End If
 
                     If Tatamiritu = "有" Then
+                        Pen1.Dispose()
                         Pen1 = New Pen(ColorTranslator.FromOle(RGB(0, 0, 255)))
                         g.DrawLine(Pen1, 54 + ((suji - 1) * 40), PointY + 22 + (dan - 1) * 34, 47 + (suji * 40), PointY + 22 + (dan - 1) * 34)
                         g.DrawLine(Pen1, 54 + ((suji - 1) * 40), PointY + 18 + (dan * 34), 47 + (suji * 40), PointY + 18 + (dan * 34))
@@ -257,6 +261,7 @@ Altura1:
                     End If
                     ' An empty first floor symbol draws the cross in red. This matches the legend
                     ' note for no first floor column but second floor hold-down.
+                    Pen1.Dispose()
                     If Hyo3Kekka1(suji + 1, dan + 1) = "" Then
                         Pen1 = New Pen(ColorTranslator.FromOle(RGB(255, 0, 0)))
                     Else
@@ -289,6 +294,7 @@ nextsuji1:
                     Else
                         GoTo nextsuji2
                     End If
+                    Pen1.Dispose()
                     Pen1 = New Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))
                     g.DrawLine(Pen1, 50 + ((suji - 1) * 40), PointY + 20 + (dan - 1) * 34, 50 + (suji * 40), PointY + 20 + dan * 34)
                     g.DrawLine(Pen1, 50 + ((suji - 1) * 40), PointY + 20 + dan * 34, 50 + (suji * 40), PointY + 20 + (dan - 1) * 34)
@@ -299,6 +305,7 @@ nextsuji2:
 
         ' Table text uses the proportional font, while the legend lines above used the fixed-pitch
         ' one.
+        Font1.Dispose()
         Font1 = New Font("ＭＳ Ｐゴシック", 9, FontStyle.Regular)
 
         Dim size1 As SizeF
@@ -322,6 +329,7 @@ nextsuji2:
                 ' depending on the menu and XJikumei.
                 If CyveVan.maincad.任意軸名ToolStripMenuItem.Checked = True Then
                     If Val(Mid((SetugoKekka1(suji + 1, 1)), 2)) > 0 Then
+                        Tatamiritu = ""
                         For XCnt = 1 To SinCount
                             If SinData(XCnt, 0) = 1 And SinData(XCnt, 9) = Val(Mid((SetugoKekka1(suji + 1, 1)), 2)) Then
                                 Tatamiritu = SinData(XCnt, 18)
@@ -372,6 +380,7 @@ nextsuji2:
             PointY = PointY + 10
             If CyveVan.maincad.任意軸名ToolStripMenuItem.Checked = True Then
                 If Val(Mid((SetugoKekka1(1, dan + 1)), 2)) > 0 Then
+                    Tatamiritu = ""
                     For YCnt = 1 To SinCount
                         If SinData(YCnt, 0) = 2 And SinData(YCnt, 9) = Val(Mid((SetugoKekka1(1, dan + 1)), 2)) Then
                             Tatamiritu = SinData(YCnt, 18)
@@ -425,12 +434,14 @@ nextsuji2:
                     ' A leading "@" marks an entered correction, drawn bold blue to match the
                     ' legend.
                     If Mid((Tatamiritu), 1, 1) = "@" Then
+                        Font1.Dispose()
                         Font1 = New Font("ＭＳ Ｐゴシック", 9, FontStyle.Bold)
                         size1 = g.MeasureString(Tatamiritu, Font1, 1000, SF)
                         x = (10 + ((suji + 1) * 40)) - Int((size1.Width + 40) / 2)
                         y = PointY - Int(size1.Height / 2)
                         g.DrawString(Tatamiritu, Font1, Brushes.Blue, x, y)
                     Else
+                        Font1.Dispose()
                         Font1 = New Font("ＭＳ Ｐゴシック", 9, FontStyle.Regular)
                         size1 = g.MeasureString(Tatamiritu, Font1, 1000, SF)
                         x = (10 + ((suji + 1) * 40)) - Int((size1.Width + 40) / 2)
@@ -440,6 +451,7 @@ nextsuji2:
                 Next suji
             End If
 
+            Font1.Dispose()
             Font1 = New Font("ＭＳ Ｐゴシック", 9, FontStyle.Regular)
             PointY = PointY + 14
 
@@ -541,6 +553,10 @@ nextsuji2:
         For suji = 1 To 10
             g.DrawLine(Pens.Black, 10 + (suji * 40), RenzokuChk, 10 + (suji * 40), PointY)
         Next suji
+
+        Pen1.Dispose()
+        Font1.Dispose()
+        g.Dispose()
 
     End Sub
 #End Region
