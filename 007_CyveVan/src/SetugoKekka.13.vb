@@ -37,7 +37,9 @@ Partial Public Class SetugoKekka
         ' clipped, not scaled.
         pic1 = New System.Drawing.Bitmap(PictureBox1.Width, PictureBox1.Height)
         'ImageオブジェクトのGraphicsオブジェクトを作成する
+        Dim oldImg As System.Drawing.Image = PictureBox1.Image
         PictureBox1.Image = pic1
+        If oldImg IsNot Nothing Then oldImg.Dispose()
         gr1 = System.Drawing.Graphics.FromImage(PictureBox1.Image)
 
         'ピクチャーボックスの描画先
@@ -47,6 +49,7 @@ Partial Public Class SetugoKekka
         ' blocks, so only the header rows are drawn.
         If KaiHyoji = 0 Then Tuika = "１階"
         If KaiHyoji = 1 Then Tuika = "２階"
+        MojiFont.Dispose()
         MojiFont = New System.Drawing.Font("ＭＳ ゴシック", 14, FontStyle.Bold)
         size1 = gr1.MeasureString(Tuika, MojiFont, 1000, s_center)
         xST = 44
@@ -55,6 +58,7 @@ Partial Public Class SetugoKekka
         yST = 20 - Int(size1.Height / 2)
         gr1.DrawString(Tuika, MojiFont, System.Drawing.Brushes.Red, xST, yST)
 
+        MojiFont.Dispose()
         MojiFont = New System.Drawing.Font("ＭＳ ゴシック", 9, FontStyle.Regular)
         ' KCYY keeps the table's top edge so the vertical rules can be drawn down to the final
         ' bottom edge at the end.
@@ -180,6 +184,7 @@ Partial Public Class SetugoKekka
                         ' use the X grid settings.
                         If maincad.任意軸名ToolStripMenuItem.Checked Then
                             If Val(TairyokuKabeSen1X(j, 0)) > 0 Then
+                                Tuika = ""
                                 For MM = 1 To SinCount
                                     ' This matches records of type 2 whose number in column 9
                                     ' equals the line's number. Column 18 supplies the label, and
@@ -349,6 +354,7 @@ Partial Public Class SetugoKekka
                     If TairyokuKabeSen1Y(j, 1) = ((Val(ListBox1.Items(i).ToString) - 500000) / 10) Then
                         If maincad.任意軸名ToolStripMenuItem.Checked Then
                             If Val(TairyokuKabeSen1Y(j, 0)) > 0 Then
+                                Tuika = ""
                                 For MM = 1 To SinCount
                                     ' Y-direction lines are matched against SinData records of
                                     ' type 1.
@@ -496,6 +502,7 @@ Partial Public Class SetugoKekka
                     If TairyokuKabeSen2X(j, 1) = ((Val(ListBox1.Items(i).ToString) - 500000) / 10) Then
                         If maincad.任意軸名ToolStripMenuItem.Checked Then
                             If Val(TairyokuKabeSen2X(j, 0)) > 0 Then
+                                Tuika = ""
                                 For MM = 1 To SinCount
                                     If SinData(MM, 0) = 2 And SinData(MM, 9) = Val(TairyokuKabeSen2X(j, 0)) Then
                                         Tuika = SinData(MM, 18)
@@ -630,6 +637,7 @@ Partial Public Class SetugoKekka
                     If TairyokuKabeSen2Y(j, 1) = ((Val(ListBox1.Items(i).ToString) - 500000) / 10) Then
                         If maincad.任意軸名ToolStripMenuItem.Checked Then
                             If Val(TairyokuKabeSen2Y(j, 0)) > 0 Then
+                                Tuika = ""
                                 For MM = 1 To SinCount
                                     If SinData(MM, 0) = 1 And SinData(MM, 9) = Val(TairyokuKabeSen2Y(j, 0)) Then
                                         Tuika = SinData(MM, 18)
@@ -752,5 +760,8 @@ Partial Public Class SetugoKekka
             Next
         End If
 
+        gr1.Dispose()
+        MojiFont.Dispose()
+        s_center.Dispose()
     End Sub
 End Class
