@@ -38,8 +38,10 @@ Partial Public Class SetugoKekka
         ' under 10 px in either dimension gets no new image.
         If PictureBox1.Width < 10 Then Exit Sub
         If PictureBox1.Height < 10 Then Exit Sub
+        Dim oldImage As Image = PictureBox1.Image
         myBitmap = New Bitmap(PictureBox1.Width, PictureBox1.Height)
         PictureBox1.Image = myBitmap
+        If oldImage IsNot Nothing Then oldImage.Dispose()
 
         g = Graphics.FromImage(PictureBox1.Image)
 
@@ -52,6 +54,7 @@ Partial Public Class SetugoKekka
         If KaiHyoji = 1 Then    '２階
             myString = "２階"
         End If
+        myFont.Dispose()
         myFont = New Font("ＭＳ ゴシック", 14, FontStyle.Bold)
         myMeasure = g.MeasureString(myString, myFont, 1000, myStringFormat)
         Jkm_x5 = 44
@@ -61,6 +64,7 @@ Partial Public Class SetugoKekka
         g.DrawString(myString, myFont, Brushes.Red, Jkm_x5, Jkm_y5)
 
 
+        myFont.Dispose()
         myFont = New Font("ＭＳ ゴシック", 9, FontStyle.Regular)
 
         ' Header layout: a rule at 40, four header text rows centred at 54, 68, 82 and 96, and the
@@ -845,6 +849,7 @@ Partial Public Class SetugoKekka
         End If
 
         '追加説明
+        myFont.Dispose()
         myFont = New Font("ＭＳ ゴシック", 8, FontStyle.Regular)
         ' The height of "＊" in the 8-pt font is used to centre both note lines, at 10 and 20 px
         ' below the table.
@@ -865,6 +870,7 @@ Partial Public Class SetugoKekka
             g.DrawString(myString, myFont, Brushes.Black, Jkm_x5, Jkm_y5)
         End If
         ' The list returns to the 9-pt table font after the 8-pt notes.
+        myFont.Dispose()
         myFont = New Font("ＭＳ ゴシック", 9, FontStyle.Regular)
 
         '火打による許容床倍率(5)×火打による負担面積×(7)
@@ -1192,6 +1198,8 @@ Partial Public Class SetugoKekka
             g.DrawLine(Pens.Black, 620, y0, 620, y)
         End If
 
+        myFont.Dispose()
+        g.Dispose()
 
     End Sub
 
