@@ -40,6 +40,7 @@ Partial Public Class SetugoKekka
             Drawing.Text.TextRenderingHint.AntiAliasGridFit
 
         '使用するフォントのオブジェクトを作成する
+        font8.Dispose()
         font8 = New Font("ＭＳ ゴシック",
                                 9, FontStyle.Regular)
 
@@ -238,6 +239,7 @@ Partial Public Class SetugoKekka
         g.DrawLine(Pens.Black, 10, Y, 10 + LineWidth, Y)
 
         '通し柱と胴差の条件
+        font8.Dispose()
         font8 = New Font(InsatuFont,
                                      9, FontStyle.Regular)
 
@@ -363,5 +365,7 @@ Partial Public Class SetugoKekka
         g.DrawLine(Pens.Black, 375, dY, 375, Y)
         ' This literal matches 10 + LineWidth only while LineWidth is 660.
         g.DrawLine(Pens.Black, 670, dY, 670, Y)
+        font8.Dispose()
+        g.Dispose()
     End Sub
 End Class
