@@ -35,12 +35,12 @@ Partial Public Class SetugoKekka
 
         MoJisizeDai = ""
 
-        ' Clears only the floor flags, columns 0 to 2. Column 3, the circled label, is not reset
-        ' here.
+        ' Clears the floor flags, columns 0 to 2, and the circled label in column 3.
         For i = 0 To 50
             For l = 0 To 2
                 KabeSiyoDBichi(i, l) = 0
             Next
+            KabeSiyoDBichi(i, 3) = ""
         Next
 
         KabeSiyoCount = 0
@@ -255,10 +255,10 @@ SkipKaiFlag:
             End If
         Next
 
-        ' The bitmap is fixed at 615 by 2000. Anything drawn below y = 2000 falls outside it, even
-        ' though the box height is reset at the end.
+        ' The bitmap is 615 wide and tall enough for every type row (47 each), the headers and
+        ' frames (80) and the special table (1020). The box height is reset at the end.
         PictureBox1.Width = 615
-        PictureBox1.Height = 2000
+        PictureBox1.Height = 80 + 47 * KabeSiyoCount + 1020
         If PictureBox1.Width < 10 Then
             Exit Sub
         End If
@@ -266,12 +266,15 @@ SkipKaiFlag:
             Exit Sub
         End If
         Bmp = New System.Drawing.Bitmap(PictureBox1.Width, PictureBox1.Height)
+        Dim OldImage As System.Drawing.Image = PictureBox1.Image
         PictureBox1.Image = Bmp
+        If OldImage IsNot Nothing Then OldImage.Dispose()
         gra = System.Drawing.Graphics.FromImage(PictureBox1.Image)
         gra.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAliasGridFit
 
         YY = 20   ' 2行目のテキストの座標
         StrPrint = "耐 力 壁 仕 様 一 覧"
+        myFont.Dispose()
         myFont = New Font("ＭＳ ゴシック", 12, FontStyle.Bold)
         MojiW = gra.MeasureString(StrPrint, myFont, 1000, sf)
         ' Centres text on x = 305. For example, a width of 150 gives XX = 305 - 75 = 230. The
@@ -287,6 +290,7 @@ SkipKaiFlag:
         YY = YY + 10    '次行
 
         StrPrint = "壁倍率"
+        myFont.Dispose()
         myFont = New Font("ＭＳ ゴシック", 9, FontStyle.Regular)
         MojiW = gra.MeasureString(StrPrint, myFont, 1000, sf)
         XX = 60 - Int((MojiW.Width) / 2)   ' 2行目のテキストの座標
@@ -442,6 +446,7 @@ Neosu:
         If TokuhenYosoPrintChk = False Then GoTo SkipIchiran '特殊な壁仕様がないとき一覧を省略
         YY = YY + 20
         StrPrint = "特 殊 壁 仕 様 一 覧"
+        myFont.Dispose()
         myFont = New Font("ＭＳ ゴシック", 12, FontStyle.Bold)
         MojiW = gra.MeasureString(StrPrint, myFont, 1000, sf)
         XX = 305 - Int((MojiW.Width) / 2)   ' 2行目のテキストの座標
@@ -454,6 +459,7 @@ Neosu:
         YY = YY + 10    '次行壁倍率の見出し座標
 
         StrPrint = "名称"
+        myFont.Dispose()
         myFont = New Font("ＭＳ ゴシック", 9, FontStyle.Regular)
         MojiW = gra.MeasureString(StrPrint, myFont, 1000, sf)
         XX = 35 - (MojiW.Width) / 2                             ' 2行目のテキストの座標
@@ -661,6 +667,9 @@ SkipIchiran:
         ' The final height follows the drawn content plus a 20 px margin, and it overrides the
         ' earlier height changes.
         PictureBox1.Height = YY + 20 '描画枠の下部に余裕
+        gra.Dispose()
+        myFont.Dispose()
+        sf.Dispose()
 
     End Sub
 

@@ -164,6 +164,20 @@ Public Class SetugoKeisanTests
         z.Close()
     End Sub
 
+    ' 耐力壁仕様一覧：倍率1.0 の筋かい 4 は ②。表に無い組合せ (3) に変えて開き直すと丸数字は付かない
+    <Fact>
+    Public Sub WallTypeList_DropsTheCircledLabelOfATypeNotInTheTable()
+        LineCount = 0
+        Wall(0, 1820, 1, 1, 4)
+        Dialogs.CallRoutine(Main, "耐力壁仕様一覧ToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+        Assert.Equal("②", CStr(KabeSiyoDBichi(1, 3)))
+        CyveVan.My.MyProject.Forms.SetugoKekka.Close()
+        CadData(1, 10) = 3
+        Dialogs.CallRoutine(Main, "耐力壁仕様一覧ToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+        Assert.Equal("", CStr(KabeSiyoDBichi(1, 3)))
+        CyveVan.My.MyProject.Forms.SetugoKekka.Close()
+    End Sub
+
     Private Sub Line(ByVal syurui As Integer, ByVal x1 As Double, ByVal y1 As Double, ByVal x2 As Double, ByVal y2 As Double)
         LineCount += 1
         For j = 0 To 15
