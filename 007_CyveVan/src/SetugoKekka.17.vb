@@ -129,7 +129,9 @@ Partial Public Class SetugoKekka
 
         ' The bitmap is assigned before the Graphics object is taken from it, so every draw call
         ' below lands on the image the control shows.
+        Dim oldImg As Image = PictureBox1.Image
         PictureBox1.Image = bmp
+        If oldImg IsNot Nothing Then oldImg.Dispose()
 
         g = Graphics.FromImage(PictureBox1.Image)
         g.TextRenderingHint = System.Drawing.Text.TextRenderingHint.AntiAliasGridFit '滑らかな描画
@@ -141,6 +143,7 @@ Partial Public Class SetugoKekka
 
 
         str1 = "入 力 内 容 一 覧"
+        F.Dispose()
         F = New Font("ＭＳ ゴシック", 12, System.Drawing.FontStyle.Bold)
         strSize = g.MeasureString(str1, F, 1000, sf)
         ' The title is centred on x = 277, the middle of the 554-pixel width. Example: text 100
@@ -160,6 +163,7 @@ Partial Public Class SetugoKekka
         p1 = p1 + 14
         '-------------------------------------------------------------
         str1 = "一　般　壁　量　計　算"
+        F.Dispose()
         F = New Font("ＭＳ ゴシック", 9, System.Drawing.FontStyle.Regular)
         strSize = g.MeasureString(str1, F, 1000, sf)
         StartX = 277 - Int(strSize.Width / 2)
@@ -650,6 +654,8 @@ Partial Public Class SetugoKekka
         ' Only the control height changes, to the last drawn line plus a 20-pixel margin. The
         ' bitmap itself stays 2660 pixels tall.
         PictureBox1.Height = p1 + 20
+        g.Dispose()
+        F.Dispose()
     End Sub
 
 End Class
