@@ -20,6 +20,7 @@ Partial Public Class SetugoKekka
             ' states only the state goes into column 0, and the last normal bounds stay as they
             ' were.
             If Me.WindowState = FormWindowState.Normal Then
+                SetugoKekkaGamen(0, 0) = Me.WindowState
                 SetugoKekkaGamen(0, 1) = Me.Width
                 SetugoKekkaGamen(0, 2) = Me.Height
                 SetugoKekkaGamen(0, 3) = Me.Left
@@ -30,6 +31,7 @@ Partial Public Class SetugoKekka
 
         ElseIf KekkaFormChk = 1 Then
             If Me.WindowState = FormWindowState.Normal Then
+                SetugoKekkaGamen(1, 0) = Me.WindowState
                 SetugoKekkaGamen(1, 1) = Me.Width
                 SetugoKekkaGamen(1, 2) = Me.Height
                 SetugoKekkaGamen(1, 3) = Me.Left
