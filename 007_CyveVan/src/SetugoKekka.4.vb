@@ -72,6 +72,7 @@ Partial Public Class SetugoKekka
                     ' bearing wall lines first, so a disabled button is never left checked.
                     ' HiutiUMU is indexed by floor number (1 or 2), not by the tag (0 or 1).
                     If Radio火打梁.Checked = True And HiutiUMU(1) = 0 Then
+                        Button計算.Enabled = False
                         Radio耐力壁線.Checked = True
                         Radio耐力壁線.FlatStyle = FlatStyle.Popup
                         Radio火打梁.Checked = False
@@ -107,6 +108,7 @@ Partial Public Class SetugoKekka
                     End If
 
                     If Radio火打梁.Checked = True And HiutiUMU(2) = 0 Then
+                        Button計算.Enabled = False
                         Radio耐力壁線.Checked = True
                         Radio耐力壁線.FlatStyle = FlatStyle.Popup
                         Radio火打梁.Checked = False
