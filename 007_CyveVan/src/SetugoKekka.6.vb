@@ -261,7 +261,7 @@ progres2:
 
                         End If
                     Else
-                        If Val(SetugoKekka1(mSagyo1, Hyoloop + 2)) = 0 Or Val(SetugoKekka1(mSagyo1, Hyoloop + 2)) < Val(KenkokuSetugo1(i + 1, 11)) Then
+                        If Val(SetugoKekka1(mSagyo1, Hyoloop + 2)) = 0 Or Val(SetugoKekka1(mSagyo1, Hyoloop + 2)) < Val(KenkokuSetugo1(i + 1, 23)) Then
                             SetugoKekka1(mSagyo1, Hyoloop + 2) = KenkokuSetugo1(i + 1, 23)
                             If Val(SetugoKekka1(mSagyo1, Hyoloop + 2)) < Val(NchiNyuroku1(mSagyo1 - 1, Hyoloop + 1)) And Val(NchiNyuroku1(mSagyo1 - 1, Hyoloop + 1)) > 0 Then
                                 Hyo3Kekka1(mSagyo1, Hyoloop + 2) = "@" & KanaNyuroku1(mSagyo1 - 1, Hyoloop + 1)
