@@ -88,7 +88,7 @@ Partial Public Class SetugoKekka
                                 End If
                             Else '図面読み取り用の場合
                                 If Val(SetugoKekka1(Ron + 2, Retu + 2)) = 0 Or _
-                                Val(SetugoKekka1(Ron + 2, Retu + 2)) < Val(KenkokuSetugo1(SKenkokuCount, 11)) Then
+                                Val(SetugoKekka1(Ron + 2, Retu + 2)) < Val(KenkokuSetugo1(SKenkokuCount, 23)) Then
                                     ' Drawing-read entries store field 23 and label from field 26.
                                     SetugoKekka1(Ron + 2, Retu + 2) = KenkokuSetugo1(SKenkokuCount, 23)
                                     If Val(SetugoKekka1(Ron + 2, Retu + 2)) < Val(NchiNyuroku1(Ron + 1, Retu + 1)) And Val(NchiNyuroku1(Ron + 1, Retu + 1)) > 0 Then
