@@ -21,10 +21,10 @@ Partial Public Class SetugoKekka
 
 
                 For KenCnt = 0 To ListBox1.Items.Count - 1
-                    ' This jump leaves every loop at once, not just the list loop. From the 51st
-                    ' list entry on, nothing is checked, and axis rows after the current i are
-                    ' skipped as well. Rows 1 to 50 are the most this method fills.
-                    If KenCnt = 50 Then GoTo SetugoX30
+                    ' This exit leaves only the list loop. From the 51st list entry on, nothing
+                    ' is checked for this axis row, but axis rows after the current i are still
+                    ' processed. Rows 1 to 50 are the most this method fills.
+                    If KenCnt = 50 Then Exit For
 
                     For j = 1 To LineCount
 
@@ -412,8 +412,7 @@ SetugoX21:
 
         '一項程度しか記録できない位置の選択バグのため
 SetugoX30:
-        ' Runs both after the loops finish and after the 50-entry jump, so the count is set on
-        ' either exit.
+        ' Runs after the loops finish, so the count is set on exit.
         KenkokuSetugoCount = SetugoTenX
 
 
