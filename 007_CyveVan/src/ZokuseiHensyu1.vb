@@ -505,11 +505,11 @@ Public Class zokuseihensyu1
                         ' A diagonal axis is kept only if its NanameSinData type matches the line
                         ' direction: type 4 for X lines, type 3 for Y lines. Anything else stores
                         ' 0. The message appears only for numbers above 0, so a blank box clears
-                        ' the slot silently. The typed number is used directly as the
-                        ' NanameSinData row index.
-                        If SinData(WWorkLine, 0) = 1 And NanameSinData(Val(Text斜め軸番号１.Text), 0) = 4 Then        'Ｘ方向 かつ 斜め軸 は、平面斜め軸
+                        ' the slot silently. The typed number is the NanameSinData row index, and
+                        ' a number outside the table counts as a direction mismatch.
+                        If SinData(WWorkLine, 0) = 1 And NanameSinSyubetu(Val(Text斜め軸番号１.Text), 4) Then        'Ｘ方向 かつ 斜め軸 は、平面斜め軸
                             SinData(WWorkLine, 20) = Val(Text斜め軸番号１.Text)
-                        ElseIf SinData(WWorkLine, 0) = 2 And NanameSinData(Val(Text斜め軸番号１.Text), 0) = 3 Then  'Ｙ方向 かつ 斜め軸 は、立面斜め軸
+                        ElseIf SinData(WWorkLine, 0) = 2 And NanameSinSyubetu(Val(Text斜め軸番号１.Text), 3) Then  'Ｙ方向 かつ 斜め軸 は、立面斜め軸
                             SinData(WWorkLine, 20) = Val(Text斜め軸番号１.Text)
                         Else
                             If Val(Text斜め軸番号１.Text) > 0 Then
@@ -518,9 +518,9 @@ Public Class zokuseihensyu1
                             SinData(WWorkLine, 20) = 0
                         End If
 
-                        If SinData(WWorkLine, 0) = 1 And NanameSinData(Val(Text斜め軸番号２.Text), 0) = 4 Then       'Ｘ方向 かつ 斜め軸 は、平面斜め軸
+                        If SinData(WWorkLine, 0) = 1 And NanameSinSyubetu(Val(Text斜め軸番号２.Text), 4) Then       'Ｘ方向 かつ 斜め軸 は、平面斜め軸
                             SinData(WWorkLine, 21) = Val(Text斜め軸番号２.Text)
-                        ElseIf SinData(WWorkLine, 0) = 2 And NanameSinData(Val(Text斜め軸番号２.Text), 0) = 3 Then  'Ｙ方向 かつ 斜め軸 は、立面斜め軸
+                        ElseIf SinData(WWorkLine, 0) = 2 And NanameSinSyubetu(Val(Text斜め軸番号２.Text), 3) Then  'Ｙ方向 かつ 斜め軸 は、立面斜め軸
                             SinData(WWorkLine, 21) = Val(Text斜め軸番号２.Text)
                         Else
                             If Val(Text斜め軸番号２.Text) > 0 Then
@@ -564,9 +564,9 @@ Public Class zokuseihensyu1
                     End If
 
                     If GaisyuSinChk = True Then
-                        If SinData(WWorkLine, 0) = 1 And NanameSinData(Val(Text斜め軸番号１.Text), 0) = 4 Then        'Ｘ方向 かつ 斜め軸 は、平面斜め軸
+                        If SinData(WWorkLine, 0) = 1 And NanameSinSyubetu(Val(Text斜め軸番号１.Text), 4) Then        'Ｘ方向 かつ 斜め軸 は、平面斜め軸
                             SinData(WWorkLine, 22) = Val(Text斜め軸番号１.Text)
-                        ElseIf SinData(WWorkLine, 0) = 2 And NanameSinData(Val(Text斜め軸番号１.Text), 0) = 3 Then  'Ｙ方向 かつ 斜め軸 は、立面斜め軸
+                        ElseIf SinData(WWorkLine, 0) = 2 And NanameSinSyubetu(Val(Text斜め軸番号１.Text), 3) Then  'Ｙ方向 かつ 斜め軸 は、立面斜め軸
                             SinData(WWorkLine, 22) = Val(Text斜め軸番号１.Text)
                         Else
                             If Val(Text斜め軸番号１.Text) > 0 Then
@@ -575,9 +575,9 @@ Public Class zokuseihensyu1
                             SinData(WWorkLine, 22) = 0
                         End If
 
-                        If SinData(WWorkLine, 0) = 1 And NanameSinData(Val(Text斜め軸番号２.Text), 0) = 4 Then       'Ｘ方向 かつ 斜め軸 は、平面斜め軸
+                        If SinData(WWorkLine, 0) = 1 And NanameSinSyubetu(Val(Text斜め軸番号２.Text), 4) Then       'Ｘ方向 かつ 斜め軸 は、平面斜め軸
                             SinData(WWorkLine, 23) = Val(Text斜め軸番号２.Text)
-                        ElseIf SinData(WWorkLine, 0) = 2 And NanameSinData(Val(Text斜め軸番号２.Text), 0) = 3 Then  'Ｙ方向 かつ 斜め軸 は、立面斜め軸
+                        ElseIf SinData(WWorkLine, 0) = 2 And NanameSinSyubetu(Val(Text斜め軸番号２.Text), 3) Then  'Ｙ方向 かつ 斜め軸 は、立面斜め軸
                             SinData(WWorkLine, 23) = Val(Text斜め軸番号２.Text)
                         Else
                             If Val(Text斜め軸番号２.Text) > 0 Then
@@ -734,5 +734,13 @@ Public Class zokuseihensyu1
         Text火打計算2.Text = ""
         Text火打計算3.Text = ""
     End Sub
+
+    '斜め軸番号が表内にあり、種別が一致するか
+    Private Function NanameSinSyubetu(ByVal No As Double, ByVal Syu As Integer) As Boolean
+        If Round(No) < 0 Or Round(No) > UBound(NanameSinData, 1) Then
+            Return False
+        End If
+        Return NanameSinData(Round(No), 0) = Syu
+    End Function
 
 End Class
