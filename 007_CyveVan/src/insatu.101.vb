@@ -51,6 +51,7 @@ Partial Public Class insatu
             W = DATEprint & "  /壁Check５ " & VERSION & "/"
         End If
         psize = 8
+        pfont.Dispose()
         pfont = New Font(InsatuFont, psize, FontStyle.Regular)
         PL = PLeft
         If HeimenBairitu = 1.4 Then
@@ -385,6 +386,7 @@ Partial Public Class insatu
                 If PTypeChk = 3780268 Or PTypeChk = 1681963370 Or ((PTypeChk = 2789100 Or PTypeChk = 2789200 Or PTypeChk = 1986250000 Or PTypeChk = 1986350000) And (TaiSinTokyu = 1 And TaiHuTokyu = 1)) Then
                 Else
                     psize = 72
+                    pfont.Dispose()
                     pfont = New Font("ＭＳ ゴシック", psize, FontStyle.Bold)
 
                     W = "体験版"
@@ -423,6 +425,7 @@ Partial Public Class insatu
                 End If
             Else
                 psize = 72
+                pfont.Dispose()
                 pfont = New Font("ＭＳ ゴシック", psize, FontStyle.Bold)
 
                 W = "体験版　　　体験版"
@@ -599,6 +602,7 @@ Partial Public Class insatu
             If PTypeChk = 3780268 Or PTypeChk = 1681963370 Or ((PTypeChk = 2789100 Or PTypeChk = 2789200 Or PTypeChk = 1986250000 Or PTypeChk = 1986350000) And (TaiSinTokyu = 1 And TaiHuTokyu = 1)) Then
             Else
                 psize = 72
+                pfont.Dispose()
                 pfont = New Font("ＭＳ ゴシック", psize, FontStyle.Bold)
 
                 W = "体験版"
@@ -637,6 +641,7 @@ Partial Public Class insatu
             End If
         Else
             psize = 72
+            pfont.Dispose()
             pfont = New Font("ＭＳ ゴシック", psize, FontStyle.Bold)
 
             W = "体験版"
@@ -675,6 +680,7 @@ Partial Public Class insatu
         End If
 
         psize = 10.5
+        pfont.Dispose()
         pfont = New Font(InsatuFont, psize, FontStyle.Regular)
         If Checkページ印刷.Checked = True Then
             If INSATUNO = 31 And Check平面図.Checked = True And PageKiroku(1) > 0 And PageKiroku(1) > PrintMaisu Then
@@ -731,5 +737,8 @@ Partial Public Class insatu
             End If
         End If
 
+        pfont.Dispose()
+        blackBrush.Dispose()
+        f.Dispose()
     End Sub
 End Class
