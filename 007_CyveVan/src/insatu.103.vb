@@ -73,6 +73,7 @@ Partial Public Class insatu
 
 
         FontS = 8
+        kaimei.Dispose()
         kaimei = New Font(InsatuFont, FontS, FontStyle.Regular)
         FontP1 = PLeft
         ' When HeimenBairitu = 1.4 every header line sits 5 mm lower. Lines are 3 mm apart: PTop
@@ -426,6 +427,7 @@ END_PTYPECHK6:
                     ' 90, 140, 190 and 240. With PTop = 10 the centre lines fall at 50, 100, 150,
                     ' 200 and 250 mm.
                     FontS = 72
+                    kaimei.Dispose()
                     kaimei = New Font("ＭＳ ゴシック", FontS, FontStyle.Bold)
                     W = "体験版"
                     ' The 5000 layout width keeps the 72-point text on one line, so Width and
@@ -474,6 +476,7 @@ END_PTYPECHK6:
                 ' In the 1.4 layout the unaccepted page gets a two-word line centred on x = 205 mm
                 ' instead of 105.
                 FontS = 72
+                kaimei.Dispose()
                 kaimei = New Font("ＭＳ ゴシック", FontS, FontStyle.Bold)
                 W = "体験版　　　体験版"
                 myPointSize = g.MeasureString(W, kaimei, 5000, sf)
@@ -653,6 +656,7 @@ END_PTYPECHK9:
                 Else
 
                     FontS = 72
+                    kaimei.Dispose()
                     kaimei = New Font("ＭＳ ゴシック", FontS, FontStyle.Bold)
                     W = "体験版"
                     myPointSize = g.MeasureString(W, kaimei, 5000, sf)
@@ -694,6 +698,7 @@ END_PTYPECHK9:
                 End If
             Else
                 FontS = 72
+                kaimei.Dispose()
                 kaimei = New Font("ＭＳ ゴシック", FontS, FontStyle.Bold)
                 W = "体験版"
                 myPointSize = g.MeasureString(W, kaimei, 5000, sf)
@@ -736,6 +741,7 @@ END_PTYPECHK9:
         End If
 
         FontS = 10.5
+        kaimei.Dispose()
         kaimei = New Font(InsatuFont, FontS, FontStyle.Regular)
 
         If Checkページ印刷.Checked Then
@@ -767,6 +773,9 @@ END_PTYPECHK9:
             End If
 
         Else
+            kaimei.Dispose()
+            myPen.Dispose()
+            mySb.Dispose()
             Exit Sub
         End If
 
@@ -799,6 +808,9 @@ END_PTYPECHK9:
             FontP2 = PTop - 10
             g.DrawString(W, kaimei, System.Drawing.Brushes.Black, FontP1, FontP2)
         End If
+        kaimei.Dispose()
+        myPen.Dispose()
+        mySb.Dispose()
         Exit Sub
     End Sub
 #End Region
