@@ -155,6 +155,7 @@ _220:
         End If
         PrinterEndChk = False
         FSize = 12
+        fc.Dispose()
         fc = New Font(InsatuFont, FSize, FontStyle.Regular)
         ' The title is centred across the 165-unit table width.
         W = "接 合 部 一 覧 表"
@@ -163,6 +164,7 @@ _220:
         ph = PTop + 2                                               '文字のtop位置
         g.DrawString(W, fc, Brushes.Black, pw, ph)                  '文字書込み
         FSize = 9
+        fc.Dispose()
         fc = New Font(InsatuFont, FSize, FontStyle.Regular)
         InjiTop = PTop + 6
 NEXTPrint:
@@ -340,6 +342,7 @@ _1000:
         pn.Width = 0.1
         ' The cell font scales with the table. At HyoBairitu 0.6875 it is about 6.2 pt.
         FSize = 9 * HyoBairitu
+        fc.Dispose()
         fc = New Font(InsatuFont, FSize, FontStyle.Regular)
         ' Grey fills come before the frames and crosses so those stay visible on top. The x
         ' position is PLeft plus one 15-unit step per column from the first column of this pass.
@@ -743,7 +746,7 @@ _11000:
                 W = "???"
             End If
             SIZE = g.MeasureString(W, fc, 3000, Strs)                                           '文字の大きさを求める
-            pw = (PLeft + ((I1 - PrintSetugoKaisi + 1) * 15 * YokoBairitu)) - ((SIZE.Width + (15 * YokoBairitu)) / 2)           '文字の左始点位置
+            pw = (PLeft + ((I1 + 1) * 15 * YokoBairitu)) - ((SIZE.Width + (15 * YokoBairitu)) / 2)           '文字の左始点位置
             ph = InjiTop - (SIZE.Height / 2)                                                                            '文字のtop位置
             g.DrawString(W, fc, Brushes.Black, pw, ph)                                                                  '文字書込み
         Next I1
@@ -758,7 +761,7 @@ _11000:
             For I1 = 0 To 10
                 W = KanaITIRAN(1, I1)
                 SIZE = g.MeasureString(W, fc, 3000, Strs)                                           '文字の大きさを求める
-                pw = (PLeft + ((I1 - PrintSetugoKaisi + 1) * 15 * YokoBairitu)) - ((SIZE.Width + (15 * YokoBairitu)) / 2)           '文字の左始点位置
+                pw = (PLeft + ((I1 + 1) * 15 * YokoBairitu)) - ((SIZE.Width + (15 * YokoBairitu)) / 2)           '文字の左始点位置
                 ph = InjiTop - (SIZE.Height / 2)                                                                            '文字のtop位置
                 g.DrawString(W, fc, Brushes.Black, pw, ph)                                                                  '文字書込み
             Next I1
@@ -766,7 +769,7 @@ _11000:
             For I1 = 0 To 10
                 W = KanaITIRAN(2, I1)
                 SIZE = g.MeasureString(W, fc, 3000, Strs)                                           '文字の大きさを求める
-                pw = (PLeft + ((I1 - PrintSetugoKaisi + 1) * 15 * YokoBairitu)) - ((SIZE.Width + (15 * YokoBairitu)) / 2)           '文字の左始点位置
+                pw = (PLeft + ((I1 + 1) * 15 * YokoBairitu)) - ((SIZE.Width + (15 * YokoBairitu)) / 2)           '文字の左始点位置
                 ph = InjiTop - (SIZE.Height / 2)                                                                            '文字のtop位置
                 g.DrawString(W, fc, Brushes.Black, pw, ph)                                                                  '文字書込み
             Next I1
@@ -842,10 +845,11 @@ _20000:
             End If
             Me.Close()                 'PASSWARDエラーで終了
         End If
-        Exit Sub
+        GoTo _30000
 ' The error text is 72 pt bold silver, centred on x = 105 and 140 units below PTop.
 _1100:
         FSize = 72                                                                                      'フォントサイズの指定
+        fc.Dispose()
         fc = New Font("ＭＳ ゴシック", FSize, FontStyle.Bold)
         W = "Print Error"
         SIZE = g.MeasureString(W, fc, 5000, Strs)                                                       '文字の大きさを求める
@@ -853,5 +857,9 @@ _1100:
         ph = (PTop + 140) - (SIZE.Height / 2)                                                           '文字のtop位置
         g.DrawString(W, fc, Brushes.Silver, pw, ph)                                                     '文字書込み
 
+_30000:
+        fc.Dispose()
+        pn.Dispose()
+        bc.Dispose()
     End Sub
 End Class

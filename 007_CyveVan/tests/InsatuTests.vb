@@ -49,6 +49,16 @@ Public Class InsatuTests
         End Using
     End Function
 
+    ''' <summary>Draws one page routine in pixel units, where libgdiplus also puts the text where the routine means it, and counts the dark pixels in the area.</summary>
+    Private Function Ink(ByVal routine As String, ByVal area As Rectangle) As Integer
+        Using bmp As New Bitmap(300, 300), g = Graphics.FromImage(bmp)
+            g.Clear(Color.White)
+            g.PageUnit = GraphicsUnit.Pixel
+            Dialogs.CallRoutine(P, routine, g)
+            Return (From x In Enumerable.Range(area.Left, area.Width) From y In Enumerable.Range(area.Top, area.Height) Where bmp.GetPixel(x, y).GetBrightness() < 0.6).Count()
+        End Using
+    End Function
+
     <Fact>
     Public Sub PrintWindow_ListsPdf_CancelClosesWithoutPrinter_PreviewsWithPrintingBlocked()
         ' A floor on each of the two storeys, which the print menu asks for.
@@ -290,6 +300,23 @@ Public Class InsatuTests
         Kaidate = 1
         Dialogs.CallRoutine(Main, "SaveFileDXF")
         Assert.Contains("下階重心算定用", IO.File.ReadAllText(file))
+    End Sub
+
+    <Fact>
+    Public Sub JointTable_SecondHalfOfThirtyColumns_KeepsTheHardwareSummaryInItsCells()
+        Field("MMkai") = 1
+        HyoList1Count = 30
+        HyoList2Count = 1
+        KanaITIRAN(0, 0) = "A" : KanaITIRAN(1, 0) = 3
+        P.Check金物数量.Checked = False
+        ' The pass after the first half: columns 16 to 30, the summary of 11 cells below them.
+        Field("PrintSetugoChk") = 1
+        Ink("接合金物一覧表", New Rectangle(0, 0, 1, 1))
+        Dim top = CInt(Field("InjiWW3"))
+        Assert.Equal("表示なき柱の接合金物は、Aとする。", Field("W"))
+        ' Its first cell, 15 x 165 / 240 wide, holds the first symbol.
+        Field("PrintSetugoChk") = 1
+        Assert.True(Ink("接合金物一覧表", New Rectangle(PLeft + 1, top + 1, 8, 5)) > 5)
     End Sub
 
     <Fact>
