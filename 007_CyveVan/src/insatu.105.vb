@@ -116,6 +116,7 @@ Partial Public Class insatu
         End If
 
         insatu_size = 12
+        txFont.Dispose()
         txFont = New Drawing.Font(InsatuFont, insatu_size, FontStyle.Regular)
 
         If MMkai = 1 Then
@@ -137,6 +138,7 @@ Partial Public Class insatu
 
 
         insatu_size = 9
+        txFont.Dispose()
         txFont = New Drawing.Font(InsatuFont, insatu_size, FontStyle.Regular)
 
         ' InjiWW1 keeps the top of the outer frame and InjiWW2 the top of the centre divider. The
@@ -1092,7 +1094,7 @@ SKIP19B:
         px = PLeft + 22
         py = InjiTop - sz.Height / 2
         g.DrawString(W, txFont, Brushes.Black, px, py)
-        px = PLeft + 122
+        px = PLeft + 112
         py = InjiTop - sz.Height / 2
         g.DrawString(W, txFont, Brushes.Black, px, py)
 
@@ -1149,6 +1151,8 @@ SKIP30B:
             g.DrawString(W, txFont, Brushes.Black, px, py)
         End If
 SKIP31B:
+        myPen.Dispose()
+        txFont.Dispose()
 
         ' For PTypeChk other than 1, the check looks for helper executables in the startup folder.
         ' Only the first that exists, in the order Ck2, Ck3, Ck1, is checked. If it is running,
@@ -1205,12 +1209,15 @@ SKIP31B:
 ' uses a fixed font instead of InsatuFont.
 L12:
         insatu_size = 72
+        txFont.Dispose()
         txFont = New Drawing.Font("ＭＳ ゴシック", insatu_size, FontStyle.Bold)
         W = "Print Error"
         sz = g.MeasureString(W, txFont, 5000, sf)
         px = 105 - sz.Width / 2
         py = PTop + 140 - sz.Height / 2
         g.DrawString(W, txFont, Brushes.Silver, px, py)
+        txFont.Dispose()
+        myPen.Dispose()
 
     End Sub
 
