@@ -215,6 +215,7 @@ Partial Public Class insatu
             CPrint = Fix(CPrint / 1.4)
         End If
 
+        DP1.Dispose()
         If InsatuFont = "ＭＳ ゴシック" Then
             DP1 = New Font("ＭＳ Ｐゴシック", CPrint, FontStyle.Regular)
         Else
@@ -334,6 +335,8 @@ Partial Public Class insatu
                         Continue For
                     End If
 
+                    pen1.Dispose()
+                    sb1.Dispose()
                     pen1 = New Pen(System.Drawing.Brushes.Black)
                     sb1 = New SolidBrush(ColorTranslator.FromOle(RGB(208, 208, 208)))
 
@@ -364,6 +367,8 @@ Partial Public Class insatu
                         Continue For
                     End If
 
+                    pen1.Dispose()
+                    sb1.Dispose()
                     pen1 = New Pen(System.Drawing.Brushes.Black)
                     sb1 = New SolidBrush(ColorTranslator.FromOle(RGB(208, 208, 208)))
 
@@ -380,6 +385,11 @@ Partial Public Class insatu
             Next J
 
         Next I
+
+        pen1.Dispose()
+        sb1.Dispose()
+        DP1.Dispose()
+        sf.Dispose()
 
     End Sub
 
