@@ -46,6 +46,7 @@ Start1:
             W = DATEprint & "  /壁Check５ " & VERSION & "/"
         End If
         fsize = 8
+        fnt.Dispose()
         fnt = New Font(InsatuFont, fsize, FontStyle.Regular)
         If HeimenBairitu = 1.4 Then
             g.DrawString(W, fnt, Brushes.Black, PLeft, PTop - 5)
@@ -290,6 +291,7 @@ Start11:
                 If PTypeChk = 3780268 Or PTypeChk = 1681963370 Or ((PTypeChk = 2789100 Or PTypeChk = 2789200 Or PTypeChk = 1986250000 Or PTypeChk = 1986350000) And TaiSinTokyu = 1 And TaiHuTokyu = 1) Then
                 Else
                     fsize = 72  '2014-03-10
+                    fnt.Dispose()
                     fnt = New Font("ＭＳ ゴシック", fsize, FontStyle.Bold)
                     W = "体験版"
                     Dim r As SizeF = g.MeasureString(W, fnt, 5000, sf)
@@ -325,6 +327,7 @@ Start11:
                 End If
             Else
                 fsize = 72  '2014-03-10
+                fnt.Dispose()
                 fnt = New Font("ＭＳ ゴシック", fsize, FontStyle.Bold)
                 W = "体験版　　　体験版"
                 Dim r As SizeF = g.MeasureString(W, fnt, 5000, sf)
@@ -462,6 +465,7 @@ Start4:
             If PTypeChk = 3780268 Or PTypeChk = 1681963370 Or ((PTypeChk = 2789100 Or PTypeChk = 2789200 Or PTypeChk = 1986250000 Or PTypeChk = 1986350000) And TaiSinTokyu = 1 And TaiHuTokyu = 1) Then
             Else
                 fsize = 72  '2014-03-10
+                fnt.Dispose()
                 fnt = New Font("ＭＳ ゴシック", fsize, FontStyle.Bold)
                 W = "体験版"
                 Dim r As SizeF = g.MeasureString(W, fnt, 5000, sf)
@@ -499,6 +503,7 @@ Start4:
         '印刷ページ番号
 
         fsize = 10.5
+        fnt.Dispose()
         fnt = New Font(InsatuFont, fsize, FontStyle.Regular)
 
         If Checkページ印刷.Checked = True Then
@@ -556,6 +561,9 @@ BKfanc10:
                 g.DrawString(W, fnt, Brushes.Black, x, y)
             End If
         End If
+        fnt.Dispose()
+        pn.Dispose()
+        br.Dispose()
 
     End Sub
 
