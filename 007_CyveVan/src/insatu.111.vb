@@ -51,6 +51,7 @@ Partial Public Class insatu
             End If
 
             sngPoint = 8
+            fo.Dispose()
             fo = New Font(InsatuFont, sngPoint, FontStyle.Regular)
             If HeimenBairitu = 1.4 Then '@130520
                 .DrawString(W, fo, Brushes.Black, PLeft, PTop - 5)
@@ -363,6 +364,7 @@ Partial Public Class insatu
                 sngPoint = 72
                 ' A 72 pt bold watermark drawn in silver, five rows 50 mm apart from PTop + 40 to
                 ' PTop + 240, each centred on its row.
+                fo.Dispose()
                 fo = New Font("ＭＳ ゴシック", sngPoint, FontStyle.Bold)
                 W = "体験版"
                 ' The 5000 layout width keeps the 72 pt text on one line, so the measured size is
@@ -402,6 +404,7 @@ Partial Public Class insatu
                 PrintkakuninChk1 = 98
             Else
                 sngPoint = 72
+                fo.Dispose()
                 fo = New Font("ＭＳ ゴシック", sngPoint, FontStyle.Bold)
                 ' The wide layout prints the word twice per row, centred on x = 205 mm instead of
                 ' 105 mm.
@@ -552,6 +555,7 @@ Partial Public Class insatu
                 GoTo 999
             End If
             sngPoint = 72
+            fo.Dispose()
             fo = New Font("ＭＳ ゴシック", sngPoint, FontStyle.Bold)
             W = "体験版"
             strSize = g.MeasureString(W, fo, 5000, sf)
@@ -583,6 +587,7 @@ Partial Public Class insatu
             PrintkakuninChk1 = 98
         Else
             sngPoint = 72
+            fo.Dispose()
             fo = New Font("ＭＳ ゴシック", sngPoint, FontStyle.Bold)
             W = "体験版"
             strSize = g.MeasureString(W, fo, 5000, sf)
@@ -615,6 +620,7 @@ Partial Public Class insatu
         End If
 999:
         sngPoint = 10.5
+        fo.Dispose()
         fo = New Font(InsatuFont, sngPoint, FontStyle.Regular)
         ' With page printing off, the method ends here, so PrintMaisu is not advanced for this
         ' page.
@@ -673,9 +679,15 @@ Partial Public Class insatu
                 g.DrawString(W, fo, Brushes.Black, TxtPoint, rsf)
             End If
         Else
+            fo.Dispose()
+            p.Dispose()
+            b.Dispose()
             Exit Sub '移行処理
         End If
 
+        fo.Dispose()
+        p.Dispose()
+        b.Dispose()
         Exit Sub
 
 ' The ten PrintkakuninChk values and Siyoban5 are cleared here on every call, so they hold
