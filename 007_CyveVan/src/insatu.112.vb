@@ -180,6 +180,7 @@ Partial Public Class insatu
 #End Region
 
         myFontSize = 12
+        myFont.Dispose()
         myFont = New Font(InsatuFont, myFontSize, FontStyle.Regular)
         ' With MMkai other than 1 or 2, W keeps the text it last held.
         If MMkai = 1 Then
@@ -197,6 +198,7 @@ Partial Public Class insatu
         g.DrawString(W, myFont, System.Drawing.Brushes.Black, x, y)
 
         myFontSize = 9
+        myFont.Dispose()
         myFont = New Font(InsatuFont, myFontSize, FontStyle.Regular)
 
         ' The legend is drawn only when hardware counts are not shown.
@@ -303,6 +305,10 @@ Partial Public Class insatu
 
         ' HoulDownChk is always True once this Sub has run.
         HoulDownChk = True
+
+        myFont.Dispose()
+        myBrush.Dispose()
+        pn.Dispose()
 
     End Sub
 #End Region
