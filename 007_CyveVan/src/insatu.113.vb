@@ -400,6 +400,7 @@ Seino2Exit:
 
 
         FontSize = 12
+        OFont.Dispose()
         OFont = New Font(InsatuFont, FontSize, FontStyle.Regular)
         W = "性 能 表 示 設 計 概 要"
         Dim p As SizeF = g.MeasureString(W, OFont, 3000, sf)
@@ -413,6 +414,7 @@ Seino2Exit:
 
 
         FontSize = 9
+        OFont.Dispose()
         OFont = New Font(InsatuFont, FontSize, FontStyle.Regular)
         ' A 0.1-unit pen keeps the table rules hairline-thin.
         PEN1.Width = 0.1
@@ -1486,13 +1488,14 @@ SizenChkExit:
         End If
         ' 3-02 2015/12/01(火)追加 End
 
-        Exit Sub
+        GoTo Ka5_print_Exit
 
 Ka5_print_Error:
         'エラー時の処理
         FontSize = 72
         ' The error text uses a fixed font, not InsatuFont. It is centred horizontally on x = 105
         ' (30 + 150 / 2), not relative to PLeft, and vertically on PTop + 140.
+        OFont.Dispose()
         OFont = New Font("ＭＳ ゴシック", FontSize, FontStyle.Bold)
         W = "Print Error"
         p = g.MeasureString(W, OFont, 5000, sf)
@@ -1500,6 +1503,12 @@ Ka5_print_Error:
         PX = (30 + (150) / 2) - p.Width / 2
         PY = PTop + (280 / 2) - p.Height / 2
         g.DrawString(W, OFont, Brushes.Silver, PX, PY)
+
+Ka5_print_Exit:
+        PEN1.Dispose()
+        BR1.Dispose()
+        sf.Dispose()
+        OFont.Dispose()
 
 
     End Sub
