@@ -317,6 +317,7 @@ LINE05:
 
         '見だし
         FontSize3 = 12.0#
+        FontStyle3.Dispose()
         FontStyle3 = New Font(InsatuFont, FontSize3, FontStyle.Regular)
         If MMkai = 1 Then
             W = "１階 準耐力壁等配置平面図"
@@ -333,6 +334,7 @@ LINE05:
 
         '項目部分
         FontSize3 = 9
+        FontStyle3.Dispose()
         FontStyle3 = New Font(InsatuFont, FontSize3, FontStyle.Regular)
         '平面図部分
         pn3.Width = 0.1          'ボールペン
@@ -403,6 +405,7 @@ LINE05:
             If i = 4 Then W = MenZaiSeino(3, 0)
             If i = 5 Then W = MenZaiSeino(4, 0)
             If i = 6 Then
+                W = ""
                 ' Row 6 holds a two-digit code that names two of the rows above. For example, "24"
                 ' prints as ② + ④.
                 If MenZaiSeino(5, 0) = "13" Then W = "① + ③"
@@ -484,6 +487,9 @@ LINE05:
 
         '外
 LINE06:
+        FontStyle3.Dispose()
+        pn3.Dispose()
+        SB3.Dispose()
     End Sub
 #End Region
 End Class

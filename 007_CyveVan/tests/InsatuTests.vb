@@ -320,6 +320,16 @@ Public Class InsatuTests
     End Sub
 
     <Fact>
+    Public Sub PerformancePlanLegend_LeavesRowSixBlankWithoutACode()
+        ' Row ⑤ named, no code for row ⑥: the legend (rows 5 apart below 225) leaves ⑥ without a name.
+        Field("HeimenBairitu") = 1
+        For i = 0 To 3 : MenZaiSeino(i, 0) = "" : Next
+        MenZaiSeino(4, 0) = "構造用合板" : MenZaiSeino(5, 0) = ""
+        Assert.True(Ink("性能表示平面図", New Rectangle(67, 245, 68, 15)) > 50)
+        Assert.Equal(0, Ink("性能表示平面図", New Rectangle(67, 261, 68, 6)))
+    End Sub
+
+    <Fact>
     Public Sub BearingCapacitySheet_PreviewsItsPagesFromTheWeightTab()
         Kaidate = 1
         PrintSentakuChk = True
