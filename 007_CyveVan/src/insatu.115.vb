@@ -313,6 +313,7 @@ C_LOOP3:
         End If
 
         ptFontFine = 12
+        myFont1.Dispose()
         myFont1 = New System.Drawing.Font(InsatuFont, ptFontFine, FontStyle.Regular)
 
         If MMkai = 1 Then
@@ -338,6 +339,9 @@ C_LOOP3:
         g.DrawString(W, myFont1, Brushes.Black, DrawString_X, DrawString_Y)
 
 PP0_exit:
+        myFont1.Dispose()
+        MySB.Dispose()
+        myPen.Dispose()
     End Sub
 
 End Class
