@@ -319,11 +319,13 @@ ChkEnd6:
             ' Font sizes are in drawing units, so 800 here matches the scale of the plan
             ' coordinates.
             ch = 800
+            FONTY1.Dispose()
             FONTY1 = New Font(InsatuFont, ch, FontStyle.Regular)
 
             For j = 1 To LineCount
 
                 If CadData(j, 8) = MMkai And CadData(j, 0) = 12 Then
+                    P2.Dispose()
                     If Checkカラー印刷.Checked Then
                         ' The colour split at 3 matches the label groups below: values 0–2 give
                         ' the 金 labels and 3–5 the 木 labels.
@@ -376,7 +378,7 @@ ChkEnd6:
                     ElseIf CadData(j, 9) = 5 Then
                         W = "木105"
                     End If
-                    sizF = g.MeasureString(W, FONTY1, 1000, sr)
+                    sizF = g.MeasureString(W, FONTY1)
 
                     ' The label is centred on the brace midpoint. For example, x 0 and 4000 with
                     ' text 600 wide give px = 2000 - 300 = 1700.
@@ -403,6 +405,8 @@ ChkEnd6:
 
                         ' Brush1 is replaced here, and the diaphragm number is drawn with it. It
                         ' is set back to black before the notes.
+                        P2.Dispose()
+                        Brush1.Dispose()
                         If Checkカラー印刷.Checked Then
                             P2 = New Pen(ColorTranslator.FromOle(RGB(0, 0, 255)))
                             Brush1 = New SolidBrush(ColorTranslator.FromOle(RGB(0, 0, 255)))
@@ -548,6 +552,7 @@ ChkEnd6:
                     g.ScaleTransform(1, -1)
 
                     ch = 2500
+                    FONTY1.Dispose()
                     FONTY1 = New Font(InsatuFont, ch, FontStyle.Bold)
 
                     CADX(1) = Int((Val(wxx1) + Val(wxx2)) / 2)
@@ -564,20 +569,21 @@ ChkEnd6:
         '*************************************
         Brush1.Color = Color.Black
         ch = 1000
+        FONTY1.Dispose()
         FONTY1 = New Font(InsatuFont, ch, FontStyle.Regular)
 
         ' The notes go below the plan at ww_height + 1000 and + 1500 in the flipped space, centred
         ' on x = 0. For example, text 6000 wide gives px = -3000.
         g.ScaleTransform(1, -1)
         W = "丸数字は水平構面番号を示す"
-        sizF = g.MeasureString(W, FONTY1, 8000, sr)
+        sizF = g.MeasureString(W, FONTY1)
 
         px = -System.Math.Round(sizF.Width / 2)
         py = Int(ww_height + 1000)
         g.DrawString(W, FONTY1, Brush1, px, py)
 
         W = "火打に書かれた数字は、取付梁の最低高さを示す"
-        sizF = g.MeasureString(W, FONTY1, 8000, sr)
+        sizF = g.MeasureString(W, FONTY1)
         px = -System.Math.Round(sizF.Width / 2)
         py = Int(ww_height + 1500)
         g.DrawString(W, FONTY1, Brush1, px, py)
@@ -585,6 +591,9 @@ ChkEnd6:
         g.ScaleTransform(1, -1)
 
 L6:
+        P2.Dispose()
+        Brush1.Dispose()
+        FONTY1.Dispose()
     End Sub
 
 End Class
