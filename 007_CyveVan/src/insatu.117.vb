@@ -323,6 +323,7 @@ Password_overasu5:
             End If
         End If
         '床伏印刷用フォント
+        Font.Dispose()
         FontHeight = 12.0!
         Font = New Font(InsatuFont, FontHeight, FontStyle.Regular)
 
@@ -341,6 +342,10 @@ Password_overasu5:
         pY = PTop + 2
         g.DrawString(W, Font, Brushes.Black, pX, pY)
 Sirouto6:
+        StringDesign.Dispose()
+        Font.Dispose()
+        Brush.Dispose()
+        p.Dispose()
 
     End Sub
 
