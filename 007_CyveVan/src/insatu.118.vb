@@ -319,6 +319,8 @@ ProcChkEnd6:
                         ' A new Pen and Brush are made for each matching line. The Brs left after
                         ' the loop is the label colour: blue when colour printing is on, otherwise
                         ' a grey line with a black label.
+                        Pen.Dispose()
+                        Brs.Dispose()
                         If Checkカラー印刷.Checked Then
                             Pen = New Pen(ColorTranslator.FromOle(RGB(51, 153, 255)))
                             Brs = New SolidBrush(ColorTranslator.FromOle(RGB(51, 153, 255)))
@@ -375,6 +377,8 @@ ProcChkEnd6:
                     ElseIf YukaKukakuHoko = 2 And CadData(y, 9) = cnt And _
                         CadData(y, 8) = MMkai And CadData(y, 0) = 14 And _
                         CadData(y, 6) = 2 Then '幅
+                        Pen.Dispose()
+                        Brs.Dispose()
                         If Checkカラー印刷.Checked Then
                             Pen = New Pen(ColorTranslator.FromOle(RGB(51, 153, 255)))
                             Brs = New SolidBrush(ColorTranslator.FromOle(RGB(51, 153, 255)))
@@ -435,6 +439,7 @@ ProcChkEnd6:
                     ' Sizes here are in drawing units, the same as the CadData coordinates. 3000
                     ' is the layout width passed to MeasureString.
                     Font_size = 2500
+                    Font_yp.Dispose()
                     Font_yp = New Font(InsatuFont, Font_size, FontStyle.Bold) '書く文字列のフォントを指定（文字サイズ）
                     ' This is the centre of the zone's bounding box. For example, wxx1 = 1000 and
                     ' wxx2 = 5000 give 3000.
@@ -457,6 +462,7 @@ ProcChkEnd6:
         ' The proportional variant of the print font is used for axis names.
         If SinCount <> 0 Then 'テキストデータがある時に描く
             Font_size = 1000
+            Font_yp.Dispose()
             If InsatuFont = "ＭＳ ゴシック" Then
                 Font_yp = New Font("ＭＳ Ｐゴシック", Font_size, FontStyle.Regular) '書く文字列のフォントを指定（文字サイズ）
             Else
@@ -467,6 +473,7 @@ ProcChkEnd6:
                 ' column 2 the Y position, and column 9 the axis number. Column 18 is the custom
                 ' name, where "0" means none. Columns 10 and 11 flag floors 1 and 2.
                 If SinData(cnt, 0) = 1 Then 'X通り芯とY通り芯の印刷
+                    Brs.Dispose()
                     Brs = New SolidBrush(Color.Black)
                     ' Naming order: the custom name if that menu item is checked, then the default
                     ' "X" + number, then the XJikumei setting.
@@ -532,6 +539,7 @@ ProcChkEnd6:
                     End If
 
                 ElseIf SinData(cnt, 0) = 2 Then
+                    Brs.Dispose()
                     Brs = New SolidBrush(Color.Black)
 
                     If maincad.任意軸名ToolStripMenuItem.Checked Then
