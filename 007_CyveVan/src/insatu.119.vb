@@ -351,6 +351,7 @@ Partial Public Class insatu
 
         ' The title is printed at 12 pt; everything else in the table uses 8 pt, set below.
         FontSize = 12
+        HontaiFont.Dispose()
         HontaiFont = New System.Drawing.Font(InsatuFont, FontSize, System.Drawing.FontStyle.Regular)
 
         '①耐力壁・準耐力壁等の仕様
@@ -364,6 +365,7 @@ Partial Public Class insatu
         g.DrawString(W, HontaiFont, System.Drawing.Brushes.Black, JAX, JAY)
 
         FontSize = 8
+        HontaiFont.Dispose()
         HontaiFont = New System.Drawing.Font(InsatuFont, FontSize, System.Drawing.FontStyle.Regular)
 
         ' Hairline rules. The width is in the Graphics page units set by the caller.
@@ -889,6 +891,10 @@ Partial Public Class insatu
         For DasiNo = 0 To 4
             If JUNTairyokuKabeSyurui(DasiNo + 6) = 1 Then
                 W = "★"
+                string_sizeMSrec = g.MeasureString(W, HontaiFont, 3000, sf1)
+                JAX = PLeft + 4 - Math.Round(string_sizeMSrec.Width / 2, 0)
+                JAY = InjiTop + (DasiNo * 3) - Math.Round(string_sizeMSrec.Height / 2, 0)
+                g.DrawString(W, HontaiFont, System.Drawing.Brushes.Black, JAX, JAY)
             End If
         Next DasiNo
 
@@ -1798,6 +1804,10 @@ Partial Public Class insatu
             Close()
         End If
 
+        HontaiFont.Dispose()
+        HontaiPen.Dispose()
+        HontaiBrush.Dispose()
+        sf1.Dispose()
         Exit Sub
 
         '-----------------------------印刷中断-(エラー時)-------------------
@@ -1806,6 +1816,7 @@ L8:
         ' + 140. It is drawn in silver, so anything drawn before the error stays readable
         ' underneath.
         FontSize = 72
+        HontaiFont.Dispose()
         HontaiFont = New System.Drawing.Font("ＭＳ ゴシック", FontSize, System.Drawing.FontStyle.Bold)
 
         W = "Print Error"
@@ -1813,6 +1824,10 @@ L8:
         JAX = 105.0! - string_sizeMSrec1.Width / 2.0!
         JAY = PTop + 140 - string_sizeMSrec1.Height / 2.0!
         g.DrawString(W, HontaiFont, System.Drawing.Brushes.Silver, JAX, JAY)
+        HontaiFont.Dispose()
+        HontaiPen.Dispose()
+        HontaiBrush.Dispose()
+        sf1.Dispose()
     End Sub
 
 

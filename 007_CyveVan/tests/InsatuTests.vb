@@ -330,6 +330,16 @@ Public Class InsatuTests
     End Sub
 
     <Fact>
+    Public Sub PerformanceWallSpecification_StarsRowTwoForAWallOfItsKind()
+        ' A miscellaneous wall of kind ② (41, "2") with opening type 2: row ② gets a ★ on its first line (掃出・戸), as the other rows do.
+        Dim stars = Function() Ink("性能表示耐力準耐力壁仕様", New Rectangle(PLeft + 2, 0, 3, 300))
+        Dim none = stars()
+        CadData(1, 0) = 41 : CadData(1, 9) = 2 : CadData(1, 10) = "2"
+        LineCount = 1
+        Assert.True(stars() > none)
+    End Sub
+
+    <Fact>
     Public Sub BearingCapacitySheet_PreviewsItsPagesFromTheWeightTab()
         Kaidate = 1
         PrintSentakuChk = True
