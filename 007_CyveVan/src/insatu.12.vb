@@ -77,6 +77,7 @@ Partial Public Class insatu
         ary(1) = ww_width
         ary(2) = ww_height
 
+        pn.Dispose()
         If Me.Checkカラー印刷.Checked = True Then
             pn = New System.Drawing.Pen(Brushes.Orange)
             pn.Width = 30
@@ -103,6 +104,7 @@ Partial Public Class insatu
             g.DrawLine(pn, -ary(1), 0, ary(1), 0)
         End If
 
+        bsh.Dispose()
         If Me.Checkカラー印刷.Checked = True Then
             bsh = New SolidBrush(Color.Red)
         Else
@@ -115,6 +117,7 @@ Partial Public Class insatu
         If HeimenBairitu = 1.4 Then
             msize = Fix(msize / 1.4)
         End If
+        f.Dispose()
         If InsatuFont = "ＭＳ ゴシック" Then
             f = New Font("ＭＳ Ｐゴシック", msize, FontStyle.Regular)
         Else
@@ -136,11 +139,13 @@ Partial Public Class insatu
         ' mirrored.
         g.ScaleTransform(1, -1)
 
+        bsh.Dispose()
         bsh = New SolidBrush(Color.Black)
         msize = 600 / (1 + GridBairitu)
         If HeimenBairitu = 1.4 Then
             msize = Fix(msize / 1.4)
         End If
+        f.Dispose()
         If InsatuFont = "ＭＳ ゴシック" Then
             f = New Font("ＭＳ Ｐゴシック", msize, FontStyle.Regular)
         Else
@@ -181,6 +186,7 @@ Partial Public Class insatu
             ' Dotted lines are drawn only at labelled positions, because the skipped passes have
             ' already continued.
             If Checkグリッド印刷.Checked = True Then
+                pn.Dispose()
                 pn = New System.Drawing.Pen(Brushes.Black)
                 pn.DashStyle = System.Drawing.Drawing2D.DashStyle.Dot
                 pn.Width = 10
@@ -226,6 +232,7 @@ Partial Public Class insatu
             End If
 
             If Checkグリッド印刷.Checked = True Then
+                pn.Dispose()
                 pn = New System.Drawing.Pen(Brushes.Black)
                 pn.DashStyle = System.Drawing.Drawing2D.DashStyle.Dot
                 pn.Width = 10
@@ -240,6 +247,9 @@ Partial Public Class insatu
 
         Next x
 
+        bsh.Dispose()
+        f.Dispose()
+        pn.Dispose()
     End Sub
 
     Private HeimenBairitu As Object
