@@ -362,6 +362,7 @@ L_OpenOK2_B:
 
         SubP.Width = 0.1
         SubFontsize = 12
+        SubFont.Dispose()
         SubFont = New Font(InsatuFont, SubFontsize, FontStyle.Regular)
         W = "水 平 構 面 の 仕 様"
         SubResult = g.MeasureString(W, SubFont, 5000, SubFormat)
@@ -374,6 +375,7 @@ L_OpenOK2_B:
         g.DrawString(W, SubFont, Brushes.Black, SubX, SubY)
 
         SubFontsize = 9
+        SubFont.Dispose()
         SubFont = New Font(InsatuFont, SubFontsize, FontStyle.Regular)
 
 
@@ -485,6 +487,7 @@ L_OpenOK2_B:
             Next
 
             SubFontsize = 8
+            SubFont.Dispose()
             SubFont = New Font(InsatuFont, SubFontsize, FontStyle.Regular)
 
             ' The description strings are never measured. The height of "*" at 8pt is used to
@@ -623,6 +626,7 @@ L_OpenOK2_B:
             Next
 
             SubFontsize = 9
+            SubFont.Dispose()
             SubFont = New Font(InsatuFont, SubFontsize, FontStyle.Regular)
 
             ' The values are listed by the same row index as the descriptions. Reordering one list
@@ -922,6 +926,7 @@ L_OpenOK2_B:
             Next
 
             SubFontsize = 8
+            SubFont.Dispose()
             SubFont = New Font(InsatuFont, SubFontsize, FontStyle.Regular)
 
             For LOOP1 = 0 To 28
@@ -1034,6 +1039,7 @@ L_OpenOK2_B:
             Next
 
             SubFontsize = 9
+            SubFont.Dispose()
             SubFont = New Font(InsatuFont, SubFontsize, FontStyle.Regular)
 
             For LOOP1 = 0 To 28
@@ -1266,6 +1272,7 @@ L_OpenOK2_B:
 
 
             SubFontsize = 9
+            SubFont.Dispose()
             SubFont = New Font(InsatuFont, SubFontsize, FontStyle.Regular)
             For LOOP1 = 0 + 20 To 24
 
@@ -1293,6 +1300,7 @@ L_OpenOK2_B:
             Next
 
             SubFontsize = 8
+            SubFont.Dispose()
             SubFont = New Font(InsatuFont, SubFontsize, FontStyle.Regular)
 
             W = "*"
@@ -1309,6 +1317,7 @@ L_OpenOK2_B:
             Next
 
             SubFontsize = 9
+            SubFont.Dispose()
             SubFont = New Font(InsatuFont, SubFontsize, FontStyle.Regular)
 
             For LOOP1 = 1 To 5
@@ -1386,6 +1395,7 @@ L_OpenOK2_B:
 ' On Error, because normal flow jumps to End_Sub at 1296.
 err_Renamed:    ' 2019.9
         SubFontsize = 72
+        SubFont.Dispose()
         SubFont = New Font("ＭＳ ゴシック", SubFontsize, FontStyle.Bold)
 
         W = "Print Error"
@@ -1395,6 +1405,10 @@ err_Renamed:    ' 2019.9
 
         g.DrawString(W, SubFont, Brushes.Silver, SubX, SubY)
 End_Sub:
+        SubFont.Dispose()
+        SubP.Dispose()
+        SubBrush.Dispose()
+        SubFormat.Dispose()
 
     End Sub
 
