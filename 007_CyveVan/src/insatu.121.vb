@@ -383,6 +383,7 @@ InjiPrint:
 
         Pen1.Width = 0.1
         PFontSize = 12
+        printFont.Dispose()
         printFont = New Font(InsatuFont, PFontSize, FontStyle.Regular)
 
         ' Titles and data arrays exist only for storeys 1 and 2. Any other MMkai leaves W and the
@@ -413,6 +414,7 @@ InjiPrint:
         g.DrawLine(Pen1, PLeft + 0, InjiTop, PLeft + 181, InjiTop)
         InjiTop += 3
         PFontSize = 9
+        printFont.Dispose()
         printFont = New Font(InsatuFont, PFontSize, FontStyle.Regular)
         W = "床面積算定"
         strSize = g.MeasureString(W, printFont, 2000, strFormat)
@@ -499,6 +501,7 @@ InjiPrint:
                         If InStr(YukaSyuturyokuData1(d, 8), "小屋裏") > 0 Then
 
                             PFontSize = 6
+                            printFont.Dispose()
                             printFont = New Font(InsatuFont, PFontSize, FontStyle.Regular)
                             W = "h= " & MaxKoyaTakasa(1)
                             X = PLeft + 1
@@ -506,6 +509,7 @@ InjiPrint:
                             g.DrawString(W, printFont, Brushes.Black, X, Y)
                         End If
                         PFontSize = 9
+                        printFont.Dispose()
                         printFont = New Font(InsatuFont, PFontSize, FontStyle.Regular)
 
                     End If
@@ -528,6 +532,7 @@ InjiPrint:
                     ' This leaves the font at 7 pt, so the area column would shrink unless it is
                     ' reset after the branch.
                     PFontSize = 7
+                    printFont.Dispose()
                     printFont = New Font(InsatuFont, PFontSize, FontStyle.Regular)
                     W = YukaSyuturyokuData1(d, 1)
                     X = PLeft + 3
@@ -561,6 +566,7 @@ InjiPrint:
                         If InStr(YukaSyuturyokuData2(d, 8), "小屋裏") > 0 Then
 
                             PFontSize = 6
+                            printFont.Dispose()
                             printFont = New Font(InsatuFont, PFontSize, FontStyle.Regular)
                             W = "h= " & MaxKoyaTakasa(2)
                             X = PLeft + 1
@@ -569,6 +575,7 @@ InjiPrint:
                         End If
 
                         PFontSize = 9
+                        printFont.Dispose()
                         printFont = New Font(InsatuFont, PFontSize, FontStyle.Regular)
 
                     End If
@@ -589,6 +596,7 @@ InjiPrint:
                     g.DrawString(W, printFont, Brushes.Black, X, Y)
                 Else
                     PFontSize = 7
+                    printFont.Dispose()
                     printFont = New Font(InsatuFont, PFontSize, FontStyle.Regular)
                     W = YukaSyuturyokuData2(d, 1)
                     X = PLeft + 3
@@ -602,6 +610,7 @@ InjiPrint:
             ' Each branch above may leave the font at 6 or 7 pt. The area, shape and remarks
             ' columns need 9 pt again.
             PFontSize = 9
+            printFont.Dispose()
             printFont = New Font(InsatuFont, PFontSize, FontStyle.Regular)
 
             If MMkai = 1 Then
@@ -711,6 +720,7 @@ InjiPrint:
                     g.DrawString(W, printFont, Brushes.Black, X, Y)
                 Else
                     PFontSize = 7
+                    printFont.Dispose()
                     printFont = New Font(InsatuFont, PFontSize, FontStyle.Regular)
                     W = Seino_YukaSyuturyokuData1(d, 1)
                     X = PLeft + 3
@@ -739,6 +749,7 @@ InjiPrint:
                     g.DrawString(W, printFont, Brushes.Black, X, Y)
                 Else
                     PFontSize = 7
+                    printFont.Dispose()
                     printFont = New Font(InsatuFont, PFontSize, FontStyle.Regular)
                     W = Seino_YukaSyuturyokuData2(d, 1)
                     X = PLeft + 3
@@ -749,6 +760,7 @@ InjiPrint:
 
             End If
             PFontSize = 9
+            printFont.Dispose()
             printFont = New Font(InsatuFont, PFontSize, FontStyle.Regular)
 
             If MMkai = 1 Then
@@ -885,12 +897,13 @@ NextSyori:
             Me.Close()
         End If
 
-        Exit Sub
+        GoTo InjiEnd
 InjiError:
 
         ' The error page uses a fixed 72 pt bold font in silver. It is centred on x = 105 and does
         ' not depend on PLeft.
         PFontSize = 72
+        printFont.Dispose()
         printFont = New Font("ＭＳ ゴシック", PFontSize, FontStyle.Bold)
         W = "Print Error"
         strSize = g.MeasureString(W, printFont, 5000, strFormat)
@@ -898,6 +911,10 @@ InjiError:
         Y = PTop + 140 - (strSize.Height / 2)
         g.DrawString(W, printFont, Brushes.Silver, X, Y)
 
+InjiEnd:
+        printFont.Dispose()
+        Pen1.Dispose()
+        lHandleP1.Dispose()
         Exit Sub
 
     End Sub
