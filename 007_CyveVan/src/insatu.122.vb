@@ -389,8 +389,10 @@ Partial Public Class insatu
         X = PLeft + (180 - sSize.Width) / 2 '左端座標
         Y = PTop + 2    '上端座標
         g.DrawString(W, fnt12, Brushes.Black, X, Y)
+        fnt12.Dispose()
 
         fontSize = 9
+        fnt9.Dispose()
         fnt9 = New Font(InsatuFont, fontSize, FontStyle.Regular)
 
         InjiTop = PTop + 10
@@ -470,6 +472,7 @@ Partial Public Class insatu
         ' The column headings use 8 point. fnt9 is reused for them and set back to 9 point before
         ' the data rows.
         fontSize = 8
+        fnt9.Dispose()
         fnt9 = New Font(InsatuFont, fontSize, FontStyle.Regular)
 
         For I = 0 To 9
@@ -597,6 +600,7 @@ Partial Public Class insatu
         Next I
 
         fontSize = 9
+        fnt9.Dispose()
         fnt9 = New Font(InsatuFont, fontSize, FontStyle.Regular)
 
         InjiTop = InjiTop + 3.5
@@ -639,8 +643,8 @@ Partial Public Class insatu
                         If Val(TairyokuKabeSen2X(K, 0)) > 0 Then
 
                             ' SinData is scanned from index 1, and the last matching row's name
-                            ' wins. If no row matches, W is not set here and keeps its earlier
-                            ' text.
+                            ' wins. If no row matches, W stays empty.
+                            W = ""
                             For ii = 1 To SinCount
                                 If SinData(ii, 0) = 2 And SinData(ii, 9) = Val(TairyokuKabeSen2X(K, 0)) Then
                                     W = SinData(ii, 18)
@@ -707,8 +711,8 @@ Partial Public Class insatu
                         g.DrawString(W, fnt9, Brushes.Black, X, Y)
                     Next ii
 
-                    ' Only 1, 2 and 3 set a mark. Any other value leaves W holding the padded text
-                    ' of the last number column, which is then printed here.
+                    ' Only 1, 2 and 3 set a mark. Any other value prints nothing here.
+                    W = ""
                     If TairyokuKabeSen2X(K, 7) = 1 Then
                         W = "◎"
                     End If
@@ -737,7 +741,7 @@ Partial Public Class insatu
                     Y = InjiTop + J * 6 - sSize.Height / 2  '上端座標
                     g.DrawString(W, fnt9, Brushes.Black, X, Y)
 
-                    ' As with column 7, a value outside 1 to 3 leaves W holding the column 8 text.
+                    ' A value outside 1 to 3 leaves W holding the column 8 text.
                     If TairyokuKabeSen2X(K, 9) = 1 Then
                         W = "◎"
                     End If
@@ -989,6 +993,9 @@ Partial Public Class insatu
         Next I
 
         g.DrawLine(PEN, PLeft + 180, InjiWW1, PLeft + 180, InjiTop)
+        PEN.Dispose()
+        Sbrush.Dispose()
+        fnt9.Dispose()
 
         ' After drawing, the print is kept only if a helper process is running or the stored
         ' licence string matches. Otherwise the form is closed, although everything has already
@@ -1068,6 +1075,10 @@ ErrSyori:
         X = 105 - sSize.Width / 2 '左端座標
         Y = PTop + 140 - sSize.Height / 2 '上端座標
         g.DrawString(W, fnt9ERR, Brushes.Silver, X, Y)
+        fnt9ERR.Dispose()
+        PEN.Dispose()
+        Sbrush.Dispose()
+        fnt9.Dispose()
 
     End Sub
 
