@@ -361,6 +361,7 @@ Partial Public Class insatu
             g.DrawLine(penb, PLeft, InjiTop, PLeft + 180, InjiTop)
         Else
             fontSizeP = 12
+            InjiFont.Dispose()
             InjiFont = New Font(InsatuFont, fontSizeP, FontStyle.Regular)
             W = "耐　力　壁　線"
             siz = g.MeasureString(W, InjiFont, 5000, sf)
@@ -379,6 +380,7 @@ Partial Public Class insatu
         End If
 
         fontSizeP = 9
+        InjiFont.Dispose()
         InjiFont = New Font(InsatuFont, fontSizeP, FontStyle.Regular)
 
         InjiTop = InjiTop + 3.5
@@ -433,6 +435,7 @@ Partial Public Class insatu
         g.DrawString(W, InjiFont, Brushes.Black, PointX, PointY)
 
         fontSizeP = 8
+        InjiFont.Dispose()
         InjiFont = New Font(InsatuFont, fontSizeP, FontStyle.Regular)
 
         For i = 0 To 9
@@ -495,6 +498,7 @@ Partial Public Class insatu
             g.DrawString(W, InjiFont, Brushes.Black, PointX, PointY)
         Next
         fontSizeP = 9
+        InjiFont.Dispose()
         InjiFont = New Font(InsatuFont, fontSizeP, FontStyle.Regular)
 
         InjiTop = InjiTop + 3.5
@@ -805,6 +809,9 @@ Partial Public Class insatu
             g.DrawLine(penb, (PLeft + 27) + (k * 17), InjiWW2, (PLeft + 27) + (k * 17), InjiTop)
         Next k
         g.DrawLine(penb, (PLeft + 180), InjiWW1, (PLeft + 180), InjiTop)
+        InjiFont.Dispose()
+        penb.Dispose()
+        BrushW.Dispose()
 
         ' Runs again after drawing, but only when PTypeChk is not 1. Only the first helper
         ' executable found, checked in the order Ck2, Ck3, Ck1, is looked for among running
@@ -859,6 +866,7 @@ Partial Public Class insatu
 ' bold silver so it stands out over anything already drawn.
 Print_Error:
         fontSizeP = 72
+        InjiFont.Dispose()
         InjiFont = New Font("ＭＳ ゴシック", fontSizeP, FontStyle.Bold)
 
         W = "Print Error"
@@ -866,6 +874,9 @@ Print_Error:
         PointX = 105 - siz.Width / 2
         PointY = PTop + 140 - siz.Height / 2
         g.DrawString(W, InjiFont, Brushes.Silver, PointX, PointY)
+        InjiFont.Dispose()
+        penb.Dispose()
+        BrushW.Dispose()
 
 
     End Sub
