@@ -328,6 +328,7 @@ PTyperot:
         '線を引く（座標値がSingle型の場合）
 
         font_size = 12
+        myFont.Dispose()
         myFont = New Font(Module1.InsatuFont, font_size, System.Drawing.FontStyle.Regular)
         ' The title is centred across the 180-wide table.
         W = "火 打 構 面"
@@ -339,6 +340,7 @@ PTyperot:
         g.DrawString(W, myFont, Brushes.Black, PP1, shita)
 
         font_size = 9
+        myFont.Dispose()
         myFont = New Font(Module1.InsatuFont, font_size, System.Drawing.FontStyle.Regular)
 
         InjiTop = Module1.PTop + 10
@@ -421,6 +423,7 @@ PTyperot:
         g.DrawString(W, myFont, Brushes.Black, PP1, shita)
 
         font_size = 8
+        myFont.Dispose()
         myFont = New Font(Module1.InsatuFont, font_size, System.Drawing.FontStyle.Regular)
 
         For rng1 = 0 To 8
@@ -539,6 +542,7 @@ PTyperot:
         Next
 
         font_size = 9
+        myFont.Dispose()
         myFont = New Font(Module1.InsatuFont, font_size, System.Drawing.FontStyle.Regular)
 
         InjiTop = InjiTop + 3.5
@@ -954,6 +958,7 @@ CONSL2:
         ' The notes print only when HiutiUMU(1) is 0. The "＊" is measured only to get a line
         ' height for placing them.
         If Module1.HiutiUMU(1) = 0 Then
+            myFont.Dispose()
             myFont = New Font(Module1.InsatuFont, 8, System.Drawing.FontStyle.Regular)
             W = "＊"
             'テキストのサイズを計測
@@ -1025,6 +1030,10 @@ PTyperot2:
 
 PEnd1:
 PEnd2:
+        myFont.Dispose()
+        myPen.Dispose()
+        myBrush.Dispose()
+        sf.Dispose()
 
     End Sub
 
