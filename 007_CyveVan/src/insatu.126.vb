@@ -283,6 +283,7 @@ ChkEnd6:
         ' Font size scales with the page factor; for example, Pbairitu = 2 gives 18 point instead
         ' of the 9 point set earlier.
         myMoji = 9 * Pbairitu
+        myFont.Dispose()
         myFont = New Font(InsatuFont, myMoji, FontStyle.Regular)
         'データ項目
 
@@ -583,6 +584,9 @@ ChkEnd6:
 
         ' Restores the left margin for following sections. InjiTop is left at the last notes line.
         PLeft = sx
+        myFont.Dispose()
+        myPen.Dispose()
+        myBrush.Dispose()
 
         ' After drawing, the first helper executable found is checked, in the order Ck2, Ck3, Ck1.
         ' The method returns only if that helper's process is running. Without helpers, the stored
@@ -624,12 +628,16 @@ ChkEnd6:
 ' The stamp uses fixed coordinates not scaled by Pbairitu: centred on x = 105 and y = PTop + 140.
 Print_Error5:
         CM = 72
+        myFont.Dispose()
         myFont = New Font("ＭＳ ゴシック", CM, FontStyle.Bold)
         W = "Print Error"
         objTextSize = g.MeasureString(W, myFont, 5000, myTeisei)
         mojix = 105 - objTextSize.Width / 2
         mojiy = PTop + 140 - objTextSize.Height / 2
         g.DrawString(W, myFont, Brushes.Silver, mojix, mojiy)
+        myFont.Dispose()
+        myPen.Dispose()
+        myBrush.Dispose()
 
     End Sub
 
