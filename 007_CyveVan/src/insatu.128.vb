@@ -58,6 +58,7 @@ Siyoban99:
             W = DATEprint & "  /" & "壁Check５ " & VERSION & "/"
         End If
         SSS = 8
+        FMat.Dispose()
         FMat = New System.Drawing.Font(InsatuFont, SSS, System.Drawing.FontStyle.Regular)
 
         X = PLeft
@@ -395,6 +396,7 @@ PrintT505:
                 ' Five silver copies of the 72 pt bold text, 50 mm apart from PTop+40 to PTop+240,
                 ' each centred on x = 105 mm. For example, a text 60 mm wide starts at X = 75.
                 SSS = 72
+                FMat.Dispose()
                 FMat = New System.Drawing.Font("ＭＳ ゴシック", SSS, System.Drawing.FontStyle.Bold)
                 W = "体験版"
                 sz = g.MeasureString(W, FMat, 5000, sf)
@@ -437,6 +439,7 @@ PrintT505:
             Else
 
                 SSS = 72
+                FMat.Dispose()
                 FMat = New System.Drawing.Font("ＭＳ ゴシック", SSS, System.Drawing.FontStyle.Bold)
                 ' Two copies on one line, separated by full-width spaces and centred on x = 205
                 ' mm, span the wider 1.4 page.
@@ -603,6 +606,7 @@ PrintT508:
             End If
 
             SSS = 72
+            FMat.Dispose()
             FMat = New System.Drawing.Font("ＭＳ ゴシック", SSS, System.Drawing.FontStyle.Bold)
             W = "体験版"
             sz = g.MeasureString(W, FMat, 5000, sf)
@@ -643,6 +647,7 @@ PrintT508:
 
             ' No passing value was found, so the watermark is drawn without another check.
             SSS = 72
+            FMat.Dispose()
             FMat = New System.Drawing.Font("ＭＳ ゴシック", SSS, System.Drawing.FontStyle.Bold)
             W = "体験版"
             sz = g.MeasureString(W, FMat, 5000, sf)
@@ -684,6 +689,7 @@ PrintT508:
 PrintT1:
 
         SSS = 10.5
+        FMat.Dispose()
         FMat = New System.Drawing.Font(InsatuFont, SSS, System.Drawing.FontStyle.Regular)
 
         If Checkページ印刷.Checked = True Then
@@ -755,6 +761,9 @@ PrintT1:
 
         ' Without this exit, control would fall into PrintT99 again and clear the values that the
         ' watermark paths have just set.
+        FMat.Dispose()
+        p.Dispose()
+        Bc.Dispose()
         Exit Sub
 PrintT99:
 
