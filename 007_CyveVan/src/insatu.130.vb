@@ -63,6 +63,7 @@ Partial Public Class insatu
         End If
 
         PSize1 = 8
+        Font1.Dispose()
         Font1 = New Font(InsatuFont, PSize1, FontStyle.Regular)
 
         ' Header lines are stacked 3 mm apart: -5, -2, +1, +4 on the wide layout and -10, -7, -4,
@@ -447,6 +448,7 @@ insatu_200:
                     ' down to PTop + 240. Each copy is centred on its point. For example, with a
                     ' width of 80 mm, PXL = 105 - 40 = 65.
                     PSize1 = 72
+                    Font1.Dispose()
                     Font1 = New Font("ＭＳ ゴシック", PSize1, FontStyle.Bold)
                     W = "体験版"
                     TSize = g.MeasureString(W, Font1, 5000, sf)
@@ -488,6 +490,7 @@ insatu_200:
                 ' On the wide layout a failed first condition draws the doubled watermark text at
                 ' once, with no recheck.
                 PSize1 = 72
+                Font1.Dispose()
                 Font1 = New Font("ＭＳ ゴシック", PSize1, FontStyle.Bold)
                 W = "体験版　　　体験版"
                 TSize = g.MeasureString(W, Font1, 5000, sf)
@@ -673,6 +676,7 @@ insatu_300:
 
                 Else
                     PSize1 = 72
+                    Font1.Dispose()
                     Font1 = New Font("ＭＳ ゴシック", PSize1, FontStyle.Bold)
                     W = "体験版"
                     TSize = g.MeasureString(W, Font1, 5000, sf)
@@ -712,6 +716,7 @@ insatu_300:
                 ' Without the wide layout, a failed first condition likewise draws the watermark
                 ' with no recheck.
                 PSize1 = 72
+                Font1.Dispose()
                 Font1 = New Font("ＭＳ ゴシック", PSize1, FontStyle.Bold)
                 W = "体験版"
                 TSize = g.MeasureString(W, Font1, 5000, sf)
@@ -751,6 +756,7 @@ insatu_300:
 
 insatu_500:
         PSize1 = 10.5
+        Font1.Dispose()
         Font1 = New Font(InsatuFont, PSize1, FontStyle.Regular)
         If Checkページ印刷.Checked = True Then
 
@@ -813,6 +819,10 @@ insatu_500:
             End If
         End If
 
+        Font1.Dispose()
+        Pen12.Dispose()
+        BackBrush1.Dispose()
+        sf.Dispose()
     End Sub
 
 
