@@ -270,6 +270,7 @@ ChkDoneB3:
         g.DrawLine(p, PLeft, InjiTop, PLeft + 181, InjiTop)
         InjiTop += 3
         ff0 = 9.0
+        f.Dispose()
         f = New Font(InsatuFont, ff0, FontStyle.Regular)
         W = "性能表示有効壁量計算"
         s = g.MeasureString(W, f, 5000, sf)
@@ -344,6 +345,7 @@ ChkDoneB3:
         g.DrawLine(p, PLeft, InjiTop, PLeft + 181, InjiTop)
         InjiTop -= 1
         ff0 = 8.0
+        f.Dispose()
         f = New Font(InsatuFont, ff0, FontStyle.Regular)
         Dim i As Integer
         For n = 1 To KabeMaisuDataX(MMkai)
@@ -464,7 +466,7 @@ ChkDoneB3:
             k1 = PLeft + 150
             k2 = InjiTop + n * 3
             g.DrawString(W, f, Brushes.Black, k1, k2)
-            If n = 70 Then GoTo goSkipSEINOY
+            If n = 70 Then Exit For
         Next
 
         If KabeMaisuDataX(MMkai) > KabeMaisuDataY(MMkai) Then
@@ -473,7 +475,7 @@ ChkDoneB3:
             i = KabeMaisuDataY(MMkai) - 70
         End If
 
-        If Seino_KabeMaisuDataX(MMkai) = 0 Then GoTo goSkipSEINOX
+        If Seino_KabeMaisuDataX(MMkai) = 0 Or KabeMaisuDataX(MMkai) >= 70 Then GoTo goSkipSEINOX
         For n = 1 To Seino_KabeMaisuDataX(MMkai)
             If MMkai = 1 Then
                 W = Format(Seino_KabeSyuturyokuData1X(n, 0) / 1000, "0.000")
@@ -533,7 +535,7 @@ ChkDoneB3:
             If KabeMaisuDataX(MMkai) + n = 70 Then Exit For
         Next
 goSkipSEINOX:
-        If Seino_KabeMaisuDataY(MMkai) = 0 Then GoTo goSkipSEINOY
+        If Seino_KabeMaisuDataY(MMkai) = 0 Or KabeMaisuDataY(MMkai) >= 70 Then GoTo goSkipSEINOY
         For n = 1 To Seino_KabeMaisuDataY(MMkai)
             If MMkai = 1 Then
                 W = Format(Seino_KabeSyuturyokuData1Y(n, 0) / 1000, "0.000")
@@ -604,6 +606,7 @@ goSkipSEINOY:
         InjiWW3 = InjiTop
 
         ff0 = 9.0
+        f.Dispose()
         f = New Font(InsatuFont, ff0, FontStyle.Regular)
         InjiTop += 3
         W = "合計"
@@ -636,6 +639,8 @@ goSkipSEINOY:
         g.DrawLine(p, PLeft + 91, InjiWW2, PLeft + 91, InjiTop)
 
         g.DrawLine(p, PLeft, InjiWW3, PLeft + 181, InjiWW3)
+        p.Dispose()
+        f.Dispose()
 
         If PTypeChk <> 1 Then
             If Dir(Application.StartupPath & "\Ka5HspCk2.exe", FileAttribute.Normal) <> "" Then
@@ -674,12 +679,15 @@ goSkipSEINOY:
 
 PrintERR:
         ff0 = 72
+        f.Dispose()
         f = New Font("ＭＳ ゴシック", ff0, FontStyle.Bold)
         W = "Print Error"
         s = g.MeasureString(W, f, 5000, sf)
         k1 = 210 / 2 - s.Width / 2
         k2 = PTop + 140 - s.Height / 2
         g.DrawString(W, f, Brushes.Silver, k1, k2)
+        f.Dispose()
+        p.Dispose()
         Exit Sub
     End Sub
 

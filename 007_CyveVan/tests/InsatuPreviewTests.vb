@@ -143,4 +143,20 @@ Public Class InsatuPreviewTests
         Assert.True(Verdict(2.5) > Verdict(4.0) + 20)
     End Sub
 
+    <Fact>
+    Public Sub PerformanceWallList_PrintsTheAddedXWallsWhenTheYListIsFull()
+        InsatuFont = "ＭＳ 明朝" : PLeft = 10 : PTop = 10
+        Dim Field = Sub(name As String, v As Object) GetType(insatu).GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(CyveVan.My.MyProject.Forms.insatu, v)
+        Field("MMkai", 1)
+        ' One wall in X, 70 in Y, which fill the list, and one added performance wall in X: the X side draws it.
+        KabeMaisuDataX(1) = 1 : KabeMaisuDataY(1) = 70
+        Seino_KabeSyuturyokuData1X(1, 0) = 910 : Seino_KabeSyuturyokuData1X(1, 4) = "① 準"
+        Dim XSide = Function(added As Integer)
+                        Seino_KabeMaisuDataX(1) = added
+                        Field("InjiTop", 10.0F)
+                        Return Dark("性能表示有効壁量算定", New Rectangle(0, 0, 80, 1130))
+                    End Function
+        Assert.True(XSide(1) > XSide(0) + 20)
+    End Sub
+
 End Class
