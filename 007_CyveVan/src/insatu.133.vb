@@ -76,6 +76,7 @@ Partial Public Class insatu
         End If
 
         FontSize1 = 8
+        AryFont.Dispose()
         AryFont = New System.Drawing.Font(InsatuFont, FontSize1, System.Drawing.FontStyle.Regular) '日付のフォントとサイズ指定
 
         pX1 = PLeft
@@ -431,6 +432,7 @@ Partial Public Class insatu
                 FontSize2 = 72
                 ' The text is 72 pt bold. The 5000 mm layout width passed to MeasureString is far
                 ' wider than the text, so it is measured on one line.
+                AryFont.Dispose()
                 AryFont = New System.Drawing.Font("ＭＳ ゴシック", FontSize2, System.Drawing.FontStyle.Bold)
                 W = "体験版"
                 '描画する文字列をMeasureStringメソッドで計測する
@@ -483,6 +485,7 @@ Partial Public Class insatu
             Else
 
                 FontSize2 = 72
+                AryFont.Dispose()
                 AryFont = New System.Drawing.Font("ＭＳ ゴシック", FontSize2, System.Drawing.FontStyle.Bold)
                 ' In this branch the text is doubled with full-width spaces between the copies and
                 ' is centred on x = 205 mm instead of 105 mm.
@@ -655,6 +658,7 @@ Partial Public Class insatu
                 End If
                 '大文字にしておく
                 FontSize2 = 72
+                AryFont.Dispose()
                 AryFont = New System.Drawing.Font("ＭＳ ゴシック", FontSize2, System.Drawing.FontStyle.Bold)
                 W = "体験版"
                 '描画する文字列をMeasureStringメソッドで計測する
@@ -698,6 +702,7 @@ Partial Public Class insatu
                 PrintkakuninChk1 = 98
             Else
                 FontSize2 = 72
+                AryFont.Dispose()
                 AryFont = New System.Drawing.Font("ＭＳ ゴシック", FontSize2, System.Drawing.FontStyle.Bold)
                 W = "体験版"
                 '描画する文字列をMeasureStringメソッドで計測する
@@ -743,6 +748,7 @@ Partial Public Class insatu
         End If
 ジャンプ38そのまま:
         FontSize2 = 10.5
+        AryFont.Dispose()
         AryFont = New System.Drawing.Font(InsatuFont, FontSize2, System.Drawing.FontStyle.Regular)
         If Checkページ印刷.Checked Then
             ' A section start recorded in PageKiroku is used only if it is positive and greater
@@ -812,5 +818,9 @@ Partial Public Class insatu
                          pX1, pY1)
             End If
         End If
+        AryFont.Dispose()
+        sf.Dispose()
+        sb1.Dispose()
+        pen.Dispose()
     End Sub
 End Class
