@@ -204,6 +204,7 @@ Partial Public Class insatu
             W = DATEprint & "  /壁Check５ " & VERSION & "/"
         End If
         Fsize2 = 8
+        myFont6.Dispose()
         myFont6 = New System.Drawing.Font(InsatuFont, Fsize2, System.Drawing.FontStyle.Regular)
         Xp = PLeft
         Yp = PTop - 10
@@ -241,6 +242,7 @@ Partial Public Class insatu
         InjiTop = PTop + 15
         '. 目次
         Fsize = 14
+        myFont6.Dispose()
         myFont6 = New System.Drawing.Font(InsatuFont, Fsize, _
             System.Drawing.FontStyle.Regular)
         W = "目　　次"
@@ -251,6 +253,7 @@ Partial Public Class insatu
 
         '. 目次詳細
         Fsize = 10
+        myFont6.Dispose()
         myFont6 = New System.Drawing.Font(InsatuFont, Fsize, _
             System.Drawing.FontStyle.Regular)
         InjiTop = InjiTop + 20
@@ -845,6 +848,9 @@ Partial Public Class insatu
             g.DrawString(W, myFont6, System.Drawing.Brushes.Black, Xp, Yp)
         End If
 
+        myFont6.Dispose()
+        myPen.Dispose()
+        myBrush.Dispose()
     End Sub
 
 
