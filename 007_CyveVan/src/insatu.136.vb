@@ -167,6 +167,7 @@ KEIJO4:
             W = DATEprint & "  /壁Check５ " & VERSION & "/"
         End If
         fontSize = 8 ' 文字の大きさ
+        MyFont.Dispose()
         MyFont = New Font(InsatuFont, fontSize, FontStyle.Regular)
         Xpoint = PLeft : Ypoint = PTop - 10
         g.DrawString(W, MyFont, Brushes.Black, Xpoint, Ypoint)
@@ -194,6 +195,7 @@ KEIJO4:
 
         InjiTop = PTop + 15
         fontSize = 14  ' 文字の大きさ
+        MyFont.Dispose()
         MyFont = New Font(InsatuFont, fontSize, FontStyle.Regular)
         W = "目　　次"
         Dim size As SizeF = g.MeasureString(W, MyFont, 1000, SF)
@@ -202,6 +204,7 @@ KEIJO4:
         g.DrawString(W, MyFont, Brushes.Black, Xpoint, Ypoint)
         PageNo = 1
         fontSize = 10
+        MyFont.Dispose()
         MyFont = New Font(InsatuFont, fontSize, FontStyle.Regular)
         InjiTop = InjiTop + 20
 
@@ -1055,6 +1058,9 @@ SK_END2F:
 
 
 PROC_END:
+        MyFont.Dispose()
+        myPen.Dispose()
+        myBrush1.Dispose()
     End Sub
 
 End Class
