@@ -187,6 +187,7 @@ ProcChecked3:
         PenX.Width = 0.1
 
         fontHei = 12
+        fnt.Dispose()
         fnt = New System.Drawing.Font(InsatuFont, fontHei, FontStyle.Regular)
 
         W = "壁　量　判　定　表"
@@ -200,6 +201,7 @@ ProcChecked3:
 
         ' Back to 9 pt for the body. Every table uses this size until the wall-ratio footnote.
         fontHei = 9
+        fnt.Dispose()
         fnt = New System.Drawing.Font(InsatuFont, fontHei, FontStyle.Regular)
         PenX.Width = 0.3
         ' InjiTop is the running vertical position. InjiWW1 keeps the top of the table's outer
@@ -2064,6 +2066,7 @@ ProcChecked3:
                 ' direction. fnt stays at 7 pt after this.
                 If TatemonoHanteiHouhouX(0) = "○" And TatemonoHanteiHouhouY(0) = "○" Then
                     fontHei = 7
+                    fnt.Dispose()
                     fnt = New System.Drawing.Font(InsatuFont, fontHei, FontStyle.Regular)
                     W = "※本建物は、許容偏心率以下なので、壁率比は参考値とする。"
                     sizen = g.MeasureString(W, fnt, 1000, sf)
@@ -2072,6 +2075,7 @@ ProcChecked3:
                     g.DrawString(W, fnt, Brushes.Black, PXX, PYY)
                 ElseIf TatemonoHanteiHouhouX(0) = "○" Then
                     fontHei = 7
+                    fnt.Dispose()
                     fnt = New System.Drawing.Font(InsatuFont, fontHei, FontStyle.Regular)
                     W = "※Ｘ方向は、許容偏心率以下なので、壁率比は参考値とする。"
                     sizen = g.MeasureString(W, fnt, 1000, sf)
@@ -2080,6 +2084,7 @@ ProcChecked3:
                     g.DrawString(W, fnt, Brushes.Black, PXX, PYY)
                 ElseIf TatemonoHanteiHouhouY(0) = "○" Then
                     fontHei = 7
+                    fnt.Dispose()
                     fnt = New System.Drawing.Font(InsatuFont, fontHei, FontStyle.Regular)
                     W = "※Ｙ方向は、許容偏心率以下なので、壁率比は参考値とする。"
                     sizen = g.MeasureString(W, fnt, 1000, sf)
@@ -2135,12 +2140,14 @@ SectionEnd:
             Me.Close()
         End If
         ' Keeps a normal run from falling into ErrorPrint.
+        fnt.Dispose() : PenX.Dispose() : sf.Dispose()
         Exit Sub
 ErrorPrint:
         fontHei = 72
 
         ' The error text uses a fixed font rather than InsatuFont, at 72 pt bold. It is measured
         ' with a 5000 mm width so it stays on one line.
+        fnt.Dispose()
         fnt = New System.Drawing.Font("ＭＳ ゴシック", fontHei, FontStyle.Bold)
         W = "Print Error"
         sizen = g.MeasureString(W, fnt, 5000, sf)
@@ -2149,5 +2156,6 @@ ErrorPrint:
         PXX = 105 - sizen.Width / 2
         PYY = PTop + 140 - sizen.Height / 2
         g.DrawString(W, fnt, Brushes.Silver, PXX, PYY)
+        fnt.Dispose() : PenX.Dispose() : sf.Dispose()
     End Sub
 End Class
