@@ -344,7 +344,7 @@ Partial Public Class insatu
         PrtX = PLeft + 35 - (mSize.Width / 2)                                                                     '行頭位置
         PrtY = InjiTop - (mSize.Height / 2)                                                                        'センタリング
         g.DrawString(W, fnt, Brushes.Black, PrtX, PrtY)                                                 '印刷
-        W = "６５０mm ≦ 窓台の高さ ＜ 　７５０mm"
+        W = "６５０mm ≦ 窓台の高さ ＜ 　８００mm"
         mSize = g.MeasureString(W, fnt, 5000, sf)                                                                  '印刷フォントの"測定"
         PrtX = PLeft + 78 - (mSize.Width / 2)                                                                     '行頭位置
         PrtY = InjiTop - (mSize.Height / 2)                                                                        'センタリング
