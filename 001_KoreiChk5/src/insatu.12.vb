@@ -363,7 +363,7 @@ Partial Public Class insatu
         w2 = InjiTop - Size1A.Height / 2
         g.DrawString(W, myFont, System.Drawing.Brushes.Black, w1, w2)
 
-        W = "６５０mm ≦ 窓台の高さ ＜ 　７５０mm"
+        W = "６５０mm ≦ 窓台の高さ ＜ 　８００mm"
         Size1A = g.MeasureString(W, myFont, 5000, myStringFormat)
         w1 = pleft + 78 - Size1A.Width / 2
         w2 = InjiTop - Size1A.Height / 2
