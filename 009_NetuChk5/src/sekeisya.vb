@@ -58,6 +58,7 @@ Public Class sekeisya
 
             ' A row whose columns 0 to 8 are all empty ends the list, and its index becomes the
             ' entry count.
+            SekeiCount = 100
             For i = 0 To 99
                 For j = 0 To 9
                     Sekei(i, j) = aaa((i * 10) + j)
@@ -80,7 +81,7 @@ Public Class sekeisya
             Next i
 
             ' When the main form has no designer filled in, the first stored row is shown instead.
-            If Text郵便番号.Text = "" And Text住所１.Text = "" And Text住所２.Text = "" And Text事務所登録.Text = "" And Text事務所名１.Text = "" And Text事務所名２.Text = "" And Text資格.Text = "" And Text氏名.Text = "" And Text電話番号.Text = "" Then
+            If SekeiCount > 0 And Text郵便番号.Text = "" And Text住所１.Text = "" And Text住所２.Text = "" And Text事務所登録.Text = "" And Text事務所名１.Text = "" And Text事務所名２.Text = "" And Text資格.Text = "" And Text氏名.Text = "" And Text電話番号.Text = "" Then
                 Text郵便番号.Text = Sekei(0, 0)
                 Text住所１.Text = Sekei(0, 1)
                 Text住所２.Text = Sekei(0, 2)
@@ -183,6 +184,7 @@ foundSekeisha:
         End If
 
         'ＤＡＴＡ追加
+        If SekeiCount > 99 Then Exit Sub
         Sekei(SekeiCount, 0) = Text郵便番号.Text
         Sekei(SekeiCount, 1) = Text住所１.Text
         Sekei(SekeiCount, 2) = Text住所２.Text
