@@ -224,7 +224,7 @@ Public Class KoreiMain
         Next i
         ' This drops the trailing backslash, so "C:\a\" becomes "C:\a".
         DATADRIVE = Microsoft.VisualBasic.Left(DATADRIVE, Len(DATADRIVE) - 1)
-        FileName = Fp
+        FileName = System.IO.Path.GetFileName(Fp)
 
 
         ' An existing target is deleted first because a binary FilePut overwrites in place without
@@ -265,6 +265,7 @@ Public Class KoreiMain
         If Dir$(FilePath, FileAttribute.Normal) = "" Then
             Cursor.Current = Cursors.Default
             MessageBox.Show("ファイルがありません。", "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
         End If
 
         FileOpen(1, OpenFileDialog1.FileName, OpenMode.Binary, OpenAccess.Read)
@@ -329,9 +330,9 @@ Public Class KoreiMain
 
     Private Sub ToolStrip印刷_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStrip印刷.Click
 
-        Me.Text = "高齢Ｃｈｅｃｋ５ ver" & VERSION & "　　" & Komoku(0)
-
         Call HyosiKomoku()
+
+        Me.Text = "高齢Ｃｈｅｃｋ５ ver" & VERSION & "　　" & Komoku(0)
 
         ' The inputs and toolbar stay disabled after this method returns, because nothing here
         ' re-enables them.
