@@ -213,7 +213,7 @@ Public Class KasaiMain
             path1 = Mid(path1, InStr(path1, "\") + 1)
         Next ik
         DATADRIVE = Strings.Left(DATADRIVE, Len(DATADRIVE) - 1)
-        FileName = path1
+        FileName = System.IO.Path.GetFileName(path1)
         path2 = Dir(path)
         If path2 <> "" Then
             Kill(path)
@@ -248,6 +248,7 @@ Public Class KasaiMain
         If Dir(path) = "" Then
             Cursor.Current = Cursors.Default
             MessageBox.Show("ファイルがありません。", "注意", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Exit Sub
         End If
 
         FileOpen(1, OpenFileDialog1.FileName, OpenMode.Binary, OpenAccess.Read)
@@ -320,8 +321,8 @@ Public Class KasaiMain
     End Sub
 
     Private Sub ToolStrip印刷_Click(sender As System.Object, e As System.EventArgs) Handles ToolStrip印刷.Click
-        Me.Text = "火災Ｃｈｅｃｋ５ ver" & VERSION & "　　" & Komoku(0)
         HyosiKomoku()
+        Me.Text = "火災Ｃｈｅｃｋ５ ver" & VERSION & "　　" & Komoku(0)
 
         GroupBox3.Enabled = False
         ToolStrip1.Enabled = False
