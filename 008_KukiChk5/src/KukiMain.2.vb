@@ -22,6 +22,7 @@ Partial Public Class KukiMain
 
             Cursor.Current = Cursors.Default '砂時計カーソル
             MessageBox.Show("ファイルがありません。", "注意", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Exit Sub
         End If
 
         ' The whole file is read in one FileGet into a 2101-slot Object array, so it is
@@ -355,11 +356,11 @@ Partial Public Class KukiMain
 
 
     Private Sub ToolStrip印刷_Click(sender As System.Object, e As System.EventArgs) Handles ToolStrip印刷.Click
+        HyosiKomoku()
         ' The title is refreshed with the current project name before printing.
         Me.Text = "空気Ｃｈｅｃｋ５ ver" + VERSION + "　　" & Komoku(0)
 
 
-        HyosiKomoku()
         If KimituJutaku = 1 Then
             ' These checks only show a message. Printing still goes on below whatever the result.
             If KimituJutakuKanki = 0 And YukoKaiko = 0 Then

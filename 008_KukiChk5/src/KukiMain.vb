@@ -382,7 +382,7 @@ Partial Public Class KukiMain
         DATADRIVE = Strings.Left(DATADRIVE, Len(DATADRIVE) - 1)
         ' FileName is only the name part. It also names the temporary copy in the Templates
         ' folder.
-        FileName = msg
+        FileName = IO.Path.GetFileName(msg)
 
         ' The old file is removed first because Binary-mode FilePut overwrites in place without
         ' truncating. A longer earlier file would otherwise keep its trailing bytes.
