@@ -325,7 +325,7 @@ Partial Public Class NetuMain
         ' With the trailing "\" removed, "C:\a\b\" becomes "C:\a\b", which FormClosing stores in
         ' settings slot 10.
         DATADRIVE = Strings.Left(DATADRIVE, Len(DATADRIVE) - 1)     '最後の”\”文字を削除
-        FileName = DriList
+        FileName = Path.GetFileName(DriList)
 
         ' The old file is removed first, so the target holds only what this save writes.
         Sample = Dir(FullPathfile)                                      '同一ファイル存在し、無ければ、空文字を返す。

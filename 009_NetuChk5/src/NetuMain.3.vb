@@ -17,6 +17,7 @@ Partial Public Class NetuMain
             Cursor.Current = Cursors.Default
             MessageBox.Show("ファイルがありません。", "注意", _
                    MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
         End If
 
         'ファイル読込み
@@ -175,10 +176,10 @@ Partial Public Class NetuMain
 
     Private Sub ToolStrip印刷_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStrip印刷.Click
 
+        Call HyosiKomoku()
+
         Me.Text = "温熱Ｃｈｅｃｋ５ ver" & VERSION & _
                   "　　" & Komoku(0)
-
-        Call HyosiKomoku()
         ' Only grades 2, 3 and 4 add grade pages. Any other Tokyu value, such as 0 before a grade
         ' is chosen, prints the cover items only.
         If Tokyu = 2 Then
