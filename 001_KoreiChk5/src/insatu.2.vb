@@ -267,10 +267,10 @@ Partial Public Class insatu
             g.DrawString(W, moji, _
                 System.Drawing.Brushes.Black, Mx, My)
             InjiTop = InjiTop + 5
-            paintRect.X = PLeft + ((180 - szBox.Width + 10) / 2)
+            paintRect.X = PLeft + ((180 - (szBox.Width + 10)) / 2)
             paintRect.Y = InjiTop
             paintRect.Width = szBox.Width + 10
-            paintRect.Height = 0
+            paintRect.Height = 1
             g.FillRectangle(Brushes.Black, paintRect)
             InjiTop = InjiTop + 10
         End If
@@ -282,10 +282,10 @@ Partial Public Class insatu
             g.DrawString(W, moji, _
                 System.Drawing.Brushes.Black, Mx, My)
             InjiTop = InjiTop + 5
-            paintRect.X = PLeft + ((180 - szBox.Width + 10) / 2)
+            paintRect.X = PLeft + ((180 - (szBox.Width + 10)) / 2)
             paintRect.Y = InjiTop
             paintRect.Width = szBox.Width + 10
-            paintRect.Height = 0
+            paintRect.Height = 1
             g.FillRectangle(Brushes.Black, paintRect)
         End If
 
