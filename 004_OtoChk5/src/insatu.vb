@@ -304,10 +304,10 @@ Public Class insatu
 
             ' The Rectangle fields are integers, so fractional millimetre widths from
             ' MeasureString are rounded when assigned.
-            rect.X = PLeft + ((180 - sizef.Width + 10) / 2)
+            rect.X = PLeft + ((180 - (sizef.Width + 10)) / 2)
             rect.Y = InjiTop
             rect.Width = sizef.Width + 10
-            rect.Height = 0
+            rect.Height = 1
             g.FillRectangle(Brushes.Black, rect)
 
             InjiTop = InjiTop + 10
@@ -322,10 +322,10 @@ Public Class insatu
             g.DrawString(W, fnt, Brushes.Black, layout_w, layout_h)
 
             InjiTop = InjiTop + 5
-            rect.X = PLeft + ((180 - sizef.Width + 10) / 2)
+            rect.X = PLeft + ((180 - (sizef.Width + 10)) / 2)
             rect.Y = InjiTop
             rect.Width = sizef.Width + 10
-            rect.Height = 0
+            rect.Height = 1
             g.FillRectangle(Brushes.Black, rect)
         End If
 
