@@ -326,10 +326,10 @@ Public Class insatu
             myY = InjiTop
             g.DrawString(W, myFont, Brushes.Black, myX, myY)
             InjiTop = InjiTop + 5
-            rect.X = PLeft + ((180 - stringSize.Width + 10) / 2)
+            rect.X = PLeft + ((180 - (stringSize.Width + 10)) / 2)
             rect.Y = InjiTop
             rect.Width = stringSize.Width + 10
-            rect.Height = 0
+            rect.Height = 1
             g.FillRectangle(Brushes.Black, rect)
             InjiTop = InjiTop + 10
         End If
@@ -340,10 +340,10 @@ Public Class insatu
             myY = InjiTop
             g.DrawString(W, myFont, Brushes.Black, myX, myY)
             InjiTop = InjiTop + 5
-            rect.X = PLeft + ((180 - stringSize.Width + 10) / 2)
+            rect.X = PLeft + ((180 - (stringSize.Width + 10)) / 2)
             rect.Y = InjiTop
             rect.Width = stringSize.Width + 10
-            rect.Height = 0
+            rect.Height = 1
             g.FillRectangle(Brushes.Black, rect)
         End If
 
