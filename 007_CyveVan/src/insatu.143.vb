@@ -128,10 +128,10 @@ Partial Public Class insatu
             g.DrawString(W, InjiFont, Brushes.Black, Left, Top)
             'ボックス
 
-            WhiteRect.X = PLeft + (180 - txtSize.Width + 10) / 2
+            WhiteRect.X = PLeft + (180 - (txtSize.Width + 10)) / 2
             WhiteRect.Y = PTop + 130
-            WhiteRect.Width = System.Math.Abs((180 - txtSize.Width + 10) / 2 - (180 + txtSize.Width + 10) / 2)
-            WhiteRect.Height = 0
+            WhiteRect.Width = System.Math.Abs((180 - (txtSize.Width + 10)) / 2 - (180 + (txtSize.Width + 10)) / 2)
+            WhiteRect.Height = 1
             g.FillRectangle(Brushes.Black, WhiteRect)
         End If
 
