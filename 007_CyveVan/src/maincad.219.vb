@@ -102,12 +102,11 @@ Partial Public Class maincad
             i = PLeft + (180 - SS.Width) / 2
             j = PTop + 125
             g.DrawString(s, f, Brushes.Black, i, j)
-            ' The two halves differ by exactly SS.Width, so the rule is as wide as the text and
-            ' starts 5 mm right of the text's left edge.
-            r.X = PLeft + ((180 - SS.Width) + 10) / 2
+            ' The rule is 10 mm wider than the text and centred under it, like the name's rule.
+            r.X = PLeft + (180 - (SS.Width + 10)) / 2
             r.Y = PTop + 130
-            r.Width = Math.Abs(((180 - SS.Width) + 10) / 2 - ((180 + SS.Width) + 10) / 2)
-            r.Height = 0
+            r.Width = Math.Abs((180 - (SS.Width + 10)) / 2 - (180 + (SS.Width + 10)) / 2)
+            r.Height = 1
             g.FillRectangle(Brushes.Black, r)
         End If
 
