@@ -306,10 +306,10 @@ Partial Public Class insatu
 
             InjiTop = InjiTop + 5
 
-            RECT.X = PLeft + ((180 - (sz.Width) + 10) / 2)
+            RECT.X = PLeft + ((180 - (sz.Width + 10)) / 2)
             RECT.Y = CInt(InjiTop)
             RECT.Width = CInt(sz.Width + 10)
-            RECT.Height = 0
+            RECT.Height = 1
             g.FillRectangle(Brushes.Black, RECT)
 
             InjiTop = InjiTop + 10
@@ -326,10 +326,10 @@ Partial Public Class insatu
 
             InjiTop = InjiTop + 5
 
-            RECT.X = PLeft + ((180 - (sz.Width) + 10) / 2)
+            RECT.X = PLeft + ((180 - (sz.Width + 10)) / 2)
             RECT.Y = CInt(InjiTop)
             RECT.Width = CInt(sz.Width + 10)
-            RECT.Height = 0
+            RECT.Height = 1
             g.FillRectangle(Brushes.Black, RECT)
 
         End If
