@@ -298,10 +298,10 @@ Partial Public Class insatu
 
             InjiTop = InjiTop + 5
 
-            rect.X = PLeft + ((180 - SZ.Width + 10) / 2)
+            rect.X = PLeft + ((180 - (SZ.Width + 10)) / 2)
             rect.Y = InjiTop
             rect.Width = SZ.Width + 10
-            rect.Height = 0
+            rect.Height = 1
 
             g.FillRectangle(Brushes.Black, rect)
 
@@ -319,10 +319,10 @@ Partial Public Class insatu
 
             InjiTop = InjiTop + 5
 
-            rect.X = PLeft + ((180 - SZ.Width + 10) / 2)
+            rect.X = PLeft + ((180 - (SZ.Width + 10)) / 2)
             rect.Y = InjiTop
             rect.Width = SZ.Width + 10
-            rect.Height = 0
+            rect.Height = 1
 
             g.FillRectangle(Brushes.Black, rect)
 
