@@ -120,10 +120,9 @@ Partial Public Class insatu
         Dim i As Integer
 
         For i = 0 To 給紙SUBList.Items.Count - 1
-            ' Matches by substring, and the first entry whose text contains the selected name
-            ' wins. The hidden list keeps the same order as the combo, so its selected index can
-            ' be used as the tray.
-            If InStr(給紙SUBList.Items.Item(i).ToString, Combo給紙.SelectedItem) > 0 Then
+            ' The hidden list keeps the same order as the combo, so the entry at the combo's
+            ' index is the chosen tray.
+            If i = Combo給紙.SelectedIndex Then
                 給紙SUBList.SelectedIndex = i
                 Exit For
             End If
