@@ -132,10 +132,10 @@ Public Class insatu
     Private Sub 給紙選択_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Combo給紙.SelectedIndexChanged
 
         Dim I As Integer
-        ' The tray is matched by substring, and the first PaperSource whose text contains the
-        ' chosen name wins.
+        ' 給紙SUBList holds the PaperSources in the combo's order, so the one at the combo's
+        ' index is the chosen tray.
         For I = 0 To 給紙SUBList.Items.Count - 1
-            If InStr(給紙SUBList.Items(I).ToString, Combo給紙.SelectedItem) > 0 Then
+            If I = Combo給紙.SelectedIndex Then
                 給紙SUBList.SelectedIndex = I
                 Exit For
             End If
