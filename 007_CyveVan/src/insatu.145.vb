@@ -39,9 +39,9 @@ Partial Public Class insatu
     Private Sub 給紙選択_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Combo給紙.SelectedIndexChanged
         Dim I As Integer
         For I = 0 To 給紙SUBList.Items.Count - 1
-            ' Matches by substring and stops at the first hit. If one tray name is contained in an
-            ' earlier entry's text, that earlier entry is selected.
-            If InStr(給紙SUBList.Items(I).ToString, Combo給紙.SelectedItem) > 0 Then
+            ' Both lists hold the trays in the same order, so the entry at the combo's index is
+            ' the chosen tray.
+            If I = Combo給紙.SelectedIndex Then
                 給紙SUBList.SelectedIndex = I
                 Exit For
             End If
