@@ -137,17 +137,16 @@ Partial Public Class insatu
     End Sub
 
     ''' <summary>
-    ''' Finds the PaperSource whose text holds the chosen tray name and selects it in the hidden
-    ''' list.
+    ''' Selects in the hidden list the PaperSource of the chosen tray.
     ''' </summary>
     Private Sub 給紙選択_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Combo給紙.SelectedIndexChanged
 
         Dim i As Integer
 
         For i = 0 To CInt(Me.給紙SUBList.Items.Count - 1)
-            ' A match is on a substring, and the first hit wins. An empty selection becomes "",
-            ' and InStr returns 1 for that, so it matches index 0.
-            If InStr(Me.給紙SUBList.Items(i).ToString, CStr(Me.Combo給紙.SelectedItem)) > 0 Then
+            ' Both lists hold the trays in the same order, so the entry at the combo's index is
+            ' the chosen tray; with no selection none is matched.
+            If i = Me.Combo給紙.SelectedIndex Then
                 給紙SUBList.SelectedIndex = i
                 Exit For
             End If
