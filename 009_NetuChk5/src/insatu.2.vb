@@ -121,9 +121,9 @@ Partial Public Class insatu
 
     Private Sub 給紙選択_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Combo給紙.SelectedIndexChanged
         For i = 0 To 給紙SUBList.Items.Count - 1
-            ' Matches by substring, so the first paper source whose text contains the selected
-            ' name is chosen.
-            If InStr(給紙SUBList.Items.Item(i).ToString, Combo給紙.SelectedItem) > 0 Then
+            ' Both lists hold the paper sources in the same order, so the one at the combo's
+            ' index is chosen.
+            If i = Combo給紙.SelectedIndex Then
                 給紙SUBList.SelectedIndex = i
                 Exit For
             End If
