@@ -56,7 +56,7 @@ Label_Print_0:
         ' therefore hold the same paper sources in the same order.
         If Me.Check給紙方法.Checked = True And Pinsatu2 <> "" Then
             For intCount = 0 To Combo給紙.Items.Count - 1
-                If InStr(Combo給紙.Items(intCount).ToString, Pinsatu2) > 0 Then
+                If Combo給紙.Items(intCount).ToString = Pinsatu2 Then
                     給紙SUBList.SelectedIndex = intCount
                     GoTo Label_Print_1
                 End If
