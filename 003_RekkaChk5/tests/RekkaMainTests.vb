@@ -82,6 +82,10 @@ Public Class RekkaMainTests
 
         Dialogs.Answer(DialogResult.Yes)
         Main.ToolStrip新規.PerformClick()
+        ' A broken file fails to read, and the next read still works.
+        File.WriteAllText(path & ".bad", "壊")
+        Main.OpenFileDialog1.FileName = path & ".bad"
+        Assert.ThrowsAny(Of Exception)(Function() Dialogs.CallRoutine(Main, "data_read"))
         Dialogs.Answer()
         Dialogs.Pick(Main.OpenFileDialog1, path)
         Main.ToolStrip読込.PerformClick()
