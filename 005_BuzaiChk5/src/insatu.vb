@@ -161,9 +161,9 @@ Partial Public Class insatu
         Dim カウント As Integer
 
         For カウント = 0 To 給紙SUBList.Items.Count - 1
-            ' The first entry whose text contains the chosen name wins, so list order decides
-            ' between similar names.
-            If InStr(給紙SUBList.Items(カウント).ToString, Combo給紙.SelectedItem) > 0 Then
+            ' Combo給紙 lists the names in the same order as 給紙SUBList, so the entry at the
+            ' combo's index is the chosen tray.
+            If カウント = Combo給紙.SelectedIndex Then
                 給紙SUBList.SelectedIndex = カウント
                 Exit For
             End If
