@@ -269,8 +269,11 @@ Public Class KoreiMain
         End If
 
         FileOpen(1, OpenFileDialog1.FileName, OpenMode.Binary, OpenAccess.Read)
-        FileGet(1, ZWork)
-        FileClose(1)
+        Try
+            FileGet(1, ZWork)
+        Finally
+            FileClose(1)
+        End Try
 
         Komoku(10) = ZWork(8)
         Komoku(11) = ZWork(9)
