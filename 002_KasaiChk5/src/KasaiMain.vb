@@ -252,8 +252,11 @@ Public Class KasaiMain
         End If
 
         FileOpen(1, OpenFileDialog1.FileName, OpenMode.Binary, OpenAccess.Read)
-        FileGet(1, ff)
-        FileClose(1)
+        Try
+            FileGet(1, ff)
+        Finally
+            FileClose(1)
+        End Try
 
         Komoku(10) = ff(8)
         Komoku(11) = ff(9)
