@@ -320,8 +320,11 @@ Public Class OtoMain
         End If
 
         FileOpen(1, OpenFileDialog1.FileName, OpenMode.Binary, OpenAccess.Read)
-        FileGet(1, FileData)
-        FileClose(1)
+        Try
+            FileGet(1, FileData)
+        Finally
+            FileClose(1)
+        End Try
 
         Komoku(10) = FileData(8)
         Komoku(11) = FileData(9)
