@@ -157,8 +157,11 @@ Partial Public Class BuzaiMain
         FileOpen(1, OpenFileDialog1.FileName, OpenMode.Binary, OpenAccess.Read)
         ' FileGet fills exactly as many elements as the array holds, so this size must match the
         ' one used in savefile.
-        FileGet(1, Komokui)
-        FileClose(1)
+        Try
+            FileGet(1, Komokui)
+        Finally
+            FileClose(1)
+        End Try
 
         ' This reverses the slot mapping in savefile: slots 8 and 9 go to Komoku(10) and (11), and
         ' slots 10..19 go to Komoku(0..9).
