@@ -29,8 +29,11 @@ Partial Public Class KukiMain
         ' index-based. Slots 8–19 hold the project text, 21–33 the numeric settings, 50–56 the
         ' board grades and 80–122 the check boxes. The writer must use the same slots.
         FileOpen(1, OpenFileDialog1.FileName, OpenMode.Binary, OpenAccess.Read, OpenShare.Default, -1)
-        FileGet(1, read_Renamed)
-        FileClose(1)
+        Try
+            FileGet(1, read_Renamed)
+        Finally
+            FileClose(1)
+        End Try
 
 
         '工事情報読込
