@@ -25,8 +25,11 @@ Partial Public Class NetuMain
         ' The whole Object array is read in one call, so the file layout must match the array
         ' savefile writes slot for slot. Slots used: 8-19 are text fields, 21-32 are selection
         ' numbers, and 80-191 are radio states.
-        FileGet(1, dummyr)
-        FileClose(1)
+        Try
+            FileGet(1, dummyr)
+        Finally
+            FileClose(1)
+        End Try
 
         ' Slots 8 and 9 go to Komoku(10) and Komoku(11), the second address and office-name lines.
         ' They come before slots 10-19, which fill Komoku(0) to Komoku(9).
