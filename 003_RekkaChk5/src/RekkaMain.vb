@@ -196,7 +196,7 @@ Public Class RekkaMain
             End If
         Next i
         DATADRIVE = Microsoft.VisualBasic.Left(DATADRIVE, Len(DATADRIVE) - 1)
-        FileName = Fp
+        FileName = System.IO.Path.GetFileName(Fp)
 
 
         FilePath = Dir$(DirCode)
@@ -296,9 +296,9 @@ Public Class RekkaMain
 
     Private Sub ToolStrip印刷_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStrip印刷.Click
 
-        Me.Text = "劣化Ｃｈｅｃｋ５ ver" & VERSION & "　　" & Komoku(0)
-
         Call HyosiKomoku()
+
+        Me.Text = "劣化Ｃｈｅｃｋ５ ver" & VERSION & "　　" & Komoku(0)
 
         GroupBox3.Enabled = False
         ToolStrip1.Enabled = False
