@@ -115,7 +115,7 @@ Partial Public Class BuzaiMain
             fwork = Mid(fwork, InStr(fwork, "\") + 1)
         Next
         DATADRIVE = Strings.Left(DATADRIVE, Len(DATADRIVE) - 1)
-        FileName = fwork
+        FileName = System.IO.Path.GetFileName(fwork)
 
         ' Binary mode does not truncate an existing file. Deleting it first keeps stray bytes from
         ' a longer old file from trailing the new data.
