@@ -377,7 +377,7 @@ Partial Public Class HikariMain
         ' one backslash, because Strings.Left rejects the negative length that would result
         ' otherwise.
         DATADRIVE = Strings.Left(DATADRIVE, Len(DATADRIVE) - 1)
-        FileName = FileNow
+        FileName = System.IO.Path.GetFileName(FileNow)
 
         FileCheck = Dir(FolderNow)
 

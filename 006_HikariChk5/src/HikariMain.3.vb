@@ -15,9 +15,8 @@ Partial Public Class HikariMain
             Cursor.Current = Cursors.Default
             'メッセージを表示
             MessageBox.Show("ファイルがありません。", "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
         End If
-        ' The program does not stop here when the file is missing after the message, so the open
-        ' is still tried.
         FileOpen(1, OpenFileDialog1.FileName, OpenMode.Binary, OpenAccess.Read)
         Try
             FileGet(1, kTemp)
@@ -165,8 +164,6 @@ Partial Public Class HikariMain
 
     Private Sub ToolStrip印刷_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStrip印刷.Click
         '項目更新
-        Me.Text = "光視Ｃｈｅｃｋ５ ver" & VERSION & "　　" & Komoku(0)
-
         If Radio合計面積.Checked Then
             ' In total-area mode the floor area is the typed total, not a sum of rooms. An empty
             ' box gives 0.
@@ -174,6 +171,7 @@ Partial Public Class HikariMain
         End If
 
         HyosiKomoku()
+        Me.Text = "光視Ｃｈｅｃｋ５ ver" & VERSION & "　　" & Komoku(0)
         MadoMensekiKeisan()
 
         ' These stay disabled here while the print view is open, since Show does not wait for that
