@@ -24,7 +24,9 @@ Partial Public Class SankozuSansyo
             If SinData(i, 0) = 1 Then
                 ' Positions are stored as position*10+500000 and read back as (value-500000)/10.
                 ' For example, 12.3 becomes 500123 and is read back as 12.3.
-                maincad.ListBox2.Items.Add(SinData(i, 1) * 10 + 500000)    '小数点入力対応[mm]
+                If Not maincad.ListBox2.Items.Contains(SinData(i, 1) * 10 + 500000) Then
+                    maincad.ListBox2.Items.Add(SinData(i, 1) * 10 + 500000)    '小数点入力対応[mm]
+                End If
             End If
         Next i
         If maincad.ListBox2.Items.Count <> 0 Then
@@ -74,7 +76,9 @@ Partial Public Class SankozuSansyo
 
         For i = 1 To SinCount
             If SinData(i, 0) = 2 Then
-                maincad.ListBox2.Items.Add(SinData(i, 2) * 10 + 500000)    '小数点入力対応[mm]
+                If Not maincad.ListBox2.Items.Contains(SinData(i, 2) * 10 + 500000) Then
+                    maincad.ListBox2.Items.Add(SinData(i, 2) * 10 + 500000)    '小数点入力対応[mm]
+                End If
             End If
         Next i
 
