@@ -168,8 +168,10 @@ Public Class MaincadTests
         KenkokuSetugoCount = 2
         KenkokuSetugo2(1, 2) = 4 : KenkokuSetugo2(1, 3) = 41 : KenkokuSetugo2(1, 4) = 4 : KenkokuSetugo2(1, 5) = 40
         KenkokuSetugo2(2, 2) = 4.5 : KenkokuSetugo2(2, 3) = 43 : KenkokuSetugo2(2, 4) = 2 : KenkokuSetugo2(2, 5) = 40
+        For j = 2 To 5 : KenkokuSetugo1(1, j) = KenkokuSetugo2(1, j) : KenkokuSetugo1(2, j) = KenkokuSetugo2(2, j) : Next
         SetugoKeisanAllahosei2()
         Assert.Equal({4.0, 2.0}, {CDbl(KenkokuSetugo2(1, 7)), CDbl(KenkokuSetugo2(2, 7))})
+        Assert.Equal({4.0, 2.0}, {CDbl(KenkokuSetugo1(1, 7)), CDbl(KenkokuSetugo1(2, 7))})
     End Sub
 
     ' Ｙ＝0 のＸ方向通り芯が１階と２階に１本ずつ：どちらの階も壁線は１本
