@@ -839,6 +839,7 @@ Partial Public Class insatu
                         'SinData(4) = 5 図面: X5 求める
                         If Val(TairyokuKabeSen2Y(K, 0)) > 0 Then
 
+                            W = ""
                             For ii = 1 To SinCount
                                 If SinData(ii, 0) = 1 And SinData(ii, 9) = Val(TairyokuKabeSen2Y(K, 0)) Then
                                     W = SinData(ii, 18)
