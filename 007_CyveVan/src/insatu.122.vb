@@ -741,7 +741,8 @@ Partial Public Class insatu
                     Y = InjiTop + J * 6 - sSize.Height / 2  '上端座標
                     g.DrawString(W, fnt9, Brushes.Black, X, Y)
 
-                    ' A value outside 1 to 3 leaves W holding the column 8 text.
+                    ' As with column 7, a value outside 1 to 3 prints nothing.
+                    W = ""
                     If TairyokuKabeSen2X(K, 9) = 1 Then
                         W = "◎"
                     End If
@@ -899,6 +900,7 @@ Partial Public Class insatu
                         g.DrawString(W, fnt9, Brushes.Black, X, Y)
                     Next ii
 
+                    W = ""
                     If TairyokuKabeSen2Y(K, 7) = 1 Then
                         W = "◎"
                     End If
@@ -925,6 +927,7 @@ Partial Public Class insatu
                     g.DrawString(W, fnt9, Brushes.Black, X, Y)
 
 
+                    W = ""
                     If TairyokuKabeSen2Y(K, 9) = 1 Then
                         W = "◎"
                     End If
