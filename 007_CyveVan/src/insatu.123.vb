@@ -532,6 +532,7 @@ Partial Public Class insatu
                     ' direction 2.
                     If maincad.任意軸名ToolStripMenuItem.Checked = True Then
                         If Val(TairyokuKabeSen1X(j, 0)) > 0 Then
+                            W = ""
                             For sin = 1 To SinCount
                                 ' Only grid entries of kind 2 whose number matches are used. If
                                 ' several match, the last one wins.
@@ -683,6 +684,7 @@ Partial Public Class insatu
                     ' 1 and JikumeiHoko 1.
                     If maincad.任意軸名ToolStripMenuItem.Checked = True Then
                         If Val(TairyokuKabeSen1Y(j, 0)) > 0 Then
+                            W = ""
                             For sin = 1 To SinCount
                                 If SinData(sin, 0) = 1 And SinData(sin, 9) = Val(TairyokuKabeSen1Y(j, 0)) Then
                                     W = SinData(sin, 18)
