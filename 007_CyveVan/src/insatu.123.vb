@@ -590,6 +590,7 @@ Partial Public Class insatu
                         g.DrawString(W, InjiFont, Brushes.Black, PointX, PointY)
                     Next k
                     ' Mark codes: 1 = ◎, 2 = ○, 3 = ×.
+                    W = ""
                     If TairyokuKabeSen1X(j, 7) = 1 Then W = "◎"
                     If TairyokuKabeSen1X(j, 7) = 2 Then W = "○"
                     If TairyokuKabeSen1X(j, 7) = 3 Then W = "×"
@@ -609,6 +610,7 @@ Partial Public Class insatu
                     PointY = InjiTop + (stt * 6) - siz.Height / 2
                     g.DrawString(W, InjiFont, Brushes.Black, PointX, PointY)
 
+                    W = ""
                     If TairyokuKabeSen1X(j, 9) = 1 Then W = "◎"
                     If TairyokuKabeSen1X(j, 9) = 2 Then W = "○"
                     If TairyokuKabeSen1X(j, 9) = 3 Then W = "×"
@@ -735,6 +737,7 @@ Partial Public Class insatu
                         g.DrawString(W, InjiFont, Brushes.Black, PointX, PointY)
 
                     Next k
+                    W = ""
                     If TairyokuKabeSen1Y(j, 7) = 1 Then W = "◎"
                     If TairyokuKabeSen1Y(j, 7) = 2 Then W = "○"
                     If TairyokuKabeSen1Y(j, 7) = 3 Then W = "×"
@@ -754,6 +757,7 @@ Partial Public Class insatu
                     PointY = InjiTop + (stt * 6) - siz.Height / 2
                     g.DrawString(W, InjiFont, Brushes.Black, PointX, PointY)
 
+                    W = ""
                     If TairyokuKabeSen1Y(j, 9) = 1 Then W = "◎"
                     If TairyokuKabeSen1Y(j, 9) = 2 Then W = "○"
                     If TairyokuKabeSen1Y(j, 9) = 3 Then W = "×"
