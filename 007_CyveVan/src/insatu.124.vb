@@ -575,7 +575,8 @@ PTyperot:
                     If maincad.任意軸名ToolStripMenuItem.Checked = True Then
                         If Val(Module1.YukaBairituKeisan2X(rng1, 0)) > 0 Then
                             ' SinData is read from index 1 to SinCount. The last matching row
-                            ' wins, and W keeps its earlier value if no row matches.
+                            ' wins, and W stays empty if no row matches.
+                            W = ""
                             For j = 1 To Module1.SinCount
                                 If Module1.SinData(j, 0) = 2 And Module1.SinData(j, 9) = Val(Module1.YukaBairituKeisan2X(rng1, 0)) Then
                                     W = Module1.SinData(j, 18)
@@ -784,6 +785,7 @@ CONSL1:
 
                     If maincad.任意軸名ToolStripMenuItem.Checked = True Then
                         If Val(Module1.YukaBairituKeisan2Y(rng1, 0)) > 0 Then
+                            W = ""
                             For j = 1 To Module1.SinCount
                                 If Module1.SinData(j, 0) = 1 And Module1.SinData(j, 9) = Val(Module1.YukaBairituKeisan2Y(rng1, 0)) Then
                                     W = Module1.SinData(j, 18)
