@@ -12,6 +12,7 @@ Partial Public Class insatu
         Dim Chk_time As Date
         Dim PP1 As Single
         Dim shita As Single
+        Dim KyoyoMen As Double
 
         ' The pen's width is set to 0.1 further down, just before drawing starts, and that width
         ' then holds for every line of the table.
@@ -694,6 +695,7 @@ PTyperot:
                         End If
 
                     End If
+                    KyoyoMen = Val(W)
                     W = Space(10 - Len(W)) & W
                     'テキストのサイズを計測
                     sizeF = g.MeasureString(W, myFont, 3000, sf)
@@ -714,12 +716,12 @@ PTyperot:
 
                     End If
 CONS1:
-                    ' The mark is decided from columns 5 and 7 alone. It reads OK only when column
-                    ' 5 is nonzero and column 7 is greater than 0.
+                    ' It reads OK only when column 5 is nonzero, column 7 is greater than 0 and
+                    ' the allowable area (8) is at least column 6.
                     If Module1.YukaBairituKeisan2X(rng1, 5) = 0 Then
                         W = ""
                     Else
-                        If Val(Module1.YukaBairituKeisan2X(rng1, 7)) > 0 Then
+                        If Val(Module1.YukaBairituKeisan2X(rng1, 7)) > 0 And KyoyoMen >= Val(Module1.YukaBairituKeisan2X(rng1, 6)) Then
                             W = "OK"
                         Else
                             W = ""
@@ -888,6 +890,7 @@ CONSL1:
                         End If
 
                     End If
+                    KyoyoMen = Val(W)
                     W = Space(10 - Len(W)) & W
                     'テキストのサイズを計測
                     sizeF = g.MeasureString(W, myFont, 3000, sf)
@@ -913,7 +916,7 @@ CONS2:
                     If Module1.YukaBairituKeisan2Y(rng1, 5) = 0 Then
                         W = ""
                     Else
-                        If Val(Module1.YukaBairituKeisan2Y(rng1, 7)) > 0 Then
+                        If Val(Module1.YukaBairituKeisan2Y(rng1, 7)) > 0 And KyoyoMen >= Val(Module1.YukaBairituKeisan2Y(rng1, 6)) Then
                             W = "OK"
                         Else
                             W = ""
