@@ -13,10 +13,10 @@ Partial Public Class SetugoKekka
             ' coordinate a wall line must lie on.
             If JikuHyoji = 2 And SinData(i, 0) = 1 And SinData(i, 9) = XTori Then
                 For q = 0 To ListBox2.Items.Count - 1
-                    ' Reaching item 50 jumps to the label after all loops. At most 50 rows are
-                    ' filled, and any later grid lines in SinData are not visited at all.
+                    ' Reaching item 50 leaves only the list loop. At most 50 rows are filled,
+                    ' and later grid lines in SinData are still visited.
                     If q = 50 Then
-                        GoTo 100
+                        Exit For
                     End If
                     Dim j As Integer
                     For j = 1 To LineCount
@@ -288,8 +288,7 @@ Partial Public Class SetugoKekka
             End If
         Next
 100:
-        ' The count is taken from SetugoTenY, not from the number of rows written here. The jump
-        ' at item 50 also lands here, so the count is set on that path too.
+        ' The count is taken from SetugoTenY, not from the number of rows written here.
         KenkokuSetugoCount = SetugoTenY
     End Sub
 
