@@ -285,6 +285,7 @@ Partial Public Class SetugoKekka
                                 ' If several SinData rows match, the last one wins. SinData is
                                 ' read from index 1. A line number of 0 or less gets a blank
                                 ' label.
+                                myString = ""
                                 For i = 1 To SinCount
                                     If SinData(i, 0) = 2 And SinData(i, 9) = Val(YukaBairituKeisan1X(m, 0)) Then
                                         myString = SinData(i, 18)
@@ -446,6 +447,7 @@ Partial Public Class SetugoKekka
                     If YukaBairituKeisan1Y(m, 1) = (Val(ListBox1.Items(s).ToString) - 500000) / 10 Then
                         If maincad.任意軸名ToolStripMenuItem.Checked = True Then
                             If Val(YukaBairituKeisan1Y(m, 0)) > 0 Then
+                                myString = ""
                                 For i = 1 To SinCount
                                     If SinData(i, 0) = 1 And SinData(i, 9) = Val(YukaBairituKeisan1Y(m, 0)) Then
                                         myString = SinData(i, 18)
@@ -591,6 +593,7 @@ Partial Public Class SetugoKekka
                     If YukaBairituKeisan2X(m, 1) = (Val(ListBox1.Items(s).ToString) - 500000) / 10 Then
                         If maincad.任意軸名ToolStripMenuItem.Checked = True Then
                             If Val(YukaBairituKeisan2X(m, 0)) > 0 Then
+                                myString = ""
                                 For i = 1 To SinCount
                                     If SinData(i, 0) = 2 And SinData(i, 9) = Val(YukaBairituKeisan2X(m, 0)) Then
                                         myString = SinData(i, 18)
@@ -728,6 +731,7 @@ Partial Public Class SetugoKekka
                     If YukaBairituKeisan2Y(m, 1) = (Val(ListBox1.Items(s).ToString) - 500000) / 10 Then
                         If maincad.任意軸名ToolStripMenuItem.Checked = True Then
                             If Val(YukaBairituKeisan2Y(m, 0)) > 0 Then
+                                myString = ""
                                 For i = 1 To SinCount
                                     If SinData(i, 0) = 1 And SinData(i, 9) = Val(YukaBairituKeisan2Y(m, 0)) Then
                                         myString = SinData(i, 18)
