@@ -195,7 +195,7 @@ Partial Public Class insatu
                                 End If
                             End If
                         Else
-                            If Val(SetugoKekka1(TmpP, L + 2)) = 0 Or Val(SetugoKekka1(TmpP, L + 2)) < Val(KenkokuSetugo1(K + 1, 11)) Then
+                            If Val(SetugoKekka1(TmpP, L + 2)) = 0 Or Val(SetugoKekka1(TmpP, L + 2)) < Val(KenkokuSetugo1(K + 1, 23)) Then
                                 SetugoKekka1(TmpP, L + 2) = KenkokuSetugo1(K + 1, 23)
                                 If Val(SetugoKekka1(TmpP, L + 2)) < Val(NchiNyuroku1(TmpP - 1, L + 1)) And Val(NchiNyuroku1(TmpP - 1, L + 1)) > 0 Then
                                     Hyo3Kekka1(TmpP, L + 2) = "@" & KanaNyuroku1(TmpP - 1, L + 1)
