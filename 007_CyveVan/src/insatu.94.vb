@@ -77,7 +77,7 @@ Partial Public Class insatu
                                     End If
                                 End If
                             Else
-                                If Val(SetugoKekka1(j + 2, k + 2)) = 0 Or Val(SetugoKekka1(j + 2, k + 2)) < Val(KenkokuSetugo1(i, 11)) Then
+                                If Val(SetugoKekka1(j + 2, k + 2)) = 0 Or Val(SetugoKekka1(j + 2, k + 2)) < Val(KenkokuSetugo1(i, 23)) Then
                                     SetugoKekka1(j + 2, k + 2) = KenkokuSetugo1(i, 23)
                                     If Val(SetugoKekka1(j + 2, k + 2)) < Val(NchiNyuroku1(j + 1, k + 1)) And Val(NchiNyuroku1(j + 1, k + 1)) > 0 Then
                                         Hyo3Kekka1(j + 2, k + 2) = "@" & KanaNyuroku1(j + 1, k + 1)
