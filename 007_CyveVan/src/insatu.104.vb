@@ -536,6 +536,7 @@ _3500:
                 ' direction 1.
                 If My.Forms.maincad.任意軸名ToolStripMenuItem.Checked = True Then
                     If Val(Mid(SetugoKekka1(I1 + 1, 1), 2)) > 0 Then
+                        W = ""
                         For k = 1 To SinCount
                             If SinData(k, 0) = 1 And SinData(k, 9) = Val(Mid(SetugoKekka1(I1 + 1, 1), 2)) Then
                                 W = SinData(k, 18)
@@ -593,6 +594,7 @@ _3500:
             ' direction 2.
             If My.Forms.maincad.任意軸名ToolStripMenuItem.Checked = True Then
                 If Val(Mid(SetugoKekka1(1, I2 + 1), 2)) > 0 Then
+                    W = ""
                     For k = 1 To SinCount
                         If SinData(k, 0) = 2 And SinData(k, 9) = Val(Mid(SetugoKekka1(1, I2 + 1), 2)) Then
                             W = SinData(k, 18)
