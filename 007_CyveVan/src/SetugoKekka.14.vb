@@ -22,6 +22,7 @@ Partial Public Class SetugoKekka
         Dim j, m As Integer
 
         Dim myString As String = ""
+        Dim KyoyoMen As Double
         Dim Jkm_x5, Jkm_y5 As Single
         Dim myStringFormat As New System.Drawing.StringFormat
         Dim myMeasure As SizeF
@@ -377,6 +378,7 @@ Partial Public Class SetugoKekka
                             End If
                         End If
 
+                        KyoyoMen = Val(myString)
                         myMeasure = g.MeasureString(myString, myFont, 1000, myStringFormat)
                         ' Right-aligned at 480, inside column (8), which spans 428 to 492.
                         Jkm_x5 = (480) - Int(myMeasure.Width)
@@ -392,13 +394,13 @@ Partial Public Class SetugoKekka
                             g.DrawString(myString, myFont, Brushes.Black, Jkm_x5, Jkm_y5)
                         End If
 
-                        ' OK is written only for rows with a nonzero field 5 and a spec number
-                        ' above 0. No other judgement text is ever drawn, so every other row is
-                        ' left blank.
+                        ' OK is written only for rows with a nonzero field 5, a spec number
+                        ' above 0 and column (8) at least column (6). No other judgement text is
+                        ' ever drawn, so every other row is left blank.
                         If YukaBairituKeisan1X(m, 5) = 0 Then
                             myString = ""
                         Else
-                            If Val(YukaBairituKeisan1X(m, 7)) > 0 Then
+                            If Val(YukaBairituKeisan1X(m, 7)) > 0 And KyoyoMen >= Val(YukaBairituKeisan1X(m, 6)) Then
                                 myString = "OK"
                             Else
                                 myString = ""
@@ -520,6 +522,7 @@ Partial Public Class SetugoKekka
                                 myString = "5.0"
                             End If
                         End If
+                        KyoyoMen = Val(myString)
                         myMeasure = g.MeasureString(myString, myFont, 1000, myStringFormat)
                         Jkm_x5 = (480) - Int(myMeasure.Width)
                         Jkm_y5 = y + 9 + (j * 17) - Int(myMeasure.Height / 2)
@@ -537,7 +540,7 @@ Partial Public Class SetugoKekka
                         If YukaBairituKeisan1Y(m, 5) = 0 Then
                             myString = ""
                         Else
-                            If Val(YukaBairituKeisan1Y(m, 7)) > 0 Then
+                            If Val(YukaBairituKeisan1Y(m, 7)) > 0 And KyoyoMen >= Val(YukaBairituKeisan1Y(m, 6)) Then
                                 myString = "OK"
                             Else
                                 myString = ""
@@ -669,6 +672,7 @@ Partial Public Class SetugoKekka
                             End If
                         End If
 
+                        KyoyoMen = Val(myString)
                         myMeasure = g.MeasureString(myString, myFont, 1000, myStringFormat)
                         Jkm_x5 = (480) - Int(myMeasure.Width)
                         Jkm_y5 = y + 9 + (j * 17) - Int(myMeasure.Height / 2)
@@ -686,7 +690,7 @@ Partial Public Class SetugoKekka
                         If YukaBairituKeisan2X(m, 5) = 0 Then
                             myString = ""
                         Else
-                            If Val(YukaBairituKeisan2X(m, 7)) > 0 Then
+                            If Val(YukaBairituKeisan2X(m, 7)) > 0 And KyoyoMen >= Val(YukaBairituKeisan2X(m, 6)) Then
                                 myString = "OK"
                             Else
                                 myString = ""
@@ -804,6 +808,7 @@ Partial Public Class SetugoKekka
                                 myString = "5.0"
                             End If
                         End If
+                        KyoyoMen = Val(myString)
                         myMeasure = g.MeasureString(myString, myFont, 1000, myStringFormat)
                         Jkm_x5 = (480) - Int(myMeasure.Width)
                         Jkm_y5 = y + 9 + (j * 17) - Int(myMeasure.Height / 2)
@@ -821,7 +826,7 @@ Partial Public Class SetugoKekka
                         If YukaBairituKeisan2Y(m, 5) = 0 Then
                             myString = ""
                         Else
-                            If Val(YukaBairituKeisan2Y(m, 7)) > 0 Then
+                            If Val(YukaBairituKeisan2Y(m, 7)) > 0 And KyoyoMen >= Val(YukaBairituKeisan2Y(m, 6)) Then
                                 myString = "OK"
                             Else
                                 myString = ""
