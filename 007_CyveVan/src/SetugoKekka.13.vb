@@ -169,7 +169,7 @@ Partial Public Class SetugoKekka
                 ' becomes 495450. For coordinates from -40000 to 49999.9 every key is positive
                 ' with six integer digits, so ordering the key text matches ordering by
                 ' coordinate.
-                ListBox1.Items.Add(TairyokuKabeSen1X(j, 1) * 10 + 500000)
+                If Not ListBox1.Items.Contains(TairyokuKabeSen1X(j, 1) * 10 + 500000) Then ListBox1.Items.Add(TairyokuKabeSen1X(j, 1) * 10 + 500000)
             Next
             TanYoko = 0
             ' X-direction rows walk the keys from last to first. Y-direction rows walk them from
@@ -346,7 +346,7 @@ Partial Public Class SetugoKekka
 
             ListBox1.Items.Clear()
             For j = 0 To KabeSenCount1Y - 1
-                ListBox1.Items.Add(TairyokuKabeSen1Y(j, 1) * 10 + 500000)
+                If Not ListBox1.Items.Contains(TairyokuKabeSen1Y(j, 1) * 10 + 500000) Then ListBox1.Items.Add(TairyokuKabeSen1Y(j, 1) * 10 + 500000)
             Next
             TanYoko = 0
             For i = 0 To ListBox1.Items.Count - 1
@@ -494,7 +494,7 @@ Partial Public Class SetugoKekka
             gr1.DrawString(Tuika, MojiFont, System.Drawing.Brushes.Black, xST, yST)
             ListBox1.Items.Clear()
             For j = 0 To KabeSenCount2X - 1
-                ListBox1.Items.Add(TairyokuKabeSen2X(j, 1) * 10 + 500000)
+                If Not ListBox1.Items.Contains(TairyokuKabeSen2X(j, 1) * 10 + 500000) Then ListBox1.Items.Add(TairyokuKabeSen2X(j, 1) * 10 + 500000)
             Next
             TanYoko = 0
             For i = ListBox1.Items.Count - 1 To 0 Step -1
@@ -629,7 +629,7 @@ Partial Public Class SetugoKekka
             gr1.DrawString(Tuika, MojiFont, System.Drawing.Brushes.Black, xST, yST)
             ListBox1.Items.Clear()
             For j = 0 To KabeSenCount2Y - 1
-                ListBox1.Items.Add(TairyokuKabeSen2Y(j, 1) * 10 + 500000)
+                If Not ListBox1.Items.Contains(TairyokuKabeSen2Y(j, 1) * 10 + 500000) Then ListBox1.Items.Add(TairyokuKabeSen2Y(j, 1) * 10 + 500000)
             Next
             TanYoko = 0
             For i = 0 To ListBox1.Items.Count - 1
