@@ -618,7 +618,7 @@ Partial Public Class insatu
             ' Each line's value is stored as value * 10 + 500000. The reading loop gets the value
             ' back with (Val(item) - 500000) / 10; for example, 12.3 is stored as 500123 and read
             ' back as 12.3. Rows print in the order of ListBox1's items.
-            ListBox1.Items.Add(TairyokuKabeSen2X(I, 1) * 10 + 500000)
+            If Not ListBox1.Items.Contains(TairyokuKabeSen2X(I, 1) * 10 + 500000) Then ListBox1.Items.Add(TairyokuKabeSen2X(I, 1) * 10 + 500000)
         Next I
         J = 0
         ' The X lines are walked from the last list item to the first. The Y lines below go from
@@ -820,7 +820,7 @@ Partial Public Class insatu
 
         ListBox1.Items.Clear()
         For I = 0 To KabeSenCount2Y - 1
-            ListBox1.Items.Add(TairyokuKabeSen2Y(I, 1) * 10 + 500000)
+            If Not ListBox1.Items.Contains(TairyokuKabeSen2Y(I, 1) * 10 + 500000) Then ListBox1.Items.Add(TairyokuKabeSen2Y(I, 1) * 10 + 500000)
         Next I
 
         J = 0
