@@ -516,7 +516,7 @@ Partial Public Class insatu
         ' position 1820 becomes 518200, and 518200 decodes back to (518200 − 500000) / 10 = 1820.
         ListBox1.Items.Clear()
         For j = 0 To KabeSenCount1X - 1
-            ListBox1.Items.Add((TairyokuKabeSen1X(j, 1) * 10) + 500000)
+            If Not ListBox1.Items.Contains((TairyokuKabeSen1X(j, 1) * 10) + 500000) Then ListBox1.Items.Add((TairyokuKabeSen1X(j, 1) * 10) + 500000)
         Next
         stt = 0
         ' The X direction walks the list from last entry to first, while the Y direction below
@@ -674,7 +674,7 @@ Partial Public Class insatu
 
         ListBox1.Items.Clear()
         For j = 0 To KabeSenCount1Y - 1
-            ListBox1.Items.Add((TairyokuKabeSen1Y(j, 1) * 10) + 500000)
+            If Not ListBox1.Items.Contains((TairyokuKabeSen1Y(j, 1) * 10) + 500000) Then ListBox1.Items.Add((TairyokuKabeSen1Y(j, 1) * 10) + 500000)
         Next
         stt = 0
         For i = 0 To ListBox1.Items.Count - 1
