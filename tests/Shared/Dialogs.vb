@@ -10,6 +10,7 @@ Public Module Dialogs
     Private ReadOnly Answers As New Queue(Of DialogResult)
     Private ReadOnly Picks As New Queue(Of Tuple(Of FileDialog, String, Action))
     Private WithEvents Watch As Timer
+    Private Drawing As Boolean
 
     ''' <summary>Each message box that opens from now on is answered with the next result given here (OK when none is left).</summary>
     Public Sub Answer(ByVal ParamArray results() As DialogResult)
@@ -55,8 +56,13 @@ Public Module Dialogs
             ElseIf f.Modal AndAlso f.Visible AndAlso Picks.Count = 0 AndAlso f.GetType().Namespace = "System.Windows.Forms" AndAlso Not TypeOf f Is PrintPreviewDialog Then
                 ' a file dialog that no Pick waits for: cancelled
                 f.DialogResult = DialogResult.Cancel
-            ElseIf f.Visible AndAlso TypeOf f Is PrintPreviewDialog Then
+            ElseIf f.Visible AndAlso TypeOf f Is PrintPreviewDialog AndAlso Not Drawing Then
                 If Previews.Contains(f) Then
+                    ' Mono draws the pages when the preview first paints, which it may not have done yet.
+                    Dim preview = DirectCast(f, PrintPreviewDialog).PrintPreviewControl
+                    Drawing = True
+                    If GetType(PrintPreviewControl).GetField("page_infos", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(preview) Is Nothing Then CallRoutine(preview, "GeneratePreview")
+                    Drawing = False
                     f.Close()
                 Else
                     Previews.Add(f)
