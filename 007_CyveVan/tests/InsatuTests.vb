@@ -51,7 +51,7 @@ Public Class InsatuTests
 
     ''' <summary>Draws one page routine in pixel units, where libgdiplus also puts the text where the routine means it, and counts the dark pixels in the area.</summary>
     Private Function Ink(ByVal routine As String, ByVal area As Rectangle) As Integer
-        Using bmp As New Bitmap(300, 300), g = Graphics.FromImage(bmp)
+        Using bmp As New Bitmap(800, 1130), g = Graphics.FromImage(bmp)
             g.Clear(Color.White)
             g.PageUnit = GraphicsUnit.Pixel
             Dialogs.CallRoutine(P, routine, g)
@@ -337,6 +337,36 @@ Public Class InsatuTests
         CadData(1, 0) = 41 : CadData(1, 9) = 2 : CadData(1, 10) = "2"
         LineCount = 1
         Assert.True(stars() > none)
+    End Sub
+
+    <Fact>
+    Public Sub BraceTable_MarksOkOnlyWhereTheAllowableAreaCoversTheAreaPerBrace()
+        Kaidate = 0 : HiutiUMU(1) = 1
+        ' Two X lines: the one at 3640, listed first, closes a zone of 8 m² with two braces of spec 21, which allows 2.5 m² a brace.
+        YukaBairituCount1X = 2
+        Dim d = YukaBairituKeisan1X
+        d(0, 0) = 2 : d(0, 1) = 3640 : d(0, 3) = "X1" : d(0, 4) = 8.0 : d(0, 5) = 2 : d(0, 7) = 21 : d(0, 8) = 0.8
+        d(1, 0) = 1 : d(1, 1) = 0
+        ' The verdict cell of the zone, column (10): OK where (8) 2.5 >= (6), not for 4 m² a brace.
+        Dim Verdict = Function(a As Double)
+                          d(0, 6) = a
+                          Return Ink("性能表示火打ち構面計算１階", New Rectangle(172, 48, 17, 10))
+                      End Function
+        Assert.True(Verdict(2.5) > Verdict(4.0) + 20)
+    End Sub
+
+    <Fact>
+    Public Sub PerformanceWallList_PrintsTheAddedXWallsWhenTheYListIsFull()
+        Field("MMkai") = 1
+        ' One wall in X, 70 in Y, which fill the list, and one added performance wall in X: the X side draws it.
+        KabeMaisuDataX(1) = 1 : KabeMaisuDataY(1) = 70
+        Seino_KabeSyuturyokuData1X(1, 0) = 910 : Seino_KabeSyuturyokuData1X(1, 4) = "① 準"
+        Dim XSide = Function(added As Integer)
+                        Seino_KabeMaisuDataX(1) = added
+                        Field("InjiTop") = 10.0F
+                        Return Ink("性能表示有効壁量算定", New Rectangle(0, 0, 80, 1130))
+                    End Function
+        Assert.True(XSide(1) > XSide(0) + 20)
     End Sub
 
     <Fact>
