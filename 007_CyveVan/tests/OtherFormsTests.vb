@@ -102,7 +102,7 @@ Public Class OtherFormsTests
     End Sub
 
     <Fact>
-    Public Sub BearingWallLineEdit_AxisOnAGridLineStaysPrintable()
+    Public Sub BearingWallLineEdit_AxisOnAGridLineStaysPrintable_ADiagonalAxisBeyondTheTableWarns()
         Kaisu = 1 : WWorkLine = 1 : FromZokuseiHensyu1 = 2 : GaisyuSinChk = False
         SinData(1, 0) = 1 : SinData(1, 1) = 910 : SinData(1, 3) = 910 : SinData(1, 9) = 1 : SinData(1, 5) = 0
         MaxWidthY2(1) = 9100
@@ -117,6 +117,18 @@ Public Class OtherFormsTests
         z.ButtonＯＫ.PerformClick()
         Assert.False(z.Visible)
         Assert.Equal(2, CInt(SinData(1, 7)))
+        ' With diagonal axes on, a diagonal axis number beyond the table warns as one of another direction does.
+        GaisyuSinChk = True
+        z = CyveVan.My.MyProject.Forms.zokuseihensyu1
+        z.Show()
+        z.Text通り芯座標.Text = "910"
+        z.Text耐力壁通.Text = "2"
+        z.Text斜め軸番号１.Text = "25"
+        Dialogs.Answer(DialogResult.OK)
+        z.ButtonＯＫ.PerformClick()
+        Assert.Contains(Dialogs.Texts, Function(t) t.Contains("( 25 )"))
+        Assert.False(z.Visible)
+        Assert.Equal(0, CInt(SinData(1, 20)))
     End Sub
 
     <Fact>
@@ -133,25 +145,6 @@ Public Class OtherFormsTests
         Raise(k.PictureBox1, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, 10, 0, 0))
         Assert.Equal(top, k.PictureBox1.Top)
         k.Close()
-    End Sub
-
-    <Fact>
-    Public Sub BearingWallLineEdit_DiagonalAxisBeyondTheTableWarnsAsAnotherDirection()
-        Kaisu = 1 : WWorkLine = 1 : FromZokuseiHensyu1 = 2 : GaisyuSinChk = True
-        SinData(1, 0) = 1 : SinData(1, 1) = 910 : SinData(1, 3) = 910 : SinData(1, 9) = 1 : SinData(1, 5) = 0
-        MaxWidthY2(1) = 9100
-        LineCount = 1
-        CadData(1, 0) = 4 : CadData(1, 1) = 910 : CadData(1, 3) = 910
-        Dim z = CyveVan.My.MyProject.Forms.zokuseihensyu1
-        z.Show()
-        z.Text通り芯座標.Text = "910"
-        z.Text耐力壁通.Text = "2"
-        z.Text斜め軸番号１.Text = "25"
-        Dialogs.Answer(DialogResult.OK)
-        z.ButtonＯＫ.PerformClick()
-        Assert.Contains(Dialogs.Texts, Function(t) t.Contains("( 25 )"))
-        Assert.False(z.Visible)
-        Assert.Equal(0, CInt(SinData(1, 20)))
     End Sub
 
     ' Ｘ0 に通り芯が２本 (番号は同じＸ1)：一覧に各１行、付けた名前が残る
