@@ -133,8 +133,11 @@ Public Class RekkaMainTests
     End Sub
 
     <Fact>
-    Public Sub Print_TrialWatermarkOnTheBodyPage()
+    Public Sub Print_TrialWatermarkOnTheBodyPage_CoverUnderlinesTheDateAndTheSiteCentredLikeTheName()
+        Main.Text提出年月日.Text = "令和6年4月1日"
+        Main.Text工事場所.Text = "東京都新宿区"
         Dim silver As New List(Of Integer)
+        Dim cover As Bitmap = Nothing
         For Each licensed In {False, True}
             YukoKigenChk2 = licensed
             Dim p = OpenPrintWindow()
@@ -144,10 +147,20 @@ Public Class RekkaMainTests
             p.PrintDocument1.PrintController = preview
             p.PrintDocument1.Print()
             Dim body = CType(preview.GetPreviewPageInfo()(1).Image, Bitmap)
+            cover = CType(preview.GetPreviewPageInfo()(0).Image, Bitmap)
             silver.Add(Enumerable.Range(0, body.Width * body.Height \ 4).Count(Function(i) body.GetPixel(i * 2 Mod body.Width, i * 2 \ body.Width * 2).ToArgb() = Color.Silver.ToArgb()))
             p.Close()
         Next
         Assert.True(silver(0) > 10 * silver(1) + 100)
+        ' Rows holding one unbroken dark run of 100 px or more: the title frame, the name's double
+        ' underline and, below 40 % of the page, the underlines of the date and the site.
+        Dim rows As New List(Of Tuple(Of Integer, Integer))
+        For y = 0 To cover.Height - 1
+            Dim xs = Enumerable.Range(0, cover.Width).Where(Function(x) cover.GetPixel(x, y).GetBrightness() < 0.5).ToList()
+            If xs.Count >= 100 AndAlso xs.Last() - xs.First() + 1 = xs.Count Then rows.Add(Tuple.Create(y, (xs.First() + xs.Last()) \ 2))
+        Next
+        Assert.True(rows.Where(Function(r) r.Item1 > cover.Height * 0.4).Count() >= 6)
+        Assert.All(rows, Sub(r) Assert.InRange(r.Item2, rows(0).Item2 - 8, rows(0).Item2 + 8))
     End Sub
 
     <Fact>
@@ -233,29 +246,6 @@ Public Class RekkaMainTests
         p.Combo給紙.SelectedIndex = 1
         Assert.Equal(1, p.給紙SUBList.SelectedIndex)
         p.Close()
-    End Sub
-
-    <Fact>
-    Public Sub Print_CoverUnderlinesTheDateAndTheSiteCentredLikeTheName()
-        Main.Text提出年月日.Text = "令和6年4月1日"
-        Main.Text工事場所.Text = "東京都新宿区"
-        Dim p = OpenPrintWindow()
-        Dialogs.Answer()
-        p.Buttonプレビュー.PerformClick()
-        Dim preview As New Printing.PreviewPrintController
-        p.PrintDocument1.PrintController = preview
-        p.PrintDocument1.Print()
-        Dim cover = CType(preview.GetPreviewPageInfo()(0).Image, Bitmap)
-        p.Close()
-        ' Rows holding one unbroken dark run of 100 px or more: the title frame, the name's double
-        ' underline and, below 40 % of the page, the underlines of the date and the site.
-        Dim rows As New List(Of Tuple(Of Integer, Integer))
-        For y = 0 To cover.Height - 1
-            Dim xs = Enumerable.Range(0, cover.Width).Where(Function(x) cover.GetPixel(x, y).GetBrightness() < 0.5).ToList()
-            If xs.Count >= 100 AndAlso xs.Last() - xs.First() + 1 = xs.Count Then rows.Add(Tuple.Create(y, (xs.First() + xs.Last()) \ 2))
-        Next
-        Assert.True(rows.Where(Function(r) r.Item1 > cover.Height * 0.4).Count() >= 6)
-        Assert.All(rows, Sub(r) Assert.InRange(r.Item2, rows(0).Item2 - 8, rows(0).Item2 + 8))
     End Sub
 
 End Class
