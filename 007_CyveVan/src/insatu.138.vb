@@ -985,7 +985,7 @@ KeisuGyo:
 
                 End If
                 If Kaidate = 0 Then
-                    W = "(" & Format(TaiSinKabeRyo(0), "0.00") & " + " & Format(TaiSinKabeRyo(0), "0.00") & ")"
+                    W = "(" & Format(TaiSinKabeRyo(0), "0.00") & " + " & Format(TaiSinKabeRyo(1), "0.00") & ")"
                     SZF = g.MeasureString(W, Font, 5000, SF)
                     X = PLeft + 70 - SZF.Width
                     Y = InjiTop - (SZF.Height / 2)
@@ -1024,13 +1024,13 @@ KeisuGyo:
                         Y = InjiTop - (SZF.Height / 2)
                         g.DrawString(W, Font, System.Drawing.Brushes.Black, X, Y)
 
-                        W = Format(Seino_TanJisinKaberyo(0), "0.00")
+                        W = Format(Seino_TanJisinKaberyo(1), "0.00")
                         LenB7a = Len(W)
                         W = Space(10 - LenB7a) & W
                         SZF = g.MeasureString(W, Font, 3000, SF)
                         X = PLeft + 135 - SZF.Width
                         Y = InjiTop - (SZF.Height / 2)
-                        W = Format(Seino_TanJisinKaberyo(0), "0.0000")
+                        W = Format(Seino_TanJisinKaberyo(1), "0.0000")
                         W = Space(10 - LenB7a) & W
                         g.DrawString(W, Font, System.Drawing.Brushes.Black, X, Y)
                     Else
@@ -1040,13 +1040,13 @@ KeisuGyo:
                         Y = InjiTop - (SZF.Height / 2)
                         g.DrawString(W, Font, System.Drawing.Brushes.Black, X, Y)
 
-                        W = Format(Seino_TanJisinKaberyo(0), "0.00")
+                        W = Format(Seino_TanJisinKaberyo(1), "0.00")
                         LenB7a = Len(W)
                         W = Space(10 - LenB7a) & W
                         SZF = g.MeasureString(W, Font, 3000, SF)
                         X = PLeft + 115 - SZF.Width
                         Y = InjiTop - (SZF.Height / 2)
-                        W = Format(Seino_TanJisinKaberyo(0), "0.0000")
+                        W = Format(Seino_TanJisinKaberyo(1), "0.0000")
                         W = Space(10 - LenB7a) & W
                         g.DrawString(W, Font, System.Drawing.Brushes.Black, X, Y)
                     End If
