@@ -72,6 +72,7 @@ System.Drawing.ColorTranslator.FromOle(RGB(0, 0, 0)))
         End If
         '***************
         myFontSize = 8
+        myFont.Dispose()
         myFont = New System.Drawing.Font( _
             InsatuFont, myFontSize, System.Drawing. _
             FontStyle.Regular)
@@ -429,6 +430,7 @@ CkEnd2:
 
                 myFontSize = 72
                 ' The watermark uses a fixed font, not InsatuFont, at 72 points bold.
+                myFont.Dispose()
                 myFont = New System.Drawing.Font("ＭＳ ゴシック", myFontSize, FontStyle.Bold)
                 W = "体験版"
                 size = g.MeasureString(W, myFont, 5000, sf)
@@ -475,6 +477,7 @@ CkEnd2:
 
             Else
                 myFontSize = 72
+                myFont.Dispose()
                 myFont = New System.Drawing.Font("ＭＳ ゴシック", myFontSize, FontStyle.Bold)
                 W = "体験版　　　体験版"
                 size = g.MeasureString(W, myFont, 5000, sf)
@@ -659,6 +662,7 @@ CkEnd3:
             End If
 
             myFontSize = 72
+            myFont.Dispose()
             myFont = New System.Drawing.Font("ＭＳ ゴシック", myFontSize, FontStyle.Bold)
             W = "体験版"
             size = g.MeasureString(W, myFont, 5000, sf)
@@ -700,6 +704,7 @@ CkEnd3:
 
         Else
             myFontSize = 72
+            myFont.Dispose()
             myFont = New System.Drawing.Font("ＭＳ ゴシック", myFontSize, FontStyle.Bold)
             W = "体験版"
             size = g.MeasureString(W, myFont, 5000, sf)
@@ -745,6 +750,7 @@ Goout:
 
         myFontSize = 10.5
 
+        myFont.Dispose()
         myFont = New System.Drawing.Font( _
             InsatuFont, myFontSize, System.Drawing. _
             FontStyle.Regular)
@@ -815,5 +821,8 @@ Goout:
             End If
         End If
 
+        myFont.Dispose()
+        myPen.Dispose()
+        myBrush.Dispose()
     End Sub
 End Class
