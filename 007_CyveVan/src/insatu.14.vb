@@ -66,6 +66,7 @@ Partial Public Class insatu
         End If
 
         fontsize = 8.0
+        ヘッダー21Font.Dispose()
         ヘッダー21Font = New Font(InsatuFont, fontsize, FontStyle.Regular)
         xPos = PLeft
         ' At scale 1.4 every header line sits 5 mm lower. The lines are spaced 3 mm apart. With
@@ -434,6 +435,7 @@ Partial Public Class insatu
                 If PTypeChk = 3780268 Or PTypeChk = 1681963370 Or (PTypeChk = 2789100 Or PTypeChk = 2789200 Or PTypeChk = 1986250000 Or PTypeChk = 1986350000) And (TaiSinTokyu = 1 And TaiHuTokyu = 1) Then
                 Else
                     fontsize = 72
+                    ヘッダー21Font.Dispose()
                     ヘッダー21Font = New Font("ＭＳ ゴシック", fontsize, FontStyle.Bold)
                     W = "体験版"
                     ' A measuring width of 5000 page units (mm here) keeps the 72-point text from
@@ -478,6 +480,7 @@ Partial Public Class insatu
                 ' on x = 205 mm. This matches the wider layout that the page number uses at PLeft
                 ' + 385.
                 fontsize = 72
+                ヘッダー21Font.Dispose()
                 ヘッダー21Font = New Font("ＭＳ ゴシック", fontsize, FontStyle.Bold)
                 W = "体験版　　　体験版"
                 Dim mszSize As SizeF = g.MeasureString(W, ヘッダー21Font, 5000, sf)
@@ -657,6 +660,7 @@ Partial Public Class insatu
             If PTypeChk = 3780268 Or PTypeChk = 1681963370 Or (PTypeChk = 2789100 Or PTypeChk = 2789200 Or PTypeChk = 1986250000 Or PTypeChk = 1986350000) And (TaiSinTokyu = 1 And TaiHuTokyu = 1) Then
             Else
                 fontsize = 72
+                ヘッダー21Font.Dispose()
                 ヘッダー21Font = New Font("ＭＳ ゴシック", fontsize, FontStyle.Bold)
                 W = "体験版"
                 Dim mszSize As SizeF = g.MeasureString(W, ヘッダー21Font, 5000, sf)
@@ -691,6 +695,7 @@ Partial Public Class insatu
         Else
             ' Not accepted and not at scale 1.4: the watermark is drawn without any further check.
             fontsize = 72
+            ヘッダー21Font.Dispose()
             ヘッダー21Font = New Font("ＭＳ ゴシック", fontsize, FontStyle.Bold)
             W = "体験版"
             Dim mszSize As SizeF = g.MeasureString(W, ヘッダー21Font, 5000, sf)
@@ -723,6 +728,7 @@ Partial Public Class insatu
         End If
         ' The page number uses 10.5 point, larger than the 8-point header lines.
         fontsize = 10.5
+        ヘッダー21Font.Dispose()
         ヘッダー21Font = New Font(InsatuFont, fontsize, FontStyle.Regular)
         If Checkページ印刷.Checked = True Then
             ' For print types 31, 32 and 33 the number jumps to the recorded page, but only when
@@ -775,6 +781,9 @@ Partial Public Class insatu
                 g.DrawString(W, ヘッダー21Font, Brushes.Black, xPos, yPos)
             End If
         End If
+        ヘッダー21Font.Dispose()
+        brs1.Dispose()
+        pn1.Dispose()
     End Sub
 #End Region
 
