@@ -240,6 +240,7 @@ ChkStart:
                                 PageKiroku(30) = PrintMaisu - 1
                                 PrintMaisu = PrintMaisu + Kaidate + 1
                                 INSATUNO = INSATUNO + 1
+                                INSATUKURUKAESI = 1
                             End If
                         End If
                     Else
@@ -1637,7 +1638,7 @@ BJ15:
             ' KenkokuSetugoCount at 25 with PrintSetugoKaisi = 0 and sets PrintSetugoChk = 1. The
             ' next pass of the same line then prints the rest with PrintSetugoKaisi = 25. Example:
             ' 40 joints print as the first 25, then the remaining 15. The second-page branch
-            ' covers totals from 26 to 50. The same block appears in BJ18 and BJ21.
+            ' covers all totals from 26 up. The same block appears in BJ18 and BJ21.
             If PrintSetugo < 26 And PrintSetugoChk = 0 Then
                 KenkokuSetugoCount = PrintSetugo
                 PrintSetugoKaisi = 0
@@ -1649,7 +1650,8 @@ BJ15:
                 KenkokuSetugoCount = 25
                 PrintSetugoKaisi = 0
                 PrintSetugoChk = 1
-            ElseIf PrintSetugo >= 26 And PrintSetugo < 51 And PrintSetugoChk = 1 Then
+                PrinterEndChk = False
+            ElseIf PrintSetugo >= 26 And PrintSetugoChk = 1 Then
                 KenkokuSetugoCount = PrintSetugo
                 PrintSetugoKaisi = 25
                 PrinterEndChk = True
@@ -1824,7 +1826,8 @@ BJ18:
                 KenkokuSetugoCount = 25
                 PrintSetugoKaisi = 0
                 PrintSetugoChk = 1
-            ElseIf PrintSetugo >= 26 And PrintSetugo < 51 And PrintSetugoChk = 1 Then
+                PrinterEndChk = False
+            ElseIf PrintSetugo >= 26 And PrintSetugoChk = 1 Then
                 KenkokuSetugoCount = PrintSetugo
                 PrintSetugoKaisi = 25
                 PrinterEndChk = True
@@ -2001,7 +2004,8 @@ BJ21:
                 KenkokuSetugoCount = 25
                 PrintSetugoKaisi = 0
                 PrintSetugoChk = 1
-            ElseIf PrintSetugo >= 26 And PrintSetugo < 51 And PrintSetugoChk = 1 Then
+                PrinterEndChk = False
+            ElseIf PrintSetugo >= 26 And PrintSetugoChk = 1 Then
                 KenkokuSetugoCount = PrintSetugo
                 PrintSetugoKaisi = 25
                 PrinterEndChk = True
@@ -2019,7 +2023,8 @@ BJ21:
 JumpCCC:
             If Not PrinterEndChk Then GoTo JumpCC
             If P2T <> 0 Then
-                Exit Sub
+                MMkai = 1
+                Exit Do
             End If
             ' NTori advances by one, and MMkai = 2 flags another diagonal line as in BJ15. NTori
             ' goes back to 1 only when the section finishes.
@@ -2034,7 +2039,10 @@ JumpCCC:
             End If
 
 JumpCC:
-            If SmollPrint = 1 And SyuturyokuHoko = 2 Then
+            If SmollPrint = 0 And PrintSetugoChk = 1 Then
+                e.HasMorePages = True
+                Exit Sub
+            ElseIf SmollPrint = 1 And SyuturyokuHoko = 2 Then
                 SyuturyokuHoko = 1
                 Exit Do
             ElseIf SmollPrint = 1 And SyuturyokuHoko = 1 Then
