@@ -75,6 +75,7 @@ Partial Public Class insatu
         g.DrawString(W, InjiFont, Brushes.Black, Left, Top)
 
         W = "壁Ｃｈｅｃｋ５　" & VERSION
+        InjiFont.Dispose()
         InjiFont = New Font(InsatuFont, 10.5, FontStyle.Regular)
         txtSize = g.MeasureString(W, InjiFont, 5000, sF)
         Left = PLeft + (180 - txtSize.Width) / 2
@@ -89,6 +90,7 @@ Partial Public Class insatu
             If TaiHuTokyu = 1 Then W = W + "耐風等級＝１"
             If TaiHuTokyu = 2 Then W = W + "耐風等級＝２"
 
+            InjiFont.Dispose()
             InjiFont = New Font(InsatuFont, 12, FontStyle.Regular)
             txtSize = g.MeasureString(W, InjiFont, 5000, sF)
             Left = PLeft + (180 - txtSize.Width) / 2
@@ -100,6 +102,7 @@ Partial Public Class insatu
 
         ' The project name is always drawn, even when Komoku(0) is empty.
         W = Komoku(0)
+        InjiFont.Dispose()
         InjiFont = New Font(InsatuFont, 15, FontStyle.Regular)
         txtSize = g.MeasureString(W, InjiFont, 5000, sF)
         Left = PLeft + (180 - txtSize.Width) / 2
@@ -121,6 +124,7 @@ Partial Public Class insatu
 
         If Komoku(9) <> "" Then
             W = Komoku(9)
+            InjiFont.Dispose()
             InjiFont = New Font(InsatuFont, 12, FontStyle.Regular)
             txtSize = g.MeasureString(W, InjiFont, 5000, sF)
             Left = PLeft + (180 - txtSize.Width) / 2
@@ -136,11 +140,12 @@ Partial Public Class insatu
         End If
 
 
+        InjiFont.Dispose()
         InjiFont = New Font(InsatuFont, 10.5, FontStyle.Regular)
 
         ' Each contact row advances 6 mm only when its field is non-empty, so empty fields leave
         ' no gap.
-        InjiTop = PTop + 194
+        InjiTop = 194
 
         If Komoku(1) <> "" Then
             InjiTop = InjiTop + 6
@@ -277,6 +282,10 @@ Partial Public Class insatu
 
         End If
 
+        InjiFont.Dispose()
+        myPen.Dispose()
+        sF.Dispose()
+
         ' This check runs only after the whole page is drawn, so a failed check closes the form
         ' with the cover already rendered. When PTypeChk is 1, the check is skipped.
         If PTypeChk <> 1 Then
@@ -353,13 +362,19 @@ ProErr:
         Exit Sub
 
 errL:
+        InjiFont.Dispose()
         InjiFont = New Font("ＭＳ ゴシック", 72, FontStyle.Bold)
+        sF.Dispose()
+        sF = New StringFormat
         W = "Print Error"
         txtSize = g.MeasureString(W, InjiFont, 5000, sF)
         ' The error text is centred on 105 mm from the page edge, independent of PLeft.
         Left = 105 - txtSize.Width / 2
         Top = PTop + 140 - txtSize.Height / 2
         g.DrawString(W, InjiFont, Brushes.Silver, Left, Top)
+        InjiFont.Dispose()
+        sF.Dispose()
+        myPen.Dispose()
 
     End Sub
 
