@@ -441,7 +441,7 @@ Lable_kari_3:
         MMkai = 1
         SyuturyokuHoko = 1
         YukaKukakuHoko = 1
-        NTori = 1
+        If Me.Check直下率.Checked = True Or Me.Check軸組斜め方向.Checked = False Or Me.Text軸組斜め軸.Text = "" Then NTori = 1
         ' The print-state globals are reset before printing. YTori and XTori are restored from
         ' TTmdk and TTkaas so the lines chosen above survive the reset.
         YTori = TTmdk
@@ -697,13 +697,13 @@ Label_Seinou:
             End If
 
             ' When A3 plans are chosen and only plan items are ticked, the A4 job is skipped and
-            ' printing goes straight to the A3 plans.
+            ' printing goes on to the floor-ratio pages and the A3 plans.
             If Me.Check平面図Ａ３.Checked = True Then
                 If Me.Check平面図.Checked = True Or (Me.CheckＮ値一覧.Checked = True And Me.Check平面図金物.Checked = True) Or Me.Check性能平面図.Checked = True Then
                     If Me.Check表紙.Checked = False And Me.Check設計概要.Checked = False And Me.Check立面図.Checked = False And Me.Check壁量計算.Checked = False And Me.Check軸組Ｘ方向.Checked = False _
                             And Me.Check軸組Ｙ方向.Checked = False And Me.Check軸組斜め方向.Checked = False And Me.CheckＮ値一覧.Checked = False And Me.Check補足説明.Checked = False And Me.Check性能概要.Checked = False _
                             And Me.Check性能水平構面.Checked = False And Me.Check性能床区画.Checked = False And Me.Check性能壁仕様.Checked = False And Me.Check性能壁量計算.Checked = False And Me.Check性能水平構面仕様.Checked = False _
-                            And Me.Check性能耐力壁線.Checked = False And Me.Check性能火打構面.Checked = False And Me.Check性能胴差通し柱.Checked = False Then GoTo Label_Print_2_A3
+                            And Me.Check性能耐力壁線.Checked = False And Me.Check性能火打構面.Checked = False And Me.Check性能胴差通し柱.Checked = False And Me.Check目次印刷.Checked = False Then GoTo Label_Print_2_Yuka
                 End If
             End If
 
@@ -727,6 +727,7 @@ Label_Seinou:
                 PrintMaisu = 1
             End If
 
+Label_Print_2_Yuka:
             ' The floor-ratio pages go to PrintDocument2 as landscape. With Check床倍率印刷 ticked they
             ' stay on A4. Otherwise A3 is tried, and A4 is used if the printer has no A3.
             If Me.Check性能床倍率.Checked Then
