@@ -154,6 +154,7 @@ Partial Public Class insatu
         End If
 
         msize = 12
+        f.Dispose()
         f = New Font(InsatuFont, msize, FontStyle.Regular)
 
         W = "胴差と通し柱の接合部"
@@ -166,6 +167,7 @@ Partial Public Class insatu
 
 
         msize = 9
+        f.Dispose()
         f = New Font(InsatuFont, msize, FontStyle.Regular)
 
         myPn.Width = 0.1!
@@ -346,6 +348,7 @@ Partial Public Class insatu
 
 
         msize = 9
+        f.Dispose()
         f = New Font(InsatuFont, msize, FontStyle.Regular)
 
         InjiTop = InjiTop + 3
@@ -488,6 +491,10 @@ Partial Public Class insatu
         g.DrawLine(myPn, PLeft + 180, InjiWW1, PLeft + 180, InjiTop)
 
 
+        f.Dispose()
+        myPn.Dispose()
+        myBr.Dispose()
+
         ' The check is repeated after drawing. Leaving here keeps the page; reaching Close() at
         ' the end closes the form.
         If PTypeChk <> 1 Then
@@ -527,6 +534,7 @@ Partial Public Class insatu
 PERR01:     'プリンタエラー
 
         msize = 72
+        f.Dispose()
         f = New Font("ＭＳ ゴシック", msize, FontStyle.Bold)
         W = "Print Error"
         sz = g.MeasureString(W, f, 5000, sf)
@@ -534,6 +542,9 @@ PERR01:     'プリンタエラー
         X = ((210 / 2) - (sz.Width / 2))     '印字開始位置
         Y = PTop + 140 - (sz.Height / 2)     '項目名の印字
         g.DrawString(W, f, Brushes.Silver, X, Y)
+        f.Dispose()
+        myPn.Dispose()
+        myBr.Dispose()
 
     End Sub
 
