@@ -243,6 +243,7 @@ ProcChk3End:
                                 rect.Y = Int(Val(wyy1))                                                  'Y=>Y座標指定
                                 rect.Width = Int(Math.Abs(Val(wxx1) - Val(wxx2)))                        'W=>幅指定
                                 rect.Height = Int(Math.Abs(Val(wyy1) - Val(wyy2)))                       'H=>高さ指定
+                                sb.Dispose()
                                 sb = New SolidBrush(Color.White)
                                 ' When GRIDinsatuCHK is true the white fill is skipped, so
                                 ' anything drawn earlier beneath the area stays visible.
@@ -254,6 +255,7 @@ ProcChk3End:
                                     ' hatch goes on after the white fill and before the outline,
                                     ' so the outline stays on top.
                                     If CadData(i, 5) = "Bal" And BalPriChk = False Then
+                                        hb.Dispose()
                                         hb = New Drawing2D.HatchBrush(Drawing2D.HatchStyle.ForwardDiagonal, Color.Black, _
                         Color.White)
                                         g.FillRectangle(hb, rect)
@@ -262,6 +264,8 @@ ProcChk3End:
                                     ' ColorTranslator.FromOle reads it back as red 51, green 0,
                                     ' blue 204. The label brush is set here, after the fill, so
                                     ' the fill and the label use different brushes.
+                                    sb.Dispose()
+                                    pn.Dispose()
                                     sb = New SolidBrush(ColorTranslator.FromOle(RGB(51, 0, 204)))
                                     pn = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
                                     ' Width 20 is in the same world units as the CadData
@@ -271,10 +275,13 @@ ProcChk3End:
                                     g.DrawRectangle(pn, rect)
                                 Else
                                     If CadData(i, 5) = "Bal" And BalPriChk = False Then
+                                        hb.Dispose()
                                         hb = New Drawing2D.HatchBrush(Drawing2D.HatchStyle.ForwardDiagonal, Color.Black, _
                         Color.White)
                                         g.FillRectangle(hb, rect)
                                     End If
+                                    sb.Dispose()
+                                    pn.Dispose()
                                     sb = New SolidBrush(Color.Black)
                                     pn = New Pen(Brushes.Black)
                                     pn.Width = 20
@@ -290,6 +297,7 @@ ProcChk3End:
                                 ' Only the exact full-width name "ＭＳ ゴシック" selects the
                                 ' proportional gothic face. Any other InsatuFont prints in the
                                 ' proportional Mincho face.
+                                sf.Dispose()
                                 If InsatuFont = "ＭＳ ゴシック" Then
                                     sf = New Font("ＭＳ Ｐゴシック", g2Hi)
                                 Else
