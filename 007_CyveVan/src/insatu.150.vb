@@ -60,6 +60,7 @@ Partial Public Class insatu
             W = DATEprint & "  /壁Check５ " & VERSION & "/"
         End If
         HenkanFont1 = 8
+        OutFont.Dispose()
         OutFont = New Font(InsatuFont, HenkanFont1, FontStyle.Regular)
         Memo2_X = PLeft
         ' At scale 1.4 the header lines sit at PTop - 5, -2, +1 and +4. Every other scale uses the
@@ -417,6 +418,7 @@ Skip_30行後6:
                 ' each 50 mm apart. X centres the text on 105 mm: a 60 mm wide text starts at x =
                 ' 45.
                 HenkanFont1 = 72
+                OutFont.Dispose()
                 OutFont = New Font("ＭＳ ゴシック", HenkanFont1, FontStyle.Bold)
                 W = "体験版"
                 ' The 5000 width limit keeps the 72 pt text from wrapping while measuring, so
@@ -454,6 +456,7 @@ Skip_30行後6:
                 ' This scale draws the text twice on one line and centres it on 205 mm instead of
                 ' 105 mm.
                 HenkanFont1 = 72
+                OutFont.Dispose()
                 OutFont = New Font("ＭＳ ゴシック", HenkanFont1, FontStyle.Bold)
                 W = "体験版　　　体験版"
                 fontsize60 = g.MeasureString(W, OutFont, 5000, stringFormat)
@@ -624,6 +627,7 @@ Skip_30行後9:
                     GoTo Skip_ページマーク
                 End If
                 HenkanFont1 = 72
+                OutFont.Dispose()
                 OutFont = New Font("ＭＳ ゴシック", HenkanFont1, FontStyle.Bold)
                 W = "体験版"
                 fontsize60 = g.MeasureString(W, OutFont, 5000, stringFormat)
@@ -655,6 +659,7 @@ Skip_30行後9:
                 PrintkakuninChk1 = 98
             Else
                 HenkanFont1 = 72
+                OutFont.Dispose()
                 OutFont = New Font("ＭＳ ゴシック", HenkanFont1, FontStyle.Bold)
                 W = "体験版"
                 fontsize60 = g.MeasureString(W, OutFont, 5000, stringFormat)
@@ -692,10 +697,15 @@ Skip_ページマーク:
         '======================
 
         HenkanFont1 = 10.5
+        outPen.Dispose()
+        syovariSolidBrush.Dispose()
+        OutFont.Dispose()
         OutFont = New Font(InsatuFont, HenkanFont1, FontStyle.Regular)
         ' Exiting here leaves PrintMaisu unchanged, so pages printed without numbers do not
         ' advance the counter.
         If Checkページ印刷.Checked = False Then
+            OutFont.Dispose()
+            stringFormat.Dispose()
             Exit Sub
         End If
         ' For these print types the counter jumps to the recorded page count when that count is
@@ -761,6 +771,8 @@ Skip_ページマーク:
             Setei_Y = PTop - 10
             g.DrawString(W, OutFont, Brushes.Black, Setei_X, Setei_Y)
         End If
+        OutFont.Dispose()
+        stringFormat.Dispose()
 
     End Sub
 
