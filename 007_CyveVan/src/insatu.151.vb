@@ -46,6 +46,7 @@ Partial Public Class insatu
         font = New Font(InsatuFont, fsize, FontStyle.Regular)
         '文字の書式を作成ます
         Dim sf As New System.Drawing.StringFormat()
+        font.Dispose()
         fsize = 72
         font = New Font("ＭＳ ゴシック", fsize, FontStyle.Bold)
         W = "Print Error"
@@ -56,6 +57,10 @@ Partial Public Class insatu
         印刷高 = PTop + 90 - strSize.Height / 2
 
         g.DrawString(W, font, Brushes.Silver, 印刷幅, 印刷高)
+        font.Dispose()
+        sf.Dispose()
+        myBrush.Dispose()
+        myDraw.Dispose()
     End Sub
 
 End Class
