@@ -35,6 +35,7 @@ Partial Class insatu
         points = points2
 
         pp = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(245, 255, 255)))
+        pp.Dispose()
 
         ' Colour printing fills with RGB(245, 255, 255), a very pale cyan. RGB packs it as 245 +
         ' 255 × 256 + 255 × 65536 = 16777205, and FromOle unpacks that back to red 245, green 255
@@ -1159,6 +1160,7 @@ Partial Class insatu
                 End If
             Next SS
         End If
+        pp.Dispose()
 
 
     End Sub
