@@ -7,11 +7,12 @@ Partial Public Class insatu
         Dim LL2 As System.Drawing.Pen
         Dim lll(4) As Integer
         LL2 = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
-        If LineCount = 0 Then Exit Sub
+        If LineCount = 0 Then LL2.Dispose() : Exit Sub
         For p1 = 1 To LineCount  '線データ数 
             ' Only rows whose column 8 equals MMkai are drawn.
             If CadData(p1, 8) = MMkai Then
                 If CadData(p1, 0) = 2 Or CadData(p1, 0) = 5 Or CadData(p1, 0) = 500 Then
+                    LL2.Dispose()
                     If Checkカラー印刷.Checked = True Then
                         LL2 = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
                     Else
@@ -31,6 +32,7 @@ Partial Public Class insatu
                 End If
             End If
         Next
+        LL2.Dispose()
     End Sub
 
 End Class
