@@ -47,6 +47,7 @@ PASSWORDCHK0Back:
             W = DATEprint & "  /壁Check５ " & VERSION & "/"
         End If
         fontSize = 8
+        objFont.Dispose()
         objFont = New Font(InsatuFont, fontSize, FontStyle.Regular)
         X = PLeft
         ' An exact match on 1.4 puts the header rows 3 mm apart from PTop - 5 down to PTop + 4.
@@ -380,6 +381,7 @@ PTypeChkOUT4:
                     ' centred on x = 105 mm. The text is measured once, so every row shares the
                     ' same X.
                     fontSize = 72
+                    objFont.Dispose()
                     objFont = New Font("ＭＳ ゴシック", fontSize, FontStyle.Bold)
                     W = "体験版"
                     siz = g.MeasureString(W, objFont, 5000, sf)
@@ -418,6 +420,7 @@ PTypeChkOUT4:
                 ' In the 1.4 layout, a type that fails the first test gets the doubled text,
                 ' centred on x = 205 mm.
                 fontSize = 72
+                objFont.Dispose()
                 objFont = New Font("ＭＳ ゴシック", fontSize, FontStyle.Bold)
                 W = "体験版　　　体験版"
                 siz = g.MeasureString(W, objFont, 5000, sf)
@@ -579,6 +582,7 @@ PTypeChkOUT6:
 
                 Else
                     fontSize = 72
+                    objFont.Dispose()
                     objFont = New Font("ＭＳ ゴシック", fontSize, FontStyle.Bold)
                     W = "体験版"
                     siz = g.MeasureString(W, objFont, 5000, sf)
@@ -613,6 +617,7 @@ PTypeChkOUT6:
                 ' Outside the 1.4 layout, a type that fails the first test gets the single word,
                 ' centred on x = 105 mm.
                 fontSize = 72
+                objFont.Dispose()
                 objFont = New Font("ＭＳ ゴシック", fontSize, FontStyle.Bold)
                 W = "体験版"
                 siz = g.MeasureString(W, objFont, 5000, sf)
@@ -646,6 +651,7 @@ PTypeChkOUT6:
         End If
 
         fontSize = 10.5F
+        objFont.Dispose()
         objFont = New Font(InsatuFont, fontSize, FontStyle.Regular)
         If Checkページ印刷.Checked = True Then
             ' For print jobs 31 to 33, the number jumps forward to the page recorded in
@@ -703,6 +709,10 @@ PTypeChkOUT6:
         End If
         ' Leaves here so the reset block below runs only through the jump at the start and not a
         ' second time after drawing.
+        objFont.Dispose()
+        myPen.Dispose()
+        myBrush.Dispose()
+        sf.Dispose()
         Exit Sub
 ' Reset block reached only from the jump at the start. It must clear every value the watermark
 ' branches set, or a watermark from an earlier page would still be recorded.
