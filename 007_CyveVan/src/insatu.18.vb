@@ -349,7 +349,7 @@ jump0052:
                                     Dim stringSize As SizeF = g.MeasureString(W, f, 2000, sf)
                                     sat = Int((Val(YukaZahyo(0, 0)) + Val(YukaZahyo(2, 0))) / 2) - stringSize.Width / 2
                                     sat1 = -Int((Val(YukaZahyo(0, 1)) + Val(YukaZahyo(2, 1))) / 2) - stringSize.Height / 2
-                                    g.DrawString(W, f, bru, sat, sat1)
+                                    g.DrawString(W, f, red.Brush, sat, sat1)
                                 End If
                                 g.ScaleTransform(1, -1)
                             End If
@@ -434,7 +434,7 @@ jump0052:
                                     Dim stringSize As SizeF = g.MeasureString(W, f, 2000, sf)
                                     sat = Int((Val(aaaX(0)) + Val(aaaX(1)) + Val(aaaX(2))) / 3) - stringSize.Width / 2
                                     sat1 = -Int((Val(aaaY(0)) + Val(aaaY(1)) + Val(aaaY(2))) / 3) - stringSize.Height / 2
-                                    g.DrawString(W, f, bru, sat, sat1)
+                                    g.DrawString(W, f, red.Brush, sat, sat1)
                                 End If
                                 g.ScaleTransform(1, -1)
                             End If
@@ -1060,7 +1060,7 @@ jump0052:
                         Dim stringSize As SizeF = g.MeasureString(SitumeiHyoji4, f, 3000, sf)
                         sat = Tsat - System.Math.Round(stringSize.Width / 2, 0)
                         sat1 = -Tsat1 - System.Math.Round(stringSize.Height / 2, 0)
-                        g.DrawString(SitumeiHyoji4, f, bru, sat, sat1)
+                        g.DrawString(SitumeiHyoji4, f, red.Brush, sat, sat1)
                         g.ScaleTransform(1, -1)
                     End If
                 End If
