@@ -226,6 +226,8 @@ ProcessFound3:
                                 zx(2) = Int(Val(wyy1))
                                 zx(3) = Int(Val(wxx2))
                                 zx(4) = Int(Val(wyy2))
+                                pp.Dispose()
+                                ss.Dispose()
 
                                 If CadData(i, 15) = 1 Then
                                     If Checkカラー印刷.Checked = True Then
@@ -303,6 +305,8 @@ ProcessFound3:
                                 px(idx) = Int(Val(aaaX(idx)))
                                 py(idx) = Int(Val(aaaY(idx)))
                             Next
+                            pp.Dispose()
+                            ss.Dispose()
 
 
                             If CadData(i, 15) = 1 Then
