@@ -1092,10 +1092,10 @@ P8:
             Next
 
             For I = 0 To Kaidate
-                ' Any zero required amount in the performance figures ends Load here, before the
-                ' divisions below. Nothing after this line runs in that case.
+                ' Any zero required amount in the performance figures skips the divisions below.
+                ' The performance results then keep the "－" and empty defaults set above.
                 If Seino_HituyoKabeRyoX(I + 1) = 0 Or Seino_HituyoKabeRyoY(I + 1) = 0 Then
-                    Exit Sub
+                    GoTo P3
                 End If
             Next
 
@@ -1195,6 +1195,7 @@ P8:
             Ratu2 = Fix((Ratu2 * 100) + 0.9) / 100
             S_TatemonoHanteiHouhouY(3) = Format(Ratu2, "0.00") & tyokaName
 
+P3:
             ' Each line that is not type 41 turns the two boxes off again, until a type-41 line
             ' turns them on and the loop ends. With LineCount = 0 they keep their earlier state.
             For I = 1 To LineCount
