@@ -321,11 +321,13 @@ PChk6:
 
                                 Dim canvasBounds As New Rectangle(Int(Val(wxx1)), Int(Val(wyy1)), Int(Math.Abs(Val(wxx1) - Val(wxx2))), Int(Math.Abs(Val(wyy1) - Val(wyy2))))
 
+                                whiteBrush.Dispose()
                                 whiteBrush = New SolidBrush(Color.White)
                                 If GRIDinsatuCHK = False Then
                                     g.FillRectangle(whiteBrush, canvasBounds)
                                 End If
 
+                                Pen1.Dispose()
                                 If Checkカラー印刷.Checked = True Then
                                     Pen1 = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
                                 Else
@@ -344,7 +346,7 @@ PChk6:
             For jj As Integer = 1 To Kaku4Count
                 nn = 0
                 For II As Integer = 1 To LineCount
-                    If CadData(II, 9) = jj And CadData(II, 8) = Kaisu And CadData(II, 0) = 21 And CadData(II, 11) <> 0 Then
+                    If CadData(II, 9) = jj And CadData(II, 8) = MMkai And CadData(II, 0) = 21 And CadData(II, 11) <> 0 Then
                         nn = nn + 1
 
                         If nn = 1 Then
@@ -376,6 +378,8 @@ PChk6:
                                 ppy(kk) = Int(Val(aaaY(kk)))
                             Next kk
 
+                            whiteBrush.Dispose()
+                            Pen1.Dispose()
                             If Checkカラー印刷.Checked = True Then
                                 whiteBrush = New SolidBrush(Color.White)
                                 Pen1 = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
@@ -432,6 +436,8 @@ PChk6:
                                 ppx(kk) = Int(Val(aaaX(kk)))
                                 ppy(kk) = Int(Val(aaaY(kk)))
                             Next kk
+                            whiteBrush.Dispose()
+                            Pen1.Dispose()
                             If Checkカラー印刷.Checked = True Then
                                 whiteBrush = New SolidBrush(Color.White)
                                 Pen1 = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
@@ -457,6 +463,8 @@ PChk6:
 
         End If
 終:
+        Pen1.Dispose()
+        whiteBrush.Dispose()
         Exit Sub
     End Sub
 
