@@ -17,6 +17,7 @@ Partial Public Class insatu
                 THW(2) = Val(CadData(I, 2))
                 THW(3) = Val(CadData(I, 3))
                 THW(4) = Val(CadData(I, 4))
+                myPen.Dispose()
                 myPen = New Pen(System.Drawing.Brushes.White)
                 myPen.Width = 50
 
@@ -24,6 +25,7 @@ Partial Public Class insatu
                 g.DrawLine(myPen, THW(1), THW(2), THW(3), THW(4))
             End If
         Next
+        myPen.Dispose()
     End Sub
     Private Sub PasswordCHK37()
         Dim tempS As String, HenS As String, tempU As String, I As Integer
