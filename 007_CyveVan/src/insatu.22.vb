@@ -55,6 +55,7 @@ HEADER01:
             W = DATEprint & "  " & "/壁Check５ " & VERSION & "/"
         End If
         strSize = 8
+        MyFont.Dispose()
         MyFont = New System.Drawing.Font(InsatuFont, strSize, System.Drawing.FontStyle.Regular)
 
         MyPoint.X = PLeft
@@ -394,6 +395,7 @@ HEADER40:
                 End If
 
                 strSize = 72
+                MyFont.Dispose()
                 MyFont = New System.Drawing.Font("ＭＳ ゴシック", strSize, System.Drawing.FontStyle.Bold)
                 W = "体験版"
                 'サイズ取得
@@ -435,6 +437,7 @@ HEADER40:
             Else
 
                 strSize = 72
+                MyFont.Dispose()
                 MyFont = New System.Drawing.Font("ＭＳ ゴシック", strSize, System.Drawing.FontStyle.Bold)
                 W = "体験版　　　体験版"
                 'サイズ取得
@@ -615,6 +618,7 @@ HEADER57:
             End If
 
             strSize = 72
+            MyFont.Dispose()
             MyFont = New System.Drawing.Font("ＭＳ ゴシック", strSize, System.Drawing.FontStyle.Bold)
             W = "体験版"
             'サイズ取得
@@ -656,6 +660,7 @@ HEADER57:
         Else
 
             strSize = 72
+            MyFont.Dispose()
             MyFont = New System.Drawing.Font("ＭＳ ゴシック", strSize, System.Drawing.FontStyle.Bold)
             W = "体験版"
             'サイズ取得
@@ -698,6 +703,7 @@ HEADER57:
 HEADER65:
 
         strSize = 10.5
+        MyFont.Dispose()
         MyFont = New System.Drawing.Font(InsatuFont, strSize, System.Drawing.FontStyle.Regular)
 
         'ページ番号印刷チェック
@@ -760,6 +766,10 @@ HEADER65:
 
             End If
         End If
+        MyFont.Dispose()
+        sf.Dispose()
+        myBrush.Dispose()
+        PEN.Dispose()
     End Sub
 
 End Class
