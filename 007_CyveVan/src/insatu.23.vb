@@ -86,6 +86,7 @@ Partial Public Class insatu
         '-------------------------------------------------------------------------------------------------
         PPw(1) = Int(ww_width)
         PPw(2) = Int(ww_height)
+        pn2.Dispose()
 
         If Checkカラー印刷.Checked = True Then
             pn2 = New System.Drawing.Pen(System.Drawing.Brushes.Orange)
@@ -119,6 +120,7 @@ Partial Public Class insatu
             g.DrawLine(pn2, -PPw(1), 0, PPw(1), 0) '/0/
         End If
 
+        B2.Dispose()
         If Checkカラー印刷.Checked = True Then
             B2 = New System.Drawing.SolidBrush(System.Drawing.Color.Red)
         Else
@@ -129,6 +131,7 @@ Partial Public Class insatu
         ' The font size is given in world units before scaling. With GridBairitu 0.0085, ps2 is
         ' about 892, and the 0.0085 scale then shrinks it on paper.
         ps2 = 900 / (1 + GridBairitu)
+        Fnt.Dispose()
         If Module1.InsatuFont = "ＭＳ ゴシック" Then
             Fnt = New System.Drawing.Font("ＭＳ Ｐゴシック", ps2, Drawing.FontStyle.Regular)
         Else
@@ -149,8 +152,10 @@ Partial Public Class insatu
         g.ScaleTransform(1, -1)
         '--------------------------------------------
 
+        B2.Dispose()
         B2 = New System.Drawing.SolidBrush(System.Drawing.Color.Black)
         ps2 = 600 / (1 + GridBairitu)
+        Fnt.Dispose()
         If Module1.InsatuFont = "ＭＳ ゴシック" Then
             Fnt = New System.Drawing.Font("ＭＳ Ｐゴシック", ps2, Drawing.FontStyle.Regular)
         Else
@@ -193,6 +198,7 @@ Partial Public Class insatu
             End If
             If Checkグリッド印刷.Checked = True Then
 
+                pn2.Dispose()
                 pn2 = New System.Drawing.Pen(System.Drawing.Brushes.Black)
                 pn2.DashStyle = Drawing2D.DashStyle.Dot
                 pn2.Width = 10
@@ -237,6 +243,7 @@ NN0001:
             End If
             If Checkグリッド印刷.Checked = True Then
 
+                pn2.Dispose()
                 pn2 = New System.Drawing.Pen(System.Drawing.Brushes.Black)
                 pn2.DashStyle = Drawing2D.DashStyle.Dot
                 pn2.Width = 10
@@ -248,6 +255,9 @@ NN0001:
             End If
 NN0002:
         Next
+        pn2.Dispose()
+        B2.Dispose()
+        Fnt.Dispose()
 
     End Sub
 
