@@ -63,6 +63,7 @@ Partial Public Class insatu
 
         End If
         sngFontsize15 = 8.0
+        MJ.Dispose()
         MJ = New Drawing.Font(InsatuFont, sngFontsize15, FontStyle.Regular) '明朝
         PO_X = PLeft
         ' At scale 1.4 the header lines start 5 mm higher than the margin, otherwise 10 mm. Each
@@ -431,6 +432,7 @@ PEXECUTE3:
                     ' The watermark is centred at x = 105 mm. It is drawn in five rows 50 mm
                     ' apart, from PTop + 40 to PTop + 240, each centred on its row by half its
                     ' measured height.
+                    MJ.Dispose()
                     MJ = New Drawing.Font("ＭＳ ゴシック", sngFontsize15, FontStyle.Bold)
                     W = "体験版"
                     ' The layout width of 5000 is far wider than the text, so the measured size is
@@ -469,6 +471,7 @@ PEXECUTE3:
                 ' At scale 1.4, a status that is not accepted gets a wider, doubled text centred
                 ' at x = 205 mm, in the same five rows.
                 sngFontsize15 = 72   'Font.Sizeは単精度型（JavaのFloat）
+                MJ.Dispose()
                 MJ = New Drawing.Font("ＭＳ ゴシック", sngFontsize15, FontStyle.Bold)
                 W = "体験版　　　体験版"
                 SizeF = g.MeasureString(W, MJ, 5000, sf)
@@ -645,6 +648,7 @@ P10_EXECUTE6:
 
                 'キーチェック１０
                 sngFontsize15 = 72   'Font.Sizeは単精度型（JavaのFloat）
+                MJ.Dispose()
                 MJ = New Drawing.Font("ＭＳ ゴシック", sngFontsize15, FontStyle.Bold)
                 W = "体験版"
                 SizeF = g.MeasureString(W, MJ, 5000, sf)
@@ -679,6 +683,7 @@ P10_EXECUTE6:
         Else
             ' A status that is not accepted draws the watermark directly, with no recheck.
             sngFontsize15 = 72   'Font.Sizeは単精度型（JavaのFloat）
+            MJ.Dispose()
             MJ = New Drawing.Font("ＭＳ ゴシック", sngFontsize15, FontStyle.Bold)
             W = "体験版"
             SizeF = g.MeasureString(W, MJ, 5000, sf)
@@ -714,6 +719,7 @@ P10_EXECUTE6:
 KEYCHK6END:
 KEYCHK7END:
         sngFontsize15 = 10.5   'Font.Sizeは単精度型（JavaのFloat）
+        MJ.Dispose()
         MJ = New Drawing.Font(InsatuFont, sngFontsize15, FontStyle.Regular) '明朝
 
         If Checkページ印刷.Checked = True Then
@@ -784,6 +790,10 @@ KEYCHK7END:
             End If
         End If 'ページ
 
+        MJ.Dispose()
+        sf.Dispose()
+        br.Dispose()
+        pn.Dispose()
     End Sub
 
 
