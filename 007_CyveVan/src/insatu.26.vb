@@ -55,6 +55,7 @@ GO_FALSE:
             W = DATEprint & "  /壁Check５ " & VERSION & "/"
         End If
         FontSize = 8
+        fn.Dispose()
         fn = New System.Drawing.Font(InsatuFont, FontSize, System.Drawing.FontStyle.Regular)
         x = PLeft
         y = PTop - 10
@@ -83,6 +84,7 @@ GO_FALSE:
                 g.DrawString(W, fn, Brushes.Black, x, y)
             End If
         End If
+        fn.Dispose()
         If PTypeChk <> 1 Then
 GO_NEXT:
             If Not (Dir(Application.StartupPath & "\Ka5HspCk2.exe") = "") Or Not (Dir(Application.StartupPath & "\Ka5HspCk1.exe") = "") Or Not (Dir(Application.StartupPath & "\Ka5HspCk3.exe") = "") Then
@@ -557,6 +559,7 @@ NUKE_NEXT9:
         End If
         '<<<-------------------------------------------------------
         FontSize = 10.5
+        fn.Dispose()
         fn = New System.Drawing.Font(InsatuFont, FontSize, System.Drawing.FontStyle.Regular)
         If Checkページ印刷.Checked = True Then
             If PageKirokuYukabai > 0 And PageKiroku(17) = 0 Then
@@ -602,5 +605,8 @@ NUKE_NEXT9:
             End If
 
         End If
+        fn.Dispose()
+        P1.Dispose()
+        sb.Dispose()
     End Sub
 End Class
