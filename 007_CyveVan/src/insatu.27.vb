@@ -134,6 +134,7 @@ iTYPE0_PASSWORD1_W0:
         If HeimenBairitu = 1.4 Then
             HF = Fix(HF / 1.4)
         End If
+        f.Dispose()
         If Module1.InsatuFont = "ＭＳ ゴシック" Then
             f = New Font("ＭＳ Ｐゴシック", HF, FontStyle.Regular)
         Else
@@ -143,6 +144,8 @@ iTYPE0_PASSWORD1_W0:
         '-------------------------------------------------------
         '重心
         '-------------------------------------------------------
+        Pen.Dispose()
+        brush.Dispose()
         If Me.Checkカラー印刷.Checked = True Then
             Pen = New Pen(Brushes.Red)
             brush = New SolidBrush(Color.Red) ' 描画するオブジェクトの色を選択
@@ -180,6 +183,8 @@ iTYPE0_PASSWORD1_W0:
         '-------------------------------------------------------
         '剛心
         '-------------------------------------------------------
+        Pen.Dispose()
+        brush.Dispose()
         If Me.Checkカラー印刷.Checked = True Then
             Pen = New Pen(Brushes.Blue)
             brush = New SolidBrush(Color.Blue) ' 描画するオブジェクトの色を選択
@@ -214,6 +219,9 @@ iTYPE0_PASSWORD1_W0:
         ' 文字列を描画する
         g.DrawString(W, f, brush, x3, Y3)
         g.ScaleTransform(1, -1)   '上下逆さを補正 
+        Pen.Dispose()
+        brush.Dispose()
+        f.Dispose()
 
     End Sub
 
