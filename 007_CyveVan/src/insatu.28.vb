@@ -159,7 +159,13 @@ Partial Public Class insatu
             End If
         End If
 
-        If KitenHyoji = 0 Then Exit Sub
+        pen1.Dispose()
+        Brush1.Dispose()
+        Wfont.Dispose()
+        If KitenHyoji = 0 Then
+            stringF1.Dispose()
+            Exit Sub
+        End If
 
         mojiR = 800
         If HeimenBairitu = 1.4 Then
@@ -228,8 +234,8 @@ Partial Public Class insatu
             g.DrawEllipse(pen1, pk0(1) - 50, pk0(2) - 50, 10 * 10, 10 * 10)
             g.ScaleTransform(1, -1)
             sizeF1 = g.MeasureString(W, Wfont, 1000, stringF1)
-            moziX = MaxWidthX1(MMkai) + 8 * 10
-            moziY = -MaxWidthY1(MMkai) - 8 * 10 - sizeF1.Height
+            moziX = MaxWidthX2(MMkai) + 8 * 10
+            moziY = -MaxWidthY2(MMkai) - 8 * 10 - sizeF1.Height
             g.DrawString(W, Wfont, Brush1, moziX, moziY)
             g.ScaleTransform(1, -1)
         ElseIf KitenHyoji = 4 Then
@@ -243,15 +249,19 @@ Partial Public Class insatu
             pen1.Width = 30   '幅を太くする
 
             pk0(1) = MaxWidthX2(MMkai)
-            pk0(2) = MaxWidthY2(MMkai)
+            pk0(2) = MaxWidthY1(MMkai)
             g.DrawEllipse(pen1, pk0(1) - 50, pk0(2) - 50, 10 * 10, 10 * 10)
             g.ScaleTransform(1, -1)
             sizeF1 = g.MeasureString(W, Wfont, 1000, stringF1)
-            moziX = MaxWidthX1(MMkai) + 8 * 10
+            moziX = MaxWidthX2(MMkai) + 8 * 10
             moziY = -MaxWidthY1(MMkai) + 8 * 10
             g.DrawString(W, Wfont, Brush1, moziX, moziY)
             g.ScaleTransform(1, -1)
         End If
+        pen1.Dispose()
+        Brush1.Dispose()
+        Wfont.Dispose()
+        stringF1.Dispose()
 
 
     End Sub
