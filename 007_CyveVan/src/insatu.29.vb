@@ -165,6 +165,7 @@ Partial Public Class insatu
         If HeimenBairitu = 1.4 Then
             KN = Fix(KN / 1.4)
         End If
+        fnt.Dispose()
         If InsatuFont = "ＭＳ ゴシック" Then
             fnt = New Font("ＭＳ Ｐゴシック", KN, FontStyle.Regular)
         Else
@@ -172,8 +173,8 @@ Partial Public Class insatu
         End If
 
         If Check壁率比.Checked = True And Check14床面積.Checked = False Then
-            If MaxWidthX1(MMkai) = MaxWidthX2(MMkai) Then Exit Sub
-            If MaxWidthY1(MMkai) = MaxWidthY2(MMkai) Then Exit Sub
+            If MaxWidthX1(MMkai) = MaxWidthX2(MMkai) Then fnt.Dispose() : p.Dispose() : b.Dispose() : Exit Sub
+            If MaxWidthY1(MMkai) = MaxWidthY2(MMkai) Then fnt.Dispose() : p.Dispose() : b.Dispose() : Exit Sub
 
             '間口(見付)方向
 
@@ -184,6 +185,8 @@ Partial Public Class insatu
                 Jusoku1 = Fix((MaxWidthX1(MMkai) - MaxWidthX2(MMkai)) / 4 + MaxWidthX2(MMkai))
                 jusoku2 = Fix(MaxWidthX1(MMkai) - (MaxWidthX1(MMkai) - MaxWidthX2(MMkai)) / 4)
             End If
+            p.Dispose()
+            b.Dispose()
             If Checkカラー印刷.Checked = True Then
                 p = New Pen(ColorTranslator.FromOle(RGB(105, 51, 0)))
                 b = New SolidBrush(ColorTranslator.FromOle(RGB(105, 51, 0)))
@@ -227,6 +230,8 @@ Partial Public Class insatu
                 Jusoku1 = Fix((MaxWidthY1(MMkai) - MaxWidthY2(MMkai)) / 4 + MaxWidthY2(MMkai))
                 jusoku2 = Fix(MaxWidthY1(MMkai) - (MaxWidthY1(MMkai) - MaxWidthY2(MMkai)) / 4)
             End If
+            p.Dispose()
+            b.Dispose()
             If Checkカラー印刷.Checked = True Then
                 p = New Pen(ColorTranslator.FromOle(RGB(105, 51, 0)))
                 b = New SolidBrush(ColorTranslator.FromOle(RGB(105, 51, 0)))
@@ -262,6 +267,9 @@ Partial Public Class insatu
             g.DrawString(W, fnt, b, MX, MY)
             g.ScaleTransform(1.0F, -1.0F)
         End If
+        fnt.Dispose()
+        p.Dispose()
+        b.Dispose()
 
     End Sub
 End Class
