@@ -172,6 +172,7 @@ Partial Public Class insatu
                 ' drawn. With MN = 1 that is type 2 and column 9 equal to 2 on the first pass and
                 ' 3 on the second.
                 If JusokuData(MJ, 0) = 1 + MN And JusokuData(MJ, 8) = MMkai And (JusokuData(MJ, 9) = MN * 2 + SS) Then
+                    pen1.Dispose()
                     If Checkカラー印刷.Checked = True Then
                         pen1 = New Pen(Brushes.Red)
                     Else
@@ -194,6 +195,7 @@ Partial Public Class insatu
             Myline = Fix(Myline / 1.4)
         End If
 
+        myFont.Dispose()
         If InsatuFont = "ＭＳ ゴシック" Then
             myFont = New Font("ＭＳ Ｐゴシック", Myline, FontStyle.Regular)
         Else
@@ -201,7 +203,12 @@ Partial Public Class insatu
         End If
         ' When both Y extents of this floor are equal the band has zero depth, so the quarter
         ' lines and the area table are not drawn at all.
-        If MaxWidthY1(MMkai) = MaxWidthY2(MMkai) Then Exit Sub
+        If MaxWidthY1(MMkai) = MaxWidthY2(MMkai) Then
+            pen1.Dispose()
+            br.Dispose()
+            myFont.Dispose()
+            Exit Sub
+        End If
         If MaxWidthY1(MMkai) < MaxWidthY2(MMkai) Then
             ' Quarter lines sit a quarter of the depth in from each end, whichever extent is
             ' larger. For example, extents 0 and 10000 give 2500 and 7500. Fix truncates toward
@@ -214,6 +221,8 @@ Partial Public Class insatu
             jusoku2 = Fix(MaxWidthY1(MMkai) - ((MaxWidthY1(MMkai) - MaxWidthY2(MMkai)) / 4))
         End If
 
+        pen1.Dispose()
+        br.Dispose()
         If Checkカラー印刷.Checked = True Then
             pen1 = New Pen(ColorTranslator.FromOle(RGB(105, 51, 0)))
             br = New SolidBrush(ColorTranslator.FromOle(RGB(105, 51, 0)))
@@ -248,6 +257,7 @@ Partial Public Class insatu
         g.DrawString(W, myFont, br, MX, MY) 'Y方向
         g.ScaleTransform(1, -1) '座標系の上下を反転
 
+        pen1.Dispose()
         pen1 = New Pen(Brushes.Black)
         pen1.Width = 20
         X(1) = -ww_height
@@ -263,11 +273,13 @@ Partial Public Class insatu
         g.DrawLine(pen1, -500, X(1) - 1000, -500, X(1) - 3400)
         g.DrawLine(pen1, 3000, X(1) - 1000, 3000, X(1) - 3400)
 
+        br.Dispose()
         br = New SolidBrush(Color.Black)
         Myline = 1000
         If HeimenBairitu = 1.4 Then
             Myline = Fix(Myline / 1.4)
         End If
+        myFont.Dispose()
         If InsatuFont = "ＭＳ ゴシック" Then
             myFont = New Font("ＭＳ Ｐゴシック", Myline, FontStyle.Regular)
         Else
@@ -314,6 +326,9 @@ Partial Public Class insatu
         MY = ww_height + 3000 - (MS.Height / 2)
         g.DrawString(W, myFont, br, MX, MY) 'Y方向
         g.ScaleTransform(1, -1) '座標系の上下を反転
+        pen1.Dispose()
+        br.Dispose()
+        myFont.Dispose()
     End Sub
 
 End Class
