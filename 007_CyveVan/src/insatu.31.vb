@@ -179,6 +179,7 @@ ChkEnd3:
                 ' floor MMkai, and column 9 equals z (0 or 1). Columns 1 to 4 are the line end
                 ' points.
                 If (JusokuData(kai, 0) = (1 + kensu)) And (JusokuData(kai, 8) = MMkai) And (JusokuData(kai, 9) = (kensu * 2 + z)) Then
+                    pn.Dispose()
 
                     If Checkカラー印刷.Checked = True Then
                         pn = New Pen(Brushes.Red)
@@ -199,6 +200,7 @@ ChkEnd3:
 
         ' With HeimenBairitu 1.4 the size becomes Fix(800 / 1.4) = 571. The 1000 at 279 becomes
         ' 714.
+        myFont.Dispose()
         ft = 800
         If HeimenBairitu = 1.4 Then
             ft = Fix(ft / 1.4)
@@ -212,7 +214,7 @@ ChkEnd3:
         End If
 
         '用箋画がMAX(X1<>X_2なら1∠1/4を描く)
-        If MaxWidthX1(MMkai) = MaxWidthX2(MMkai) Then Exit Sub
+        If MaxWidthX1(MMkai) = MaxWidthX2(MMkai) Then pn.Dispose() : sb.Dispose() : myFont.Dispose() : Exit Sub
 
         If MaxWidthX1(MMkai) < MaxWidthX2(MMkai) Then
             ' The quarter lines sit one quarter of the span in from each end, whichever of X1 and
@@ -225,6 +227,8 @@ ChkEnd3:
             jusoku2 = Fix(MaxWidthX1(MMkai) - ((MaxWidthX1(MMkai) - MaxWidthX2(MMkai)) / 4))
         End If
 
+        pn.Dispose()
+        sb.Dispose()
         If Checkカラー印刷.Checked = True Then
             pn = New Pen(ColorTranslator.FromOle(RGB(105, 51, 0)))
             sb = New SolidBrush(ColorTranslator.FromOle(RGB(105, 51, 0)))
@@ -271,6 +275,7 @@ ChkEnd3:
         g.DrawString(W, myFont, sb, px, py)
         g.ScaleTransform(1, -1)
 
+        pn.Dispose()
         pn = New Pen(Brushes.Black)
         pn.Width = 20
         '標高線４角枠
@@ -285,6 +290,8 @@ ChkEnd3:
         g.DrawLine(pn, -500, KabeP(1) - 1000, -500, KabeP(1) - 3400)
         g.DrawLine(pn, 3000, KabeP(1) - 1000, 3000, KabeP(1) - 3400)
 
+        sb.Dispose()
+        myFont.Dispose()
         sb = New SolidBrush(Color.Black)
         ft = 1000
         If HeimenBairitu = 1.4 Then
@@ -343,6 +350,9 @@ ChkEnd3:
         py = ww_height + 3000 - sz1.Height / 2
         g.DrawString(W, myFont, sb, px, py)
 
+        pn.Dispose()
+        sb.Dispose()
+        myFont.Dispose()
     End Sub
 
 End Class
