@@ -212,6 +212,7 @@ Partial Public Class insatu
         ' affected by the millimetre page unit.
         Factre = 12
 
+        F1.Dispose()
         F1 = New Font(InsatuFont, Factre, FontStyle.Regular)
 
         ' An MMkai outside 1 to 3 leaves W holding whatever it held before.
@@ -228,6 +229,7 @@ Partial Public Class insatu
         g.DrawString(W, F1, Brushes.Black, LeftP, TopP)
 
         Factre = 9
+        F1.Dispose()
         F1 = New Font(InsatuFont, Factre, FontStyle.Regular)
 
         P1.Width = 0.2
@@ -330,14 +332,16 @@ Partial Public Class insatu
             End If
         Else
             If MMkai > 1 And TyokkaChk = 1 Then
-                For i = 0 To 4
+                Dim GyoSu As Integer = 4
+                If Not maincad.Check枠組壁工法.Checked Then GyoSu = 5
+                For i = 0 To GyoSu
                     g.DrawLine(P1, SZAHYOU, TATESEN + (i * 6),
                                            SZAHYOU + 90, TATESEN + (i * 6))
                 Next
-                g.DrawLine(P1, SZAHYOU, TATESEN, SZAHYOU, TATESEN + 24)
-                g.DrawLine(P1, SZAHYOU + 32, TATESEN, SZAHYOU + 32, TATESEN + 24)
+                g.DrawLine(P1, SZAHYOU, TATESEN, SZAHYOU, TATESEN + (GyoSu * 6))
+                g.DrawLine(P1, SZAHYOU + 32, TATESEN, SZAHYOU + 32, TATESEN + (GyoSu * 6))
                 g.DrawLine(P1, SZAHYOU + 61, TATESEN, SZAHYOU + 61, TATESEN + 24)
-                g.DrawLine(P1, SZAHYOU + 90, TATESEN, SZAHYOU + 90, TATESEN + 24)
+                g.DrawLine(P1, SZAHYOU + 90, TATESEN, SZAHYOU + 90, TATESEN + (GyoSu * 6))
             Else
                 For i = 0 To 3
                     g.DrawLine(P1, SZAHYOU, TATESEN + (i * 6),
@@ -572,6 +576,7 @@ Partial Public Class insatu
         If Not maincad.Check枠組壁工法.Checked And Sujikai3kaku = 1 Then
             InjiTop = InjiTop + 6
 
+            P1.Dispose()
             If Checkカラー印刷.Checked = True Then
                 P1 = New Pen(Brushes.Red)
             Else
@@ -595,6 +600,7 @@ Partial Public Class insatu
 
             InjiTop = InjiTop + 6
 
+            P1.Dispose()
             If Checkカラー印刷.Checked = True Then
                 P1 = New Pen(Brushes.Red)
             Else
@@ -622,6 +628,10 @@ Partial Public Class insatu
 
         ' Everything after this draws the damper table. Without dampers the method ends here.
         If DanperUMUchk = False Then
+            F1.Dispose()
+            P1.Dispose()
+            b.Dispose()
+            sf.Dispose()
             Exit Sub
         End If
 
@@ -665,6 +675,7 @@ Partial Public Class insatu
             End If
         Next
 
+        P1.Dispose()
         P1 = New Pen(Brushes.Black)
         P1.Width = 0.1
 
@@ -677,6 +688,7 @@ Partial Public Class insatu
         InjiTop = InjiTop + 3
 
         Factre = 9
+        F1.Dispose()
         F1 = New Font(InsatuFont, Factre, FontStyle.Regular)
 
         W = "制震金具メーカー及び製品名："
@@ -860,6 +872,11 @@ Partial Public Class insatu
             TopP = InjiTop - 2 - (CSng(Dsize.Height) / 2)
             g.DrawString(W, F1, Brushes.Black, LeftP, TopP)
         End If
+
+        F1.Dispose()
+        P1.Dispose()
+        b.Dispose()
+        sf.Dispose()
 
     End Sub
 End Class
