@@ -155,6 +155,7 @@ CheckEnd3:
         End If
 
         FontSize = 12.0
+        Font.Dispose()
         Font = New Drawing.Font(InsatuFont, FontSize, FontStyle.Regular)   '印刷フォント
 
         Dim TitlerectF As SizeF
@@ -177,6 +178,7 @@ CheckEnd3:
         g.DrawString(W, Font, Brushes.Black, SuziX, SuziY)
 
         FontSize = 9.0
+        Font.Dispose()
         Font = New Drawing.Font(InsatuFont, FontSize, FontStyle.Regular)   '印刷フォント
 
         Penbox.Width = 0.2
@@ -362,6 +364,11 @@ CheckEnd3:
             SuziY = InjiTop - (TitlerectF.Height / 2)
             g.DrawString(W, Font, Brushes.Black, SuziX, SuziY)
         End If
+
+        Font.Dispose()
+        sS.Dispose()
+        Brush1.Dispose()
+        Penbox.Dispose()
 
     End Sub
 
