@@ -27,6 +27,7 @@ Partial Public Class insatu
         Dim c(1) As Object
 
         fontsize = 12
+        MidasiFont.Dispose()
         MidasiFont = New System.Drawing.Font(InsatuFont, fontsize, System.Drawing.FontStyle.Regular)
 
         ' Only storeys 2 and 3 set a title; for any other MMkai, W keeps whatever text it last
@@ -48,6 +49,7 @@ Partial Public Class insatu
         g.DrawString(W, MidasiFont, Brushes.Black, XX1, YY1)
 
         fontsize = 9
+        MidasiFont.Dispose()
         MidasiFont = New System.Drawing.Font(InsatuFont, fontsize, System.Drawing.FontStyle.Regular)
 
         PCol.Width = 0.2
@@ -249,6 +251,11 @@ Partial Public Class insatu
             g.DrawString(W, MidasiFont, Brushes.Black, XX1, YY1)
 
         End If
+
+        MidasiFont.Dispose()
+        PCol.Dispose()
+        FCol.Dispose()
+        sf.Dispose()
     End Sub
 
 
