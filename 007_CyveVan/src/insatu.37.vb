@@ -158,6 +158,7 @@ LOOPEND3:
         End If
 
         '## Print文字作成
+        Fnt_Regular_12.Dispose()
         Fnt_Regular_12 = New Font(InsatuFont, 12, FontStyle.Regular)
         W = "斜 め 通 表 示"
         Dim size As SizeF
@@ -169,5 +170,7 @@ LOOPEND3:
         X1 = PLeft + ((170 - size.Width) / 2)
         Y1 = PTop + 2     '下線とタイトル(図名)の微妙なバランスでｵﾌｾｯﾄ
         g.DrawString(W, Fnt_Regular_12, Brushes.Black, X1, Y1)
+        Fnt_Regular_12.Dispose()
+        sf_f.Dispose()
     End Sub
 End Class
