@@ -58,6 +58,7 @@ Partial Public Class insatu
             W = DATEprint & "  " & "/壁Check５ " & VERSION & "/"
         End If
         Fsize = 8
+        Font01.Dispose()
         Font01 = New Font(InsatuFont, Fsize, FontStyle.Regular)
         POINTX = PLeft
         If HeimenBairitu = 1.4 Then
@@ -108,6 +109,7 @@ Partial Public Class insatu
             End If
         End If
 
+        Font01.Dispose()
         If PTypeChk <> 1 Then
             If Dir(System.Windows.Forms.Application.StartupPath + "\Ka5HspCk2.exe") <> "" Or Dir(System.Windows.Forms.Application.StartupPath + "\Ka5HspCk1.exe") <> "" Or _
                 Dir(System.Windows.Forms.Application.StartupPath + "\Ka5HspCk3.exe") <> "" Then
@@ -638,6 +640,7 @@ Partial Public Class insatu
 
 
         Fsize = 10.5
+        Font01.Dispose()
         Font01 = New Font(InsatuFont, Fsize, FontStyle.Regular)
 
         If Checkページ印刷.Checked = True Then
@@ -686,6 +689,10 @@ Partial Public Class insatu
                 g.DrawString(W, Font01, Brushes.Black, POINTX, POINTY)
             End If
         End If
+        Font01.Dispose()
+        Pen01.Dispose()
+        Tblbrush01.Dispose()
+        sf.Dispose()
     End Sub
 
 End Class
