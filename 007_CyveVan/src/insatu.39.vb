@@ -110,6 +110,7 @@ Partial Public Class insatu
                                 ' top of it. With GRIDinsatuCHK True the fill is skipped, so
                                 ' whatever lies beneath shows through and only the outline is
                                 ' drawn.
+                                MySolidBrush.Dispose()
                                 MySolidBrush = New SolidBrush(Color.White)
                                 If GRIDinsatuCHK = False Then
                                     g.FillRectangle(MySolidBrush, M2)
@@ -118,6 +119,8 @@ Partial Public Class insatu
                                 ' The fill is always white; colour printing only switches the
                                 ' outline between blue RGB(51,0,204) and black, both 20 units wide
                                 ' in the page units of g.
+                                MySolidBrush.Dispose()
+                                ABC85.Dispose()
                                 If Checkカラー印刷.Checked = True Then
                                     '床下地打ち
                                     If CadData(I5, 5) = "Bal" And BalPriChk = False Then
@@ -125,6 +128,7 @@ Partial Public Class insatu
                                         ' that row is current when J reaches 4. BalPriChk True
                                         ' suppresses the hatching. Hatching comes before
                                         ' DrawRectangle so the border stays solid over it.
+                                        YUKASITAItti.Dispose()
                                         YUKASITAItti = New Drawing2D.HatchBrush(Drawing2D.HatchStyle.ForwardDiagonal, Color.Black, Color.White)
                                         g.FillRectangle(YUKASITAItti, M2)
                                     End If
@@ -136,6 +140,7 @@ Partial Public Class insatu
                                 Else
                                     '床下地打ち
                                     If CadData(I5, 5) = "Bal" And BalPriChk = False Then
+                                        YUKASITAItti.Dispose()
                                         YUKASITAItti = New Drawing2D.HatchBrush(Drawing2D.HatchStyle.ForwardDiagonal, Color.Black, Color.White)
                                         g.FillRectangle(YUKASITAItti, M2)
                                     End If
@@ -203,6 +208,8 @@ Partial Public Class insatu
 
                             ' The fill is always white; only the outline colour depends on colour
                             ' printing.
+                            MySolidBrush.Dispose()
+                            ABC85.Dispose()
                             If Checkカラー印刷.Checked = True Then
                                 MySolidBrush = New SolidBrush(Color.White)
                                 ABC85 = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(51, 0, 204)))      '青
@@ -273,6 +280,8 @@ Partial Public Class insatu
 
                             ' As in the other passes, the fill stays white and only the outline
                             ' switches between blue and black.
+                            MySolidBrush.Dispose()
+                            ABC85.Dispose()
                             If Checkカラー印刷.Checked = True Then
                                 MySolidBrush = New SolidBrush(Color.White)
                                 ABC85 = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(51, 0, 204)))      '青
@@ -529,6 +538,8 @@ Partial Public Class insatu
                     End If
 
                     '床
+                    MySolidBrush.Dispose()
+                    ABC85.Dispose()
                     If Checkカラー印刷.Checked = True Then
                         ' The fill stays white in both modes; colour printing only changes the
                         ' outline pen.
@@ -549,6 +560,10 @@ Partial Public Class insatu
                 End If
             Next
         End If
+
+        MySolidBrush.Dispose()
+        ABC85.Dispose()
+        YUKASITAItti.Dispose()
 
     End Sub
 
