@@ -69,6 +69,7 @@ Partial Public Class insatu
             W = DATEprint & "  /壁Check５ " & VERSION & "/"
         End If
         fontSize = 8
+        fnt.Dispose()
         fnt = New Font(InsatuFont, fontSize, FontStyle.Regular)
         Lx = PLeft
         ' Header rows are 3 mm apart. With HeimenBairitu 1.4 they start at PTop - 5 (-5, -2, +1,
@@ -418,6 +419,7 @@ ProcChk6:
                     ' The watermark is five rows 50 mm apart, from PTop + 40 to PTop + 240. Each
                     ' row is centred on x = 105 mm and vertically on its row.
                     fontSize = 72
+                    fnt.Dispose()
                     fnt = New Font("ＭＳ ゴシック", fontSize, FontStyle.Bold)
 
                     W = "体験版"
@@ -462,6 +464,7 @@ ProcChk6:
 
                 '1.0は全体版にする2020_04_18
                 fontSize = 72
+                fnt.Dispose()
                 fnt = New Font("ＭＳ ゴシック", fontSize, FontStyle.Bold)
 
                 W = "体験版　　　体験版"
@@ -626,6 +629,7 @@ ProcChk9:
             Else
 
                 fontSize = 72
+                fnt.Dispose()
                 fnt = New Font("ＭＳ ゴシック", fontSize, FontStyle.Bold)
 
                 W = "体験版"
@@ -663,6 +667,7 @@ ProcChk9:
         Else
 
             fontSize = 72
+            fnt.Dispose()
             fnt = New Font("ＭＳ ゴシック", fontSize, FontStyle.Bold)
 
             W = "体験版"
@@ -699,6 +704,7 @@ ProcChk9:
         End If
 
         fontSize = 10.5
+        fnt.Dispose()
         fnt = New Font(InsatuFont, fontSize, FontStyle.Regular)
 
         If Checkページ印刷.Checked = True Then
@@ -755,5 +761,8 @@ ProcChk9:
                 g.DrawString(W, fnt, Brushes.Black, Lx, Ly)
             End If
         End If
+        fnt.Dispose()
+        br.Dispose()
+        pn.Dispose()
     End Sub
 End Class
