@@ -59,6 +59,7 @@ Partial Public Class insatu
         End If
 
         SizeReal = 8 '該当する文字のポイントを設定する
+        MyFont.Dispose()
         MyFont = New Font(InsatuFont, SizeReal, FontStyle.Regular)
 
         ' Header lines are 3 mm apart. The 1.4 layout places them 5 mm lower: PTop - 5, -2, +1, +4
@@ -452,6 +453,7 @@ Partial Public Class insatu
                     'デモ評価使用可
                     '****************************************
                     SizeReal = 72
+                    MyFont.Dispose()
                     MyFont = New Font("ＭＳ ゴシック", SizeReal, FontStyle.Bold)
 
                     W = "体験版"
@@ -498,6 +500,7 @@ Partial Public Class insatu
                 ' Reached when the value fails the first test in the 1.4 layout, without a
                 ' recheck. Two words on one line, centred on x = 205 mm, cover the wider sheet.
                 SizeReal = 72
+                MyFont.Dispose()
                 MyFont = New Font("ＭＳ ゴシック", SizeReal, FontStyle.Bold)
 
                 W = "体験版　　　体験版"
@@ -691,6 +694,7 @@ Partial Public Class insatu
                 'デモ評価使用可
                 '****************************************
                 SizeReal = 72
+                MyFont.Dispose()
                 MyFont = New Font("ＭＳ ゴシック", SizeReal, FontStyle.Bold)
 
                 W = "体験版"
@@ -731,6 +735,7 @@ Partial Public Class insatu
             ' Reached when the value already failed before any recheck, so the stamp is drawn
             ' without calling a password routine.
             SizeReal = 72
+            MyFont.Dispose()
             MyFont = New Font("ＭＳ ゴシック", SizeReal, FontStyle.Bold)
 
             W = "体験版"
@@ -770,6 +775,7 @@ Partial Public Class insatu
         End If
 
         SizeReal = 10.5 '該当する文字のポイントを設定する
+        MyFont.Dispose()
         MyFont = New Font(InsatuFont, SizeReal, FontStyle.Regular)
 
         ' PrintMaisu is the running page counter, raised by one after each page. Sections 31, 32
@@ -827,5 +833,8 @@ Partial Public Class insatu
 
             End If
         End If
+        MyFont.Dispose()
+        MyPen.Dispose()
+        sb.Dispose()
     End Sub
 End Class
