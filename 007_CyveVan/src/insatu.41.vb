@@ -56,6 +56,7 @@ PASSWORDchk1:
         End If
         b = 8
 
+        myfont.Dispose()
         myfont = New Font(InsatuFont, b, FontStyle.Regular)
         '年月日に引き続き　(建物名)
         x = PLeft
@@ -111,6 +112,8 @@ PASSWORDchk1:
                 g.DrawString(W, myfont, Brushes.Black, x, y)
             End If
         End If
+
+        myfont.Dispose()
 
         If PTypeChk = 1 Then
         ElseIf Dir$(Application.StartupPath & "\" & "Ka5HspCk2.exe", FileAttribute.Normal) = "" And Dir$(Application.StartupPath & "\" & "Ka5HspCk1.exe", FileAttribute.Normal) = "" And Dir$(Application.StartupPath & "\" & "Ka5HspCk3.exe", FileAttribute.Normal) = "" Then
@@ -603,6 +606,11 @@ PASSWORDchk23:
                 PrintkakuninChk1 = 98
             End If
         End If
+
+        myfont.Dispose()
+        sf.Dispose()
+        myBrush1.Dispose()
+        myPen.Dispose()
 
     End Sub
 
