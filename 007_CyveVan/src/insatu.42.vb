@@ -207,7 +207,7 @@ Partial Public Class insatu
                     ' width of 800 give x = 1600.
                     x = Int((Val(NanameSinData(i, 1)) + Val(NanameSinData(i, 3))) / 2 - size.Width / 2)
                     ' Negated because it is drawn in the flipped space.
-                    y = Int((Val(NanameSinData(i, 2)) + Val(NanameSinData(i, 4))) / 2 - size.Height / 2) * -1
+                    y = Int((Val(NanameSinData(i, 2)) + Val(NanameSinData(i, 4))) / 2 + size.Height / 2) * -1
                     g.DrawString(W, ft, b, x, y)
                     g.ScaleTransform(1.0!, -1.0!)
                 Next
