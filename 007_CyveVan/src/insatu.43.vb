@@ -3,6 +3,7 @@ Partial Public Class insatu
 
     Private Sub 壁柱作図(ByVal g As Graphics)
         Dim Gpn As Pen
+        Dim OldGpn As Pen
         Dim Sbrush As SolidBrush
         Dim dd(6) As Single
         Dim i, j As Integer
@@ -207,6 +208,7 @@ Pass_HeikinGairyou:
         ' Only "ＭＳ ゴシック" maps to the proportional Gothic face. Any other InsatuFont value gives
         ' the proportional Mincho face, and the font built from InsatuFont at the start is
         ' replaced here.
+        insatuF.Dispose()
         If InsatuFont = "ＭＳ ゴシック" Then
             insatuF = New System.Drawing.Font("ＭＳ Ｐゴシック", Fsize, System.Drawing.FontStyle.Regular)
         Else
@@ -220,6 +222,7 @@ Pass_HeikinGairyou:
             If maincad.Check枠組壁工法.Checked Then
                 For i = 1 To LineCount
                     If CadData(i, 8) = MMkai And CadData(i, 0) = 4 Then
+                        Gpn.Dispose()
                         Gpn = New Pen(Brushes.White)
                         Gpn.Width = 20
                         For j = 1 To 4
@@ -236,6 +239,7 @@ Pass_HeikinGairyou:
             ' single point.
             For i = 1 To LineCount
                 If CadData(i, 8) = MMkai And CadData(i, 0) = 4 Then
+                    OldGpn = Gpn
                     If maincad.Check枠組壁工法.Checked Then
                         If Checkカラー印刷.Checked Then
                             ' The colour comes from field 7, codes 10 to 20. Any other code leaves
@@ -255,6 +259,7 @@ Pass_HeikinGairyou:
                         Else
                             Gpn = New Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))
                         End If
+                        If Gpn IsNot OldGpn Then OldGpn.Dispose()
 
                         Gpn.Width = 40	'---0804
                         '縦壁
@@ -323,6 +328,7 @@ Pass_HeikinGairyou:
                                 Gpn = New Pen(ColorTranslator.FromOle(RGB(100, 100, 100)))
                             End If
                         End If
+                        If Gpn IsNot OldGpn Then OldGpn.Dispose()
 
 
                         ' Line width rules: 60 when the JUN display is on; otherwise 80, or 120
@@ -381,6 +387,7 @@ Pass_HeikinGairyou:
                         ' are negated to match the flip.
                         g.ScaleTransform(1, -1)		'---0804
 
+                        Sbrush.Dispose()
                         Sbrush = New SolidBrush(Color.Black)
                         ' Str of a whole number has no point, so it is formatted with one decimal.
                         ' For example, 2 becomes "2.0", while 2.5 is kept as it is.
@@ -476,6 +483,7 @@ Pass_HeikinGairyou:
                             Dim jj1 As Object
                             Dim jj3, jj4 As Object
                             Dim jj6 As Single
+                            Gpn.Dispose()
 
                             If Checkカラー印刷.Checked Then
                                 Gpn = New Pen(Brushes.Red)
@@ -727,11 +735,12 @@ Pass_HeikinGairyou:
                     If maincad.Check枠組壁工法.Checked Then
                     Else
 
+                        Sbrush.Dispose()
                         If Checkカラー印刷.Checked Then
                             Sbrush = New SolidBrush(ColorTranslator.FromOle(RGB(255, 102, 0)))
                             ' Orange appears only when the JUN display is on; otherwise these
                             ' squares are black even in colour print.
-                            If JUNKabeHyojiCHK = False Then Sbrush = New SolidBrush(Color.Black)
+                            If JUNKabeHyojiCHK = False Then Sbrush.Dispose() : Sbrush = New SolidBrush(Color.Black)
                         Else
                             Sbrush = New SolidBrush(Color.Black)
                         End If
@@ -746,6 +755,7 @@ Pass_HeikinGairyou:
                     ' Type 41 lines and labels are drawn only under the JUN display.
                     If JUNKabeHyojiCHK = True Then
 
+                        OldGpn = Gpn
                         If Checkカラー印刷.Checked Then
                             If CadData(i, 7) = 36 Then Gpn = New Pen(ColorTranslator.FromOle(RGB(204, 0, 204)))
                             If CadData(i, 7) = 37 Then Gpn = New Pen(ColorTranslator.FromOle(RGB(0, 0, 204)))
@@ -756,6 +766,7 @@ Pass_HeikinGairyou:
                         Else
                             Gpn = New Pen(Brushes.Black)
                         End If
+                        If Gpn IsNot OldGpn Then OldGpn.Dispose()
                         Gpn.Width = 20
 
                         ' A dashed double line is drawn 70 either side of the wall, using the same
@@ -834,6 +845,7 @@ Pass_HeikinGairyou:
 
                         g.ScaleTransform(1, -1)		'---0804
 
+                        Sbrush.Dispose()
                         Sbrush = New SolidBrush(Color.Black)
                         ' The label is a circled number from field 10 (1 to 6) followed by a
                         ' suffix from field 9 (1 to 5).
@@ -902,6 +914,7 @@ Pass_HeikinGairyou:
                     If maincad.Check枠組壁工法.Checked Then
                     Else
 
+                        Sbrush.Dispose()
                         If Checkカラー印刷.Checked Then
                             Sbrush = New SolidBrush(ColorTranslator.FromOle(RGB(0, 153, 153)))
                         Else
@@ -947,6 +960,7 @@ Pass_HeikinGairyou:
                         Next j
                         If sss = 1 Then	'---OK
 
+                            Gpn.Dispose()
                             If Checkカラー印刷.Checked Then
                                 Gpn = New Pen(Brushes.Red)
                             Else
@@ -963,6 +977,7 @@ Pass_HeikinGairyou:
                         End If
                     Else
 
+                        Gpn.Dispose()
                         If Checkカラー印刷.Checked Then
                             Gpn = New Pen(Brushes.Red)
                         Else
@@ -983,6 +998,7 @@ Pass_HeikinGairyou:
 
                 For i = 1 To LineCount
                     If CadData(i, 8) = MMkai And CadData(i, 0) = 9 Then
+                        Gpn.Dispose()
                         If Checkカラー印刷.Checked Then
                             Gpn = New Pen(Brushes.Blue)
                         Else
@@ -1003,6 +1019,7 @@ Pass_HeikinGairyou:
         End If
         ' Legend text uses 900 in place of 600. For example, GridBairitu = 0.5 gives 600, and 428
         ' after the 1.4 reduction.
+        insatuF.Dispose()
         Fsize = 900 / (1 + GridBairitu)
         If HeimenBairitu = 1.4 Then
             Fsize = Fix(Fsize / 1.4)
@@ -1026,6 +1043,8 @@ Pass_HeikinGairyou:
                 Next i
                 GoTo Kindai_Nomi
 Kindai_OK:
+                Gpn.Dispose()
+                Sbrush.Dispose()
                 If Checkカラー印刷.Checked Then
                     Gpn = New Pen(Brushes.Blue)
                 Else
@@ -1053,6 +1072,8 @@ Kindai_OK:
             End If
 Kindai_Nomi:
             If KoyauraChk = True Then
+                Gpn.Dispose()
+                Sbrush.Dispose()
                 If Checkカラー印刷.Checked Then
                     Gpn = New Pen(ColorTranslator.FromOle(RGB(255, 0, 0)))
                 Else
@@ -1090,6 +1111,8 @@ Kindai_Nomi:
             End If
 
             If TaiyoPChk = True Then
+                Gpn.Dispose()
+                Sbrush.Dispose()
                 If Checkカラー印刷.Checked Then
                     Gpn = New Pen(ColorTranslator.FromOle(RGB(4, 124, 32)))
                 Else
@@ -1135,6 +1158,8 @@ Kindai_Nomi:
             Next i
             GoTo pass_Sindai_nomi
 pass_Sindai_dansin:
+            Gpn.Dispose()
+            Sbrush.Dispose()
             If Checkカラー印刷.Checked Then
                 Gpn = New Pen(Brushes.Red)
             Else
@@ -1179,6 +1204,8 @@ pass_Sindai_nomi:
                 Next i
                 GoTo pass_Sindai_ONAJI_nomi
 pass_Sindai_onaji:
+                Gpn.Dispose()
+                Sbrush.Dispose()
 
                 If Checkカラー印刷.Checked Then
                     Gpn = New Pen(Brushes.Blue)
@@ -1203,6 +1230,8 @@ pass_Sindai_onaji:
             End If
 pass_Sindai_ONAJI_nomi:
             If KoyauraChk = True Then
+                Gpn.Dispose()
+                Sbrush.Dispose()
                 If Checkカラー印刷.Checked Then
                     Gpn = New Pen(ColorTranslator.FromOle(RGB(255, 0, 0)))
                 Else
@@ -1238,6 +1267,8 @@ pass_Sindai_ONAJI_nomi:
             End If
 
             If TaiyoPChk = True Then
+                Gpn.Dispose()
+                Sbrush.Dispose()
                 If Checkカラー印刷.Checked Then
                     Gpn = New Pen(ColorTranslator.FromOle(RGB(4, 124, 32)))
                 Else
@@ -1273,6 +1304,9 @@ pass_Sindai_ONAJI_nomi:
 
         End If
 Ippn_Kai9:
+        Gpn.Dispose()
+        Sbrush.Dispose()
+        insatuF.Dispose()
         Fsize = 900 / (1 + GridBairitu)
         If HeimenBairitu = 1.4 Then
             Fsize = Fix(Fsize / 1.4)
@@ -1283,10 +1317,10 @@ Ippn_Kai9:
             insatuF = New System.Drawing.Font("ＭＳ Ｐ明朝", Fsize, System.Drawing.FontStyle.Regular)
         End If
         ' When HDprint is 2, the hold-down legend is not drawn.
-        If HDprint = 2 Then Exit Sub
+        If HDprint = 2 Then insatuF.Dispose() : Exit Sub
 
         '-----アンカー作図
-        If maincad.Check枠組壁工法.Checked = True Or HoulDownChk = False Then Exit Sub
+        If maincad.Check枠組壁工法.Checked = True Or HoulDownChk = False Then insatuF.Dispose() : Exit Sub
 
         Gpn = New Pen(Brushes.Black)
         Sbrush = New SolidBrush(ColorTranslator.FromOle(RGB(208, 208, 208)))
@@ -1299,6 +1333,7 @@ Ippn_Kai9:
         Gpn.Width = 30
         g.DrawEllipse(Gpn, -170, dd(2) + 230, 340, 340)
         g.ScaleTransform(1, -1)
+        Sbrush.Dispose()
         Sbrush = New SolidBrush(Color.Black)
         W = "*"
         ' The vertical position is measured from "*", not from the full legend text.
@@ -1308,6 +1343,9 @@ Ippn_Kai9:
         RotateY = -ww_height - 400 - (MSizeF.Height / 2)
         g.DrawString(W, insatuF, Sbrush, RotateX, RotateY)
         g.ScaleTransform(1, -1)
+        Gpn.Dispose()
+        Sbrush.Dispose()
+        insatuF.Dispose()
 
     End Sub
 
