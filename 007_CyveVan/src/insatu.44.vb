@@ -27,6 +27,8 @@ Partial Public Class insatu
             Exit Sub
         End If
 
+        Pen0.Dispose()
+        Brs0.Dispose()
         Pen0 = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(100, 100, 100)))
         Brs0 = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(100, 100, 100)))
 
@@ -35,6 +37,7 @@ Partial Public Class insatu
             ' on top of them.
             For i = 1 To LineCount
                 If CadData(i, 8) = MMkai - 1 And CadData(i, 0) = 4 Then
+                    Pen0.Dispose()
                     Pen0 = New System.Drawing.Pen(Brushes.White)
                     Pen0.Width = 20
                     For j = 1 To 4
@@ -48,18 +51,19 @@ Partial Public Class insatu
         For i = 1 To LineCount
             If CadData(i, 8) = MMkai - 1 And CadData(i, 0) = 4 Then
                 If maincad.Check枠組壁工法.Checked = True Then
-                    Pen0.Width = 40
+                    Pen0.Dispose()
                     Pen0 = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(100, 100, 100)))
+                    Pen0.Width = 40
                     ' A zero-length wall also takes this branch, so the diagonal branch never
                     ' divides by a zero length.
                     If CadData(i, 1) = CadData(i, 3) Then
                         RectaL1.X = Val(CadData(i, 1)) - 75
-                        RectaL1.Y = Val(CadData(i, 2))
+                        RectaL1.Y = Math.Min(Val(CadData(i, 2)), Val(CadData(i, 4)))
                         RectaL1.Width = 150
                         RectaL1.Height = Int(Math.Abs(Val(CadData(i, 2)) - Val(CadData(i, 4))))
                         g.DrawRectangle(Pen0, RectaL1)
                     ElseIf CadData(i, 2) = CadData(i, 4) Then
-                        RectaL1.X = Val(CadData(i, 1))
+                        RectaL1.X = Math.Min(Val(CadData(i, 1)), Val(CadData(i, 3)))
                         RectaL1.Y = Val(CadData(i, 2)) - 75
                         RectaL1.Width = Int(Math.Abs(Val(CadData(i, 1)) - Val(CadData(i, 3))))
                         RectaL1.Height = 150
@@ -180,6 +184,7 @@ Partial Public Class insatu
         If maincad.Check枠組壁工法.Checked = True Then
             For i = 1 To LineCount
                 If CadData(i, 8) = MMkai And CadData(i, 0) = 4 Then
+                    Pen0.Dispose()
                     Pen0 = New System.Drawing.Pen(Brushes.White)
                     Pen0.Width = 20
                     For j = 1 To 4
@@ -232,6 +237,7 @@ Partial Public Class insatu
                 ' 直下かべ判定''
 after202:
 
+                Pen0.Dispose()
                 If TyokkaZahyo(0) = 0 Then
                     Pen0 = New System.Drawing.Pen(Brushes.Red)
                 Else
@@ -242,12 +248,12 @@ after202:
                     Pen0.Width = 40
                     If CadData(i, 1) = CadData(i, 3) Then
                         RectaL1.X = Val(CadData(i, 1)) - 75
-                        RectaL1.Y = Val(CadData(i, 2))
+                        RectaL1.Y = Math.Min(Val(CadData(i, 2)), Val(CadData(i, 4)))
                         RectaL1.Width = 150
                         RectaL1.Height = Int(Math.Abs(Val(CadData(i, 2)) - Val(CadData(i, 4))))
                         g.DrawRectangle(Pen0, RectaL1)
                     ElseIf CadData(i, 2) = CadData(i, 4) Then
-                        RectaL1.X = Val(CadData(i, 1))
+                        RectaL1.X = Math.Min(Val(CadData(i, 1)), Val(CadData(i, 3)))
                         RectaL1.Y = Val(CadData(i, 2)) - 75
                         RectaL1.Width = Int(Math.Abs(Val(CadData(i, 1)) - Val(CadData(i, 3))))
                         RectaL1.Height = 150
@@ -292,6 +298,7 @@ after202:
 
                     ' Only one point is checked per call, with (3) and (4) zeroed. Type 6 items
                     ' are checked at this start point only.
+                    Brs0.Dispose()
                     TyokkaZahyo(1) = CadData(i, 1)
                     TyokkaZahyo(2) = CadData(i, 2)
 
@@ -319,6 +326,7 @@ after202:
                 ' Types 4 and 41 also have their second end checked, and it is coloured by its own
                 ' result.
                 If CadData(i, 8) = MMkai And (CadData(i, 0) = 4 Or CadData(i, 0) = 41) Then
+                    Brs0.Dispose()
 
                     '直下柱チェック''
                     TyokkaZahyo(0) = 0
@@ -352,5 +360,7 @@ after202:
             Next i
 
         End If
+        Pen0.Dispose()
+        Brs0.Dispose()
     End Sub
 End Class
