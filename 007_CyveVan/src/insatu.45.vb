@@ -188,6 +188,7 @@ H_RIN:
                 FontSize = Fix(FontSize / 1.4)
             End If
 
+            objFont.Dispose()
             If InsatuFont = "ＭＳ ゴシック" Then
                 objFont = New System.Drawing.Font("ＭＳ Ｐゴシック", FontSize, System.Drawing.FontStyle.Regular)
             Else
@@ -198,6 +199,7 @@ H_RIN:
                 ' Kind 1 is an X line, labelled along the top. Kind 2 is a Y line, labelled along
                 ' the side.
                 If SinData(i, 0) = 1 Then
+                    solidBrush.Dispose()
                     If JUNKabeHyojiCHK = False Then
                         If Checkカラー印刷.Checked = True Then
                             ' In colour printing, lines with column 7 equal to 9 are green and all
@@ -253,6 +255,7 @@ H_RIN:
                     g.DrawString(W, objFont, solidBrush, x, y)
                     g.ScaleTransform(1, -1)
                 ElseIf SinData(i, 0) = 2 Then
+                    solidBrush.Dispose()
 
                     If JUNKabeHyojiCHK = False Then
                         If Checkカラー印刷.Checked = True Then
@@ -302,5 +305,7 @@ H_RIN:
             Next i
 
         End If
+        objFont.Dispose()
+        solidBrush.Dispose()
     End Sub
 End Class
