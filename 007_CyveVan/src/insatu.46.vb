@@ -14,6 +14,7 @@ Partial Public Class insatu
         Const nPoints As Integer = 3
         Dim RX(nPoints) As Single
         Dim RY(nPoints) As Single
+        Try
 
         '-----------------------------------------------------------
         If DanperUMUchk = False Then
@@ -27,6 +28,7 @@ Partial Public Class insatu
             If CadData(i, 8) = MMkai And CadData(i, 0) = 200 Then
 
                 If CadData(i, 10) = 0 Or CadData(i, 10) = 4 Then
+                    myBrush.Dispose()
                     If CadData(i, 10) = 0 Then
                         myBrush = New SolidBrush(Color.White)
                     Else
@@ -49,6 +51,7 @@ Partial Public Class insatu
                     g.FillPolygon(myBrush, myPts)
                     g.DrawPolygon(myPen, myPts)
                 ElseIf CadData(i, 10) = 1 Or CadData(i, 10) = 5 Then
+                    myBrush.Dispose()
                     If CadData(i, 10) = 1 Then
                         myBrush = New SolidBrush(Color.White)
                     Else
@@ -69,6 +72,7 @@ Partial Public Class insatu
                     g.FillPolygon(myBrush, myPts)
                     g.DrawPolygon(myPen, myPts)
                 ElseIf CadData(i, 10) = 2 Or CadData(i, 10) = 6 Then
+                    myBrush.Dispose()
                     If CadData(i, 10) = 2 Then
                         myBrush = New SolidBrush(Color.White)
                     Else
@@ -87,6 +91,7 @@ Partial Public Class insatu
                     g.FillPolygon(myBrush, myPts)
                     g.DrawPolygon(myPen, myPts)
                 ElseIf CadData(i, 10) = 3 Or CadData(i, 10) = 7 Then
+                    myBrush.Dispose()
                     If CadData(i, 10) = 3 Then
                         myBrush = New SolidBrush(Color.White)
                     Else
@@ -106,6 +111,10 @@ Partial Public Class insatu
                 End If
             End If
         Next i
+        Finally
+            myBrush.Dispose()
+            myPen.Dispose()
+        End Try
     End Sub
     Private Sub グリッド作図取止(ByVal g As Graphics)
         ' The negative Y scale flips the axis so drawing Y grows upward, and dividing by
