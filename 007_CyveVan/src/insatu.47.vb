@@ -49,6 +49,7 @@ StartPrint:
             W = DATEprint & "  /壁Check５ " & VERSION & "/"
         End If
 
+        FontS61.Dispose()
         Wsize = 8
         FontS61 = New System.Drawing.Font(InsatuFont, Wsize, System.Drawing.FontStyle.Regular)
         If (HeimenBairitu = 1.4) Then
@@ -91,6 +92,7 @@ StartPrint:
             End If
         End If
 
+        FontS61.Dispose()
         Dim sizeMsr As System.Drawing.SizeF
         Dim PassBytes1 As Byte()
         Dim RegKey1 As Microsoft.Win32.RegistryKey
@@ -550,6 +552,7 @@ ProcFound9:
             End If
         End If
 Tail10:
+        FontS61.Dispose()
         Wsize = 10.5
         FontS61 = New System.Drawing.Font(InsatuFont, Wsize, System.Drawing.FontStyle.Regular)
         If Checkページ印刷.Checked = True Then
@@ -597,6 +600,9 @@ Tail10:
                 g.DrawString(W, FontS61, System.Drawing.Brushes.Black, CSng(PWidth), CSng(PTop - 10))
             End If
         End If
+        FontS61.Dispose()
+        BBrush.Dispose()
+        Pen.Dispose()
     End Sub
 #End Region
 End Class
