@@ -60,6 +60,7 @@ Partial Public Class insatu
         End If
 
         FontSize = 8
+        InsatuFontF.Dispose()
         InsatuFontF = New Font(InsatuFont, FontSize, FontStyle.Regular)
         g.DrawString(W, InsatuFontF, Brushes.Black, CSng(PLeft), If(HeimenBairitu = 1.4, CSng(PTop - 5), CSng(PTop - 10)))
 
@@ -77,6 +78,7 @@ Partial Public Class insatu
                 g.DrawString(W, InsatuFontF, Brushes.Black, CSng(PLeft), If(Komoku(7) <> "", If(HeimenBairitu = 1.4, CSng(PTop + 4), CSng(PTop - 1)), If(HeimenBairitu = 1.4, CSng(PTop + 1), CSng(PTop - 4))))
             End If
         End If
+        InsatuFontF.Dispose()
 
         ' The check runs only while PTypeChk is not 1. Once a check leaves 1, later pages skip
         ' this block.
@@ -544,6 +546,7 @@ NEED_PASS1611:
 ' The licence path jumps here, so only the watermark is skipped.
 PLPLPL:
         FontSize = 10.5
+        InsatuFontF.Dispose()
         InsatuFontF = New Font(InsatuFont, FontSize, FontStyle.Regular)
         If Checkページ印刷.Checked = True Then
             ' A recorded start page from PageKiroku is used only when it is positive and above
@@ -586,6 +589,10 @@ PLPLPL:
 
         End If
 
+        InsatuFontF.Dispose()
+        StrFormat.Dispose()
+        myBrush.Dispose()
+        myPen.Dispose()
     End Sub
 
 End Class
