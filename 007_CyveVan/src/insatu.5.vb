@@ -232,6 +232,7 @@ ProcChk2End:
 
 
         fsize = 12
+        Font_70.Dispose()
         Font_70 = New System.Drawing.Font(InsatuFont, fsize, System.Drawing.FontStyle.Regular)
 
         W = "設 計 概 要"
@@ -241,6 +242,7 @@ ProcChk2End:
         g.DrawString(W, Font_70, Brushes.Black, X1, Y1)
 
         fsize = 9
+        Font_70.Dispose()
         Font_70 = New System.Drawing.Font(InsatuFont, fsize, System.Drawing.FontStyle.Regular)
 
         myPen.Width = 0.1
@@ -313,6 +315,7 @@ ProcChk2End:
         If Koya3kaiChk = 1 Then '2-18 ver5
             InjiTop = InjiTop + 3 '2-18 ver5
             fsize = 8 '2-18 ver5
+            Font_70.Dispose()
             Font_70 = New System.Drawing.Font(InsatuFont, fsize, System.Drawing.FontStyle.Regular)
             W = "国" '2-18 ver5
             myPsize = g.MeasureString(W, Font_70, 5000, myFormat) '2-18 ver5
@@ -324,6 +327,7 @@ ProcChk2End:
 
         ' The size returns to 9 pt because every later row is measured at 9 pt.
         fsize = 9
+        Font_70.Dispose()
         Font_70 = New System.Drawing.Font(InsatuFont, fsize, System.Drawing.FontStyle.Regular)
 
         InjiTop = InjiTop + 3
@@ -686,6 +690,7 @@ ProcChk2End:
         g.DrawLine(myPen, PLeft, InjiTop, PLeft + 180, InjiTop)
 
         fsize = 9
+        Font_70.Dispose()
         Font_70 = New System.Drawing.Font(InsatuFont, fsize, System.Drawing.FontStyle.Regular)
 
         InjiTop = InjiTop + 3
@@ -1084,6 +1089,7 @@ ProcChk2End:
         g.DrawLine(myPen, PLeft, InjiTop, PLeft + 180, InjiTop)
 
         fsize = 9
+        Font_70.Dispose()
         Font_70 = New System.Drawing.Font(InsatuFont, fsize, System.Drawing.FontStyle.Regular)
 
         InjiTop = InjiTop + 3
@@ -1300,6 +1306,7 @@ ProcChk2End:
 
             InjiTop = InjiTop + 3
             fsize = 12
+            Font_70.Dispose()
             Font_70 = New System.Drawing.Font(InsatuFont, fsize, System.Drawing.FontStyle.Regular)
 
             W = "床 面 積 内 訳"
@@ -1315,6 +1322,7 @@ ProcChk2End:
 
             InjiTop = InjiTop + 3
             fsize = 9
+            Font_70.Dispose()
             Font_70 = New System.Drawing.Font(InsatuFont, fsize, System.Drawing.FontStyle.Regular)
 
             W = "１階"
@@ -2171,6 +2179,12 @@ ProcChk2End:
 
 PrintEndX:
 
+        Font_70.Dispose()
+        myPen.Dispose()
+        myBrush.Dispose()
+        myFormat.Dispose()
+        myFormat = Nothing
+
         ' After the page is drawn, the licence is checked again. Only the first helper executable
         ' found is tested, in the order Ck2, Ck3, Ck1, which differs from the entry check. A
         ' running process with that name ends the method. Without any helper, the decoded registry
@@ -2222,6 +2236,7 @@ PrintEndX:
 PrintEroor:
 
         fsize = 72
+        Font_70.Dispose()
         Font_70 = New System.Drawing.Font("ＭＳ ゴシック", fsize, System.Drawing.FontStyle.Bold)
 
         W = "Print Error"
@@ -2232,6 +2247,13 @@ PrintEroor:
         X1 = 105 - PFsize.Width / 2
         Y1 = PTop + 140 - PFsize.Height / 2
         g.DrawString(W, Font_70, Brushes.Silver, X1, Y1)
+
+        Font_70.Dispose()
+        myPen.Dispose()
+        myBrush.Dispose()
+        If myFormat IsNot Nothing Then
+            myFormat.Dispose()
+        End If
 
     End Sub
 
