@@ -163,6 +163,10 @@ PasWordchk26:
         font_px = PLeft + Math.Round((170 - fsz12.Width) / 2, 0)
         font_py = PTop + 2
         g.DrawString(W, fnt12, Brushes.Black, font_px, font_py)
+        fnt9.Dispose()
+        fio9.Dispose()
+        fnt12.Dispose()
+        fio12.Dispose()
 
 
     End Sub
@@ -178,7 +182,7 @@ PasWordchk26:
 
         Hatt = New SolidBrush(ColorTranslator.FromOle(RGB(0, 0, 0)))
 
-        If LineCount = 0 Then Exit Sub
+        If LineCount = 0 Then CL.Dispose() : Hatt.Dispose() : Exit Sub
 
         For i = 1 To LineCount
             If CadData(i, 8) = MMkai And CadData(i, 0) = 4 Then
@@ -205,6 +209,8 @@ PasWordchk26:
 
             End If
         Next i
+        CL.Dispose()
+        Hatt.Dispose()
 
     End Sub
 
