@@ -152,6 +152,7 @@ Partial Public Class insatu
         End If
 
         vPoint = 12
+        Fnt.Dispose()
         Fnt = New Font(Module1.InsatuFont, vPoint, FontStyle.Regular)
         W = "簡易見付面積用立面図"
 
@@ -175,10 +176,12 @@ Partial Public Class insatu
         rect.Y = -200
         rect.Width = 17000
         rect.Height = 200
+        br.Dispose()
         br = New System.Drawing.SolidBrush(Drawing.Color.Black)
         g.FillRectangle(br, rect)
 
         vPoint = 900
+        Fnt.Dispose()
         If Module1.InsatuFont = "ＭＳ ゴシック" Then
             Fnt = New Font("ＭＳ Ｐゴシック", vPoint, FontStyle.Regular)
         Else
@@ -361,6 +364,7 @@ Partial Public Class insatu
 
 
         vPoint = 1000
+        Fnt.Dispose()
         If Module1.InsatuFont = "ＭＳ ゴシック" Then
             Fnt = New Font("ＭＳ Ｐゴシック", vPoint, FontStyle.Regular)
         Else
@@ -382,6 +386,7 @@ Partial Public Class insatu
 
 
         vPoint = 600
+        Fnt.Dispose()
         If Module1.InsatuFont = "ＭＳ ゴシック" Then
             Fnt = New Font("ＭＳ Ｐゴシック", vPoint, FontStyle.Regular)
         Else
@@ -584,6 +589,7 @@ Partial Public Class insatu
 
 
             vPoint = 1000
+            Fnt.Dispose()
             If Module1.InsatuFont = "ＭＳ ゴシック" Then
                 Fnt = New Font("ＭＳ Ｐゴシック", vPoint, FontStyle.Regular)
             Else
@@ -599,6 +605,7 @@ Partial Public Class insatu
             g.DrawString(W, Fnt, br, pw, ph)
 
             vPoint = 600
+            Fnt.Dispose()
             If Module1.InsatuFont = "ＭＳ ゴシック" Then
                 Fnt = New Font("ＭＳ Ｐゴシック", vPoint, FontStyle.Regular)
             Else
@@ -694,7 +701,7 @@ Partial Public Class insatu
                 g.DrawLine(pn, Con(1), Con(2), Con(3), Con(4))
 
                 Con(1) = 3000
-                Con(2) = Int(KakuSunpo(0, 0))
+                Con(2) = Int(KakuSunpo(0, 0) + KakuSunpo(1, 0) + KakuSunpo(2, 0))
                 Con(3) = 3000
                 Con(4) = Int(KakuSunpo(0, 0) + KakuSunpo(1, 0) + KakuSunpo(2, 0) + 1350)
 
@@ -792,6 +799,7 @@ Partial Public Class insatu
 
 
                 vPoint = 1000
+                Fnt.Dispose()
                 If Module1.InsatuFont = "ＭＳ ゴシック" Then
                     Fnt = New Font("ＭＳ Ｐゴシック", vPoint, FontStyle.Regular)
                 Else
@@ -807,6 +815,7 @@ Partial Public Class insatu
                 g.DrawString(W, Fnt, br, pw, ph)
 
                 vPoint = 600
+                Fnt.Dispose()
                 If Module1.InsatuFont = "ＭＳ ゴシック" Then
                     Fnt = New Font("ＭＳ Ｐゴシック", vPoint, FontStyle.Regular)
                 Else
@@ -860,6 +869,9 @@ Partial Public Class insatu
         'フレームレートのエラー防止のため待ち時間を入れる
         Application.DoEvents()
 
+        Fnt.Dispose()
+        br.Dispose()
+        pn.Dispose()
 
     End Sub
 
