@@ -421,6 +421,8 @@ Partial Public Class insatu
         If SyuturyokuHoko = 1 And DxfDataXcount > 0 Then    ''  図面プリント実行
 
             For kx = 1 To DxfDataXcount
+                Dim oldPn As System.Drawing.Pen = pn
+                Dim oldBrush As System.Drawing.SolidBrush = brush
                 If Checkカラー印刷.Checked Then
                     If DxfDataX(kx, 5) = 1 Then
                         pn = New Pen(Brushes.Blue)
@@ -452,6 +454,8 @@ Partial Public Class insatu
                     pn = New Pen(Brushes.Black)
                     brush = New SolidBrush(Color.Black)
                 End If
+                If oldPn IsNot pn Then oldPn.Dispose()
+                If oldBrush IsNot brush Then oldBrush.Dispose()
 
                 moji = ""
                 moji = DxfDataX(kx, 6)
@@ -495,6 +499,7 @@ Partial Public Class insatu
                 ElseIf DxfDataX(kx, 0) = 3 Then
                     g.ScaleTransform(1, -1)
                     fnt = DxfDataX(kx, 3) * 3
+                    myFont.Dispose()
 
                     If InsatuFont = "ＭＳ ゴシック" Then
                         myFont = New Font("ＭＳ Ｐゴシック", fnt, FontStyle.Regular)
@@ -516,6 +521,8 @@ Partial Public Class insatu
             Next
         ElseIf SyuturyokuHoko = 2 And DxfDataYcount > 0 Then
             For kx = 1 To DxfDataYcount
+                Dim oldPn As System.Drawing.Pen = pn
+                Dim oldBrush As System.Drawing.SolidBrush = brush
                 If Checkカラー印刷.Checked Then
                     If DxfDataY(kx, 5) = 1 Then
                         pn = New Pen(Brushes.Blue)
@@ -548,6 +555,8 @@ Partial Public Class insatu
                     pn = New Pen(Brushes.Black)
                     brush = New SolidBrush(Color.Black)
                 End If
+                If oldPn IsNot pn Then oldPn.Dispose()
+                If oldBrush IsNot brush Then oldBrush.Dispose()
 
                 moji = ""
                 moji = DxfDataY(kx, 6)
@@ -590,6 +599,7 @@ Partial Public Class insatu
                     g.ScaleTransform(1, -1)
 
                     fnt = DxfDataY(kx, 3) * 3
+                    myFont.Dispose()
 
                     If InsatuFont = "ＭＳ ゴシック" Then
                         myFont = New Font("ＭＳ Ｐゴシック", fnt, FontStyle.Regular)
