@@ -59,6 +59,7 @@ L11000:
 
         FontPoint = 8
 
+        MyFont.Dispose()
         MyFont = New Font(InsatuFont, FontPoint, FontStyle.Regular)
         x = PLeft
         ' At scale 1.4 the header lines start at PTop-5. At any other scale they start at PTop-10.
@@ -439,6 +440,7 @@ L11000:
                 ' Draws five 72 pt silver copies 50 mm apart, from PTop+40 to PTop+240. Each is
                 ' centred on x = 105 mm by subtracting half the measured size.
                 FontPoint = 72
+                MyFont.Dispose()
                 MyFont = New Font("ＭＳ ゴシック", FontPoint, FontStyle.Bold)
                 W = "体験版"
                 ' The layout width of 5000 is in millimetres because PageUnit was set above, so
@@ -482,6 +484,7 @@ L11000:
                 PrintkakuninChk1 = 98
             Else
                 FontPoint = 72
+                MyFont.Dispose()
                 MyFont = New Font("ＭＳ ゴシック", FontPoint, FontStyle.Bold)
                 ' The text is doubled and centred on x = 205 mm to cover the wider layout used at
                 ' scale 1.4.
@@ -672,6 +675,7 @@ L11000:
             End If
 
             FontPoint = 72
+            MyFont.Dispose()
             MyFont = New Font("ＭＳ ゴシック", FontPoint, FontStyle.Bold)
             W = "体験版"
             sizes = g.MeasureString(W, MyFont, 5000, sf)
@@ -711,6 +715,7 @@ L11000:
             PrintkakuninChk1 = 98
         Else
             FontPoint = 72
+            MyFont.Dispose()
             MyFont = New Font("ＭＳ ゴシック", FontPoint, FontStyle.Bold)
             W = "体験版"
             sizes = g.MeasureString(W, MyFont, 5000, sf)
@@ -752,6 +757,7 @@ L11000:
 
 L11010:
         FontPoint = 10.5
+        MyFont.Dispose()
         MyFont = New Font(InsatuFont, FontPoint, FontStyle.Regular)
 
         If Checkページ印刷.Checked = True Then
@@ -810,6 +816,11 @@ L11010:
                 g.DrawString(W, MyFont, Brushes.Black, x, y)
             End If
         End If
+
+        MyFont.Dispose()
+        Pn2.Dispose()
+        bx.Dispose()
+        sf.Dispose()
 
         ' Without this exit, control would fall into the reset block at L11001 and loop back to
         ' L11000, drawing the header again.
