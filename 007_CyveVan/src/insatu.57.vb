@@ -162,9 +162,10 @@ NEXT3:
         If JikuHyoji = 1 Then
             If maincad.任意軸名ToolStripMenuItem.Checked Then
                 If Val(YTori) > 0 Then
+                    W = " 通 軸 組 図"
                     For I = 1 To SinCount
-                        ' The last matching row wins. With no match, W keeps whatever it held
-                        ' before.
+                        ' The last matching row wins. With no match, W keeps the plain
+                        ' title.
                         If SinData(I, 0) = 2 And SinData(I, 9) = Val(YTori) Then
                             W = SinData(I, 18) & " 通 軸 組 図"
                         End If
@@ -188,6 +189,7 @@ NEXT3:
         ElseIf JikuHyoji = 2 Then
             If maincad.任意軸名ToolStripMenuItem.Checked Then
                 If Val(XTori) > 0 Then
+                    W = " 通 軸 組 図"
                     For I = 1 To SinCount
                         If SinData(I, 0) = 1 And SinData(I, 9) = Val(XTori) Then
                             W = SinData(I, 18) & " 通 軸 組 図"
@@ -213,6 +215,7 @@ NEXT3:
         '------------------------------------------------------------
         'タイトルデータ印字
         '------------------------------------------------------------
+        FontForm.Dispose()
         FontForm = New System.Drawing.Font(InsatuFont, 12, FontStyle.Regular)
         Dim sizeTitle As System.Drawing.SizeF
         Dim strFormat1 As New System.Drawing.StringFormat
@@ -276,6 +279,7 @@ NEXT3:
         ' The frame spans -ww_width to ww_width horizontally and -2000 to 7500 vertically.
         PW(1) = ww_width : PW(2) = 2000 : PW(3) = 7500
 
+        PenForm1.Dispose()
         If Checkカラー印刷.Checked Then
             PenForm1 = New System.Drawing.Pen(System.Drawing.Brushes.Orange)
         Else
@@ -295,6 +299,7 @@ NEXT3:
         g.DrawLine(PenForm1, 0, -PW(2), 0, PW(3))
         g.DrawLine(PenForm1, -PW(1), 0, PW(1), 0)
         '
+        PenForm1.Dispose()
         PenForm1 = New System.Drawing.Pen(System.Drawing.Brushes.Black)
         PenForm1.Width = 5
         PenForm1.DashStyle = Drawing.Drawing2D.DashStyle.Dot
@@ -308,12 +313,14 @@ NEXT3:
         g.ScaleTransform(1, -1)
         '----------------------------------
         Dim FntSize As Single = 1000 '文字サイズ
+        FontForm.Dispose()
         ' Uses the proportional face of the chosen print font.
         If InsatuFont = "ＭＳ ゴシック" Then
             FontForm = New System.Drawing.Font("ＭＳ Ｐゴシック", FntSize, System.Drawing.FontStyle.Regular)
         Else
             FontForm = New System.Drawing.Font("ＭＳ Ｐ明朝", FntSize, System.Drawing.FontStyle.Regular)
         End If
+        BrushForm1.Dispose()
         If Checkカラー印刷.Checked Then
             BrushForm1 = New SolidBrush(System.Drawing.Color.Red)
         Else
@@ -345,6 +352,7 @@ NEXT3:
         Y1 = -sizeZ0.Height / 2
         g.DrawString(W, FontForm, BrushForm1, X1, Y1)
 
+        BrushForm1.Dispose()
         BrushForm1 = New SolidBrush(System.Drawing.Color.Black) '黒色
         W = "1FL"
         Dim size1FL As System.Drawing.SizeF
@@ -380,9 +388,11 @@ NEXT3:
         End If
         '--------------------------
         g.ScaleTransform(1, -1)
+        BrushForm1.Dispose()
         BrushForm1 = New SolidBrush(System.Drawing.Color.Black)
 
         FntSize = 800 '文字サイズ
+        FontForm.Dispose()
 
         If InsatuFont = "ＭＳ ゴシック" Then
             FontForm = New System.Drawing.Font("ＭＳ Ｐゴシック", FntSize, System.Drawing.FontStyle.Regular)
@@ -421,6 +431,7 @@ NEXT3:
                 g.ScaleTransform(1, -1)
                 If Checkグリッド印刷.Checked Then
                     '目印
+                    PenForm1.Dispose()
                     PenForm1 = New System.Drawing.Pen(System.Drawing.Brushes.Black)
                     PenForm1.DashStyle = Drawing.Drawing2D.DashStyle.Dot
                     PenForm1.Width = 5
@@ -434,6 +445,9 @@ NEXT3:
                 Ishou = 0
             End If
         Next
+        PenForm1.Dispose()
+        BrushForm1.Dispose()
+        FontForm.Dispose()
     End Sub
 
 End Class
