@@ -58,6 +58,7 @@ Partial Public Class insatu
 
             Exit Do
         Loop
+        F顔1.Dispose()
 
         Do
             If PTypeChk <> 1 Then
@@ -463,6 +464,7 @@ Partial Public Class insatu
 
         Loop
 
+        Font印行.Dispose()
         Font印行 = New Font(InsatuFont, 10.5, Drawing.FontStyle.Regular)
         If Checkページ印刷.Checked = True Then
             If (INSATUNO = 31 And Check平面図.Checked = True) And (PageKiroku(1) > 0 And PageKiroku(1) > PrintMaisu) Then
@@ -509,6 +511,11 @@ Partial Public Class insatu
             End If
         End If
 
+        F顔1.Dispose()
+        Font印行.Dispose()
+        StrFMT.Dispose()
+        BlackBrush.Dispose()
+        BlackPen.Dispose()
     End Sub
 
 End Class
