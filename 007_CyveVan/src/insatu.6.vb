@@ -366,6 +366,7 @@ GFD4:
             InjiTop = InjiTop + 3
 
             Size = 8
+            Hfont.Dispose()
             Hfont = New Font(InsatuFont, Size, FontStyle.Regular)
 
             W = Format(KabeSiyoDB(KSC, 0), "0.00")
@@ -485,6 +486,9 @@ GFD3:
         g.DrawLine(Pen1, PLeft + 110, InjiWW1, PLeft + 110, InjiTop)
         g.DrawLine(Pen1, PLeft + 145, InjiWW1, PLeft + 145, InjiTop)
         g.DrawLine(Pen1, PLeft + 180, InjiWW1, PLeft + 180, InjiTop)
+        Hfont.Dispose()
+        Pen1.Dispose()
+        SolidBrush1.Dispose()
 
 
         ' The licence is checked again after drawing. Because of ElseIf, only the first helper
