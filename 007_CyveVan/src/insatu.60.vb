@@ -414,6 +414,7 @@ Partial Public Class insatu
 
                     g.ScaleTransform(1, -1)
                     If Checkグリッド印刷.Checked = True Then
+                        myPen.Dispose()
                         myPen = New Pen(Brushes.Black)                '2013/08/05
                         myPen.DashStyle = System.Drawing.Drawing2D.DashStyle.Dot
                         myPen.Width = 5   '2013/08/05
@@ -424,6 +425,7 @@ Partial Public Class insatu
 
                         g.DrawLine(myPen, doc_xk_zo(3), -doc_xk_zo(1), doc_xk_zo(3), doc_xk_zo(2))
                         g.DrawLine(myPen, -doc_xk_zo(3), -doc_xk_zo(1), -doc_xk_zo(3), doc_xk_zo(2))
+                        myPen.Dispose()
                     End If
 
                 Case Else
