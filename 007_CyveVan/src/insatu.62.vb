@@ -56,6 +56,7 @@ Partial Public Class insatu
         End If
 
         フォントサイズ = 8.0
+        フォント.Dispose()
         フォント = New System.Drawing.Font(InsatuFont, フォントサイズ, FontStyle.Regular)
 
         posx = PLeft  '下限
@@ -368,6 +369,7 @@ NextLoop3ab:
                 End If
 
                 フォントサイズ = 72
+                フォント.Dispose()
                 フォント = New System.Drawing.Font("ＭＳ ゴシック", フォントサイズ, FontStyle.Bold)
                 W = "体験版"
                 StringSize = g.MeasureString(W, フォント, 5000, SF)
@@ -405,6 +407,7 @@ NextLoop3ab:
                 PrintkakuninChk1 = 98
             Else
                 フォントサイズ = 72
+                フォント.Dispose()
                 フォント = New System.Drawing.Font("ＭＳ ゴシック", フォントサイズ, FontStyle.Bold)
 
                 W = "体験版" & "　　　" & "体験版"
@@ -572,6 +575,7 @@ NextLoopa3:
             End If
 
             フォントサイズ = 72
+            フォント.Dispose()
             フォント = New System.Drawing.Font("ＭＳ ゴシック", フォントサイズ, FontStyle.Bold)
 
             W = "体験版"
@@ -611,6 +615,7 @@ NextLoopa3:
             PrintkakuninChk1 = 98
         Else
             フォントサイズ = 72
+            フォント.Dispose()
             フォント = New System.Drawing.Font("ＭＳ ゴシック", フォントサイズ, FontStyle.Bold)
 
             W = "体験版"
@@ -653,6 +658,7 @@ NextPrint1:
 
 
         フォントサイズ = 10.5
+        フォント.Dispose()
         フォント = New System.Drawing.Font(InsatuFont, フォントサイズ, FontStyle.Regular)
 
         If Checkページ印刷.Checked Then
@@ -699,5 +705,8 @@ NextPrint1:
             End If
         End If
 
+        フォント.Dispose()
+        pena.Dispose()
+        brosi.Dispose()
     End Sub
 End Class
