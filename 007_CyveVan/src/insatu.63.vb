@@ -260,6 +260,7 @@ ss200:
             '文字の大きさと倍率'
             fontsize = 9 * HyoBairitu / 2
 
+            myFont.Dispose()
             myFont = New System.Drawing.Font(Module1.InsatuFont, fontsize, System.Drawing.FontStyle.Regular)
 
         Else
@@ -278,6 +279,7 @@ ss200:
             '文字の大きさと倍率'
             fontsize = 9 * HyoBairitu
 
+            myFont.Dispose()
             myFont = New System.Drawing.Font(Module1.InsatuFont, fontsize, System.Drawing.FontStyle.Regular)
 
         End If
@@ -596,11 +598,13 @@ G00010:
             InjiTop = InjiTop + 3
         End If
 
-        ' This heading condition does not include the JikuHyoji = 3 case that the value loop below
-        ' tests.
+        ' This heading condition matches the cases that the value loop below tests.
         If (JikuHyoji = 1 And XWidth2(0) = XWidth2(1) And HariXWidth2 = 0) Then
             W = "A1"
         ElseIf (JikuHyoji = 2 And YWidth2(0) = YWidth2(1) And HariYWidth2 = 0) Then
+            W = "A1"
+        ElseIf (JikuHyoji = 3 And NanameSinData(NTori, 0) = 3 And XWidth2(0) = XWidth2(1)) _
+        Or (JikuHyoji = 3 And NanameSinData(NTori, 0) = 4 And YWidth2(0) = YWidth2(1)) Then
             W = "A1"
         Else
             W = "A2"
@@ -814,6 +818,9 @@ G00030:
             W = "B1"
         ElseIf (JikuHyoji = 2 And YWidth2(0) = YWidth2(1) And HariYWidth2 = 0) Then
             W = "B1"
+        ElseIf (JikuHyoji = 3 And NanameSinData(NTori, 0) = 3 And XWidth2(0) = XWidth2(1)) _
+        Or (JikuHyoji = 3 And NanameSinData(NTori, 0) = 4 And YWidth2(0) = YWidth2(1)) Then
+            W = "B1"
         Else
             W = "B2"
         End If
@@ -920,6 +927,9 @@ G00040:
             W = "L1"
         ElseIf (JikuHyoji = 2 And YWidth2(0) = YWidth2(1) And HariYWidth2 = 0) Then
             W = "L1"
+        ElseIf (JikuHyoji = 3 And NanameSinData(NTori, 0) = 3 And XWidth2(0) = XWidth2(1)) _
+        Or (JikuHyoji = 3 And NanameSinData(NTori, 0) = 4 And YWidth2(0) = YWidth2(1)) Then
+            W = "L1"
         Else
             W = "L2"
         End If
@@ -1025,6 +1035,9 @@ G00050:
         If (JikuHyoji = 1 And XWidth2(0) = XWidth2(1) And HariXWidth2 = 0) Then
             W = "N1　値"
         ElseIf (JikuHyoji = 2 And YWidth2(0) = YWidth2(1) And HariYWidth2 = 0) Then
+            W = "N1　値"
+        ElseIf (JikuHyoji = 3 And NanameSinData(NTori, 0) = 3 And XWidth2(0) = XWidth2(1)) _
+        Or (JikuHyoji = 3 And NanameSinData(NTori, 0) = 4 And YWidth2(0) = YWidth2(1)) Then
             W = "N1　値"
         Else
             W = "N2　値"
@@ -1415,6 +1428,11 @@ G00080:
         SPoint(2).X = PLeft
         SPoint(2).Y = InjiTop
         g.DrawLine(ppenBLACK, SPoint(1).X, SPoint(1).Y, SPoint(2).X, SPoint(2).Y)
+
+        sf.Dispose()
+        myFont.Dispose()
+        BBrush.Dispose()
+        ppenBLACK.Dispose()
 
     End Sub
 End Class
