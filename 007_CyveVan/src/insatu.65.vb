@@ -203,6 +203,7 @@ Partial Public Class insatu
         ' 2. With HyoBairitu = 1, the font is 4.5 instead of 9.
         If SmollPrint = 1 Then
             HFont = 9 * HyoBairitu / 2
+            TFnt.Dispose()
             TFnt = New Font(InsatuFont, HFont, FontStyle.Regular)
             ' PrOffsetX shifts the margin left only up to 5. Larger values give the same margin as
             ' 5. For example, PrOffsetX = 3 gives 57, and 8 gives 55.
@@ -223,6 +224,7 @@ Partial Public Class insatu
             End If
         Else
             HFont = 9 * HyoBairitu
+            TFnt.Dispose()
             TFnt = New Font(InsatuFont, HFont, FontStyle.Regular)
             If PrOffsetX <= 5 Then
                 PLeft = 20 - PrOffsetX
@@ -1023,6 +1025,10 @@ Partial Public Class insatu
         TPoint(4) = InjiTop
         g.DrawLine(pn, TPoint(1), TPoint(2), TPoint(3), TPoint(4))
 
+        TFnt.Dispose()
+        sf.Dispose()
+        nomal.Dispose()
+        pn.Dispose()
 
     End Sub
 End Class
