@@ -186,6 +186,7 @@ NinsyouEnd3:
                         And CadData(j, 2) >= SinData(i, 2) - SakuzuGosa And CadData(j, 2) <= SinData(i, 2) + SakuzuGosa _
                         And CadData(j, 4) >= SinData(i, 2) - SakuzuGosa And CadData(j, 4) <= SinData(i, 2) + SakuzuGosa Then
 
+                            myPen.Dispose()
                             If Checkカラー印刷.Checked = True Then
                                 myPen = New Pen(Brushes.Blue)
                             Else
@@ -548,6 +549,7 @@ Start2:
 
 Start1:
 
+        fontdata.Dispose()
         fontSize = 1000
         If InsatuFont = "ＭＳ ゴシック" Then
             fontdata = New Font("ＭＳ Ｐゴシック", fontSize, FontStyle.Regular)
@@ -565,12 +567,15 @@ Start1:
 
                     If Checkカラー印刷.Checked = True Then
                         If SinData(i, 7) = 9 Then
+                            mySolidBrush.Dispose()
                             mySolidBrush = New SolidBrush(ColorTranslator.FromOle(RGB(0, 125, 0)))
                         End If
                         If SinData(i, 7) = 2 Then
+                            mySolidBrush.Dispose()
                             mySolidBrush = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 0)))
                         End If
                     Else
+                        mySolidBrush.Dispose()
                         mySolidBrush = New SolidBrush(Color.Black)
                     End If
 
@@ -684,6 +689,10 @@ Start1:
         End If
 
         g.ScaleTransform(1, -1)
+
+        fontdata.Dispose()
+        mySolidBrush.Dispose()
+        myPen.Dispose()
 
     End Sub
 
