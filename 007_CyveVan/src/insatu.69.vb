@@ -69,6 +69,7 @@ Partial Public Class insatu
             W = DATEprint & "  /壁Check５ " & VERSION & "/"
         End If
         fontsize = 8
+        f.Dispose()
         f = New Font(InsatuFont, fontsize, FontStyle.Regular)
 
         ' Only an exact HeimenBairitu of 1.4 uses the lower set of rows. Rows sit 3 mm apart: -5,
@@ -424,6 +425,7 @@ ProcChkEnd6:
                     ' are centred vertically on PTop+40 through PTop+240 in 50 mm steps; with PTop
                     ' 12 the centres are 52, 102, 152, 202 and 252.
                     fontsize = 72
+                    f.Dispose()
                     f = New Font("ＭＳ ゴシック", fontsize, FontStyle.Bold)
                     W = "体験版"
                     sz = g.MeasureString(W, f, 5000, sf)
@@ -463,6 +465,7 @@ ProcChkEnd6:
                 ' When the first test already failed, the watermark is drawn without rechecking.
                 ' The wider 1.4 layout uses doubled text centred on 205 mm.
                 fontsize = 72
+                f.Dispose()
                 f = New Font("ＭＳ ゴシック", fontsize, FontStyle.Bold)
                 W = "体験版　　　体験版"
                 sz = g.MeasureString(W, f, 5000, sf)
@@ -631,6 +634,7 @@ ProcChkEnd9:
                     '製品版対応
                 Else
                     fontsize = 72
+                    f.Dispose()
                     f = New Font("ＭＳ ゴシック", fontsize, FontStyle.Bold)
                     W = "体験版"
                     sz = g.MeasureString(W, f, 5000, sf)
@@ -664,6 +668,7 @@ ProcChkEnd9:
                 End If
             Else
                 fontsize = 72
+                f.Dispose()
                 f = New Font("ＭＳ ゴシック", fontsize, FontStyle.Bold)
                 W = "体験版"
                 sz = g.MeasureString(W, f, 5000, sf)
@@ -699,6 +704,7 @@ ProcChkEnd9:
 
         ' Page numbers are printed at 10.5 pt, independent of the header font size.
         fontsize = 10.5
+        f.Dispose()
         f = New Font(InsatuFont, fontsize, FontStyle.Regular)
 
         If Checkページ印刷.Checked = True Then
@@ -763,6 +769,9 @@ ProcChkEnd9:
                 g.DrawString(W, f, Brushes.Black, x, y)
             End If
         End If
+        f.Dispose()
+        pn.Dispose()
+        br.Dispose()
     End Sub
 
 End Class
