@@ -24,6 +24,7 @@ Partial Public Class insatu
             Next
         Next
         InsatuFontSize = 12
+        PrintFont.Dispose()
         PrintFont = New Font(InsatuFont, InsatuFontSize, FontStyle.Regular)
         W = "特 殊 壁 仕 様 一 覧"
         s = g.MeasureString(W, PrintFont, 3000, sf)
@@ -32,6 +33,7 @@ Partial Public Class insatu
         iy = PTop + 2
         g.DrawString(W, PrintFont, Brushes.Black, ix, iy)
         InsatuFontSize = 8
+        PrintFont.Dispose()
         PrintFont = New Font(InsatuFont, InsatuFontSize, FontStyle.Regular)
         PSL.Width = 0.1
         InjiTop = PTop + 10
@@ -188,6 +190,7 @@ Partial Public Class insatu
                     iy = InjiTop - s.Height / 2
                     g.DrawString(W, PrintFont, Brushes.Black, ix, iy)
                     InsatuFontSize = 6
+                    PrintFont.Dispose()
                     PrintFont = New Font(InsatuFont, InsatuFontSize, FontStyle.Regular)
                     ' The label names the calculations the ratio serves. It names both
                     ' eccentricity and fill only when both sets of conditions hold, and it falls
@@ -227,6 +230,7 @@ Partial Public Class insatu
                     ' The font goes back to 8 points here because every later column in the row
                     ' draws with PrintFont.
                     InsatuFontSize = 8
+                    PrintFont.Dispose()
                     PrintFont = New Font(InsatuFont, InsatuFontSize, FontStyle.Regular)
                     W = Format(Val(KabeYoso(i, 8)), "0.00")
                     s = g.MeasureString(W, PrintFont, 5000, sf)
@@ -240,6 +244,7 @@ Partial Public Class insatu
                     iy = InjiTop - s.Height / 2
                     g.DrawString(W, PrintFont, Brushes.Black, ix, iy)
                     InsatuFontSize = 6
+                    PrintFont.Dispose()
                     PrintFont = New Font(InsatuFont, InsatuFontSize, FontStyle.Regular)
                     If TokusyuKabeHkeisanChk = True And _
                         TokusyuKabeJkeisanChk = True And _
@@ -274,6 +279,7 @@ Partial Public Class insatu
                         g.DrawString(W, PrintFont, Brushes.Black, ix, iy)
                     End If
                     InsatuFontSize = 8
+                    PrintFont.Dispose()
                     PrintFont = New Font(InsatuFont, InsatuFontSize, FontStyle.Regular)
                     W = Format(Val(KabeYoso(i, 13)), "0.00")
                     s = g.MeasureString(W, PrintFont, 5000, sf)
@@ -360,6 +366,8 @@ Partial Public Class insatu
         g.DrawLine(PSL, PLeft + 140, InjiWW1, PLeft + 140, InjiTop)
         g.DrawLine(PSL, PLeft + 160, InjiWW1, PLeft + 160, InjiTop)
         g.DrawLine(PSL, PLeft + 180, InjiWW1, PLeft + 180, InjiTop)
+        PSL.Dispose()
+        SB.Dispose()
         ' The footnote prints only when the current floor MMkai has its flag set in
         ' Bairiitu50upChk along with TokusyuKabeHkeisanChk. The empty branches fall through to it,
         ' and every other case jumps past it.
@@ -377,6 +385,7 @@ Partial Public Class insatu
         iy = InjiTop - s.Height / 2
         g.DrawString(W, PrintFont, Brushes.Black, ix, iy)
 TokusyuKabeShiyou2:
+        PrintFont.Dispose()
         ' ***************************************
         ' 検討時はロック解除しない
         ' ***************************************
@@ -432,6 +441,7 @@ TokusyuKabeShiyou2:
         Exit Sub
 ErrTokusyuKabeShiyou:
         InsatuFontSize = 72
+        PrintFont.Dispose()
         PrintFont = New Font("ＭＳ ゴシック", InsatuFontSize, FontStyle.Bold)
         W = "Print Error"
         s = g.MeasureString(W, PrintFont, 5000, sf)
@@ -440,6 +450,9 @@ ErrTokusyuKabeShiyou:
         ix = 105 - s.Width / 2
         iy = (PTop + 140) - s.Height / 2
         g.DrawString(W, PrintFont, Brushes.Silver, ix, iy)
+        PrintFont.Dispose()
+        PSL.Dispose()
+        SB.Dispose()
     End Sub
 
 End Class
