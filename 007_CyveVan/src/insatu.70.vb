@@ -36,6 +36,7 @@ Partial Public Class insatu
         'xy交点
 
         If NanameSinData(NTori, 0) = 3 Then
+            p.Dispose()
             If Checkカラー印刷.Checked Then
                 p = New Pen(Brushes.Blue)
             Else
@@ -107,6 +108,7 @@ Partial Public Class insatu
                 End If
             End If
         ElseIf NanameSinData(NTori, 0) = 4 Then
+            p.Dispose()
             If Checkカラー印刷.Checked Then
                 p = New Pen(Brushes.Blue)
             Else
@@ -172,6 +174,7 @@ Partial Public Class insatu
 
         Else
             If NanameSinData(NTori, 0) = 3 Then
+                p.Dispose()
                 If Checkカラー印刷.Checked Then
                     p = New Pen(Brushes.Blue)
                 Else
@@ -188,6 +191,7 @@ Partial Public Class insatu
                     g.DrawRectangle(p, r)
                 End If
             ElseIf NanameSinData(NTori, 0) = 4 Then
+                p.Dispose()
                 If Checkカラー印刷.Checked Then
                     p = New Pen(Brushes.Blue)
                 Else
@@ -211,6 +215,7 @@ Partial Public Class insatu
         'MS Pゴシックでは文字が右下にずれる印刷になる
         'MS ゴシックは下に一生懸命ずれる、特に２０００サイズゆえミリ単位小さくすると
 
+        InsFont.Dispose()
         If InsatuFont = "ＭＳ ゴシック" Then
             InsFont = New Font("ＭＳ Ｐゴシック", InsatuFontSize, FontStyle.Regular)
         Else
@@ -232,12 +237,15 @@ Partial Public Class insatu
                         ' Only values 9 and 2 change the colour. Any other value keeps the brush
                         ' from the previous label, which starts as black.
                         If SinData(x, 7) = 9 Then
+                            InsatuBrush.Dispose()
                             InsatuBrush = New SolidBrush(ColorTranslator.FromOle(RGB(0, 125, 0)))  '文字は緑
                         End If
                         If SinData(x, 7) = 2 Then
+                            InsatuBrush.Dispose()
                             InsatuBrush = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 0)))  '文字は赤
                         End If
                     Else
+                        InsatuBrush.Dispose()
                         InsatuBrush = New SolidBrush(Color.Black) '文字は黒
                     End If
 
@@ -286,12 +294,15 @@ Partial Public Class insatu
                 If SinData(x, 0) = 2 Then
                     If Checkカラー印刷.Checked Then
                         If SinData(x, 7) = 9 Then
+                            InsatuBrush.Dispose()
                             InsatuBrush = New SolidBrush(ColorTranslator.FromOle(RGB(0, 125, 0)))  '文字は緑
                         End If
                         If SinData(x, 7) = 2 Then
+                            InsatuBrush.Dispose()
                             InsatuBrush = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 0)))  '文字は赤
                         End If
                     Else
+                        InsatuBrush.Dispose()
                         InsatuBrush = New SolidBrush(Color.Black) '文字は黒
                     End If
 
@@ -347,6 +358,9 @@ Partial Public Class insatu
             g.TranslateTransform((-PrWidth) / 2, -85 - PTop)
         End If
 
+        p.Dispose()
+        InsatuBrush.Dispose()
+        InsFont.Dispose()
         'ここまでは実寸で
         System.Threading.Thread.Sleep(100)
         ' Lets the form handle pending messages before returning, so other UI handlers may run at
