@@ -59,6 +59,7 @@ PrintstartP:
             W = DATEprint & "  /壁Check５ " & VERSION & "/"
         End If
         F_size = 8
+        pFont.Dispose()
         pFont = New Font(InsatuFont, F_size, FontStyle.Regular)
         X3 = PLeft
         ' Header lines are 3 mm apart. At 1.4 the first line sits 5 mm above PTop, otherwise 10 mm
@@ -364,6 +365,7 @@ ENDOPNKENCHK2:
 
                 F_size = 72
                 ' The watermark font is fixed and does not follow InsatuFont.
+                pFont.Dispose()
                 pFont = New Font("ＭＳ ゴシック", F_size, FontStyle.Bold)
                 W = "体験版"
                 ' The 5000 mm width limit keeps the 72 pt text on one line, so the measured width
@@ -409,6 +411,7 @@ ENDOPNKENCHK2:
 
             Else
                 F_size = 72
+                pFont.Dispose()
                 pFont = New Font("ＭＳ ゴシック", F_size, FontStyle.Bold)
                 ' The wider layout repeats the word, separated by full-width spaces, and centres
                 ' it at x=205.
@@ -560,6 +563,7 @@ ENDOPNKENCHK3:
             End If
 
             F_size = 72
+            pFont.Dispose()
             pFont = New Font("ＭＳ ゴシック", F_size, FontStyle.Bold)
             W = "体験版"
             sizew = g.MeasureString(W, pFont, 5000, sf)
@@ -598,6 +602,7 @@ ENDOPNKENCHK3:
             PrintkakuninChk1 = 98
         Else
             F_size = 72
+            pFont.Dispose()
             pFont = New Font("ＭＳ ゴシック", F_size, FontStyle.Bold)
             W = "体験版"
             sizew = g.MeasureString(W, pFont, 5000, sf)
@@ -639,6 +644,7 @@ ENDOPNKENCHK3:
 PrintstartN:
 
         F_size = 10.5
+        pFont.Dispose()
         pFont = New Font(InsatuFont, F_size, FontStyle.Regular)
         ' For print types 31, 32 and 33, numbering restarts from the page recorded in PageKiroku,
         ' but only when that page is above the current PrintMaisu. Type 32 uses PageKiroku(30)+1.
@@ -695,6 +701,9 @@ PrintstartN:
                 g.DrawString(W, pFont, Brushes.Black, X3, Y3)
             End If
         End If
+        pFont.Dispose()
+        G_Pen.Dispose()
+        myBrush.Dispose()
         ' This exit must stay in place. Falling through into PrintReset would clear the watermark
         ' markers just set and jump back to PrintstartP, so the page would be redrawn without end.
         Exit Sub
