@@ -65,6 +65,7 @@ StartLoop0:     ' オフセット
         End If
 
         fsize = 8
+        myFont.Dispose()
         myFont = New Font(InsatuFont, fsize, FontStyle.Regular)
         Dim ux, uy As Single
         ux = PLeft
@@ -422,6 +423,7 @@ StartLoop0:     ' オフセット
                     ' The text is 72 pt bold and measured so each copy is centred on x = 105 mm.
                     ' Five copies run 50 mm apart, from PTop + 40 to PTop + 240.
                     fsize = 72
+                    myFont.Dispose()
                     myFont = New Font("ＭＳ ゴシック", fsize, FontStyle.Bold)
                     W = "体験版"
                     bnp = g.MeasureString(W, myFont, 5000, sf)
@@ -468,6 +470,7 @@ StartLoop0:     ' オフセット
                 ' In the 1.4 layout with no accepted value, the doubled text is centred on x = 205
                 ' mm rather than 105.
                 fsize = 72
+                myFont.Dispose()
                 myFont = New Font("ＭＳ ゴシック", fsize, FontStyle.Bold)
                 W = "体験版　　　体験版"
                 bnp = g.MeasureString(W, myFont, 5000, sf)
@@ -639,6 +642,7 @@ StartLoop0:     ' オフセット
                 If PTypeChk = 3780268 Or PTypeChk = 1681963370 Or ((PTypeChk = 2789100 Or PTypeChk = 2789200 Or PTypeChk = 1986250000 Or PTypeChk = 1986350000) And TaiSinTokyu = 1 And TaiHuTokyu = 1) Then
                 Else
                     fsize = 72
+                    myFont.Dispose()
                     myFont = New Font("ＭＳ ゴシック", fsize, FontStyle.Bold)
                     W = "体験版"
                     bnp = g.MeasureString(W, myFont, 5000, sf)
@@ -679,6 +683,7 @@ StartLoop0:     ' オフセット
                 End If
             Else
                 fsize = 72
+                myFont.Dispose()
                 myFont = New Font("ＭＳ ゴシック", fsize, FontStyle.Bold)
                 W = "体験版"
                 bnp = g.MeasureString(W, myFont, 5000, sf)
@@ -720,6 +725,7 @@ StartLoop0:     ' オフセット
         End If
         ' The page number is drawn after the watermark, so it appears on top of it.
         fsize = 10.5
+        myFont.Dispose()
         myFont = New Font(InsatuFont, fsize, FontStyle.Regular)
         If Checkページ印刷.Checked Then
 
@@ -785,5 +791,8 @@ StartLoop0:     ' オフセット
                 g.DrawString(W, myFont, Brushes.Black, ux, uy)
             End If
         End If
+        myFont.Dispose()
+        myPen.Dispose()
+        aBrush.Dispose()
     End Sub
 End Class
