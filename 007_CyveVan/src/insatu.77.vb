@@ -63,6 +63,7 @@ Partial Public Class insatu
         Else
             W = DATEprint & "  /壁Check５ " & VERSION & "/"
         End If
+        f1.Dispose()
         flnt___ = 8
         f1 = New Font(InsatuFont, flnt___, FontStyle.Regular)
         If HeimenBairitu = 1.4 Then
@@ -370,6 +371,7 @@ Partial Public Class insatu
                 End If
                 If PTypeChk = 3780268 Or PTypeChk = 1681963370 Or ((PTypeChk = 2789100 Or PTypeChk = 2789200 Or PTypeChk = 1986250000 Or PTypeChk = 1986350000) And TaiSinTokyu = 1 And TaiHuTokyu = 1) Then
                 Else
+                    f1.Dispose()
                     flnt___ = 72
                     f1 = New Font("ＭＳ ゴシック", flnt___, FontStyle.Bold)
                     W = "体験版"
@@ -397,6 +399,7 @@ Partial Public Class insatu
                     PrintkakuninChk1 = 98
                 End If
             Else
+                f1.Dispose()
                 flnt___ = 72
                 f1 = New Font("ＭＳ ゴシック", flnt___, FontStyle.Bold)
                 W = "体験版　　　体験版"
@@ -558,6 +561,7 @@ Partial Public Class insatu
             If PTypeChk = 3780268 Or PTypeChk = 1681963370 Or ((PTypeChk = 2789100 Or PTypeChk = 2789200 Or PTypeChk = 1986250000 Or PTypeChk = 1986350000) And TaiSinTokyu = 1 And TaiHuTokyu = 1) Then
             Else
 
+                f1.Dispose()
                 flnt___ = 72
                 f1 = New Font("ＭＳ ゴシック", flnt___, FontStyle.Bold)
                 W = "体験版"
@@ -580,6 +584,7 @@ Partial Public Class insatu
                 PrintkakuninChk1 = 98
             End If
         Else
+            f1.Dispose()
             flnt___ = 72
             f1 = New Font("ＭＳ ゴシック", flnt___, FontStyle.Bold)
             W = "体験版"
@@ -601,6 +606,7 @@ Partial Public Class insatu
             PrintkakuninChk8 = 19
             PrintkakuninChk1 = 98
         End If
+        f1.Dispose()
         flnt___ = 10.5
         f1 = New Font(InsatuFont, flnt___, FontStyle.Regular)
         If Checkページ印刷.Checked = True Then
@@ -652,6 +658,10 @@ Partial Public Class insatu
                 g.DrawString(W, f1, Brushes.Black, pTp, PTop - 10)
             End If
         End If
+        f1.Dispose()
+        sf.Dispose()
+        p1.Dispose()
+        pblue3__1.Dispose()
     End Sub
 
 End Class
