@@ -58,6 +58,7 @@ RESTART34:
         End If
 
         FontSize = 8
+        drawFont.Dispose()
         drawFont = New Font(InsatuFont, FontSize, FontStyle.Regular)
         drawX = PLeft
         If HeimenBairitu = 1.4 Then
@@ -336,6 +337,7 @@ RESTART34:
                 If PTypeChk = 3780268 Or PTypeChk = 1681963370 Or ((PTypeChk = 2789100 Or PTypeChk = 2789200 Or PTypeChk = 1986250000 Or PTypeChk = 1986350000) And (TaiSinTokyu = 1 And TaiHuTokyu = 1)) Then
                 Else
                     FontSize = 72
+                    drawFont.Dispose()
                     drawFont = New Font("ＭＳ ゴシック", FontSize, FontStyle.Bold)
                     W = "体験版"
                     Dim drawStringSize As SizeF = g.MeasureString(W, drawFont, 5000, sf)
@@ -382,6 +384,7 @@ RESTART34:
                 End If
             Else
                 FontSize = 72
+                drawFont.Dispose()
                 drawFont = New Font("ＭＳ ゴシック", FontSize, FontStyle.Bold)
                 W = "体験版　　　体験版"
                 Dim drawStringSize As SizeF = g.MeasureString(W, drawFont, 5000, sf)
@@ -540,6 +543,7 @@ RESTART34:
             If PTypeChk = 3780268 Or PTypeChk = 1681963370 Or ((PTypeChk = 2789100 Or PTypeChk = 2789200 Or PTypeChk = 1986250000 Or PTypeChk = 1986350000) And (TaiSinTokyu = 1 And TaiHuTokyu = 1)) Then
             Else
                 FontSize = 72
+                drawFont.Dispose()
                 drawFont = New Font("ＭＳ ゴシック", FontSize, FontStyle.Bold)
                 W = "体験版"
                 Dim drawStringSize As SizeF = g.MeasureString(W, drawFont, 5000, sf)
@@ -587,6 +591,7 @@ RESTART34:
 
         Else
             FontSize = 72
+            drawFont.Dispose()
             drawFont = New Font("ＭＳ ゴシック", FontSize, FontStyle.Bold)
             W = "体験版"
             Dim drawStringSize As SizeF = g.MeasureString(W, drawFont, 5000, sf)
@@ -634,6 +639,7 @@ RESTART34:
         End If
 
         FontSize = 10.5
+        drawFont.Dispose()
         drawFont = New Font(InsatuFont, FontSize, FontStyle.Regular)
         If Checkページ印刷.Checked = True Then
             If (INSATUNO = 31) And Check平面図.Checked = True And PageKiroku(1) > 0 And PageKiroku(1) > PrintMaisu Then
@@ -679,6 +685,9 @@ RESTART34:
             End If
         End If
 Exit_Pro:
+        drawFont.Dispose()
+        Brush.Dispose()
+        PENbig.Dispose()
 
     End Sub
 
