@@ -105,6 +105,7 @@ next_i:
         '標題
         InjiFontSize = 12.0#
 
+        fnt1.Dispose()
         fnt1 = New Font(InsatuFont, InjiFontSize, FontStyle.Regular)
         '(測定する文字列,フォント,幅,書式)
         W = "耐 力 壁 仕 様 一 覧"
@@ -119,6 +120,7 @@ next_i:
 
         InjiFontSize = 8.0#
 
+        fnt1.Dispose()
         fnt1 = New Font(InsatuFont, InjiFontSize, FontStyle.Regular)
         dpn.Width = 0.1
 
@@ -231,6 +233,7 @@ j1:
 
             InjiFontSize = 8.0#
 
+            fnt1.Dispose()
             fnt1 = New Font(InsatuFont, InjiFontSize, FontStyle.Regular)
 
             '壁倍率
@@ -345,11 +348,12 @@ end1:
         g.DrawLine(dpn, PLeft + 180, InjiWW1, PLeft + 180, InjiTop)
 
         ' When the special-wall list is not chosen, the page ends after the first table.
-        If Check特殊壁仕様一覧.Checked = False Then Exit Sub
+        If Check特殊壁仕様一覧.Checked = False Then GoTo done_
 
         '標題
         InjiFontSize = 12.0#
 
+        fnt1.Dispose()
         fnt1 = New Font(InsatuFont, InjiFontSize, FontStyle.Regular)
         W = "特 殊 壁 仕 様 一 覧"
         size1 = g.MeasureString(W, fnt1, 3000, strFormat)
@@ -359,6 +363,7 @@ end1:
 
         InjiFontSize = 8.0#
 
+        fnt1.Dispose()
         fnt1 = New Font(InsatuFont, InjiFontSize, FontStyle.Regular)
         dpn.Width = 0.1
 
@@ -483,6 +488,7 @@ end1:
                     ' fnt1 is shared by every later cell, so it must go back to 8 pt before the
                     ' spec and breakdown columns are drawn.
                     InjiFontSize = 6.0#
+                    fnt1.Dispose()
                     fnt1 = New Font(InsatuFont, InjiFontSize, FontStyle.Regular)
                     If TokusyuKabeHkeisanChk = True And TokusyuKabeJkeisanChk = True And Check偏心率.Checked = True And Check壁率比.Checked = True And (Bairiitu50upChk(0) = True Or Bairiitu50upChk(1) = True Or Bairiitu50upChk(2) = True) And (Jusoku50upChk(0) = True Or Jusoku50upChk(1) = True Or Jusoku50upChk(2) = True) Then
                         W = "N値・偏心・充足用 "
@@ -511,6 +517,7 @@ end1:
                     End If
 
                     InjiFontSize = 8.0#
+                    fnt1.Dispose()
                     fnt1 = New Font(InsatuFont, InjiFontSize, FontStyle.Regular)
                     W = Format(Val(KabeYoso(j, 8)), "0.00")
                     'TartX = （縦線からタテ線文の中心までの距離）-（タテ線文字の幅／２）
@@ -530,6 +537,7 @@ end1:
                     aY = InjiTop - size1.Height / 2
                     g.DrawString(W, fnt1, Brushes.Black, aX, aY)
                     InjiFontSize = 6.0#
+                    fnt1.Dispose()
                     fnt1 = New Font(InsatuFont, InjiFontSize, FontStyle.Regular)
                     If TokusyuKabeHkeisanChk = True And TokusyuKabeJkeisanChk = True And Check偏心率.Checked = True And Check壁率比.Checked = True And (Bairiitu50upChk(0) = True Or Bairiitu50upChk(1) = True Or Bairiitu50upChk(2) = True) And (Jusoku50upChk(0) = True Or Jusoku50upChk(1) = True Or Jusoku50upChk(2) = True) Then
                         W = "N値・偏心・充足用 "
@@ -557,6 +565,7 @@ end1:
                         g.DrawString(W, fnt1, Brushes.Black, aX, aY)
                     End If
                     InjiFontSize = 8.0#
+                    fnt1.Dispose()
                     fnt1 = New Font(InsatuFont, InjiFontSize, FontStyle.Regular)
                     W = Format(Val(KabeYoso(j, 13)), "0.00")
                     'TartX = （縦線からタテ線文の中心までの距離）-（タテ線文字の幅／２）
@@ -678,10 +687,15 @@ end1:
 
         End If
 
+done_:
+        fnt1.Dispose()
+        dpn.Dispose()
+        SolidBrush2.Dispose()
         Exit Sub
 err_:
         '"Print Error"を表示
         InjiFontSize = 72.0#
+        fnt1.Dispose()
         fnt1 = New Font("ＭＳ ゴシック", InjiFontSize, FontStyle.Bold)
 
         W = "Print Error"
@@ -690,6 +704,9 @@ err_:
         aX = (210 / 2) - (size1.Width / 2)
         aY = PTop + 140 - size1.Height / 2
         g.DrawString(W, fnt1, Brushes.Silver, aX, aY)
+        fnt1.Dispose()
+        dpn.Dispose()
+        SolidBrush2.Dispose()
 
     End Sub
 End Class
