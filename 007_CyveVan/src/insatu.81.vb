@@ -68,6 +68,7 @@ RePrint:
         End If
 
         FontSize = 8
+        F.Dispose()
         F = New Font(InsatuFont, FontSize, FontStyle.Regular)
 
         x = PLeft
@@ -122,6 +123,8 @@ RePrint:
                 g.DrawString(W, F, Brushes.Black, x, y)
             End If
         End If
+
+        F.Dispose()
 
         ' This block runs only when PTypeChk is not 1. Each of its paths sets PTypeChk to 1 or to
         ' an edition value, unless the PasswordCHK19 call changes it afterwards.
@@ -684,6 +687,7 @@ RePrint:
         ' The page number is drawn after the watermark, so the number stays on top of the silver
         ' text.
         FontSize = 10.5
+        F.Dispose()
         F = New Font(InsatuFont, FontSize, FontStyle.Regular)
 
         If Checkページ印刷.Checked = True Then
@@ -755,5 +759,8 @@ RePrint:
 
             End If
         End If
+        F.Dispose()
+        h33pn.Dispose()
+        h33sb.Dispose()
     End Sub
 End Class
