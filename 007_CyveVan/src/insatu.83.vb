@@ -72,6 +72,7 @@ Partial Public Class insatu
 			W = DATEprint & "  /壁Check５ " & VERSION & "/"
 		End If
 		FontSize1 = 8
+		Font1.Dispose()
 		Font1 = New System.Drawing.Font(InsatuFont, FontSize1, System.Drawing.FontStyle.Regular)
 		XX = PLeft
 		' At scale 1.4 each header line sits 5 mm lower than at other scales. The lines are 3
@@ -363,6 +364,7 @@ ProcChkEnd6:
 				If PTypeChk = 3780268 Or PTypeChk = 1681963370 Or ((PTypeChk = 2789100 Or PTypeChk = 2789200 Or PTypeChk = 1986250000 Or PTypeChk = 1986350000) And (TaiSinTokyu = 1 And TaiHuTokyu = 1)) Then
 				Else
 					FontSize1 = 72
+					Font1.Dispose()
 					Font1 = New System.Drawing.Font("ＭＳ ゴシック", FontSize1, System.Drawing.FontStyle.Bold)
 					W = "体験版"
 					' The 5000 layout width keeps the 72 pt text on one line, so the measured
@@ -403,6 +405,7 @@ ProcChkEnd6:
 				End If
 			Else
 				FontSize1 = 72
+				Font1.Dispose()
 				Font1 = New System.Drawing.Font("ＭＳ ゴシック", FontSize1, System.Drawing.FontStyle.Bold)
 				' At scale 1.4 the page is wider. Two words separated by full-width spaces are
 				' centred on x = 205 mm instead.
@@ -542,6 +545,7 @@ ProcChkEnd9:
 			If PTypeChk = 3780268 Or PTypeChk = 1681963370 Or ((PTypeChk = 2789100 Or PTypeChk = 2789200 Or PTypeChk = 1986250000 Or PTypeChk = 1986350000) And (TaiSinTokyu = 1 And TaiHuTokyu = 1)) Then
 			Else
 				FontSize1 = 72
+				Font1.Dispose()
 				Font1 = New System.Drawing.Font("ＭＳ ゴシック", FontSize1, System.Drawing.FontStyle.Bold)
 				W = "体験版"
 				w1 = g.MeasureString(W, Font1, 5000, strFormat)
@@ -575,6 +579,7 @@ ProcChkEnd9:
 			End If
 		Else
 			FontSize1 = 72
+			Font1.Dispose()
 			Font1 = New System.Drawing.Font("ＭＳ ゴシック", FontSize1, System.Drawing.FontStyle.Bold)
 			W = "体験版"
 			w1 = g.MeasureString(W, Font1, 5000, strFormat)
@@ -609,6 +614,7 @@ ProcChkEnd9:
 
 		'ページ番号
 		FontSize1 = 10.5
+		Font1.Dispose()
 		Font1 = New System.Drawing.Font(InsatuFont, FontSize1, System.Drawing.FontStyle.Regular)
 		If Checkページ印刷.Checked = True Then
 			' For INSATUNO 31, 32 and 33, the counter jumps forward to the page recorded in
@@ -670,6 +676,9 @@ ProcChkEnd9:
 				g.DrawString(W, Font1, System.Drawing.Brushes.Black, XX, YY)                            'V18.01.06
 			End If
 		End If
+		P.Dispose()
+		br.Dispose()
+		Font1.Dispose()
 	End Sub
 
 #End Region
