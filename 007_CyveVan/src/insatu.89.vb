@@ -57,6 +57,7 @@ Partial Public Class insatu
             W = DATEprint & "  /壁Check５ " & VERSION & "/"
         End If
         aFtsize = 8
+        aFnt.Dispose()
         aFnt = New System.Drawing.Font(InsatuFont, aFtsize, System.Drawing.FontStyle.Regular)
 
         ' With HeimenBairitu exactly 1.4, every header row sits 5 mm lower. The rows are 3 mm
@@ -468,6 +469,7 @@ Partial Public Class insatu
                 Else
 
                     aFtsize = 72
+                    aFnt.Dispose()
                     aFnt = New System.Drawing.Font("ＭＳ ゴシック", aFtsize, Drawing.FontStyle.Bold)
 
                     W = "体験版"
@@ -510,6 +512,7 @@ Partial Public Class insatu
             Else
 
                 aFtsize = 72
+                aFnt.Dispose()
                 aFnt = New System.Drawing.Font("ＭＳ ゴシック", aFtsize, Drawing.FontStyle.Bold)
                 ' In this layout the watermark is the word twice, separated by three full-width
                 ' spaces, and it is centred on x = 205 mm instead of 105.
@@ -708,6 +711,7 @@ Partial Public Class insatu
                 Else
 
                     aFtsize = 72
+                    aFnt.Dispose()
                     aFnt = New System.Drawing.Font("ＭＳ ゴシック", aFtsize, Drawing.FontStyle.Bold)
 
                     W = "体験版"
@@ -741,6 +745,7 @@ Partial Public Class insatu
             Else
 
                 aFtsize = 72
+                aFnt.Dispose()
                 aFnt = New System.Drawing.Font("ＭＳ ゴシック", aFtsize, Drawing.FontStyle.Bold)
 
                 W = "体験版"
@@ -775,6 +780,7 @@ Partial Public Class insatu
         End If
 
         aFtsize = 10.5
+        aFnt.Dispose()
         aFnt = New System.Drawing.Font(InsatuFont, aFtsize, System.Drawing.FontStyle.Regular)
 
         If Checkページ印刷.Checked = True Then
@@ -834,6 +840,11 @@ Partial Public Class insatu
                 End If
             End If
         End If
+
+        aFnt.Dispose()
+        SF.Dispose()
+        brs.Dispose()
+        bl.Dispose()
 
     End Sub
 End Class
