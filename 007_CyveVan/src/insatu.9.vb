@@ -34,6 +34,7 @@ Partial Public Class insatu
 
         '凡例タイトル表示
         f = 12
+        Font1.Dispose()
         Font1 = New Font(InsatuFont, f, System.Drawing.FontStyle.Regular)
         ' Only floors 1 to 3 have a title. For any other MMkai, W keeps its previous text.
         If MMkai = 1 Then W = "１階 耐力壁配置平面図"
@@ -46,6 +47,7 @@ Partial Public Class insatu
         g.DrawString(W, Font1, Brushes.Black, dx, dy)
 
         f = 9
+        Font1.Dispose()
         Font1 = New Font(InsatuFont, f, System.Drawing.FontStyle.Regular)
 
         j.Width = 0.2F
@@ -78,7 +80,7 @@ Partial Public Class insatu
 
             g.DrawLine(j, X2 + 90, Y2, X2 + 90, Y2 + 30)
 
-        ElseIf SumikadoChk = 1 And (MMkai > 1 And TyokkaChk = 1) Then
+        ElseIf MMkai > 1 And TyokkaChk = 1 Then
 
             g.DrawLine(j, X2, Y2, X2 + 142, Y2)
 
@@ -298,9 +300,8 @@ Partial Public Class insatu
 
         '耐力壁直下率表示
         If MMkai > 1 And TyokkaChk = 1 Then
-            ' The ratio rows continue below whichever row was printed last, so they sit lower when
-            ' the corner rows are not shown.
-            InjiTop = InjiTop + 6
+            ' The ratio rows start at the third row, below the corner rows.
+            InjiTop = Y2 + 15
             W = "耐力壁直下率"
             Xb = g.MeasureString(W, Font1, 3000, mojiretu)
             dx = X2 + 92
@@ -342,6 +343,7 @@ Partial Public Class insatu
         If maincad.Check枠組壁工法.Checked = False And Sujikai3kaku = 1 Then
             ' Brace symbols use the two lowest rows, Y2 + 21 and Y2 + 27.
             InjiTop = Y2 + 21
+            j.Dispose()
             If Checkカラー印刷.Checked = True Then
                 ' This replaces j, so every line drawn after here, including the damper table,
                 ' uses this pen.
@@ -362,6 +364,7 @@ Partial Public Class insatu
             g.DrawString(W, Font1, Brushes.Black, dx, dy)
 
             InjiTop = InjiTop + 6
+            j.Dispose()
             If Checkカラー印刷.Checked = True Then
                 j = New Pen(Brushes.Red)
             Else
@@ -387,6 +390,9 @@ Partial Public Class insatu
 
         If DanperUMUchk = 0 Then
             ' Everything below is the damper table, drawn only when DanperUMUchk is non-zero.
+            j.Dispose()
+            Font1.Dispose()
+            brsh.Dispose()
             Exit Sub
         End If
 
@@ -607,6 +613,10 @@ Partial Public Class insatu
             g.DrawString(W, Font1, Brushes.Black, dx, dy)
 
         End If
+
+        j.Dispose()
+        Font1.Dispose()
+        brsh.Dispose()
 
     End Sub
 
