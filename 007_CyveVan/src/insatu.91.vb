@@ -78,6 +78,7 @@ Upagain20:
         End If
 
         fontSize = 8
+        fInfo.Dispose()
         fInfo = New System.Drawing.Font(InsatuFont, fontSize, System.Drawing.FontStyle.Regular)
 
         X = PLeft
@@ -489,6 +490,7 @@ Upagain248:
                     ' wrapping it. Five copies are centred at PTop + 40, 90, 140, 190 and 240 mm,
                     ' 50 mm apart.
                     fontSize = 72
+                    fInfo.Dispose()
                     fInfo = New System.Drawing.Font("ＭＳ ゴシック", fontSize, System.Drawing.FontStyle.Bold)
                     W = "体験版"
                     Dim fSize As Drawing.SizeF = g.MeasureString(W, fInfo, 5000, stringFormat)
@@ -542,6 +544,7 @@ Upagain248:
                 ' This doubled text centred on x = 205 mm is the wide-layout counterpart of the
                 ' single text centred on x = 105 mm in the other branches.
                 fontSize = 72
+                fInfo.Dispose()
                 fInfo = New System.Drawing.Font("ＭＳ ゴシック", fontSize, System.Drawing.FontStyle.Bold)
                 W = "体験版　　　体験版"
                 Dim fSize As Drawing.SizeF = g.MeasureString(W, fInfo, 5000, stringFormat)
@@ -744,6 +747,7 @@ Upagain:
                         And (TaiSinTokyu = 1 And TaiHuTokyu = 1)) Then
                 Else
                     fontSize = 72
+                    fInfo.Dispose()
                     fInfo = New System.Drawing.Font("ＭＳ ゴシック", fontSize, System.Drawing.FontStyle.Bold)
                     W = "体験版"
                     Dim fSize As Drawing.SizeF = g.MeasureString(W, fInfo, 5000, stringFormat)
@@ -789,6 +793,7 @@ Upagain:
                 End If
             Else
                 fontSize = 72
+                fInfo.Dispose()
                 fInfo = New System.Drawing.Font("ＭＳ ゴシック", fontSize, System.Drawing.FontStyle.Bold)
                 W = "体験版"
                 Dim fSize As Drawing.SizeF = g.MeasureString(W, fInfo, 5000, stringFormat)
@@ -835,11 +840,18 @@ Upagain:
         End If
 Keikan:
         fontSize = 10.5
+        fInfo.Dispose()
         fInfo = New System.Drawing.Font(InsatuFont, fontSize, System.Drawing.FontStyle.Regular)
 
         ' When page numbers are off, the method returns here and PrintMaisu is not advanced, so
         ' the counter counts only numbered pages.
-        If Checkページ印刷.Checked = False Then Exit Sub
+        If Checkページ印刷.Checked = False Then
+            fInfo.Dispose()
+            stringFormat.Dispose()
+            MojiBrush.Dispose()
+            TXTBRUSH.Dispose()
+            Exit Sub
+        End If
 
         ' For print types 31 to 33 the counter jumps to the page recorded in PageKiroku. It does
         ' so only when that page is larger than the current count, so the counter never moves
@@ -910,6 +922,10 @@ Keikan:
             Y = PTop - 10
             g.DrawString(W, fInfo, System.Drawing.Brushes.Black, X, Y)
         End If
+        fInfo.Dispose()
+        stringFormat.Dispose()
+        MojiBrush.Dispose()
+        TXTBRUSH.Dispose()
         Exit Sub
 
     End Sub
