@@ -69,6 +69,7 @@ Partial Public Class insatu
         End If
 
         FontSize2 = 8
+        fnt2.Dispose()
         fnt2 = New System.Drawing.Font(InsatuFont, FontSize2, FontStyle.Regular)
         Sx = PLeft
         If HeimenBairitu = 1.4 Then
@@ -121,6 +122,7 @@ Partial Public Class insatu
             End If
         End If
 
+        fnt2.Dispose()
         Dim psize As SizeF
         Dim bVal() As Byte
         Dim key1 As Microsoft.Win32.RegistryKey
@@ -681,6 +683,7 @@ ProChkEnd9:
         End If
 
         FontSize2 = 10.5
+        fnt2.Dispose()
         fnt2 = New System.Drawing.Font(InsatuFont, FontSize2, FontStyle.Regular)
 
         If Checkページ印刷.Checked = True Then
@@ -739,6 +742,9 @@ ProChkEnd9:
                 g.DrawString(W, fnt2, System.Drawing.Brushes.Black, Sx, Sy)
             End If
         End If
+        fnt2.Dispose()
+        brush.Dispose()
+        pen黒.Dispose()
     End Sub
 
 End Class
