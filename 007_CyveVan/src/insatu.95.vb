@@ -44,6 +44,7 @@ Partial Public Class insatu
         End If
 
         FontSize = 8
+        IFont.Dispose()
         IFont = New Font(InsatuFont, FontSize, FontStyle.Regular)
 
         If HeimenBairitu = 1.4 Then
@@ -368,6 +369,7 @@ Partial Public Class insatu
                 If PTypeChk = 3780268 Or PTypeChk = 1681963370 Or ((PTypeChk = 2789100 Or PTypeChk = 2789200 Or PTypeChk = 1986250000 Or PTypeChk = 1986350000) And (TaiSinTokyu = 1 And TaiHuTokyu = 1)) Then
                 Else
                     FontSize = 72
+                    IFont.Dispose()
                     IFont = New Font("ＭＳ ゴシック", FontSize, FontStyle.Bold)
 
                     W = "体験版"
@@ -404,6 +406,7 @@ Partial Public Class insatu
                 End If
             Else
                 FontSize = 72
+                IFont.Dispose()
                 IFont = New Font("ＭＳ ゴシック", FontSize, FontStyle.Bold)
 
                 W = "体験版　　　体験版"
@@ -582,6 +585,7 @@ Partial Public Class insatu
 
 
                     FontSize = 72
+                    IFont.Dispose()
                     IFont = New Font("ＭＳ ゴシック", FontSize, FontStyle.Bold)
 
                     W = "体験版"
@@ -618,6 +622,7 @@ Partial Public Class insatu
                 End If
             Else
                 FontSize = 72
+                IFont.Dispose()
                 IFont = New Font("ＭＳ ゴシック", FontSize, FontStyle.Bold)
 
                 W = "体験版"
@@ -655,6 +660,7 @@ Partial Public Class insatu
         End If
 
         FontSize = 10.5
+        IFont.Dispose()
         IFont = New Font(InsatuFont, FontSize, FontStyle.Regular)
         If Checkページ印刷.Checked = True Then
             If INSATUNO = 31 And Check平面図.Checked = True And PageKiroku(1) > 0 And PageKiroku(1) > PrintMaisu Then
@@ -708,6 +714,9 @@ Partial Public Class insatu
                 g.DrawString(W, IFont, Brushes.Black, DrawX, DrawY)
             End If
         End If
+        IFont.Dispose()
+        PenN.Dispose()
+        BlackBr.Dispose()
 
 
     End Sub
