@@ -54,6 +54,7 @@ HL32:
             W = DATEprint & "  /壁Check５ " & VERSION & "/"
         End If
         fntsize = 8
+        fnt.Dispose()
         fnt = New System.Drawing.Font(InsatuFont, fntsize, FontStyle.Regular)
         px = PLeft
         If HeimenBairitu = 1.4 Then
@@ -109,6 +110,7 @@ HL32:
 
 
         End If                                             '文字入出力 2016.10.6
+        fnt.Dispose()
 
 
         '*************************************************************************************
@@ -700,6 +702,7 @@ HL9:
         End If                                          '追加  2010 2 23
 
         fntsize = 10.5
+        fnt.Dispose()
         fnt = New System.Drawing.Font(InsatuFont, fntsize, FontStyle.Regular)
 
         If Checkページ印刷.Checked Then
@@ -753,6 +756,9 @@ HL9:
             g.DrawString(W, fnt, System.Drawing.Brushes.Black, px, py)
         End If
 
+        fnt.Dispose()
+        flpln.Dispose()
+        flbrush.Dispose()
         Exit Sub
 
         'テストコード
