@@ -187,6 +187,7 @@ PASSWORD1:
         PEN1.Width = LINE_WIDTH1
 
         buhinSize = 12
+        Buhinfont.Dispose()
         Buhinfont = New Font(InsatuFont, buhinSize, FontStyle.Regular)
 
         If KanaKanriCHK Then
@@ -207,6 +208,7 @@ PASSWORD1:
         '金物の符号表示
         InjiTop = PTop + 16
         buhinSize = 8
+        Buhinfont.Dispose()
         Buhinfont = New Font(InsatuFont, buhinSize, FontStyle.Regular)
         W = "Ｎ　値"
         Ret1 = g.MeasureString(W, Buhinfont, 2000, SF)
@@ -870,6 +872,10 @@ PASSWORD1:
         g.DrawLine(PEN1, PLeft + 25, InjiWW2, PLeft + 25, InjiTop)
         g.DrawLine(PEN1, PLeft, InjiWW1, PLeft, InjiTop)
         g.DrawLine(PEN1, PLeft + 160, InjiWW1, PLeft + 160, InjiTop)
+
+        Buhinfont.Dispose()
+        buhinBRUSH.Dispose()
+        PEN1.Dispose()
 
         If PTypeChk <> 1 Then
             If Dir(Application.StartupPath & "\Ka5HspCk2.exe") <> "" Then
