@@ -126,7 +126,7 @@ Partial Class keisan_kekka
             STD(5) = Format(JusinY(RT + 1) / 1000, "0.000")
             STD(11) = Format(JusinX(RT + 1) / 1000, "0.000")
 
-            ListView6.Items.Clear()
+            ListView6.Clear()
             ' The first column is 1 pixel wide, which hides the empty item text. Every visible
             ' value is a subitem, so the subitems must be added in column order.
             ListView6.Columns.Add("", 1, HorizontalAlignment.Left)
@@ -152,7 +152,7 @@ Partial Class keisan_kekka
             ListView6.Items.Item(3).SubItems.Add(STD(5).PadLeft(13))
 
 
-            ListView7.Items.Clear()
+            ListView7.Clear()
             ListView7.Columns.Add("", 1, HorizontalAlignment.Left)
             ListView7.Columns.Add("", 85, HorizontalAlignment.Left)
             ListView7.Columns.Add("", 188, HorizontalAlignment.Left)
@@ -192,7 +192,7 @@ Partial Class keisan_kekka
 
             Label16.Text = STD(0) : Label17.Text = STD(5)
 
-            ListView4.Items.Clear()
+            ListView4.Clear()
             ListView4.Columns.Add("", 1, HorizontalAlignment.Left)
             ListView4.Columns.Add("", 195, HorizontalAlignment.Center)
             ListView4.Columns.Add("", 138, HorizontalAlignment.Left)
@@ -224,7 +224,7 @@ Partial Class keisan_kekka
 
             Label19.Text = STD(0) : Label20.Text = STD(5)
 
-            ListView5.Items.Clear()
+            ListView5.Clear()
             ListView5.Columns.Add("", 1, HorizontalAlignment.Left)
             ListView5.Columns.Add("", 195, HorizontalAlignment.Center)
             ListView5.Columns.Add("", 138, HorizontalAlignment.Left)
@@ -310,7 +310,7 @@ Partial Class keisan_kekka
                 STD(18) = "<" : Label28.Text = "OK" : Label28.ForeColor = Color.Blue
             End If
 
-            ListView8.Items.Clear()
+            ListView8.Clear()
             ListView8.Columns.Add("", 1, HorizontalAlignment.Left)
             ListView8.Columns.Add("", 101, HorizontalAlignment.Center)
             ListView8.Columns.Add("", 87, HorizontalAlignment.Right)
@@ -340,7 +340,7 @@ Partial Class keisan_kekka
             End If
 
 
-            ListView9.Items.Clear()
+            ListView9.Clear()
             ListView9.Columns.Add("", 1, HorizontalAlignment.Left)
             ListView9.Columns.Add("", 101, HorizontalAlignment.Center)
             ListView9.Columns.Add("", 87, HorizontalAlignment.Right)
@@ -378,7 +378,7 @@ Partial Class keisan_kekka
         '------------------------------------
         '-------Flsho
         '------------------------------------
-        ListView1.Items.Clear()
+        ListView1.Clear()
         ListView1.Columns.Add("", 1, HorizontalAlignment.Right)
         ListView1.Columns.Add("", 64, HorizontalAlignment.Right)
         ListView1.Columns.Add("", 50, HorizontalAlignment.Right)
@@ -387,7 +387,7 @@ Partial Class keisan_kekka
         ListView1.Columns.Add("", 77, HorizontalAlignment.Right)
 
 
-        ListView2.Items.Clear()
+        ListView2.Clear()
         ListView2.Columns.Add("", 1, HorizontalAlignment.Right)
         ListView2.Columns.Add("", 64, HorizontalAlignment.Right)
         ListView2.Columns.Add("", 50, HorizontalAlignment.Right)
@@ -1147,7 +1147,7 @@ Partial Class keisan_kekka
             STD(4) = Format(Seino_HituyoKabeRyoX(RT + 1), "0.00")
             STD(10) = Format(Seino_HituyoKabeRyoY(RT + 1), "0.00")
 
-            ListView6.Items.Clear()
+            ListView6.Clear()
             ListView6.Columns.Add("", 1, HorizontalAlignment.Left)
             ListView6.Columns.Add("", 85, HorizontalAlignment.Left)
             ListView6.Columns.Add("", 188, HorizontalAlignment.Left)
@@ -1169,7 +1169,7 @@ Partial Class keisan_kekka
             ListView6.Items.Item(3).SubItems.Add(STD(5).PadLeft(13))
 
 
-            ListView7.Items.Clear()
+            ListView7.Clear()
             ListView7.Columns.Add("", 1, HorizontalAlignment.Left)
             ListView7.Columns.Add("", 85, HorizontalAlignment.Left)
             ListView7.Columns.Add("", 188, HorizontalAlignment.Left)
@@ -1204,7 +1204,7 @@ Partial Class keisan_kekka
             ' would keep the ordinary figures from an earlier display.
             Label16.Text = STD(0) : Label17.Text = ""
 
-            ListView4.Items.Clear()
+            ListView4.Clear()
             ListView4.Columns.Add("", 1, HorizontalAlignment.Left)
             ListView4.Columns.Add("", 195, HorizontalAlignment.Center)
             ListView4.Columns.Add("", 138, HorizontalAlignment.Left)
@@ -1235,7 +1235,7 @@ Partial Class keisan_kekka
 
             Label19.Text = STD(0) : Label20.Text = ""
 
-            ListView5.Items.Clear()
+            ListView5.Clear()
             ListView5.Columns.Add("", 1, HorizontalAlignment.Left)
             ListView5.Columns.Add("", 195, HorizontalAlignment.Center)
             ListView5.Columns.Add("", 138, HorizontalAlignment.Left)
@@ -1309,7 +1309,7 @@ Partial Class keisan_kekka
             STD(10) = STD(4) : STD(11) = Format(Fix(Seino_SumKabeRyoY(RT + 1) * 100 / Seino_JisinjiKabeRyo(RT + 1)) / 100, "0.00")
             STD(13) = Format(Seino_JisinjiKabeRyo(RT + 1), "0.00")
 
-            ListView8.Items.Clear()
+            ListView8.Clear()
             ListView8.Columns.Add("", 1, HorizontalAlignment.Left)
             ListView8.Columns.Add("", 101, HorizontalAlignment.Center)
             ListView8.Columns.Add("", 87, HorizontalAlignment.Right)
@@ -1336,7 +1336,7 @@ Partial Class keisan_kekka
             Label24.Text = STD(9)
 
 
-            ListView9.Items.Clear()
+            ListView9.Clear()
             ListView9.Columns.Add("", 1, HorizontalAlignment.Left)
             ListView9.Columns.Add("", 101, HorizontalAlignment.Center)
             ListView9.Columns.Add("", 87, HorizontalAlignment.Right)
@@ -1371,7 +1371,7 @@ Partial Class keisan_kekka
         ListBox1.Items.Clear()
         ListBox2.Items.Clear()
 
-        ListView1.Items.Clear()
+        ListView1.Clear()
         ListView1.Columns.Add("", 1, HorizontalAlignment.Right)
         ListView1.Columns.Add("", 64, HorizontalAlignment.Right)
         ListView1.Columns.Add("", 50, HorizontalAlignment.Right)
@@ -1380,7 +1380,7 @@ Partial Class keisan_kekka
         ListView1.Columns.Add("", 77, HorizontalAlignment.Right)
 
 
-        ListView2.Items.Clear()
+        ListView2.Clear()
         ListView2.Columns.Add("", 1, HorizontalAlignment.Right)
         ListView2.Columns.Add("", 64, HorizontalAlignment.Right)
         ListView2.Columns.Add("", 50, HorizontalAlignment.Right)
