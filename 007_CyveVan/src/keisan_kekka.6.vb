@@ -16,7 +16,7 @@ Partial Public Class keisan_kekka
 
     Private Sub JusokuHyoji()
 
-        ListView10.Items.Clear()
+        ListView10.Clear()
         ' The 1-pixel first column hides the empty item text. The caption goes in subitem 1 and
         ' the value in subitem 2, which is right-aligned.
         ListView10.Columns.Add("", 1, HorizontalAlignment.Left)
@@ -41,7 +41,7 @@ Partial Public Class keisan_kekka
         ListView10.Items(3).SubItems.Add("充 足 率")
         ListView10.Items(3).SubItems.Add(Format(JusokuRituX(HyojiKaisu, 1), "0.00"))
 
-        ListView11.Items.Clear()
+        ListView11.Clear()
         ListView11.Columns.Add("", 1, HorizontalAlignment.Left)
         ListView11.Columns.Add("", 86, HorizontalAlignment.Left)
         ListView11.Columns.Add("", 70, HorizontalAlignment.Right)
@@ -62,7 +62,7 @@ Partial Public Class keisan_kekka
         ListView11.Items(3).SubItems.Add("充 足 率")
         ListView11.Items(3).SubItems.Add(Format(JusokuRituX(HyojiKaisu, 0), "0.00"))
 
-        ListView12.Items.Clear()
+        ListView12.Clear()
         ListView12.Columns.Add("", 1, HorizontalAlignment.Left)
         ListView12.Columns.Add("", 86, HorizontalAlignment.Left)
         ListView12.Columns.Add("", 70, HorizontalAlignment.Right)
@@ -83,7 +83,7 @@ Partial Public Class keisan_kekka
         ListView12.Items(3).SubItems.Add("充 足 率")
         ListView12.Items(3).SubItems.Add(Format(JusokuRituY(HyojiKaisu, 0), "0.00"))
 
-        ListView13.Items.Clear()
+        ListView13.Clear()
         ListView13.Columns.Add("", 1, HorizontalAlignment.Left)
         ListView13.Columns.Add("", 86, HorizontalAlignment.Left)
         ListView13.Columns.Add("", 70, HorizontalAlignment.Right)
