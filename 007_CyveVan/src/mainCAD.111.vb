@@ -267,7 +267,20 @@ NextJ1:
                             TakakuCount = TakakuCount + 1
                             TakakuX(TakakuCount) = aaaX(i)
                             TakakuY(TakakuCount) = aaaY(i)
-                        ElseIf Jusoku1 < aaaX(i) And Jusoku1 > aaaX(i + 1) And i < kaku1 Then
+                        ElseIf Jusoku1 < aaaX(i) And Jusoku1 > aaaX(i - 1) And i > 1 Then
+                            TakakuCount = TakakuCount + 1
+                            TakakuX(TakakuCount) = Jusoku1
+                            If aaaY(i - 1) = aaaY(i) Then
+                                TakakuY(TakakuCount) = aaaY(i)
+                            Else
+                                x1 = Math.Abs(aaaX(i - 1) - aaaX(i)) 'x1==横幅、
+                                x2 = Math.Abs(Jusoku1 - aaaX(i)) 'x2==左面からの幅
+                                x3 = x2 / x1
+                                dd = aaaY(i - 1) - aaaY(i) 'dd==縦幅
+                                TakakuY(TakakuCount) = aaaY(i) + Fix(dd * x3 * 10) / 10
+                            End If
+                        End If
+                        If Jusoku1 < aaaX(i) And Jusoku1 > aaaX(i + 1) And i < kaku1 Then
                             TakakuCount = TakakuCount + 1
                             TakakuX(TakakuCount) = Jusoku1
                             If aaaY(i + 1) = aaaY(i) Then
@@ -282,18 +295,6 @@ NextJ1:
                                 dd = aaaY(i + 1) - aaaY(i) 'dd==縦幅
                                 ' The interpolated offset is truncated toward zero at 0.1 of a
                                 ' unit.
-                                TakakuY(TakakuCount) = aaaY(i) + Fix(dd * x3 * 10) / 10
-                            End If
-                        ElseIf Jusoku1 < aaaX(i) And Jusoku1 > aaaX(i - 1) And i > 1 Then
-                            TakakuCount = TakakuCount + 1
-                            TakakuX(TakakuCount) = Jusoku1
-                            If aaaY(i - 1) = aaaY(i) Then
-                                TakakuY(TakakuCount) = aaaY(i)
-                            Else
-                                x1 = Math.Abs(aaaX(i - 1) - aaaX(i)) 'x1==横幅、
-                                x2 = Math.Abs(Jusoku1 - aaaX(i)) 'x2==左面からの幅
-                                x3 = x2 / x1
-                                dd = aaaY(i - 1) - aaaY(i) 'dd==縦幅
                                 TakakuY(TakakuCount) = aaaY(i) + Fix(dd * x3 * 10) / 10
                             End If
                         End If
@@ -382,8 +383,8 @@ NextJ2:
                     End If
 NextJ22:
                 Next
-            Next
 NextKaku3:
+            Next
 
             ' Applies the same polygon clipping along Y into strips 2 and 3, with x interpolated
             ' where an edge crosses a quarter line.
@@ -528,8 +529,8 @@ NextJ4:
 NextJ44:
 
                 Next
-            Next
 NextKaku4:
+            Next
         End If
 
         ' This is called before the final rounding, so anything it adds to the totals is rounded
