@@ -36,6 +36,7 @@ Partial Public Class maincad
         Dim sofuto As Pen
         sofuto = New Pen(ColorTranslator.FromOle(RGB(255, 0, 255)))
         Dim blueBrush As New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 255)))
+        Try
 
 		If Check枠組壁工法.Checked = False Then
 			For S = 1 To 4
@@ -212,6 +213,12 @@ Partial Public Class maincad
 
         gM.ScaleTransform(1, -1)
 
+        Finally
+            blueBrush.Dispose()
+            sofuto.Dispose()
+            sf.Dispose()
+            mojiOOS.Dispose()
+        End Try
     End Sub
     ''' <summary>
     ''' Marks column positions (type 41) on the current floor only, drawing on g rather than gM.
