@@ -418,12 +418,12 @@ JunKabeSumY0:
                     '捩れ関係です
                     '-----------------------------------------------------------
 
-                    If Math.Abs(CadData(i, 3) - CadData(i, 1)) >= NanameGosa Then
+                    If Math.Abs(CadData(i, 4) - CadData(i, 2)) >= NanameGosa Then
                         ' Adding 0.1 before Fix keeps a product that lands just under a whole
                         ' hundredth, such as 22749.9999, from losing a hundredth.
                         Seino_JUNKabeRyoY(CadData(i, 8)) = Fix(wkSumKabeRyoY2(CadData(i, 8)) * 100 + 0.1) / 100
                     End If
-                    If Math.Abs(CadData(i, 4) - CadData(i, 2)) >= NanameGosa Then
+                    If Math.Abs(CadData(i, 3) - CadData(i, 1)) >= NanameGosa Then
                         Seino_JUNKabeRyoX(CadData(i, 8)) = Fix(wkSumKabeRyoX2(CadData(i, 8)) * 100 + 0.1) / 100
                     End If
 
@@ -619,6 +619,7 @@ JunKabeReSetY20080908: '釣り合い壁と小壁に再分類必要あり20080916
             Next ii
 
             Seino_KabeSyuturyokuData1Y(i, 0) = Seino_KabeSyuturyokuData1Y(i, 0) - 200000
+            Seino_KabeSyuturyokuData1Y(i, 7) = Seino_KabeSyuturyokuData1Y(i, 7) - 200000
             ' Whatever text is left after the fifth colon becomes column 4, so a Syurui text that
             ' itself contains colons still comes back whole.
             Seino_KabeSyuturyokuData1Y(i, 4) = noki
@@ -651,6 +652,7 @@ JunKabeReSetY20080908: '釣り合い壁と小壁に再分類必要あり20080916
                 noki = Mid(noki, InStr(noki, ":") + 1)
             Next ii
             Seino_KabeSyuturyokuData1X(i, 0) = Seino_KabeSyuturyokuData1X(i, 0) - 200000
+            Seino_KabeSyuturyokuData1X(i, 7) = Seino_KabeSyuturyokuData1X(i, 7) - 200000
             Seino_KabeSyuturyokuData1X(i, 4) = noki
         Next i
 
@@ -677,6 +679,7 @@ JunKabeReSetY20080908: '釣り合い壁と小壁に再分類必要あり20080916
             Next ii
 
             Seino_KabeSyuturyokuData2Y(i, 0) = Seino_KabeSyuturyokuData2Y(i, 0) - 200000
+            Seino_KabeSyuturyokuData2Y(i, 7) = Seino_KabeSyuturyokuData2Y(i, 7) - 200000
             Seino_KabeSyuturyokuData2Y(i, 4) = noki
 
         Next i
@@ -704,6 +707,7 @@ JunKabeReSetY20080908: '釣り合い壁と小壁に再分類必要あり20080916
                 noki = Mid(noki, InStr(noki, ":") + 1)
             Next ii
             Seino_KabeSyuturyokuData2X(i, 0) = Seino_KabeSyuturyokuData2X(i, 0) - 200000
+            Seino_KabeSyuturyokuData2X(i, 7) = Seino_KabeSyuturyokuData2X(i, 7) - 200000
             Seino_KabeSyuturyokuData2X(i, 4) = noki
         Next i
         '■■■■■■■■■■■■■■■■■■■■■■■■■■■■■■■■■■■■■■■■■
@@ -772,6 +776,7 @@ JunKabeReSetY20080908: '釣り合い壁と小壁に再分類必要あり20080916
 skipKeisan:
         '■■■■■■■■■■■■■■■■■■■■■■■■■■■■■■■■■■■■■■■■■■
         KabeRyoCheck()
+        SEN.Dispose()
 
         '■■■■■■■■■■■■■■■■■■■■■■■■■■■■■■■■■■■■■■■■■■
 
