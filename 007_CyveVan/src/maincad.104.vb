@@ -127,9 +127,10 @@ Partial Public Class maincad
 
         ' Mode 5 leaves both label colours as they were.
         If WorkSentakuSyile = 5 Then Exit Sub      '塔状比（当然に偏心率はOK）
-        ' Only Label壁量Ｘ is set here; Label壁量Ｙ keeps whatever colour it had.
+        ' Both Label壁量Ｘ and Label壁量Ｙ are reset to black here.
         If WorkSentakuSyile = 0 Or WorkSentakuSyile = 6 Then      '耐震基準表ＮＧ
             Label壁量Ｘ.ForeColor = Color.Black
+            Label壁量Ｙ.ForeColor = Color.Black
             Exit Sub
         End If
         If WorkSentakuSyile = 9 Then
@@ -221,6 +222,7 @@ Partial Public Class maincad
 
         myPen = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
         myBrush = New SolidBrush(ColorTranslator.FromOle(RGB(245, 255, 255)))
+        Try
 
         ReDim kx(3), ky(3)
 
@@ -247,7 +249,9 @@ Partial Public Class maincad
 
         '鋼ブレースの場合は色を変更する（床塗りつぶしなし）
         If WorkStyle = 4 Or WorkStyle = 5 Or WorkStyle = 6 Or WorkStyle = 110 Then
+            myPen.Dispose()
             myPen = New Pen(ColorTranslator.FromOle(RGB(255, 0, 255)))
+            myBrush.Dispose()
             myBrush = New SolidBrush(ColorTranslator.FromOle(RGB(255, 204, 255)))
             g.FillPolygon(myBrush, myPointGroup, FillMode.Winding)
             g.DrawPolygon(myPen, myPointGroup)
@@ -260,6 +264,7 @@ Partial Public Class maincad
                 ' -ky. The second ScaleTransform restores it. Any exit added between the two would
                 ' leave g flipped for later drawing.
                 g.ScaleTransform(1, -1)
+                myBrush.Dispose()
                 myBrush = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 255)))
                 ' The label sits at the triangle's centroid. For example, (0,0), (3000,0) and
                 ' (0,3000) give (1000,1000).
@@ -277,6 +282,7 @@ Partial Public Class maincad
             ' filled regardless.
             If 床入力時塗床表示ToolStripMenuItem.Checked = True Then    '建具伏図（床なし）
                 If WorkSentakuSyile = 0 Then
+                    myBrush.Dispose()
                     If YukaZokuSei = 1 Then
                         myBrush = New SolidBrush(ColorTranslator.FromOle(RGB(215, 215, 255)))
                     ElseIf YukaZokuSei = 2 Then
@@ -285,11 +291,13 @@ Partial Public Class maincad
                         myBrush = New SolidBrush(ColorTranslator.FromOle(RGB(245, 255, 255)))
                     End If
                 ElseIf WorkSentakuSyile = 10 Then
+                    myBrush.Dispose()
                     myBrush = New SolidBrush(ColorTranslator.FromOle(RGB(255, 255, 235)))
                 End If
                 g.FillPolygon(myBrush, myPointGroup, FillMode.Winding)
             End If
 
+            myPen.Dispose()
             myPen = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
             g.DrawPolygon(myPen, myPointGroup)
 
@@ -297,6 +305,7 @@ Partial Public Class maincad
                 If SitumeiHyoji = 1 Then Exit Sub
                 If Heyamei = "0" Then Exit Sub    '部屋名あり
                 g.ScaleTransform(1, -1)
+                myBrush.Dispose()
                 myBrush = New SolidBrush(ColorTranslator.FromOle(RGB(51, 0, 204)))
                 kx(0) = Int((Val(kx(0)) + Val(kx(1)) + Val(kx(2))) / 3)
                 ky(0) = Int((Val(ky(0)) + Val(ky(1)) + Val(ky(2))) / 3)
@@ -307,6 +316,11 @@ Partial Public Class maincad
                 g.ScaleTransform(1, -1)
             End If
         End If
+        Finally
+            myFont.Dispose()
+            myPen.Dispose()
+            myBrush.Dispose()
+        End Try
     End Sub
 
     Private Sub SitanoKaiHyoji()
