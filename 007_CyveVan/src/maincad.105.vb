@@ -47,6 +47,7 @@ Partial Public Class maincad
         myBrush = New SolidBrush(ColorTranslator.FromOle(RGB(245, 255, 255))) '色=うす水色
 
         ' The routine returns before drawing when there are no rows or no groups.
+        Try
         If LineCount = 0 Then Exit Sub
         If Kaku3Count = 0 Then Exit Sub
 
@@ -120,6 +121,7 @@ Partial Public Class maincad
                         Else
                             ' Column 15 picks the fill tint. 1 is blue, 2 is grey, and anything
                             ' else is the default light cyan.
+                            myBrush.Dispose()
                             If CadData(Re, 15) = 1 Then
                                 'L1青
                                 myBrush = New SolidBrush(ColorTranslator.FromOle(RGB(215, 215, 255)))
@@ -155,6 +157,7 @@ Partial Public Class maincad
                             g.ScaleTransform(1, -1) 'Y軸反転
 
                             '文字色
+                            myBrush.Dispose()
                             myBrush = New SolidBrush(ColorTranslator.FromOle(RGB(51, 0, 204)))
                             ' The label goes at the triangle's centroid, the mean of its three
                             ' vertices. For example, (0,0), (300,0), (0,300) gives (100,100).
@@ -183,6 +186,12 @@ Partial Public Class maincad
             Next Re       '角度のくり返しの組ごと
 
         Next kRe       '階数単位で繰り返しの次の組へ
+        Finally
+            myFont.Dispose()
+            stringFormat.Dispose()
+            myPen.Dispose()
+            myBrush.Dispose()
+        End Try
     End Sub
 
 
@@ -227,6 +236,7 @@ Partial Public Class maincad
 
         Dim W_Y(0 To 3) As Integer
 
+        Try
         If LineCount = 0 Then Exit Sub
         If Kaku4Count = 0 Then Exit Sub
 
@@ -298,6 +308,7 @@ Partial Public Class maincad
                         '塗床色指定
                         If 床入力時塗床表示ToolStripMenuItem.Checked = False Then
                         Else
+                            myBrush.Dispose()
                             If CadData(Re, 15) = 1 Then
                                 'L1青
                                 myBrush = New SolidBrush(ColorTranslator.FromOle(RGB(215, 215, 255)))
@@ -324,6 +335,7 @@ Partial Public Class maincad
                             g.ScaleTransform(1, -1) 'Y軸反転
 
                             '文字色
+                            myBrush.Dispose()
                             myBrush = New SolidBrush(ColorTranslator.FromOle(RGB(51, 0, 204)))
 
                             ' The label goes at the midpoint of the diagonal from corner 0 to
@@ -351,6 +363,12 @@ Partial Public Class maincad
             Next Re       '角度のくり返しの組ごと
 
         Next kRe       '階数単位で繰り返しの次の組へ
+        Finally
+            myFont.Dispose()
+            stringFormat.Dispose()
+            myPen.Dispose()
+            myBrush.Dispose()
+        End Try
     End Sub
 
     Private Sub KaitenKoyaPaint2()
@@ -394,6 +412,7 @@ Partial Public Class maincad
         Dim W_Y(0 To 4) As Integer
 
         ' Nothing is drawn here while Radio太陽Ｐ is checked.
+        Try
         If Radio太陽Ｐ.Checked = True Then Exit Sub
 
         If LineCount = 0 Then Exit Sub
@@ -471,9 +490,11 @@ Partial Public Class maincad
                         ' dashed red diagonals, 0 to 2 and 1 to 3. Either way, the solid red
                         ' outline is drawn afterwards.
                         If 床入力時塗床表示ToolStripMenuItem.Checked = True Then
+                            myBrush.Dispose()
                             myBrush = New SolidBrush(ColorTranslator.FromOle(RGB(245, 255, 255)))
                             Call g.FillPolygon(myBrush, Myfunc, System.Drawing.Drawing2D.FillMode.Winding) '塗
                         Else
+                            myPen.Dispose()
                             myPen = New Pen(ColorTranslator.FromOle(RGB(255, 0, 0)))
                             MyPen.DashStyle = DashStyle.Dash '破線 2017.1.30'
                             MyPen.Width = 30 '2017.1.30'
@@ -484,6 +505,7 @@ Partial Public Class maincad
 
                         ' A fresh pen is needed because the previous one may still be set to
                         ' dashed.
+                        myPen.Dispose()
                         myPen = New Pen(ColorTranslator.FromOle(RGB(255, 0, 0)))
                         MyPen.DashStyle = DashStyle.Solid '実線 2017.1.30'
                         MyPen.Width = 30 '2017.1.30'
@@ -493,6 +515,7 @@ Partial Public Class maincad
                         g.ScaleTransform(1, -1) 'Y軸反転
 
                         '文字色  
+                        myBrush.Dispose()
                         myBrush = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 0)))
 
                         W_X(0) = Int((Val(YukaZahyo(0, 0)) + Val(YukaZahyo(2, 0))) / 2)
@@ -519,6 +542,12 @@ sutesitu2:
             Next Re       '角度のくり返しの組ごと
 
         Next kRe       '階数単位で繰り返しの次の組へ
+        Finally
+            myFont.Dispose()
+            stringFormat.Dispose()
+            myPen.Dispose()
+            myBrush.Dispose()
+        End Try
     End Sub
 
 End Class
