@@ -291,14 +291,16 @@ Partial Public Class insatu
                 End If
             Else
                 If MMkai > 1 And TyokkaChk = 1 Then
-                    For i = 0 To 6
+                    Dim GyoSu As Integer = 6
+                    If Not maincad.Check枠組壁工法.Checked Then GyoSu = 7
+                    For i = 0 To GyoSu
                         g.DrawLine(P1, SZAHYOU, TATESEN + (i * 6),
                                                SZAHYOU + 90, TATESEN + (i * 6))
                     Next
-                    g.DrawLine(P1, SZAHYOU, TATESEN, SZAHYOU, TATESEN + 36)
-                    g.DrawLine(P1, SZAHYOU + 32, TATESEN, SZAHYOU + 32, TATESEN + 36)
+                    g.DrawLine(P1, SZAHYOU, TATESEN, SZAHYOU, TATESEN + (GyoSu * 6))
+                    g.DrawLine(P1, SZAHYOU + 32, TATESEN, SZAHYOU + 32, TATESEN + (GyoSu * 6))
                     g.DrawLine(P1, SZAHYOU + 61, TATESEN, SZAHYOU + 61, TATESEN + 24)
-                    g.DrawLine(P1, SZAHYOU + 90, TATESEN, SZAHYOU + 90, TATESEN + 36)
+                    g.DrawLine(P1, SZAHYOU + 90, TATESEN, SZAHYOU + 90, TATESEN + (GyoSu * 6))
                 Else
                     For i = 0 To 5
                         g.DrawLine(P1, SZAHYOU, TATESEN + (i * 6),
