@@ -114,7 +114,7 @@ Partial Public Class maincad
         f = New Font(InsatuFont, em, FontStyle.Regular)
         ' Each printed row first adds 6 mm (4 mm for continuation lines), so empty fields leave no
         ' blank row. Rows print in the order 1, 2, 6, 3, 7, 4, 5, not in index order.
-        InsatuY = PTop + 194
+        InsatuY = 194
 
         If Komoku(1) <> "" Then
             InsatuY = InsatuY + 6
