@@ -395,4 +395,77 @@ Public Class InsatuTests
         PrintSentakuChk = False
     End Sub
 
+    <Fact>
+    Public Sub PerformanceJudgement_SnowAreaSingleStorey_PrintsTheSnowPartAndTheFloorOneResult()
+        Kaidate = 0 : TasetuTiku = 2
+        TaiSinKabeRyo(0) = 0.11 : Seino_TanJisinKaberyo(1) = 0.2222
+        Dim Page = Function() Draw("性能表示判定表", New RectangleF(0, 0, 210, 297))
+        TaiSinKabeRyo(1) = 0 : Seino_TanJisinKaberyo(0) = 0
+        Dim plain = Page()
+        Assert.True(plain > 500)
+        ' (base + snow) × area factor: the snow part shows in the formula.
+        TaiSinKabeRyo(1) = 8.88
+        Assert.NotEqual(plain, Page())
+        ' The result is floor 1's, which the page prints in its other rows too, not index 0.
+        TaiSinKabeRyo(1) = 0 : Seino_TanJisinKaberyo(0) = 8.8888
+        Assert.Equal(plain, Page())
+    End Sub
+
+    <Fact>
+    Public Sub FloorPlans_DrawTheFreeQuadrilateralOfThePrintedFloor_WithItsRoomName()
+        ' A slanted quadrilateral (a square turned 45°) on floor 2, as the free-floor tool stores it.
+        Kaku4Count = 1
+        Dim pt = {4000, 0, 8000, 4000, 4000, 8000, 0, 4000}
+        For k = 0 To 3
+            LineCount += 1
+            For Each c In {New Object() {0, 0}, New Object() {1, pt(2 * k)}, New Object() {2, pt(2 * k + 1)}, New Object() {3, pt((2 * k + 2) Mod 8)}, New Object() {4, pt((2 * k + 3) Mod 8)},
+                           New Object() {5, "居間"}, New Object() {8, 2}, New Object() {9, 1}, New Object() {11, 1}}
+                CadData(LineCount, c(0)) = c(1)
+            Next
+        Next
+        Field("MMkai") = 2
+        Kaisu = 1
+        ' The performance plan draws it as its floor 2, dashed, while the main window shows floor 1; not on floor 1's plan.
+        For k = 1 To 4 : CadData(k, 0) = 21 : Next
+        Field("JUNKabeHyojiCHK") = True
+        Dim edge = New RectangleF(100 + 1800 * 0.0085F, 150 - 2300 * 0.0085F, 400 * 0.0085F, 400 * 0.0085F)
+        Assert.True(Draw("性能表示床作図", edge, True) > 3)
+        Field("MMkai") = 1
+        Assert.Equal(0, Draw("性能表示床作図", edge, True))
+        ' The plain plan writes the room name in the middle, in the outline's colour, not in the white of the fill.
+        For k = 1 To 4 : CadData(k, 0) = 2 : Next
+        Field("MMkai") = 2
+        Field("JUNKabeHyojiCHK") = False
+        Dim Plan = Function(names As Boolean)
+                       P.Check室名表示.Checked = names
+                       Return Draw("一般床作図2", New RectangleF(0, 0, 420, 297), True)
+                   End Function
+        Assert.True(Plan(True) > Plan(False) + 10)
+    End Sub
+
+    <Fact>
+    Public Sub FramingGrid_CustomAxisNameWithoutARow_TitlesThePlainFramingDrawing()
+        Main.任意軸名ToolStripMenuItem.Checked = True
+        JikuHyoji = 1 : YTori = 1 : SinCount = 0
+        ' No grid line row names Y1: the title is the plain one, whatever W held before.
+        Dim Title = Function(before As String)
+                        Field("W") = before
+                        Return Ink("軸組図グリッド作図", New Rectangle(0, 0, 800, 25))
+                    End Function
+        Assert.Equal(Title(""), Title("ＡＢＣＤＥＦＧＨＩＪ"))
+    End Sub
+
+    <Fact>
+    Public Sub JointCalculation_DiagonalAxisWithFloorOneData_LabelsTheRowsAsFloorOne()
+        ' Equal widths: floor 1's rows, as for an X axis; the row labels (A1, B1, L1, N1) the same as there.
+        XWidth2(0) = 0 : XWidth2(1) = 0 : HariXWidth2 = 0
+        NTori = 1 : NanameSinData(1, 0) = 3
+        Dim Labels = Function(jiku As Integer)
+                         JikuHyoji = jiku
+                         Field("InjiTop") = 20.0F
+                         Return Ink("軸組接合計算印刷１", New Rectangle(0, 0, 60, 1130))
+                     End Function
+        Assert.Equal(Labels(1), Labels(3))
+    End Sub
+
 End Class
