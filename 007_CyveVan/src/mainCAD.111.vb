@@ -341,18 +341,6 @@ NextJ2:
                             TakakuCount = TakakuCount + 1
                             TakakuX(TakakuCount) = aaaX(i)
                             TakakuY(TakakuCount) = aaaY(i)
-                        ElseIf jusoku2 > aaaX(i) And jusoku2 < aaaX(i + 1) And i < kaku1 Then
-                            TakakuCount = TakakuCount + 1
-                            TakakuX(TakakuCount) = jusoku2
-                            If aaaY(i + 1) = aaaY(i) Then
-                                TakakuY(TakakuCount) = aaaY(i)
-                            Else
-                                x1 = Math.Abs(aaaX(i + 1) - aaaX(i)) 'x1==横幅、
-                                x2 = Math.Abs(jusoku2 - aaaX(i)) 'x2==左面からの幅
-                                x3 = x2 / x1
-                                dd = aaaY(i + 1) - aaaY(i) 'dd==縦幅
-                                TakakuY(TakakuCount) = aaaY(i) + Fix(dd * x3 * 10) / 10
-                            End If
                         ElseIf jusoku2 > aaaX(i) And jusoku2 < aaaX(i - 1) And i > 1 Then
                             TakakuCount = TakakuCount + 1
                             TakakuX(TakakuCount) = jusoku2
@@ -363,6 +351,19 @@ NextJ2:
                                 x2 = Math.Abs(jusoku2 - aaaX(i)) 'x2==左面からの幅
                                 x3 = x2 / x1
                                 dd = aaaY(i - 1) - aaaY(i) 'dd==縦幅
+                                TakakuY(TakakuCount) = aaaY(i) + Fix(dd * x3 * 10) / 10
+                            End If
+                        End If
+                        If jusoku2 > aaaX(i) And jusoku2 < aaaX(i + 1) And i < kaku1 Then
+                            TakakuCount = TakakuCount + 1
+                            TakakuX(TakakuCount) = jusoku2
+                            If aaaY(i + 1) = aaaY(i) Then
+                                TakakuY(TakakuCount) = aaaY(i)
+                            Else
+                                x1 = Math.Abs(aaaX(i + 1) - aaaX(i)) 'x1==横幅、
+                                x2 = Math.Abs(jusoku2 - aaaX(i)) 'x2==左面からの幅
+                                x3 = x2 / x1
+                                dd = aaaY(i + 1) - aaaY(i) 'dd==縦幅
                                 TakakuY(TakakuCount) = aaaY(i) + Fix(dd * x3 * 10) / 10
                             End If
                         End If
@@ -429,18 +430,6 @@ NextJ3:
                             TakakuCount = TakakuCount + 1
                             TakakuX(TakakuCount) = aaaX(i)
                             TakakuY(TakakuCount) = aaaY(i)
-                        ElseIf Jusoku1 < aaaY(i) And Jusoku1 > aaaY(i + 1) And i < kaku1 Then
-                            TakakuCount = TakakuCount + 1
-                            TakakuY(TakakuCount) = Jusoku1
-                            If aaaX(i + 1) = aaaX(i) Then
-                                TakakuX(TakakuCount) = aaaX(i)
-                            Else
-                                x1 = Math.Abs(aaaY(i + 1) - aaaY(i)) 'x1==縦幅
-                                x2 = Math.Abs(Jusoku1 - aaaY(i)) 'x2==下面からの幅
-                                x3 = x2 / x1
-                                dd = aaaX(i + 1) - aaaX(i) 'dd==横幅
-                                TakakuX(TakakuCount) = aaaX(i) + Fix(dd * x3 * 10) / 10
-                            End If
                         ElseIf Jusoku1 < aaaY(i) And Jusoku1 > aaaY(i - 1) And i > 1 Then
                             TakakuCount = TakakuCount + 1
                             TakakuY(TakakuCount) = Jusoku1
@@ -451,6 +440,19 @@ NextJ3:
                                 x2 = Math.Abs(Jusoku1 - aaaY(i)) 'x2==下面からの幅
                                 x3 = x2 / x1
                                 dd = aaaX(i - 1) - aaaX(i) 'dd==横幅
+                                TakakuX(TakakuCount) = aaaX(i) + Fix(dd * x3 * 10) / 10
+                            End If
+                        End If
+                        If Jusoku1 < aaaY(i) And Jusoku1 > aaaY(i + 1) And i < kaku1 Then
+                            TakakuCount = TakakuCount + 1
+                            TakakuY(TakakuCount) = Jusoku1
+                            If aaaX(i + 1) = aaaX(i) Then
+                                TakakuX(TakakuCount) = aaaX(i)
+                            Else
+                                x1 = Math.Abs(aaaY(i + 1) - aaaY(i)) 'x1==縦幅
+                                x2 = Math.Abs(Jusoku1 - aaaY(i)) 'x2==下面からの幅
+                                x3 = x2 / x1
+                                dd = aaaX(i + 1) - aaaX(i) 'dd==横幅
                                 TakakuX(TakakuCount) = aaaX(i) + Fix(dd * x3 * 10) / 10
                             End If
                         End If
@@ -486,18 +488,6 @@ NextJ4:
                             TakakuCount = TakakuCount + 1
                             TakakuX(TakakuCount) = aaaX(i)
                             TakakuY(TakakuCount) = aaaY(i)
-                        ElseIf jusoku2 > aaaY(i) And jusoku2 < aaaY(i + 1) And i < kaku1 Then
-                            TakakuCount = TakakuCount + 1
-                            TakakuY(TakakuCount) = jusoku2
-                            If aaaX(i + 1) = aaaX(i) Then
-                                TakakuX(TakakuCount) = aaaX(i)
-                            Else
-                                x1 = Math.Abs(aaaY(i + 1) - aaaY(i)) 'x1==縦幅
-                                x2 = Math.Abs(jusoku2 - aaaY(i)) 'x2==下面からの幅
-                                x3 = x2 / x1
-                                dd = aaaX(i + 1) - aaaX(i) 'dd==横幅
-                                TakakuX(TakakuCount) = aaaX(i) + Fix(dd * x3 * 10) / 10
-                            End If
                         ElseIf jusoku2 > aaaY(i) And jusoku2 < aaaY(i - 1) And i > 1 Then
                             TakakuCount = TakakuCount + 1
                             TakakuY(TakakuCount) = jusoku2
@@ -508,6 +498,19 @@ NextJ4:
                                 x2 = Math.Abs(jusoku2 - aaaY(i)) 'x2==下面からの幅
                                 x3 = x2 / x1
                                 dd = aaaX(i - 1) - aaaX(i) 'dd==横幅
+                                TakakuX(TakakuCount) = aaaX(i) + Fix(dd * x3 * 10) / 10
+                            End If
+                        End If
+                        If jusoku2 > aaaY(i) And jusoku2 < aaaY(i + 1) And i < kaku1 Then
+                            TakakuCount = TakakuCount + 1
+                            TakakuY(TakakuCount) = jusoku2
+                            If aaaX(i + 1) = aaaX(i) Then
+                                TakakuX(TakakuCount) = aaaX(i)
+                            Else
+                                x1 = Math.Abs(aaaY(i + 1) - aaaY(i)) 'x1==縦幅
+                                x2 = Math.Abs(jusoku2 - aaaY(i)) 'x2==下面からの幅
+                                x3 = x2 / x1
+                                dd = aaaX(i + 1) - aaaX(i) 'dd==横幅
                                 TakakuX(TakakuCount) = aaaX(i) + Fix(dd * x3 * 10) / 10
                             End If
                         End If
