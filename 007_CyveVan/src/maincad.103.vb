@@ -447,7 +447,7 @@ JunKabeSumY0:
                             '-------------------------------------
                             '1階Y
                             '-------------------------------------
-                            If Math.Abs(CadData(i, 3) - CadData(i, 1)) < NanameGosa Then GoTo NEXITEM40NN
+                            If Math.Abs(CadData(i, 4) - CadData(i, 2)) < NanameGosa Then GoTo NEXITEM40NN
 
                             Seino_KabeMaisuDataY(1) = Seino_KabeMaisuDataY(1) + 1
 
@@ -469,7 +469,7 @@ NEXITEM40NN:
                             '-------------------------------------
                             '1階X
                             '-------------------------------------
-                            If Math.Abs(CadData(i, 4) - CadData(i, 2)) < NanameGosa Then GoTo NEXITEM40SKIP
+                            If Math.Abs(CadData(i, 3) - CadData(i, 1)) < NanameGosa Then GoTo NEXITEM40SKIP
 
                             Seino_KabeMaisuDataX(1) = Seino_KabeMaisuDataX(1) + 1
                             'Y座標
@@ -490,7 +490,7 @@ NEXITEM40NN:
                             '-------------------------------------
                             '2階Y
                             '-------------------------------------
-                            If Math.Abs(CadData(i, 3) - CadData(i, 1)) < NanameGosa Then GoTo NEXITEM40NN2
+                            If Math.Abs(CadData(i, 4) - CadData(i, 2)) < NanameGosa Then GoTo NEXITEM40NN2
 
                             Seino_KabeMaisuDataY(2) = Seino_KabeMaisuDataY(2) + 1
 
@@ -513,7 +513,7 @@ NEXITEM40NN2:
                             '2階X
                             '-------------------------------------
 
-                            If Math.Abs(CadData(i, 4) - CadData(i, 2)) < NanameGosa Then GoTo NEXITEM40SKIP
+                            If Math.Abs(CadData(i, 3) - CadData(i, 1)) < NanameGosa Then GoTo NEXITEM40SKIP
 
                             Seino_KabeMaisuDataX(2) = Seino_KabeMaisuDataX(2) + 1
                             'Y座標
