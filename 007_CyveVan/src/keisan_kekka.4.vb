@@ -346,7 +346,7 @@ X方向検討終了:
         End If
 
 検討終了0:
-        ListView3.Items.Clear()
+        ListView3.Clear()
         ' In soft ground areas a fourth row shows the end fill rates and the 1.5 wall amount
         ' check. Elsewhere, row 2 reports the combined either/or result.
         If (JisinTiikiChk = 1) And (TaisinBaratukiChk = 1) Then
