@@ -113,7 +113,7 @@ Partial Public Class keisan_kekka
 
         Ruisekiritu(7) = Format(Fix(Max_Yowa * 100 + 0.9) / 100, "0.00") & P_Yowa_Keisatu
 
-        ListView3.Items.Clear()
+        ListView3.Clear()
 
         'ベース配置
 
