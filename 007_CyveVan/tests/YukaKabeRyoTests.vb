@@ -110,6 +110,27 @@ Public Class YukaKabeRyoTests
     End Sub
 
     <Fact>
+    Public Sub Results_SwitchingStoreysAndViews_EachTableKeepsItsOwnColumns()
+        Plan()
+        Main.Radio２階建.Checked = True
+        Gaiyo()
+        Kaku4Count = 2
+        Shikaku(2, 0, 0, 4000, 6000, "洋室", 2, 2)
+        Main.ToolStrip計算結果.PerformClick()
+        Dim k = CyveVan.My.MyProject.Forms.keisan_kekka
+        Dim Tables = {k.ListView1, k.ListView2, k.ListView3, k.ListView4, k.ListView5, k.ListView6, k.ListView7, k.ListView8, k.ListView9, k.ListView10, k.ListView11, k.ListView12, k.ListView13}
+        Dim Columns = {6, 6, 4, 3, 3, 4, 4, 5, 5, 3, 3, 3, 3}
+        Assert.Equal(Columns, Tables.Select(Function(t) t.Columns.Count))
+        ' the storeys shown in turn, the performance view and back: the same columns, the 1F figures under them
+        For Each r In {k.Radio２階, k.Radio１階, k.Radio２階, k.Radio１階, k.Radio性能表示, k.Radio一般計算}
+            r.PerformClick()
+        Next
+        Assert.Equal(Columns, Tables.Select(Function(t) t.Columns.Count))
+        Assert.Equal("1392.00", k.ListView6.Items(0).SubItems(3).Text)
+        k.Close()
+    End Sub
+
+    <Fact>
     Public Sub YukaMensekiSantei_ListsEachFloorWithItsCentroid_BalconyInAndApart_TriangleByItsVertices()
         Plan()
         ' a balcony 2 m x 1 m (shape 2) and a triangle (kind 5) of 4 m x 3 m / 2 = 6 m2
@@ -302,6 +323,23 @@ Public Class YukaKabeRyoTests
     End Sub
 
     <Fact>
+    Public Sub KabeRyoSantei_BalanceWalls_ASteepDiagonalCountsInY_RowsKeepTheirStartCoordinates()
+        Plan()
+        ' balance walls (kind 41), ratio 2: an X wall 2 m long at y = 3000; a diagonal 50 mm x 2000 mm, its X share under the tolerance
+        Gyo(41, 1000, 3000, 3000, 3000, 2.0, 0, 0, 1, 0)
+        Gyo(41, 4000, 0, 4050, 2000, 2.0, 0, 0, 1, 0)
+        Routine("YukaMensekiSantei")
+        Routine("KabeRyoSantei")
+        Routine("JUNKabeRyoSantei")
+        ' X 3200 + 2 x 2000 x 10 / 100 = 3600 cm; Y 1800 + the diagonal's 2 x 2000 x 10 / 100 = 2200 cm
+        Assert.Equal({3600.0, 2200.0}, {CDbl(Seino_SumKabeRyoX(1)), CDbl(Seino_SumKabeRyoY(1))})
+        ' one row each, at its lever arm and its start (the diagonal's midpoint), with its quantity
+        Assert.Equal({1, 1}, {CInt(Seino_KabeMaisuDataX(1)), CInt(Seino_KabeMaisuDataY(1))})
+        Assert.Equal({3000.0, 1000.0, 400.0}, {CDbl(Seino_KabeSyuturyokuData1X(1, 0)), CDbl(Seino_KabeSyuturyokuData1X(1, 7)), CDbl(Seino_KabeSyuturyokuData1X(1, 3))})
+        Assert.Equal({4025.0, 1000.0, 400.0}, {CDbl(Seino_KabeSyuturyokuData1Y(1, 0)), CDbl(Seino_KabeSyuturyokuData1Y(1, 7)), CDbl(Seino_KabeSyuturyokuData1Y(1, 3))})
+    End Sub
+
+    <Fact>
     Public Sub JusokuKAIBETUMenseki_SidePartsCutTheFloorsAndTakeTheWallsInside()
         Plan()
         ' a wall inside the plan (x = 4000) lies in no side part; a triangle 8..12 m x 0..3 m reaches into the right one
@@ -381,6 +419,33 @@ Public Class YukaKabeRyoTests
         Main.RadioButton床面積入力.Checked = True
         ' upper side part y >= 6000: the room 8 m2 + the balcony 8 m2 x 0.4 = 11.2 m2 x 11 = 123.2 cm; the wall at y = 6000 gives 1600 cm
         Assert.Equal("12.98", Main.Label壁量Ｙ.Text)
+    End Sub
+
+    <Fact>
+    Public Sub JusokuBalconyMenseki_PolygonBalconiesOfAnUpperStorey_ClippedAtBothCrossingsOfAPointBeyondTheLine()
+        Plan()
+        ' nothing on 1F: a two-storey drawing with an 8 m x 8 m 2F room, quarter lines at 2000 and 6000 both ways
+        LineCount = 0
+        Main.Radio２階建.Checked = True
+        Gaiyo()
+        Kaku4Count = 1
+        Shikaku(2, 0, 0, 8000, 8000, "洋室", 2, 1)
+        ' four 2F polygon balconies (Bal), 1 m x 1 m with a point 2 m out across a quarter line: left, right, bottom, top
+        TakakuYukaCount = 4
+        Dim p = {
+            {0, 0, 1000, 0, 3000, 500, 1000, 1000, 0, 1000},
+            {8000, 0, 8000, 1000, 7000, 1000, 5000, 500, 7000, 0},
+            {3000, 0, 4000, 0, 4000, 1000, 3500, 3000, 3000, 1000},
+            {3000, 8000, 3000, 7000, 3500, 5000, 4000, 7000, 4000, 8000}}
+        For g = 0 To 3
+            For j = 0 To 4
+                Gyo(500, p(g, 2 * j), p(g, 2 * j + 1), p(g, (2 * j + 2) Mod 10), p(g, (2 * j + 3) Mod 10), "Bal", 1, 7, 2, g + 1, 8)
+            Next
+        Next
+        Routine("YukaMensekiSantei")
+        Routine("JusokuBalconyMenseki")
+        ' the part inside the line: 1 m2 + a trapezoid 1 m wide from 1 m to 0.5 m = 1.75 m2; the bottom part also holds the left and right balconies whole, 2 m2 each
+        Assert.Equal({1.75, 1.75, 5.75, 1.75}, Enumerable.Range(0, 4).Select(Function(s) CDbl(JusikuBalMenseki(2, s))))
     End Sub
 
     <Fact>
