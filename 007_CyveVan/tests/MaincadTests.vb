@@ -125,6 +125,16 @@ Public Class MaincadTests
     End Sub
 
     <Fact>
+    Public Sub KabeRyoCheck_BackInTheFloorMode_BothWallQuantityLabelsLoseTheVerdictColour()
+        WorkSentakuSyile = 1
+        Dialogs.CallRoutine(Main, "KabeRyoCheck")
+        Assert.Equal({Color.Blue, Color.Blue}, {Main.Label壁量Ｘ.ForeColor, Main.Label壁量Ｙ.ForeColor})
+        WorkSentakuSyile = 0
+        Dialogs.CallRoutine(Main, "KabeRyoCheck")
+        Assert.Equal({Color.Black, Color.Black}, {Main.Label壁量Ｘ.ForeColor, Main.Label壁量Ｙ.ForeColor})
+    End Sub
+
+    <Fact>
     Public Sub ResultAndReferenceWindows_ShowTheirControls()
         For Each f As Form In {CyveVan.My.MyProject.Forms.keisan_kekka, CyveVan.My.MyProject.Forms.SankozuSansyo}
             f.Show()
