@@ -61,7 +61,11 @@ Public Module Dialogs
                     ' Mono draws the pages when the preview first paints, which it may not have done yet.
                     Dim preview = DirectCast(f, PrintPreviewDialog).PrintPreviewControl
                     Drawing = True
-                    If GetType(PrintPreviewControl).GetField("page_infos", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(preview) Is Nothing Then CallRoutine(preview, "GeneratePreview")
+                    If GetType(PrintPreviewControl).GetField("page_infos", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(preview) Is Nothing Then
+                        ' hidden, as a page that calls DoEvents would paint it and start the document again inside itself
+                        preview.Hide()
+                        CallRoutine(preview, "GeneratePreview")
+                    End If
                     Drawing = False
                     f.Close()
                 Else
