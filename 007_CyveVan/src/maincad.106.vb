@@ -78,10 +78,12 @@ Partial Public Class maincad
         ReDim bb(4)
 
         If Radio小屋裏.Checked = True Then
+            JjFont.Dispose() : blackpen.Dispose() : myBrush2.Dispose() : sFomat.Dispose()
             Exit Sub
         End If
 
         If LineCount = 0 Or Kaku4Count = 0 Then
+            JjFont.Dispose() : blackpen.Dispose() : myBrush2.Dispose() : sFomat.Dispose()
             Exit Sub
         End If
 
@@ -147,10 +149,12 @@ Partial Public Class maincad
                             ' diagonals, from the first to the third corner and from the second to
                             ' the fourth, mark it instead.
                             If Me.床入力時塗床表示ToolStripMenuItem.Checked = True Then
+                                myBrush2.Dispose()
                                 myBrush2 = New SolidBrush(ColorTranslator.FromOle(RGB(235, 255, 220)))
                                 g.FillPolygon(myBrush2, curvePoints1, System.Drawing.Drawing2D.FillMode.Winding)
 
                             Else
+                                blackpen.Dispose()
                                 blackpen = New Pen(ColorTranslator.FromOle(RGB(4, 124, 32)))
                                 blackpen.DashStyle = System.Drawing.Drawing2D.DashStyle.Dash
                                 '太さ調整
@@ -160,6 +164,7 @@ Partial Public Class maincad
                                 g.DrawLine(blackpen, aa(1), bb(1), aa(3), bb(3))
 
                             End If
+                            blackpen.Dispose()
                             blackpen = New Pen(ColorTranslator.FromOle(RGB(4, 124, 32)))
                             blackpen.DashStyle = System.Drawing.Drawing2D.DashStyle.Solid
                             '太さ調整
@@ -173,6 +178,7 @@ Partial Public Class maincad
                             ' plan. That is why the label Y is negated below. The second flip
                             ' after DrawString restores the transform, so every path past the
                             ' first flip must reach the second.
+                            myBrush2.Dispose()
                             myBrush2 = New SolidBrush(ColorTranslator.FromOle(RGB(4, 124, 32)))
 
                             '文字の表示場所の計算　文字枠の中心にもってくる
@@ -209,6 +215,8 @@ Partial Public Class maincad
 
 
         Next Kk4
+
+        JjFont.Dispose() : blackpen.Dispose() : myBrush2.Dispose() : sFomat.Dispose()
 
     End Sub
 
@@ -279,6 +287,7 @@ Partial Public Class maincad
         ReDim bb(4)
 
         If LineCount = 0 Or Kaku4Count = 0 Then
+            JjFont.Dispose() : blackpen.Dispose() : myBrush2.Dispose() : sFomat.Dispose()
             Exit Sub
         End If
 
@@ -335,6 +344,7 @@ Partial Public Class maincad
 
                         If Me.床入力時塗床表示ToolStripMenuItem.Checked = True Then
 
+                            myBrush2.Dispose()
                             If CadData(i, 5) = 1 Then
                                 myBrush2 = New SolidBrush(ColorTranslator.FromOle(RGB(255, 255, 235)))
                             Else
@@ -358,6 +368,7 @@ Partial Public Class maincad
 
                         ' 文字を描画する。
                         g.ScaleTransform(1.0!, -1.0!)
+                        myBrush2.Dispose()
                         myBrush2 = New SolidBrush(ColorTranslator.FromOle(RGB(51, 0, 204)))
 
                         '文字の表示場所の計算　文字枠の中心にもってくる
@@ -388,6 +399,8 @@ Partial Public Class maincad
 
 
         Next Kk4
+
+        JjFont.Dispose() : blackpen.Dispose() : myBrush2.Dispose() : sFomat.Dispose()
 
     End Sub
 
