@@ -91,16 +91,20 @@ Partial Public Class maincad
             ' other value keeps the colour left by the previous row.
             For i = 1 To SinCount
                 If SinData(i, 7) = 9 Then
+                    myPen.Dispose()
                     myPen = New Pen(ColorTranslator.FromOle(RGB(0, 125, 0)))
                 End If
                 If SinData(i, 7) = 9 Then
+                    myBrush.Dispose()
                     myBrush = New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(0, 125, 0)))
                 End If
 
                 If SinData(i, 7) = 2 Then        '赤
+                    myPen.Dispose()
                     myPen = New Pen(ColorTranslator.FromOle(RGB(255, 0, 0)))
                 End If
                 If SinData(i, 7) = 2 Then        '赤
+                    myBrush.Dispose()
                     myBrush = New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 0)))
                 End If
 
@@ -208,6 +212,8 @@ Partial Public Class maincad
 
             '選択のある通り心を表示
             If WorkSentakuSyile = 2 And WorkStyle = 6 And SinWorkLine > 0 Then
+                myPen.Dispose()
+                myBrush.Dispose()
                 myPen = New Pen(ColorTranslator.FromOle(RGB(255, 0, 255)))
                 myBrush = New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255)))
                 myPen.DashStyle = Drawing2D.DashStyle.Dash 'DrawLine(ダッシュ)
@@ -296,6 +302,11 @@ Partial Public Class maincad
 
         End If
 
+        myPen.Dispose()
+        myBrush.Dispose()
+        sf.Dispose()
+        FontSize.Dispose()
+
     End Sub
 
     '通り心名表示
@@ -360,10 +371,12 @@ Partial Public Class maincad
 
             For i = 1 To SinCount
                 If SinData(i, 7) = 9 Then
+                    myBrush.Dispose()
                     myBrush = New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(0, 125, 0)))
                 End If
 
                 If SinData(i, 7) = 2 Then        '赤
+                    myBrush.Dispose()
                     myBrush = New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 0)))
                 End If
 
@@ -439,6 +452,10 @@ Partial Public Class maincad
             Next
 
         End If
+
+        myBrush.Dispose()
+        sf.Dispose()
+        FontSize.Dispose()
 
     End Sub
 
