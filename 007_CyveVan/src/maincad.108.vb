@@ -73,6 +73,8 @@ Partial Public Class maincad
             For e = 1 To SinCount
 
                 If SinData(e, 0) = 1 Then   'Y方向の通り心
+                    pen3.Dispose()
+                    brush3.Dispose()
                     ' An axis on another floor is drawn green. On this floor, or on floor 5 (all
                     ' floors), it is red when its selection flag for the floor is set (column 10
                     ' for floor 1, column 11 for floor 2), and blue otherwise.
@@ -219,6 +221,7 @@ Partial Public Class maincad
                         g.ScaleTransform(1, -1)
                         ' The second row is always red. This does not carry over, because the next
                         ' axis sets brush3 again before its label is drawn.
+                        brush3.Dispose()
                         brush3 = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 0)))
 
                         strsize = g.MeasureString(Text3, font3, 4000, format)
@@ -229,6 +232,8 @@ Partial Public Class maincad
                     End If
 
                 ElseIf SinData(e, 0) = 2 Then   'x方向の通り心
+                    pen3.Dispose()
+                    brush3.Dispose()
                     If SinData(e, 8) = Kaisu Or SinData(e, 8) = 5 Then  '階指定の一致or階指定項目に"*"
 
                         If Kaisu = 1 And SinData(e, 10) = 1 Then
@@ -354,6 +359,7 @@ Partial Public Class maincad
                         End If
 
                         g.ScaleTransform(1, -1)
+                        brush3.Dispose()
                         brush3 = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 0)))
 
                         strsize = g.MeasureString(Text3, font3, 4000, format)
@@ -369,6 +375,11 @@ Partial Public Class maincad
             Next e
 
         End If
+
+        pen3.Dispose()
+        brush3.Dispose()
+        font3.Dispose()
+        format.Dispose()
 
         ' KohTenSerch runs only after all lines are drawn, and only for PointStyle 2.
         If PointStyle = 2 Then
