@@ -69,14 +69,14 @@ Partial Public Class maincad
                     If (x1 <= x2 And x1 < MouseX) And x2 > MouseX Then
                     ElseIf (x1 >= x2 And x1 > MouseX) And x2 < MouseX Then
                     Else
-                        GoTo Exit_ToriSinSakujo
+                        Continue For
                     End If
 
                     'Y
                     If (y1 <= y2 And y1 < MouseY) And y2 > MouseY Then
                     ElseIf (y1 >= y2 And y1 > MouseY) And y2 < MouseY Then
                     Else
-                        GoTo Exit_ToriSinSakujo
+                        Continue For
                     End If
 
                     '一番近い通り芯
@@ -158,7 +158,7 @@ Exit_ToriSinSakujo:
                     ElseIf (x1 >= x2 And x1 > MouseX) And x2 < MouseX Then
                         '対象線でない場合の処理
                     Else
-                        GoTo Exit_ToriSinSakujo1
+                        Continue For
                     End If
                     '垂直線
                 ElseIf x1 = x2 Then
@@ -168,7 +168,7 @@ Exit_ToriSinSakujo:
                     ElseIf (y1 >= y2 And y1 > MouseY) And y2 < MouseY Then
                         '対象線でない場合の処理
                     Else
-                        GoTo Exit_ToriSinSakujo1
+                        Continue For
                     End If
                     '左上から右下
                 Else
@@ -177,13 +177,13 @@ Exit_ToriSinSakujo:
                     ElseIf (x1 >= x2 And x1 > MouseX) And x2 < MouseX Then
                         '対象線でない場合の処理
                     Else
-                        GoTo Exit_ToriSinSakujo1
+                        Continue For
                     End If
                     If (y1 <= y2 And y1 < MouseY) And y2 > MouseY Then
                     ElseIf (y1 >= y2 And y1 > MouseY) And y2 < MouseY Then
                         '対象線でない場合の処理
                     Else
-                        GoTo Exit_ToriSinSakujo1
+                        Continue For
                     End If
 
                 End If
@@ -300,7 +300,7 @@ Exit_ToriSinSakujo1:
                         '右から左へ
                     ElseIf (x1 >= x2 And x1 > MouseX) And x2 < MouseX Then
                     Else
-                        GoTo Exit_ToriSinSentaku
+                        Continue For
                     End If
                     '垂直線
                 ElseIf x1 = x2 Then
@@ -310,7 +310,7 @@ Exit_ToriSinSakujo1:
                         '上から下へ
                     ElseIf (y1 >= y2 And y1 > MouseY) And y2 < MouseY Then
                     Else
-                        GoTo Exit_ToriSinSentaku
+                        Continue For
                     End If
                     '左上から右下
                 Else
@@ -318,12 +318,12 @@ Exit_ToriSinSakujo1:
 
                     ElseIf (x1 >= x2 And x1 > MouseX) And x2 < MouseX Then
                     Else
-                        GoTo Exit_ToriSinSentaku
+                        Continue For
                     End If
                     If (y1 <= y2 And y1 < MouseY) And y2 > MouseY Then
                     ElseIf (y1 >= y2 And y1 > MouseY) And y2 < MouseY Then
                     Else
-                        GoTo Exit_ToriSinSentaku
+                        Continue For
                     End If
 
                 End If
@@ -343,8 +343,8 @@ Exit_ToriSinSakujo1:
             End If
         Next i
 
-        ' This is reached only when no line passes the distance test. The selection flag is
-        ' cleared and a beep signals the miss, while a hit jumps past this to the redraw.
+        ' This is reached only when no line is hit. The selection flag is cleared and a beep
+        ' signals the miss, while a hit jumps past this to the redraw.
         SentakuZumiChk = False
         Console.Beep()
 
@@ -390,6 +390,7 @@ Exit_ToriSinSentaku:
             ' and 8000 give 2000 and 6000. Equal widths leave no span, and the sub exits before
             ' drawing anything, leaving ItijiData and the marks below as they were.
             If MaxWidthX1(Kaisu) = MaxWidthX2(Kaisu) Then
+                pen_body.Dispose()
                 Exit Sub
             ElseIf MaxWidthX1(Kaisu) < MaxWidthX2(Kaisu) Then
                 Jusoku1 = (MaxWidthX2(Kaisu) - MaxWidthX1(Kaisu)) / 4 + MaxWidthX1(Kaisu)
@@ -424,6 +425,7 @@ Exit_ToriSinSentaku:
         ElseIf JusokuEria = 22 Then
 
             If MaxWidthY1(Kaisu) = MaxWidthY2(Kaisu) Then
+                pen_body.Dispose()
                 Exit Sub
             ElseIf MaxWidthY1(Kaisu) < MaxWidthY2(Kaisu) Then
                 Jusoku1 = (MaxWidthY2(Kaisu) - MaxWidthY1(Kaisu)) / 4 + MaxWidthY1(Kaisu)
@@ -454,7 +456,7 @@ Exit_ToriSinSentaku:
 
         '+++++++++自在床定規位置表示END+++++++++
         '+++++++++自在床定規位置補助表示START+++++++++
-        If JusokuCount = 0 Then Exit Sub
+        If JusokuCount = 0 Then pen_body.Dispose() : Exit Sub
         ' This lowers the shared count itself, not just this loop's bound, so rows past 200 stop
         ' being counted everywhere.
         If JusokuCount > 200 Then
@@ -462,6 +464,7 @@ Exit_ToriSinSentaku:
         End If
         Call KohTenSerch()
 
+        pen_body.Dispose()
         pen_body = New Pen(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 0)))
         pen_body.DashStyle = System.Drawing.Drawing2D.DashStyle.Solid
         pen_body.Width = 80
@@ -490,6 +493,7 @@ Exit_ToriSinSentaku:
             Next i
         End If
         '+++++++++自在床定規位置補助表示END+++++++++
+        pen_body.Dispose()
     End Sub
 #End Region
 #Region "項目の削除"
