@@ -217,7 +217,7 @@ Partial Public Class maincad
                     ListBox8.Items.Add("　　　　 片筋かい 45*90")
                     ListBox8.Items.Add("　　　　 土塗　　 0.5")
                 Else
-                    ListBox8.Items.Add("　　　　 片筋 45*90")
+                    ListBox8.Items.Add("　　　　 片筋かい 45*90")
                     ListBox8.Items.Add("　　　　 木摺")
                 End If
             ElseIf Radio壁仕様5.Checked Then
