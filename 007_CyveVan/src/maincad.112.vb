@@ -133,6 +133,7 @@ Partial Public Class maincad
                                 JusikuBalMenseki(i1, 1) = JusikuBalMenseki(i1, 1) + Fix(0.4 * JusokuMenseki * 10000) / 10000
                             ElseIf jusoku2 < aaaX(0) Or jusoku2 < aaaX(1) Or jusoku2 < aaaX(2) Then
                                 JPNumber = 2 : JusokuKAIBETU3Menseki()
+                                JusokuMenseki = 0
                                 If JusokuKotenY(0) < JusokuKotenY(1) Then
                                     KotenX(0) = JusokuKotenX(0) : KotenY(0) = JusokuKotenY(0)
                                     KotenX(1) = JusokuKotenX(1) : KotenY(1) = JusokuKotenY(1)
@@ -250,6 +251,7 @@ Next_i1:
                                 JusikuBalMenseki(j1, 3) = JusikuBalMenseki(j1, 3) + Fix(0.4 * JusokuMenseki * 10000) / 10000
                             ElseIf jusoku2 < aaaY(0) Or jusoku2 < aaaY(1) Or jusoku2 < aaaY(2) Then
                                 JPNumber = 4 : JusokuKAIBETU3Menseki()
+                                JusokuMenseki = 0
                                 If JusokuKotenX(0) < JusokuKotenX(1) Then
                                     KotenX(0) = JusokuKotenX(0) : KotenY(0) = JusokuKotenY(0)
                                     KotenX(1) = JusokuKotenX(1) : KotenY(1) = JusokuKotenY(1)
