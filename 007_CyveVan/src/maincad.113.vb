@@ -596,9 +596,9 @@ Partial Public Class maincad
                                     Next JPNCount
 
                                     If Hikaku3 = 1 Then
-                                        JusikuKaiMenseki1(i - 1, 0) = JusikuKaiMenseki1(i - 1, 0) + Fix(Senken * 10000 / 2) / 10000
+                                        JusikuKaiMenseki1(i - 1, 0) = JusikuKaiMenseki1(i - 1, 0) + Fix(Math.Abs(Senken) * 10000 / 2) / 10000
                                     ElseIf Hikaku3 = 2 Then
-                                        JusikuKaiMenseki2(i - 1, 0) = JusikuKaiMenseki2(i - 1, 0) + Fix(Senken * 10000 / 2) / 10000
+                                        JusikuKaiMenseki2(i - 1, 0) = JusikuKaiMenseki2(i - 1, 0) + Fix(Math.Abs(Senken) * 10000 / 2) / 10000
                                     End If
 
                                 ElseIf (aaaX(0) < Jusoku1 And aaaX(2) < Jusoku1 And aaaX(3) < Jusoku1 And Jusoku1 < aaaX(1)) Or (aaaX(0) < Jusoku1 And aaaX(1) < Jusoku1 And aaaX(3) < Jusoku1 And Jusoku1 < aaaX(2)) Then
@@ -635,9 +635,9 @@ Partial Public Class maincad
                                     Next JPNCount
 
                                     If Hikaku3 = 1 Then
-                                        JusikuKaiMenseki1(i - 1, 0) = JusikuKaiMenseki1(i - 1, 0) + Fix(Senken * 10000 / 2) / 10000
+                                        JusikuKaiMenseki1(i - 1, 0) = JusikuKaiMenseki1(i - 1, 0) + Fix(Math.Abs(Senken) * 10000 / 2) / 10000
                                     ElseIf Hikaku3 = 2 Then
-                                        JusikuKaiMenseki2(i - 1, 0) = JusikuKaiMenseki2(i - 1, 0) + Fix(Senken * 10000 / 2) / 10000
+                                        JusikuKaiMenseki2(i - 1, 0) = JusikuKaiMenseki2(i - 1, 0) + Fix(Math.Abs(Senken) * 10000 / 2) / 10000
                                     End If
 
                                 ElseIf (aaaX(0) < Jusoku1 And aaaX(3) < Jusoku1 And Jusoku1 <= aaaX(1) And Jusoku1 <= aaaX(2)) Or (aaaX(0) < Jusoku1 And aaaX(1) < Jusoku1 And Jusoku1 <= aaaX(2) And Jusoku1 <= aaaX(3)) Or (aaaX(2) < Jusoku1 And aaaX(3) < Jusoku1 And Jusoku1 <= aaaX(0) And Jusoku1 <= aaaX(1)) Then
@@ -677,9 +677,9 @@ Partial Public Class maincad
                                     Next JPNCount
 
                                     If Hikaku3 = 1 Then
-                                        JusikuKaiMenseki1(i - 1, 0) = JusikuKaiMenseki1(i - 1, 0) + Fix(Senken * 10000 / 2) / 10000
+                                        JusikuKaiMenseki1(i - 1, 0) = JusikuKaiMenseki1(i - 1, 0) + Fix(Math.Abs(Senken) * 10000 / 2) / 10000
                                     ElseIf Hikaku3 = 2 Then
-                                        JusikuKaiMenseki2(i - 1, 0) = JusikuKaiMenseki2(i - 1, 0) + Fix(Senken * 10000 / 2) / 10000
+                                        JusikuKaiMenseki2(i - 1, 0) = JusikuKaiMenseki2(i - 1, 0) + Fix(Math.Abs(Senken) * 10000 / 2) / 10000
                                     End If
 
                                 End If
@@ -726,9 +726,9 @@ Partial Public Class maincad
                                     Next JPNCount
 
                                     If Hikaku3 = 1 Then
-                                        JusikuKaiMenseki1(i - 1, 1) = JusikuKaiMenseki1(i - 1, 1) + Fix(Senken * 10000 / 2) / 10000
+                                        JusikuKaiMenseki1(i - 1, 1) = JusikuKaiMenseki1(i - 1, 1) + Fix(Math.Abs(Senken) * 10000 / 2) / 10000
                                     ElseIf Hikaku3 = 2 Then
-                                        JusikuKaiMenseki2(i - 1, 1) = JusikuKaiMenseki2(i - 1, 1) + Fix(Senken * 10000 / 2) / 10000
+                                        JusikuKaiMenseki2(i - 1, 1) = JusikuKaiMenseki2(i - 1, 1) + Fix(Math.Abs(Senken) * 10000 / 2) / 10000
                                     End If
 
                                 ElseIf (aaaX(0) < jusoku2 And jusoku2 < aaaX(1) And jusoku2 < aaaX(2) And jusoku2 < aaaX(3)) Or (aaaX(3) < jusoku2 And jusoku2 < aaaX(0) And jusoku2 < aaaX(1) And jusoku2 < aaaX(2)) Then
@@ -764,9 +764,9 @@ Partial Public Class maincad
                                     Next JPNCount
 
                                     If Hikaku3 = 1 Then
-                                        JusikuKaiMenseki1(i - 1, 1) = JusikuKaiMenseki1(i - 1, 1) + Fix(Senken * 10000 / 2) / 10000
+                                        JusikuKaiMenseki1(i - 1, 1) = JusikuKaiMenseki1(i - 1, 1) + Fix(Math.Abs(Senken) * 10000 / 2) / 10000
                                     ElseIf Hikaku3 = 2 Then
-                                        JusikuKaiMenseki2(i - 1, 1) = JusikuKaiMenseki2(i - 1, 1) + Fix(Senken * 10000 / 2) / 10000
+                                        JusikuKaiMenseki2(i - 1, 1) = JusikuKaiMenseki2(i - 1, 1) + Fix(Math.Abs(Senken) * 10000 / 2) / 10000
                                     End If
 
                                 ElseIf (aaaX(0) <= jusoku2 And aaaX(3) <= jusoku2 And jusoku2 < aaaX(1) And jusoku2 < aaaX(2)) Or (aaaX(0) <= jusoku2 And aaaX(1) <= jusoku2 And jusoku2 < aaaX(2) And jusoku2 < aaaX(3)) Or (aaaX(2) <= jusoku2 And aaaX(3) <= jusoku2 And jusoku2 < aaaX(0) And jusoku2 < aaaX(1)) Then
@@ -806,9 +806,9 @@ Partial Public Class maincad
                                     Next JPNCount
 
                                     If Hikaku3 = 1 Then
-                                        JusikuKaiMenseki1(i - 1, 1) = JusikuKaiMenseki1(i - 1, 1) + Fix(Senken * 10000 / 2) / 10000
+                                        JusikuKaiMenseki1(i - 1, 1) = JusikuKaiMenseki1(i - 1, 1) + Fix(Math.Abs(Senken) * 10000 / 2) / 10000
                                     ElseIf Hikaku3 = 2 Then
-                                        JusikuKaiMenseki2(i - 1, 1) = JusikuKaiMenseki2(i - 1, 1) + Fix(Senken * 10000 / 2) / 10000
+                                        JusikuKaiMenseki2(i - 1, 1) = JusikuKaiMenseki2(i - 1, 1) + Fix(Math.Abs(Senken) * 10000 / 2) / 10000
                                     End If
                                 End If
                             End If
@@ -1371,9 +1371,9 @@ LabelJusokukaitenKirimen2:
                                     Next JPNCount
 
                                     If Hikaku3 = 1 Then
-                                        JusikuKaiMenseki1(i - 1, 2) = JusikuKaiMenseki1(i - 1, 2) + Fix(Senken * 10000 / 2) / 10000
+                                        JusikuKaiMenseki1(i - 1, 2) = JusikuKaiMenseki1(i - 1, 2) + Fix(Math.Abs(Senken) * 10000 / 2) / 10000
                                     ElseIf Hikaku3 = 2 Then
-                                        JusikuKaiMenseki2(i - 1, 2) = JusikuKaiMenseki2(i - 1, 2) + Fix(Senken * 10000 / 2) / 10000
+                                        JusikuKaiMenseki2(i - 1, 2) = JusikuKaiMenseki2(i - 1, 2) + Fix(Math.Abs(Senken) * 10000 / 2) / 10000
                                     End If
 
                                 ElseIf (aaaY(1) < Jusoku1 And aaaY(2) < Jusoku1 And aaaY(3) < Jusoku1 And Jusoku1 < aaaY(0)) Or (aaaY(0) < Jusoku1 And aaaY(2) < Jusoku1 And aaaY(3) < Jusoku1 And Jusoku1 < aaaY(1)) Then
@@ -1410,9 +1410,9 @@ LabelJusokukaitenKirimen2:
                                         Senken = Senken + (JusokuX(JPNCount + 1) + JusokuX(JPNCount)) * (JusokuY(JPNCount + 1) - JusokuY(JPNCount)) / 1000000
                                     Next JPNCount
                                     If Hikaku3 = 1 Then
-                                        JusikuKaiMenseki1(i - 1, 2) = JusikuKaiMenseki1(i - 1, 2) + Fix(Senken * 10000 / 2) / 10000
+                                        JusikuKaiMenseki1(i - 1, 2) = JusikuKaiMenseki1(i - 1, 2) + Fix(Math.Abs(Senken) * 10000 / 2) / 10000
                                     ElseIf Hikaku3 = 2 Then
-                                        JusikuKaiMenseki2(i - 1, 2) = JusikuKaiMenseki2(i - 1, 2) + Fix(Senken * 10000 / 2) / 10000
+                                        JusikuKaiMenseki2(i - 1, 2) = JusikuKaiMenseki2(i - 1, 2) + Fix(Math.Abs(Senken) * 10000 / 2) / 10000
                                     End If
 
                                 ElseIf (aaaY(1) < Jusoku1 And aaaY(2) < Jusoku1 And Jusoku1 <= aaaY(0) And Jusoku1 <= aaaY(3)) Or (aaaY(0) < Jusoku1 And aaaY(3) < Jusoku1 And Jusoku1 <= aaaY(1) And Jusoku1 <= aaaY(2)) Or (aaaY(2) < Jusoku1 And aaaY(3) < Jusoku1 And Jusoku1 <= aaaY(0) And Jusoku1 <= aaaY(1)) Then
@@ -1451,9 +1451,9 @@ LabelJusokukaitenKirimen2:
                                         Senken = Senken + (JusokuX(JPNCount + 1) + JusokuX(JPNCount)) * (JusokuY(JPNCount + 1) - JusokuY(JPNCount)) / 1000000
                                     Next JPNCount
                                     If Hikaku3 = 1 Then
-                                        JusikuKaiMenseki1(i - 1, 2) = JusikuKaiMenseki1(i - 1, 2) + Fix(Senken * 10000 / 2) / 10000
+                                        JusikuKaiMenseki1(i - 1, 2) = JusikuKaiMenseki1(i - 1, 2) + Fix(Math.Abs(Senken) * 10000 / 2) / 10000
                                     ElseIf Hikaku3 = 2 Then
-                                        JusikuKaiMenseki2(i - 1, 2) = JusikuKaiMenseki2(i - 1, 2) + Fix(Senken * 10000 / 2) / 10000
+                                        JusikuKaiMenseki2(i - 1, 2) = JusikuKaiMenseki2(i - 1, 2) + Fix(Math.Abs(Senken) * 10000 / 2) / 10000
                                     End If
 
                                 End If
@@ -1497,9 +1497,9 @@ LabelJusokukaitenKirimen2:
                                         Senken = Senken + (JusokuX(JPNCount + 1) + JusokuX(JPNCount)) * (JusokuY(JPNCount + 1) - JusokuY(JPNCount)) / 1000000
                                     Next JPNCount
                                     If Hikaku3 = 1 Then
-                                        JusikuKaiMenseki1(i - 1, 3) = JusikuKaiMenseki1(i - 1, 3) + Fix(Senken * 10000 / 2) / 10000
+                                        JusikuKaiMenseki1(i - 1, 3) = JusikuKaiMenseki1(i - 1, 3) + Fix(Math.Abs(Senken) * 10000 / 2) / 10000
                                     ElseIf Hikaku3 = 2 Then
-                                        JusikuKaiMenseki2(i - 1, 3) = JusikuKaiMenseki2(i - 1, 3) + Fix(Senken * 10000 / 2) / 10000
+                                        JusikuKaiMenseki2(i - 1, 3) = JusikuKaiMenseki2(i - 1, 3) + Fix(Math.Abs(Senken) * 10000 / 2) / 10000
                                     End If
 
                                 ElseIf (aaaY(2) < jusoku2 And jusoku2 < aaaY(0) And jusoku2 < aaaY(1) And jusoku2 < aaaY(3)) Or (aaaY(3) < jusoku2 And jusoku2 < aaaY(0) And jusoku2 < aaaY(1) And jusoku2 < aaaY(2)) Then
@@ -1536,9 +1536,9 @@ LabelJusokukaitenKirimen2:
                                         Senken = Senken + (JusokuX(JPNCount + 1) + JusokuX(JPNCount)) * (JusokuY(JPNCount + 1) - JusokuY(JPNCount)) / 1000000
                                     Next JPNCount
                                     If Hikaku3 = 1 Then
-                                        JusikuKaiMenseki1(i - 1, 3) = JusikuKaiMenseki1(i - 1, 3) + Fix(Senken * 10000 / 2) / 10000
+                                        JusikuKaiMenseki1(i - 1, 3) = JusikuKaiMenseki1(i - 1, 3) + Fix(Math.Abs(Senken) * 10000 / 2) / 10000
                                     ElseIf Hikaku3 = 2 Then
-                                        JusikuKaiMenseki2(i - 1, 3) = JusikuKaiMenseki2(i - 1, 3) + Fix(Senken * 10000 / 2) / 10000
+                                        JusikuKaiMenseki2(i - 1, 3) = JusikuKaiMenseki2(i - 1, 3) + Fix(Math.Abs(Senken) * 10000 / 2) / 10000
                                     End If
 
                                 ElseIf (aaaY(1) <= jusoku2 And aaaY(2) <= jusoku2 And jusoku2 < aaaY(0) And jusoku2 < aaaY(3)) Or (aaaY(0) <= jusoku2 And aaaY(3) <= jusoku2 And jusoku2 < aaaY(1) And jusoku2 < aaaY(2)) Or (aaaY(2) <= jusoku2 And aaaY(3) <= jusoku2 And jusoku2 < aaaY(0) And jusoku2 < aaaY(1)) Then
@@ -1579,9 +1579,9 @@ LabelJusokukaitenKirimen2:
                                         Senken = Senken + (JusokuX(JPNCount + 1) + JusokuX(JPNCount)) * (JusokuY(JPNCount + 1) - JusokuY(JPNCount)) / 1000000
                                     Next JPNCount
                                     If Hikaku3 = 1 Then
-                                        JusikuKaiMenseki1(i - 1, 3) = JusikuKaiMenseki1(i - 1, 3) + Fix(Senken * 10000 / 2) / 10000
+                                        JusikuKaiMenseki1(i - 1, 3) = JusikuKaiMenseki1(i - 1, 3) + Fix(Math.Abs(Senken) * 10000 / 2) / 10000
                                     ElseIf Hikaku3 = 2 Then
-                                        JusikuKaiMenseki2(i - 1, 3) = JusikuKaiMenseki2(i - 1, 3) + Fix(Senken * 10000 / 2) / 10000
+                                        JusikuKaiMenseki2(i - 1, 3) = JusikuKaiMenseki2(i - 1, 3) + Fix(Math.Abs(Senken) * 10000 / 2) / 10000
                                     End If
                                 End If
                             End If
