@@ -97,7 +97,7 @@ Partial Public Class maincad
                     If aaaY(ii) <= aaaY(ii + 1) And aaaY(ii) <= aaaY(4) And aaaY(4) <= aaaY(ii + 1) Then
                         GoTo okey
 
-                    ElseIf aaaY(ii) > aaaY(ii + 1) And aaaY(ii) > aaaY(4) And aaaY(4) > aaaY(ii + 1) Then
+                    ElseIf aaaY(ii) > aaaY(ii + 1) And aaaY(ii) >= aaaY(4) And aaaY(4) >= aaaY(ii + 1) Then
                         GoTo okey
 
                     Else
@@ -110,7 +110,7 @@ Partial Public Class maincad
                         If aaaY(ii) <= aaaY(ii + 1) And aaaY(ii) <= aaaY(4) And aaaY(4) <= aaaY(ii + 1) Then
                             GoTo okey
 
-                        ElseIf aaaY(ii) > aaaY(ii + 1) And aaaY(ii) > aaaY(4) And aaaY(4) > aaaY(ii + 1) Then
+                        ElseIf aaaY(ii) > aaaY(ii + 1) And aaaY(ii) >= aaaY(4) And aaaY(4) >= aaaY(ii + 1) Then
                             GoTo okey
 
                         Else
@@ -118,10 +118,10 @@ Partial Public Class maincad
 
                         End If
 
-                    ElseIf aaaX(ii) > aaaX(ii + 1) And aaaX(ii) > aaaX(4) And aaaX(4) > aaaX(ii + 1) Then
+                    ElseIf aaaX(ii) > aaaX(ii + 1) And aaaX(ii) >= aaaX(4) And aaaX(4) >= aaaX(ii + 1) Then
                         If aaaY(ii) <= aaaY(ii + 1) And aaaY(ii) <= aaaY(4) And aaaY(4) <= aaaY(ii + 1) Then
                             GoTo okey
-                        ElseIf aaaY(ii) > aaaY(ii + 1) And aaaY(ii) > aaaY(4) And aaaY(4) > aaaY(ii + 1) Then
+                        ElseIf aaaY(ii) > aaaY(ii + 1) And aaaY(ii) >= aaaY(4) And aaaY(4) >= aaaY(ii + 1) Then
                             GoTo okey
                         Else
                             GoTo 10
@@ -136,6 +136,8 @@ Partial Public Class maincad
                 GoTo 70
 okey:
                 ' Both arrays need two slots. A slot not reached keeps its earlier value.
+                ' A vertex on the line ends one edge and starts the next: it is taken once.
+                If kx = 1 AndAlso aaaX(4) = JusokuKotenX(0) AndAlso aaaY(4) = JusokuKotenY(0) Then GoTo 70
                 JusokuKotenX(kx) = aaaX(4)
                 JusokuKotenY(kx) = aaaY(4)
                 kx += 1
