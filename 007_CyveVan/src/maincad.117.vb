@@ -15,8 +15,11 @@ Partial Public Class maincad
         If sub_bord.Height < 10 Then Exit Sub
         Dim Img As New System.Drawing.Bitmap(sub_bord.Width, sub_bord.Height)
 
+        Dim OldImg As System.Drawing.Image = sub_bord.Image
         sub_bord.Image = CType(Img, System.Drawing.Image)
+        If OldImg IsNot Nothing Then OldImg.Dispose()
 
+        If gSub IsNot Nothing Then gSub.Dispose()
         gSub = System.Drawing.Graphics.FromImage(sub_bord.Image)
 
         gSub.TextRenderingHint = System.Drawing.Text.TextRenderingHint.AntiAliasGridFit
@@ -67,6 +70,7 @@ Partial Public Class maincad
             GRIDplusZZ = 1
             GRIDplusXX = 1
             Do
+                Dim OldPen As System.Drawing.Pen = MyPen
                 x = CInt(Int(GRIDplusXX * Val(GRID)))
                 ' Stop once both +x and -x are outside the view. The 200 cap also ends the loop
                 ' when Val(GRID) is 0.
@@ -126,6 +130,7 @@ Partial Public Class maincad
                     gSub.DrawLine(MyPen, -x, GamenY6, -x, GamenY5)
                 End If
 140:
+                If OldPen IsNot MyPen Then OldPen.Dispose()
                 GRIDplusXX = GRIDplusXX + 1
             Loop Until GRIDplusXX > 200
             ' 中心軸表示
@@ -134,6 +139,7 @@ Partial Public Class maincad
             End If
 
             ' Level lines always use the dashed grid colour, whatever the last grid line used.
+            Dim LevelOldPen As System.Drawing.Pen = MyPen
             Select Case GridColor
                 Case 0
                     MyPen = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(230, 230, 230)))
@@ -145,6 +151,7 @@ Partial Public Class maincad
                     MyPen = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(122, 122, 122)))
             End Select
             MyPen.DashStyle = System.Drawing.Drawing2D.DashStyle.Dash
+            If LevelOldPen IsNot MyPen Then LevelOldPen.Dispose()
 
 
             ' 基準線表示（【Ｚ両ボタン】１階、２階、３階のＧＬ）
@@ -274,6 +281,7 @@ Partial Public Class maincad
             font_size = CInt(Fix(font_size * 0.04 / scaleFactor))
         End If
 
+        Moji_Font.Dispose()
         Moji_Font = New Font("ＭＳ Ｐゴシック", font_size, FontStyle.Regular)
         ' Ｚ方向　−
         If GamenY6 + Moji_Width < 0 And GamenY5 - Moji_Height > 0 Then
@@ -291,7 +299,7 @@ Partial Public Class maincad
             '
             ' 【用紙範囲『Ｘ軸』】　表示
             '
-            If GamenX5 + Moji_Width < 0 And GamenX6 - Moji_Height > 0 Then
+            If GamenX5 + Moji_Width < 0 And GamenX6 - Moji_Width > 0 Then
                 ' In diagonal mode, the axis code 4 picks the Y label and 3 picks the X label.
                 If JikuHyoji = 2 Or (JikuHyoji = 3 And NanameSinData(NTori, 0) = 4) Then
                     Sen_String = "Y0"
@@ -399,6 +407,7 @@ Partial Public Class maincad
             font_size = CInt(Int(14 / scaleFactor))
 
 
+            Moji_Font.Dispose()
             Moji_Font = New Font("ＭＳ Ｐゴシック", font_size, FontStyle.Bold)
 
             If JikuHyoji = 1 Then
@@ -438,6 +447,7 @@ Partial Public Class maincad
 
             ' 文字列書き出し
             gSub.DrawString(Sen_String, Moji_Font, MojiBr, MojiX, MojiY)
+            MojiBr.Dispose()
         Else
             '
             ' 【上部に表示　ＣＡＤ左下　ＸＹＺ】（毎回書く）
@@ -450,6 +460,7 @@ Partial Public Class maincad
             End If
 
 
+            Moji_Font.Dispose()
             Moji_Font = New Font("ＭＳ Ｐゴシック", font_size, FontStyle.Regular)
 
             ' Labels go on every second grid line, up to 100 steps, which matches the 200-line
@@ -461,7 +472,7 @@ Partial Public Class maincad
                 '
                 ' ＣＡＤ【上部に表示　ＸＹＺ】
                 '
-                If x < GamenX6 - Moji_Height And x > GamenX5 + Moji_Width Then
+                If x < GamenX6 - Moji_Width And x > GamenX5 + Moji_Width Then
                     ' （＋）Ｘ軸方向
                     Sen_String = CStr(x)
                     MeasuredString = gSub.MeasureString(Sen_String, Moji_Font, 4000, StrFormat)
@@ -489,6 +500,10 @@ Partial Public Class maincad
 
         ' 鏡像表示
         gSub.ScaleTransform(1, -1)
+
+        MyPen.Dispose()
+        Moji_Font.Dispose()
+        StrFormat.Dispose()
 
     End Sub
 
