@@ -39,8 +39,11 @@ Partial Public Class maincad
             Exit Sub
         End If
         Dim aSub As New Bitmap(ritumen_bord.Width, ritumen_bord.Height)
+        Dim oldImage As Image = ritumen_bord.Image
+        If gSub IsNot Nothing Then gSub.Dispose()
         'ImageオブジェクトのGraphicsオブジェクトを作成する
         ritumen_bord.Image = aSub
+        If oldImage IsNot Nothing Then oldImage.Dispose()
         gSub = Graphics.FromImage(ritumen_bord.Image)
         '滑らかな線にする
         gSub.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAliasGridFit
@@ -108,6 +111,7 @@ Partial Public Class maincad
         If scaleFactor > 0.04 Then
             GRD = Fix(GRD * 0.04 / scaleFactor)
         End If
+        myFont.Dispose()
         myFont = New System.Drawing.Font("ＭＳ Ｐゴシック", GRD, FontStyle.Regular)
         ' Z0 is drawn only when world Y=0 lies between the bottom margin and the top band.
         If (STY + WW < 0 And EDY - HH > 0) Then
@@ -122,7 +126,7 @@ Partial Public Class maincad
         End If
 
         If (DXF_HyojiChk = False) Then
-            If (STX + WW < 0 And EDX - HH > 0) Then
+            If (STX + WW < 0 And EDX - WW > 0) Then
                 If (JikuHyoji = 2) Or (JikuHyoji = 3 And NanameSinData(NTori, 0) = 4) Then
                     Text1 = "Y0"
                 ElseIf (JikuHyoji = 1) Or (JikuHyoji = 3 And NanameSinData(NTori, 0) = 3) Then
@@ -199,6 +203,7 @@ Partial Public Class maincad
             Dim br As New SolidBrush(ColorTranslator.FromOle(RGB(0, 125, 0)))
             ' Fixed at 14 screen pixels, bold, whatever the zoom.
             GRD = Int(14 / scaleFactor)
+            myFont.Dispose()
             myFont = New System.Drawing.Font("ＭＳ Ｐゴシック", GRD, FontStyle.Bold)
             If JikuHyoji = 1 Then
                 Text1 = "Ｘ方向筋かい算定用"
@@ -234,6 +239,9 @@ Partial Public Class maincad
 
             ' The overlay mode ends here and draws no coordinate labels.
             gSub.ScaleTransform(1, -1) 'ワールド座標系を元に戻す
+            br.Dispose()
+            myFont.Dispose()
+            myPen.Dispose()
             Exit Sub
         End If
         GRD = 200
@@ -242,6 +250,7 @@ Partial Public Class maincad
             GRD = Fix(GRD * 0.04 / scaleFactor)
         End If
 
+        myFont.Dispose()
         myFont = New System.Drawing.Font("ＭＳ Ｐゴシック", GRD, FontStyle.Regular)
         ' Labels go at every second grid step, e.g. GRID "455" gives 910, 1820, ... on both sides
         ' of X=0.
@@ -251,7 +260,7 @@ Partial Public Class maincad
             If -iY < STX + WW And iY > EDX - WW Then
                 Exit For
             End If
-            If iY < EDX - HH And iY > STX + WW Then
+            If iY < EDX - WW And iY > STX + WW Then
                 Text1 = iY
                 '描画する文字列、フォント、描画先の四角を設定する
                 MeasuredSize = gSub.MeasureString(Text1, myFont, 4000, FormatField)
@@ -274,6 +283,8 @@ Partial Public Class maincad
         Next i
 
         gSub.ScaleTransform(1, -1) 'ワールド座標系を元に戻す
+        myFont.Dispose()
+        myPen.Dispose()
         Exit Sub
     End Sub
 #End Region '2ページ目立面画像描画サブルーチン
