@@ -462,9 +462,9 @@ JKR9030:
                             ' Bars are padded by 50 on each side, so ends at 1000 and 3000 give X
                             ' = 950 and Width = 2100. Fix drops the fraction for the integer
                             ' Rectangle.
-                            hRect1_0.X = Fix(Val(CadData(j, 1)) - 50)
+                            hRect1_0.X = Fix(Math.Min(Val(CadData(j, 1)), Val(CadData(j, 3))) - 50)
                             hRect1_0.Y = 400
-                            hRect1_0.Width = Fix(Math.Abs(Val(CadData(j, 3)) + 50 - Val(CadData(j, 1) - 50)))
+                            hRect1_0.Width = Fix(Math.Abs(Val(CadData(j, 3)) - Val(CadData(j, 1))) + 100)
                             hRect1_0.Height = 100
                             ' The same span is drawn twice, as a 100-high bar at Y 400 and a
                             ' 300-high bar at Y 3000.
@@ -744,6 +744,7 @@ JKR8:
         gSub.ScaleTransform(1, -1)
         ssHeight = 10 / scaleFactor
         'Set font
+        ssFont.Dispose()
         ssFont = New System.Drawing.Font("ＭＳ Ｐゴシック", ssHeight, System.Drawing.FontStyle.Bold)
         If JikuHyoji = 1 Then
             For i = 1 To SinCount
@@ -775,9 +776,11 @@ JKR8:
                     ' Column 7 of 9 gives green and 2 gives red. Any other value keeps the brush
                     ' of the previous label, starting from the green title brush.
                     If SinData(i, 7) = 9 Then
+                        BrushCol.Dispose()
                         BrushCol = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(0, 125, 0)))
                     End If
                     If SinData(i, 7) = 2 Then
+                        BrushCol.Dispose()
                         BrushCol = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 0)))
                     End If
                     gSub.ScaleTransform(1, -1)
@@ -814,9 +817,11 @@ JKR8:
                         End If
                     End If
                     If SinData(i, 7) = 9 Then
+                        BrushCol.Dispose()
                         BrushCol = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(0, 125, 0)))
                     End If
                     If SinData(i, 7) = 2 Then
+                        BrushCol.Dispose()
                         BrushCol = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 0)))
                     End If
                     gSub.ScaleTransform(1, -1)
@@ -835,6 +840,10 @@ JKR8:
 
         '2010/03/15 追加ここまで
 
+        BrushCol.Dispose()
+        ssFont.Dispose()
+        SF.Dispose()
+        ssPen.Dispose()
         Exit Sub
     End Sub
 
