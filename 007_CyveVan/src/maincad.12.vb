@@ -214,12 +214,12 @@ Partial Public Class maincad
                 End If
             End If
         End If
+        main_bord.Focus()
         If DXF_HyojiChk = True Then
             sub_bord.Focus()
         ElseIf FocusCHK = True Then
             main_bord.Focus()
         End If
-        main_bord.Focus()
     End Sub
 
     ''' <summary>
