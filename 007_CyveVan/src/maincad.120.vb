@@ -195,6 +195,7 @@ Partial Public Class maincad
         gSub.ScaleTransform(1, -1)
 
         dim_moji = 10 / scaleFactor
+        scalename.Dispose()
         scalename = New Font("ＭＳ Ｐゴシック", dim_moji, FontStyle.Bold)
 
         If NanameSinData(NTori, 0) = 3 Then
@@ -234,9 +235,11 @@ Partial Public Class maincad
                     ' Kinds other than 9 and 2 keep the previous label's colour, so each colour
                     ' depends on the order of the loop.
                     If SinData(i, 7) = 9 Then
+                        myBrush.Dispose()
                         myBrush = New System.Drawing.SolidBrush(ColorTranslator.FromOle(RGB(0, 125, 0)))
                     End If
                     If SinData(i, 7) = 2 Then
+                        myBrush.Dispose()
                         myBrush = New System.Drawing.SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 0)))
                     End If
                     gSub.ScaleTransform(1, -1)
@@ -278,9 +281,11 @@ Partial Public Class maincad
                     End If
 
                     If SinData(i, 7) = 9 Then
+                        myBrush.Dispose()
                         myBrush = New System.Drawing.SolidBrush(ColorTranslator.FromOle(RGB(0, 125, 0)))
                     End If
                     If SinData(i, 7) = 2 Then
+                        myBrush.Dispose()
                         myBrush = New System.Drawing.SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 0)))
                     End If
 
@@ -293,6 +298,11 @@ Partial Public Class maincad
                 End If
             Next
         End If
+
+        myBrush.Dispose()
+        scalename.Dispose()
+        fontstring.Dispose()
+        myPen.Dispose()
 
     End Sub
 
