@@ -216,7 +216,7 @@ Partial Public Class maincad
 
 
                             If CadData(j, 0) = 4 And CadData(j, 2) >= (SinData(n, 2) - SakuzuGosa) And CadData(j, 2) <= (SinData(n, 2) + SakuzuGosa) _
-                                            And CadData(j, 4) >= (SinData(n, 2) - 50) And CadData(j, 4) <= (SinData(n, 2) + 50) Then
+                                            And CadData(j, 4) >= (SinData(n, 2) - SakuzuGosa) And CadData(j, 4) <= (SinData(n, 2) + SakuzuGosa) Then
 
 
                                 ' Floor colour 2 band, 3300 to 6000. Spans recorded from this band
