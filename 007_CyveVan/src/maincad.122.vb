@@ -60,7 +60,7 @@ Partial Public Class maincad
                             CadData(i, 4) >= (CadData(i, 3) - NanameSinData(NTori, 1)) * NanameKeisya + NanameSinData(NTori, 2) - SakuzuGosa And _
                             CadData(i, 4) <= (CadData(i, 3) - NanameSinData(NTori, 1)) * NanameKeisya + NanameSinData(NTori, 2) + SakuzuGosa) Then '高ライン1ラインの時
 
-                            NanameKuroPen = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
+                            NanameKuroPen.Color = ColorTranslator.FromOle(RGB(51, 0, 204))
                             Dim r1 As Rectangle
                             ' The section's horizontal axis is plan X, not distance along the
                             ' wall, so on a sloped wall the marks sit closer together than the
@@ -153,7 +153,7 @@ Partial Public Class maincad
 
                             ' Selected lines (type 41) lying fully on the wall get both cut
                             ' outlines but no record and no length check.
-                            NanameKuroPen = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
+                            NanameKuroPen.Color = ColorTranslator.FromOle(RGB(51, 0, 204))
                             Dim r1 As Rectangle
                             r1.X = Int(Val(CadData(i, 1))) - 50 '図面切断位置
                             r1.Y = 500
@@ -169,7 +169,7 @@ Partial Public Class maincad
                             CadData(i, 2) <= (CadData(i, 1) - NanameSinData(NTori, 1)) * NanameKeisya + NanameSinData(NTori, 2) + SakuzuGosa Then
                             '選択高ライン以外
 
-                            NanameKuroPen = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
+                            NanameKuroPen.Color = ColorTranslator.FromOle(RGB(51, 0, 204))
                             Dim r1 As Rectangle
                             ' Reached only when the line is not fully on the wall, or is type 6.
                             ' One outline is drawn, at the start point.
@@ -183,7 +183,7 @@ Partial Public Class maincad
                             CadData(i, 4) >= (CadData(i, 3) - NanameSinData(NTori, 1)) * NanameKeisya + NanameSinData(NTori, 2) - SakuzuGosa And _
                             CadData(i, 4) <= (CadData(i, 3) - NanameSinData(NTori, 1)) * NanameKeisya + NanameSinData(NTori, 2) + SakuzuGosa Then
 
-                            NanameKuroPen = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
+                            NanameKuroPen.Color = ColorTranslator.FromOle(RGB(51, 0, 204))
                             Dim r1 As Rectangle
                             ' Only the end point lies on the wall. Type 6 is not matched here, so
                             ' a type 6 line with only its end on the wall draws nothing.
@@ -205,7 +205,7 @@ Partial Public Class maincad
                            CadData(i, 4) >= (CadData(i, 3) - NanameSinData(NTori, 1)) * NanameKeisya + NanameSinData(NTori, 2) - SakuzuGosa And _
                            CadData(i, 4) <= (CadData(i, 3) - NanameSinData(NTori, 1)) * NanameKeisya + NanameSinData(NTori, 2) + SakuzuGosa Then  '高ライン開始と終了が囲まれた時
 
-                            NanameKuroPen = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
+                            NanameKuroPen.Color = ColorTranslator.FromOle(RGB(51, 0, 204))
                             Dim r1 As Rectangle
                             r1.X = Int(Val(CadData(i, 1))) - 50 '図面切断位置
                             r1.Y = 3300
@@ -265,7 +265,7 @@ Partial Public Class maincad
                             CadData(i, 4) >= (CadData(i, 3) - NanameSinData(NTori, 1)) * NanameKeisya + NanameSinData(NTori, 2) - SakuzuGosa And _
                             CadData(i, 4) <= (CadData(i, 3) - NanameSinData(NTori, 1)) * NanameKeisya + NanameSinData(NTori, 2) + SakuzuGosa Then  '選択高ライン
 
-                            NanameKuroPen = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
+                            NanameKuroPen.Color = ColorTranslator.FromOle(RGB(51, 0, 204))
                             Dim r1 As Rectangle
                             r1.X = Int(Val(CadData(i, 1))) - 50 '図面切断位置
                             r1.Y = 3300
@@ -281,7 +281,7 @@ Partial Public Class maincad
                             CadData(i, 2) <= (CadData(i, 1) - NanameSinData(NTori, 1)) * NanameKeisya + NanameSinData(NTori, 2) + SakuzuGosa Then
                             '選択高ライン以外
 
-                            NanameKuroPen = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
+                            NanameKuroPen.Color = ColorTranslator.FromOle(RGB(51, 0, 204))
                             Dim r1 As Rectangle
                             r1.X = Int(Val(CadData(i, 1))) - 50 '図面切断位置
                             r1.Y = 3300
@@ -293,7 +293,7 @@ Partial Public Class maincad
                             CadData(i, 4) >= (CadData(i, 3) - NanameSinData(NTori, 1)) * NanameKeisya + NanameSinData(NTori, 2) - SakuzuGosa And _
                             CadData(i, 4) <= (CadData(i, 3) - NanameSinData(NTori, 1)) * NanameKeisya + NanameSinData(NTori, 2) + SakuzuGosa Then
 
-                            NanameKuroPen = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
+                            NanameKuroPen.Color = ColorTranslator.FromOle(RGB(51, 0, 204))
                             Dim r1 As Rectangle
                             r1.X = Int(Val(CadData(i, 3))) - 50 '図面切断位置
                             r1.Y = 3300
@@ -329,7 +329,7 @@ Partial Public Class maincad
                             CadData(i, 3) >= (CadData(i, 4) - NanameSinData(NTori, 2)) * NanameKeisya + NanameSinData(NTori, 1) - SakuzuGosa And _
                             CadData(i, 3) <= (CadData(i, 4) - NanameSinData(NTori, 2)) * NanameKeisya + NanameSinData(NTori, 1) + SakuzuGosa) Then '高ライン開始と終了がws範囲内の時
 
-                            NanameKuroPen = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
+                            NanameKuroPen.Color = ColorTranslator.FromOle(RGB(51, 0, 204))
                             Dim r1 As Rectangle
                             ' For kind 4, cut positions are plan Y values, so the section's
                             ' horizontal axis is plan Y.
@@ -395,7 +395,7 @@ Partial Public Class maincad
                             CadData(i, 3) >= (CadData(i, 4) - NanameSinData(NTori, 2)) * NanameKeisya + NanameSinData(NTori, 1) - SakuzuGosa And _
                             CadData(i, 3) <= (CadData(i, 4) - NanameSinData(NTori, 2)) * NanameKeisya + NanameSinData(NTori, 1) + SakuzuGosa Then  '選択高ライン
 
-                            NanameKuroPen = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
+                            NanameKuroPen.Color = ColorTranslator.FromOle(RGB(51, 0, 204))
                             Dim r1 As Rectangle
                             r1.X = Int(Val(CadData(i, 2))) - 50 '図面切断位置
                             r1.Y = 500
@@ -411,7 +411,7 @@ Partial Public Class maincad
                             CadData(i, 1) <= (CadData(i, 2) - NanameSinData(NTori, 2)) * NanameKeisya + NanameSinData(NTori, 1) + SakuzuGosa Then
                             '選択高ライン以外
 
-                            NanameKuroPen = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
+                            NanameKuroPen.Color = ColorTranslator.FromOle(RGB(51, 0, 204))
                             Dim r1 As Rectangle
                             r1.X = Int(Val(CadData(i, 2))) - 50 '図面切断位置
                             r1.Y = 500
@@ -423,7 +423,7 @@ Partial Public Class maincad
                             CadData(i, 3) >= (CadData(i, 4) - NanameSinData(NTori, 2)) * NanameKeisya + NanameSinData(NTori, 1) - SakuzuGosa And _
                             CadData(i, 3) <= (CadData(i, 4) - NanameSinData(NTori, 2)) * NanameKeisya + NanameSinData(NTori, 1) + SakuzuGosa Then
 
-                            NanameKuroPen = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
+                            NanameKuroPen.Color = ColorTranslator.FromOle(RGB(51, 0, 204))
                             Dim r1 As Rectangle
                             r1.X = Int(Val(CadData(i, 4))) - 50 '図面切断位置
                             r1.Y = 500
@@ -439,7 +439,7 @@ Partial Public Class maincad
                             CadData(i, 3) >= (CadData(i, 4) - NanameSinData(NTori, 2)) * NanameKeisya + NanameSinData(NTori, 1) - SakuzuGosa And _
                             CadData(i, 3) <= (CadData(i, 4) - NanameSinData(NTori, 2)) * NanameKeisya + NanameSinData(NTori, 1) + SakuzuGosa Then  '高ライン開始と終了が囲まれた時
 
-                            NanameKuroPen = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
+                            NanameKuroPen.Color = ColorTranslator.FromOle(RGB(51, 0, 204))
                             Dim r1 As Rectangle
                             r1.X = Int(Val(CadData(i, 2))) - 50 '図面切断位置
                             r1.Y = 3300
@@ -499,7 +499,7 @@ Partial Public Class maincad
                             CadData(i, 3) >= (CadData(i, 4) - NanameSinData(NTori, 2)) * NanameKeisya + NanameSinData(NTori, 1) - SakuzuGosa And _
                             CadData(i, 3) <= (CadData(i, 4) - NanameSinData(NTori, 2)) * NanameKeisya + NanameSinData(NTori, 1) + SakuzuGosa Then  '選択高ライン
 
-                            NanameKuroPen = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
+                            NanameKuroPen.Color = ColorTranslator.FromOle(RGB(51, 0, 204))
                             Dim r1 As Rectangle
                             r1.X = Int(Val(CadData(i, 2))) - 50 '図面切断位置
                             r1.Y = 3300
@@ -515,7 +515,7 @@ Partial Public Class maincad
                             CadData(i, 1) <= (CadData(i, 2) - NanameSinData(NTori, 2)) * NanameKeisya + NanameSinData(NTori, 1) + SakuzuGosa Then
                             '選択高ライン以外
 
-                            NanameKuroPen = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
+                            NanameKuroPen.Color = ColorTranslator.FromOle(RGB(51, 0, 204))
                             Dim r1 As Rectangle
                             r1.X = Int(Val(CadData(i, 2))) - 50 '図面切断位置
                             r1.Y = 3300
@@ -527,7 +527,7 @@ Partial Public Class maincad
                             CadData(i, 3) >= (CadData(i, 4) - NanameSinData(NTori, 2)) * NanameKeisya + NanameSinData(NTori, 1) - SakuzuGosa And _
                             CadData(i, 3) <= (CadData(i, 4) - NanameSinData(NTori, 2)) * NanameKeisya + NanameSinData(NTori, 1) + SakuzuGosa Then
 
-                            NanameKuroPen = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
+                            NanameKuroPen.Color = ColorTranslator.FromOle(RGB(51, 0, 204))
                             Dim r1 As Rectangle
                             r1.X = Int(Val(CadData(i, 4))) - 50 '図面切断位置
                             r1.Y = 3300
@@ -606,7 +606,7 @@ Partial Public Class maincad
                     ' Neither: nothing is drawn. The 120-wide fill runs from X-60 to X+60, so it
                     ' hides any 100-wide cut outline at the same position.
                     If Kaidate = 1 And HS = 1 And HK = 1 Then
-                        NanameBrush = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 0)))
+                        NanameBrush.Color = ColorTranslator.FromOle(RGB(255, 0, 0))
                         Dim r1 As Rectangle
                         r1.X = Int(Val(CadData(i, 1))) - 60 '図面切断位置
                         r1.Y = 500
@@ -614,7 +614,7 @@ Partial Public Class maincad
                         r1.Height = 5500
                         gSub.FillRectangle(NanameBrush, r1)
                     ElseIf Kaidate = 1 And HS = 0 And HK = 1 Then
-                        NanameBrush = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 0)))
+                        NanameBrush.Color = ColorTranslator.FromOle(RGB(255, 0, 0))
                         Dim r1 As Rectangle
                         r1.X = Int(Val(CadData(i, 1))) - 60 '図面切断位置
                         r1.Y = 3000
@@ -622,7 +622,7 @@ Partial Public Class maincad
                         r1.Height = 3000
                         gSub.FillRectangle(NanameBrush, r1)
                     ElseIf Kaidate = 1 And HS = 1 And HK = 0 Then
-                        NanameBrush = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 0)))
+                        NanameBrush.Color = ColorTranslator.FromOle(RGB(255, 0, 0))
                         Dim r1 As Rectangle
                         r1.X = Int(Val(CadData(i, 1))) - 60 '図面切断位置
                         r1.Y = 500
@@ -690,7 +690,7 @@ Partial Public Class maincad
 
                     ' Same rule as the kind 3 step pass, placed by plan Y.
                     If Kaidate = 1 And HS = 1 And HK = 1 Then
-                        NanameBrush = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 0)))
+                        NanameBrush.Color = ColorTranslator.FromOle(RGB(255, 0, 0))
                         Dim r1 As Rectangle
                         r1.X = Int(Val(CadData(i, 2))) - 60 '図面切断位置
                         r1.Y = 500
@@ -698,7 +698,7 @@ Partial Public Class maincad
                         r1.Height = 5500
                         gSub.FillRectangle(NanameBrush, r1)
                     ElseIf Kaidate = 1 And HS = 0 And HK = 1 Then
-                        NanameBrush = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 0)))
+                        NanameBrush.Color = ColorTranslator.FromOle(RGB(255, 0, 0))
                         Dim r1 As Rectangle
                         r1.X = Int(Val(CadData(i, 2))) - 60 '図面切断位置
                         r1.Y = 3000
@@ -706,7 +706,7 @@ Partial Public Class maincad
                         r1.Height = 3000
                         gSub.FillRectangle(NanameBrush, r1)
                     ElseIf Kaidate = 1 And HS = 1 And HK = 0 Then
-                        NanameBrush = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 0)))
+                        NanameBrush.Color = ColorTranslator.FromOle(RGB(255, 0, 0))
                         Dim r1 As Rectangle
                         r1.X = Int(Val(CadData(i, 2))) - 60 '図面切断位置
                         r1.Y = 500
@@ -727,7 +727,7 @@ Partial Public Class maincad
                    CadData(i, 2) >= (CadData(i, 1) - NanameSinData(NTori, 1)) * NanameKeisya + NanameSinData(NTori, 2) - SakuzuGosa And _
                    CadData(i, 2) <= (CadData(i, 1) - NanameSinData(NTori, 1)) * NanameKeisya + NanameSinData(NTori, 2) + SakuzuGosa Then
 
-                    NanameBrush = New SolidBrush(ColorTranslator.FromOle(RGB(51, 0, 204)))
+                    NanameBrush.Color = ColorTranslator.FromOle(RGB(51, 0, 204))
                     Dim r1 As Rectangle
                     r1.X = Int(Val(CadData(i, 1))) - 60 '図面切断位置
                     r1.Y = 500
@@ -738,7 +738,7 @@ Partial Public Class maincad
                    CadData(i, 2) >= (CadData(i, 1) - NanameSinData(NTori, 1)) * NanameKeisya + NanameSinData(NTori, 2) - SakuzuGosa And _
                    CadData(i, 2) <= (CadData(i, 1) - NanameSinData(NTori, 1)) * NanameKeisya + NanameSinData(NTori, 2) + SakuzuGosa Then
 
-                    NanameBrush = New SolidBrush(ColorTranslator.FromOle(RGB(51, 0, 204)))
+                    NanameBrush.Color = ColorTranslator.FromOle(RGB(51, 0, 204))
                     Dim r1 As Rectangle
                     r1.X = Int(Val(CadData(i, 1))) - 60 '図面切断位置
                     r1.Y = 3300
@@ -754,7 +754,7 @@ Partial Public Class maincad
                    CadData(i, 1) >= (CadData(i, 2) - NanameSinData(NTori, 2)) * NanameKeisya + NanameSinData(NTori, 1) - SakuzuGosa And _
                    CadData(i, 1) <= (CadData(i, 2) - NanameSinData(NTori, 2)) * NanameKeisya + NanameSinData(NTori, 1) + SakuzuGosa Then
 
-                    NanameBrush = New SolidBrush(ColorTranslator.FromOle(RGB(51, 0, 204)))
+                    NanameBrush.Color = ColorTranslator.FromOle(RGB(51, 0, 204))
                     Dim r1 As Rectangle
                     r1.X = Int(Val(CadData(i, 2))) - 60 '図面切断位置
                     r1.Y = 500
@@ -765,7 +765,7 @@ Partial Public Class maincad
                    CadData(i, 1) >= (CadData(i, 2) - NanameSinData(NTori, 2)) * NanameKeisya + NanameSinData(NTori, 1) - SakuzuGosa And _
                    CadData(i, 1) <= (CadData(i, 2) - NanameSinData(NTori, 2)) * NanameKeisya + NanameSinData(NTori, 1) + SakuzuGosa Then
 
-                    NanameBrush = New SolidBrush(ColorTranslator.FromOle(RGB(51, 0, 204)))
+                    NanameBrush.Color = ColorTranslator.FromOle(RGB(51, 0, 204))
                     Dim r1 As Rectangle
                     r1.X = Int(Val(CadData(i, 2))) - 60 '図面切断位置
                     r1.Y = 3300
@@ -775,6 +775,8 @@ Partial Public Class maincad
                 End If
             Next i
         End If
+        NanameKuroPen.Dispose()
+        NanameBrush.Dispose()
     End Sub
 
 End Class
