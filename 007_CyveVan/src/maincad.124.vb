@@ -486,14 +486,14 @@ SetugoSkip2:
                                 KenkokuSetugo1(i + 1, 15) = "有"
 
                             ElseIf (CadData(i1, 0) = 4 Or CadData(i1, 0) = 41) And _
-                                (CadData(i1, 2) >= (CadData(i1, 1) - NanameSinData(NTori, 1)) * ix + NanameSinData(NTori, 2) - SakuzuGosa And _
+                                ((CadData(i1, 2) >= (CadData(i1, 1) - NanameSinData(NTori, 1)) * ix + NanameSinData(NTori, 2) - SakuzuGosa And _
                                  CadData(i1, 2) <= (CadData(i1, 1) - NanameSinData(NTori, 1)) * ix + NanameSinData(NTori, 2) + SakuzuGosa And _
                                  CadData(i1, 1) >= (Val(ListBox2.Items(i).ToString) - 500000) / 10 - SakuzuGosa And _
                                  CadData(i1, 1) <= (Val(ListBox2.Items(i).ToString) - 500000) / 10 + SakuzuGosa) Or _
                                 (CadData(i1, 4) >= (CadData(i1, 3) - NanameSinData(NTori, 1)) * ix + NanameSinData(NTori, 2) - SakuzuGosa And _
                                  CadData(i1, 4) <= (CadData(i1, 3) - NanameSinData(NTori, 1)) * ix + NanameSinData(NTori, 2) + SakuzuGosa And _
                                  CadData(i1, 3) >= (Val(ListBox2.Items(i).ToString) - 500000) / 10 - SakuzuGosa And _
-                                 CadData(i1, 3) <= (Val(ListBox2.Items(i).ToString) - 500000) / 10 + SakuzuGosa) Then
+                                 CadData(i1, 3) <= (Val(ListBox2.Items(i).ToString) - 500000) / 10 + SakuzuGosa)) Then
 
                                 ' This branch is reached by walls with one end at this column and
                                 ' not taken by the branches above. It fills position data only and
@@ -968,14 +968,14 @@ SetugoSkip6:
                                 KenkokuSetugo1(i + 1, 15) = "有"
 
                             ElseIf (CadData(i1, 0) = 4 Or CadData(i1, 0) = 41) And _
-                                (CadData(i1, 1) >= (CadData(i1, 2) - NanameSinData(NTori, 2)) * ix + NanameSinData(NTori, 1) - SakuzuGosa And _
+                                ((CadData(i1, 1) >= (CadData(i1, 2) - NanameSinData(NTori, 2)) * ix + NanameSinData(NTori, 1) - SakuzuGosa And _
                                  CadData(i1, 1) <= (CadData(i1, 2) - NanameSinData(NTori, 2)) * ix + NanameSinData(NTori, 1) + SakuzuGosa And _
                                  CadData(i1, 2) >= (Val(ListBox2.Items(i).ToString) - 500000) / 10 - SakuzuGosa And _
                                  CadData(i1, 2) <= (Val(ListBox2.Items(i).ToString) - 500000) / 10 + SakuzuGosa) Or _
                                 (CadData(i1, 3) >= (CadData(i1, 4) - NanameSinData(NTori, 2)) * ix + NanameSinData(NTori, 1) - SakuzuGosa And _
                                  CadData(i1, 3) <= (CadData(i1, 4) - NanameSinData(NTori, 2)) * ix + NanameSinData(NTori, 1) + SakuzuGosa And _
                                  CadData(i1, 4) >= (Val(ListBox2.Items(i).ToString) - 500000) / 10 - SakuzuGosa And _
-                                 CadData(i1, 4) <= (Val(ListBox2.Items(i).ToString) - 500000) / 10 + SakuzuGosa) Then
+                                 CadData(i1, 4) <= (Val(ListBox2.Items(i).ToString) - 500000) / 10 + SakuzuGosa)) Then
 
                                 For j = 1 To SinCount
 
