@@ -34,6 +34,7 @@ Partial Public Class maincad
         If scaleFactor > 0.04 Then sz = Fix(sz * 0.04 / scaleFactor)
         f = New Font("ＭＳ Ｐゴシック", sz, FontStyle.Regular)
         sf = New StringFormat
+        Try
 
         ' ReDim X(4) gives indexes 0 to 4. Index 0 is left unused so that X(n) matches column n of
         ' ItijiData.
@@ -62,56 +63,67 @@ Partial Public Class maincad
         ' hb2 a forward diagonal, so hb1 and hb2 differ in direction only when one of them
         ' matches. The tests are separate Ifs on one value, so at most one applies.
         If ItijiData(ItijiHyoji, 7) = 10 Then
+            p.Dispose() : hb1.Dispose() : hb2.Dispose()
             p = New Pen(ColorTranslator.FromOle(RGB(255, 153, 204)))
             hb1 = New Drawing2D.HatchBrush(Drawing2D.HatchStyle.BackwardDiagonal, ColorTranslator.FromOle(RGB(255, 153, 204)), ColorTranslator.FromOle(RGB(255, 255, 230)))
             hb2 = New Drawing2D.HatchBrush(Drawing2D.HatchStyle.ForwardDiagonal, ColorTranslator.FromOle(RGB(255, 153, 204)), ColorTranslator.FromOle(RGB(255, 255, 230)))
         End If
         If ItijiData(ItijiHyoji, 7) = 11 Then
+            p.Dispose() : hb1.Dispose() : hb2.Dispose()
             p = New Pen(ColorTranslator.FromOle(RGB(153, 102, 50)))
             hb1 = New Drawing2D.HatchBrush(Drawing2D.HatchStyle.BackwardDiagonal, ColorTranslator.FromOle(RGB(153, 102, 50)), ColorTranslator.FromOle(RGB(255, 255, 230)))
             hb2 = New Drawing2D.HatchBrush(Drawing2D.HatchStyle.ForwardDiagonal, ColorTranslator.FromOle(RGB(153, 102, 50)), ColorTranslator.FromOle(RGB(255, 255, 230)))
         End If
         If ItijiData(ItijiHyoji, 7) = 12 Then
+            p.Dispose() : hb1.Dispose() : hb2.Dispose()
             p = New Pen(ColorTranslator.FromOle(RGB(0, 255, 255)))
             hb1 = New Drawing2D.HatchBrush(Drawing2D.HatchStyle.BackwardDiagonal, ColorTranslator.FromOle(RGB(0, 255, 255)), ColorTranslator.FromOle(RGB(255, 255, 230)))
             hb2 = New Drawing2D.HatchBrush(Drawing2D.HatchStyle.ForwardDiagonal, ColorTranslator.FromOle(RGB(0, 255, 255)), ColorTranslator.FromOle(RGB(255, 255, 230)))
         End If
         If ItijiData(ItijiHyoji, 7) = 13 Then
+            p.Dispose() : hb1.Dispose() : hb2.Dispose()
             p = New Pen(ColorTranslator.FromOle(RGB(255, 0, 102)))
             hb1 = New Drawing2D.HatchBrush(Drawing2D.HatchStyle.BackwardDiagonal, ColorTranslator.FromOle(RGB(255, 0, 102)), ColorTranslator.FromOle(RGB(255, 255, 230)))
             hb2 = New Drawing2D.HatchBrush(Drawing2D.HatchStyle.ForwardDiagonal, ColorTranslator.FromOle(RGB(255, 0, 102)), ColorTranslator.FromOle(RGB(255, 255, 230)))
         End If
         If ItijiData(ItijiHyoji, 7) = 14 Then
+            p.Dispose() : hb1.Dispose() : hb2.Dispose()
             p = New Pen(ColorTranslator.FromOle(RGB(51, 255, 51)))
             hb1 = New Drawing2D.HatchBrush(Drawing2D.HatchStyle.BackwardDiagonal, ColorTranslator.FromOle(RGB(51, 255, 51)), ColorTranslator.FromOle(RGB(255, 255, 230)))
             hb2 = New Drawing2D.HatchBrush(Drawing2D.HatchStyle.ForwardDiagonal, ColorTranslator.FromOle(RGB(51, 255, 51)), ColorTranslator.FromOle(RGB(255, 255, 230)))
         End If
         If ItijiData(ItijiHyoji, 7) = 15 Then
+            p.Dispose() : hb1.Dispose() : hb2.Dispose()
             p = New Pen(ColorTranslator.FromOle(RGB(153, 0, 204)))
             hb1 = New Drawing2D.HatchBrush(Drawing2D.HatchStyle.BackwardDiagonal, ColorTranslator.FromOle(RGB(153, 0, 204)), ColorTranslator.FromOle(RGB(255, 255, 230)))
             hb2 = New Drawing2D.HatchBrush(Drawing2D.HatchStyle.ForwardDiagonal, ColorTranslator.FromOle(RGB(153, 0, 204)), ColorTranslator.FromOle(RGB(255, 255, 230)))
         End If
         If ItijiData(ItijiHyoji, 7) = 16 Then
+            p.Dispose() : hb1.Dispose() : hb2.Dispose()
             p = New Pen(ColorTranslator.FromOle(RGB(204, 0, 0)))
             hb1 = New Drawing2D.HatchBrush(Drawing2D.HatchStyle.BackwardDiagonal, ColorTranslator.FromOle(RGB(204, 0, 0)), ColorTranslator.FromOle(RGB(255, 255, 230)))
             hb2 = New Drawing2D.HatchBrush(Drawing2D.HatchStyle.ForwardDiagonal, ColorTranslator.FromOle(RGB(204, 0, 0)), ColorTranslator.FromOle(RGB(255, 255, 230)))
         End If
         If ItijiData(ItijiHyoji, 7) = 17 Then
+            p.Dispose() : hb1.Dispose() : hb2.Dispose()
             p = New Pen(ColorTranslator.FromOle(RGB(0, 102, 50)))
             hb1 = New Drawing2D.HatchBrush(Drawing2D.HatchStyle.BackwardDiagonal, ColorTranslator.FromOle(RGB(0, 102, 50)), ColorTranslator.FromOle(RGB(255, 255, 230)))
             hb2 = New Drawing2D.HatchBrush(Drawing2D.HatchStyle.ForwardDiagonal, ColorTranslator.FromOle(RGB(0, 102, 50)), ColorTranslator.FromOle(RGB(255, 255, 230)))
         End If
         If ItijiData(ItijiHyoji, 7) = 18 Then
+            p.Dispose() : hb1.Dispose() : hb2.Dispose()
             p = New Pen(ColorTranslator.FromOle(RGB(0, 0, 255)))
             hb1 = New Drawing2D.HatchBrush(Drawing2D.HatchStyle.BackwardDiagonal, ColorTranslator.FromOle(RGB(0, 0, 255)), ColorTranslator.FromOle(RGB(255, 255, 230)))
             hb2 = New Drawing2D.HatchBrush(Drawing2D.HatchStyle.ForwardDiagonal, ColorTranslator.FromOle(RGB(0, 0, 255)), ColorTranslator.FromOle(RGB(255, 255, 230)))
         End If
         If ItijiData(ItijiHyoji, 7) = 19 Then
+            p.Dispose() : hb1.Dispose() : hb2.Dispose()
             p = New Pen(ColorTranslator.FromOle(RGB(255, 0, 0)))
             hb1 = New Drawing2D.HatchBrush(Drawing2D.HatchStyle.BackwardDiagonal, ColorTranslator.FromOle(RGB(255, 0, 0)), ColorTranslator.FromOle(RGB(255, 255, 230)))
             hb2 = New Drawing2D.HatchBrush(Drawing2D.HatchStyle.ForwardDiagonal, ColorTranslator.FromOle(RGB(255, 0, 0)), ColorTranslator.FromOle(RGB(255, 255, 230)))
         End If
         If ItijiData(ItijiHyoji, 7) = 20 Then
+            p.Dispose() : hb1.Dispose() : hb2.Dispose()
             p = New Pen(ColorTranslator.FromOle(RGB(119, 119, 119)))
             hb1 = New Drawing2D.HatchBrush(Drawing2D.HatchStyle.BackwardDiagonal, ColorTranslator.FromOle(RGB(119, 119, 119)), ColorTranslator.FromOle(RGB(255, 255, 230)))
             hb2 = New Drawing2D.HatchBrush(Drawing2D.HatchStyle.ForwardDiagonal, ColorTranslator.FromOle(RGB(119, 119, 119)), ColorTranslator.FromOle(RGB(255, 255, 230)))
@@ -1111,5 +1123,9 @@ Partial Public Class maincad
 
                 gSub.ScaleTransform(1, -1)
         End Select
+        Finally
+            p.Dispose() : br.Dispose() : hb1.Dispose() : hb2.Dispose()
+            f.Dispose() : sf.Dispose()
+        End Try
     End Sub
 End Class
