@@ -43,12 +43,13 @@ Partial Public Class maincad
             ' below it, so the board is made taller.
             ShigutiSubBord.Height = 200
         Else
-            ShigutiSubBord.Height = 440
+            ShigutiSubBord.Height = 460
         End If
         ' The sub board has already been shown and sized here, but no new image is drawn on it
         ' before returning.
         If Kaidate = 2 Then
             ShigutiMainBord.Visible = False
+            sglCol.Dispose()
             Exit Sub
         End If
         AryFont = New Font("ＭＳ ゴシック", 9, FontStyle.Regular)
@@ -56,9 +57,11 @@ Partial Public Class maincad
 
         ' A Bitmap cannot be created with a zero or negative size, so small boards are left
         ' without a new image.
-        If ShigutiSubBord.Width < 10 Then Exit Sub
-        If ShigutiSubBord.Height < 10 Then Exit Sub
+        If ShigutiSubBord.Width < 10 Then sglCol.Dispose() : AryFont.Dispose() : stf.Dispose() : Exit Sub
+        If ShigutiSubBord.Height < 10 Then sglCol.Dispose() : AryFont.Dispose() : stf.Dispose() : Exit Sub
 
+        If gSH IsNot Nothing Then gSH.Dispose()
+        If ShigutiSubBord.Image IsNot Nothing Then ShigutiSubBord.Image.Dispose()
         kpict = New Bitmap(ShigutiSubBord.Width, ShigutiSubBord.Height)
         ShigutiSubBord.Image = kpict
         ' Everything below draws into this bitmap through gSH, not onto the control directly.
@@ -112,7 +115,7 @@ Partial Public Class maincad
                         stackrect1.X = 100 + ((i - 1) * 40)
                         stackrect1.Y = sCol + 17
                         stackrect1.Width = 40
-                        stackrect1.Height = 160
+                        stackrect1.Height = 180
                         'KenkokuSetuguでポールが有の部分を塗りつぶす
                         gSH.FillRectangle(sglCol, stackrect1)
                     End If
@@ -443,9 +446,11 @@ h05:
         '-----------------------------
         '        見出し4（脚線）
         '-----------------------------
-        If JikuHyoji = 1 And XWidth2(0) = XWidth2(1) And HariXWidth2 = 0 Then
+        If ((JikuHyoji = 1 And HariXWidth2 = 0) Or _
+            (JikuHyoji = 3 And NanameSinData(NTori, 0) = 3)) And (XWidth2(0) = XWidth2(1)) Then
             str = "B1"
-        ElseIf JikuHyoji = 2 And YWidth2(0) = YWidth2(1) And HariYWidth2 = 0 Then
+        ElseIf ((JikuHyoji = 2 And HariYWidth2 = 0) Or _
+            (JikuHyoji = 3 And NanameSinData(NTori, 0) = 4)) And (YWidth2(0) = YWidth2(1)) Then
             str = "B1"
         Else
             str = "B2"
@@ -775,9 +780,11 @@ h03:
         ' in the two-floor case.
         If ((JikuHyoji = 1 And HariXWidth2 = 0) Or _
             (JikuHyoji = 3 And NanameSinData(NTori, 0) = 3)) And (XWidth2(0) = XWidth2(1)) Then
+            sglCol.Dispose() : AryFont.Dispose() : stf.Dispose()
             Exit Sub
         ElseIf ((JikuHyoji = 2 And HariYWidth2 = 0) Or _
             (JikuHyoji = 3 And NanameSinData(NTori, 0) = 4)) And (YWidth2(0) = YWidth2(1)) Then
+            sglCol.Dispose() : AryFont.Dispose() : stf.Dispose()
             Exit Sub
         End If
 
@@ -1225,5 +1232,6 @@ h133:
             y1 = sCol + 10
             gSH.DrawString(str, AryFont, Brushes.Black, x1, y1)
         End If
+        sglCol.Dispose() : AryFont.Dispose() : stf.Dispose()
     End Sub
 End Class
