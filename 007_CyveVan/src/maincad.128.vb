@@ -108,6 +108,7 @@ Partial Public Class maincad
             g.DrawLine(ue1, xss(0), yss(0), xss(2), yss(2))
             g.DrawLine(ue1, xss(1), yss(1), xss(2), yss(2))
         End If
+        ue1.Dispose()
     End Sub
 
 
@@ -173,6 +174,7 @@ Partial Public Class maincad
             g.DrawLine(ue1, xss(0), yss(0), xss(4), yss(4))
             g.DrawLine(ue1, xss(3), yss(3), xss(4), yss(4))
         End If
+        ue1.Dispose()
     End Sub
 
 
