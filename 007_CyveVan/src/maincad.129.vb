@@ -140,6 +140,8 @@ Partial Public Class maincad
 
         End If
 
+        BracePen.Dispose()
+
     End Sub
 
 End Class
