@@ -1444,8 +1444,9 @@ JSENN339:
                     Cursor.Current = Cursors.WaitCursor
                     ToolStrip斜め軸組.Checked = True
                     ToolStrip斜め軸組.Image = My.Resources.Njiku2
-                    ' This branch leaves DfJiku unchanged. A later refused X or Y click therefore
-                    ' falls back to whichever view last set it.
+                    ' DfJiku records diagonal as the framing view a later refused click returns to,
+                    ' and JikuHyoji selects diagonal for drawing.
+                    DfJiku = 3
                     JikuHyoji = 3
 
                     Panel筋かい表.Visible = False
