@@ -79,6 +79,10 @@ Partial Public Class maincad
             ' A layer code outside 1 to 6 makes no new pen or brush, so the colour and dash style
             ' of the previous entry carry over.
             For i = 1 To DxfDataXcount
+                If DxfDataX(i, 5) >= 1 And DxfDataX(i, 5) <= 6 Then
+                    p.Dispose()
+                    sb.Dispose()
+                End If
                 If DxfDataX(i, 5) = 1 Then
                     p = New Pen(Brushes.Blue)
                     sb = New System.Drawing.SolidBrush(Color.Blue)
@@ -113,7 +117,7 @@ Partial Public Class maincad
                 If String1 = "4" Then p.DashStyle = Drawing2D.DashStyle.DashDotDot
 
                 ' The width table is indexed from 0, so layer code 1 reads slot 0.
-                If DxfLineHaba(DxfDataX(i, 5) - 1) = 1 Then
+                If DxfDataX(i, 5) >= 1 AndAlso DxfLineHaba(DxfDataX(i, 5) - 1) = 1 Then
                     p.Width = 50
                 Else
                     p.Width = 1
@@ -139,6 +143,7 @@ Partial Public Class maincad
                     If scaleFactor > 0.04 Then
                         fonthight = Fix((fonthight * 0.04) / scaleFactor)
                     End If
+                    f1.Dispose()
                     f1 = New System.Drawing.Font("ＭＳ Ｐゴシック", fonthight, FontStyle.Regular)
                     For j = 1 To 2
                         b(j) = Val(DxfDataX(i, j))
@@ -193,7 +198,7 @@ Partial Public Class maincad
                 If String1 = "3" Then p.DashStyle = Drawing2D.DashStyle.DashDot
                 If String1 = "4" Then p.DashStyle = Drawing2D.DashStyle.DashDotDot
 
-                If DxfLineHaba(DxfDataY(i, 5) - 1) = 1 Then
+                If DxfDataY(i, 5) >= 1 AndAlso DxfLineHaba(DxfDataY(i, 5) - 1) = 1 Then
                     p.Width = 50
                 Else
                     p.Width = 1
@@ -232,5 +237,8 @@ Partial Public Class maincad
             Next i
 
         End If
+        p.Dispose()
+        sb.Dispose()
+        f1.Dispose()
     End Sub
 End Class
