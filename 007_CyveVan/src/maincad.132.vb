@@ -91,7 +91,7 @@ Partial Public Class maincad
                     ' A triangle floor needs exactly 3 rows of kind 5 or 51.
                     If ii <> 3 Then
                         For iii = 1 To LineCount
-                            If CadData(iii, 0) = 5 And CadData(iii, 9) = j Then
+                            If (CadData(iii, 0) = 5 Or CadData(iii, 0) = 51) And CadData(iii, 9) = j Then
                                 For i = 0 To 15
                                     CadData(iii, i) = 0
                                 Next i
