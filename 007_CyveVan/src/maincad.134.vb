@@ -147,11 +147,11 @@ Partial Public Class maincad
                                 aaaX(4) = Fix((B * F - C * E) / S * 10) / 10
                                 aaaY(4) = Fix((D * C - A * F) / S * 10) / 10
                                 If aaaX(ii) = aaaX(ii + 1) Then
-                                    ' Ascending edges include both ends and descending edges
-                                    ' exclude both.
-                                    If aaaY(ii) <= aaaY(ii + 1) And aaaY(ii) <= aaaY(4) And aaaY(4) <= aaaY(ii + 1) Then
+                                    ' Each edge includes its lower end and excludes its upper
+                                    ' end.
+                                    If aaaY(ii) <= aaaY(ii + 1) And aaaY(ii) <= aaaY(4) And aaaY(4) < aaaY(ii + 1) Then
                                         GoTo SEC10
-                                    ElseIf aaaY(ii) > aaaY(ii + 1) And aaaY(ii) > aaaY(4) And aaaY(4) > aaaY(ii + 1) Then
+                                    ElseIf aaaY(ii) > aaaY(ii + 1) And aaaY(ii) > aaaY(4) And aaaY(4) >= aaaY(ii + 1) Then
                                         GoTo SEC10
                                     Else
                                         GoTo SEC20
@@ -185,9 +185,9 @@ SEC20:
                                 Else
                                     If aaaX(ii) <= aaaX(ii + 1) And aaaX(ii) <= aaaX(4) And aaaX(4) <= aaaX(ii + 1) Then
                                         'x座標が間にあるか？
-                                        If aaaY(ii) <= aaaY(ii + 1) And aaaY(ii) <= aaaY(4) And aaaY(4) <= aaaY(ii + 1) Then
+                                        If aaaY(ii) <= aaaY(ii + 1) And aaaY(ii) <= aaaY(4) And aaaY(4) < aaaY(ii + 1) Then
                                             GoTo SEC30
-                                        ElseIf aaaY(ii) > aaaY(ii + 1) And aaaY(ii) > aaaY(4) And aaaY(4) > aaaY(ii + 1) Then
+                                        ElseIf aaaY(ii) > aaaY(ii + 1) And aaaY(ii) > aaaY(4) And aaaY(4) >= aaaY(ii + 1) Then
                                             GoTo SEC30
                                         Else
                                             GoTo SEC40
@@ -211,10 +211,10 @@ SEC30:
                                             Exit Do
                                         End If
 SEC40:
-                                    ElseIf (aaaX(ii) > aaaX(ii + 1) And aaaX(ii) > aaaX(4) And aaaX(4) > aaaX(ii + 1)) Then
-                                        If aaaY(ii) <= aaaY(ii + 1) And aaaY(ii) <= aaaY(4) And aaaY(4) <= aaaY(ii + 1) Then
+                                    ElseIf (aaaX(ii) > aaaX(ii + 1) And aaaX(ii) >= aaaX(4) And aaaX(4) >= aaaX(ii + 1)) Then
+                                        If aaaY(ii) <= aaaY(ii + 1) And aaaY(ii) <= aaaY(4) And aaaY(4) < aaaY(ii + 1) Then
                                             GoTo SEC50
-                                        ElseIf aaaY(ii) > aaaY(ii + 1) And aaaY(ii) > aaaY(4) And aaaY(4) > aaaY(ii + 1) Then
+                                        ElseIf aaaY(ii) > aaaY(ii + 1) And aaaY(ii) > aaaY(4) And aaaY(4) >= aaaY(ii + 1) Then
                                             GoTo SEC50
                                         Else
                                             GoTo SEC60
