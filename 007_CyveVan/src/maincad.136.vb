@@ -520,8 +520,8 @@ nexxt:
         End If
 
 
-        ' With two or fewer four-sided areas nothing is tested, in every mode.
-        If Kaku4Count > 2 Then
+        ' With no four-sided areas nothing is tested, in every mode.
+        If Kaku4Count > 0 Then
 
             For kai_Kaku_R = 1 To jKaku
 
