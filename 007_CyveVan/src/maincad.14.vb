@@ -26,19 +26,9 @@ Partial Public Class maincad
         ' GentenX = 0 give sxp1 = -500; ptStart.X = 20 at scale 0.04 gives 20 / 0.04 - 500 = 0.
         tgx1 = (ptStart.X / scaleFactor + sxp1) : tgy1 = ((0 - ptStart.Y) / scaleFactor + sgh1)
 
-        ' ptSakuzu is divided by the current scale before any branch changes scaleFactor, and the
-        ' WorkStyle 35 branches multiply it by the new scale. With SutiNyurokuDataCount = 2 only
-        ' points 0 and 1 are used, with 3 points 0 to 2, otherwise points 0 to 3.
-        If WorkStyle = 35 Then
-            ptSakuzu(0).X = ptSakuzu(0).X / scaleFactor : ptSakuzu(0).Y = ptSakuzu(0).Y / scaleFactor
-            ptSakuzu(1).X = ptSakuzu(1).X / scaleFactor : ptSakuzu(1).Y = ptSakuzu(1).Y / scaleFactor
-            If SutiNyurokuDataCount <> 2 Then
-                ptSakuzu(2).X = ptSakuzu(2).X / scaleFactor : ptSakuzu(2).Y = ptSakuzu(2).Y / scaleFactor
-                If SutiNyurokuDataCount <> 3 Then
-                    ptSakuzu(3).X = ptSakuzu(3).X / scaleFactor : ptSakuzu(3).Y = ptSakuzu(3).Y / scaleFactor
-                End If
-            End If
-        End If
+        ' The WorkStyle 35 branches rescale ptSakuzu from the scale saved in GGSP to the new
+        ' scale. With SutiNyurokuDataCount = 2 only points 0 and 1 are used, with 3 points 0 to 2,
+        ' otherwise points 0 to 3.
 
         ' Tag is read late bound and compared as a number, so an unlisted or missing Tag leaves
         ' through Case Else without a redraw.
@@ -137,12 +127,12 @@ Partial Public Class maincad
                         ' 1, and ptTotyu needs index 1 to be filled.
                         ptStart.X = (TakakuX(TakakuCount - 1) - sxp1) * scaleFactor : ptStart.Y = (sgh1 - TakakuY(TakakuCount - 1)) * scaleFactor
                     ElseIf WorkStyle = 35 Then
-                        ptSakuzu(0).X = ptSakuzu(0).X * scaleFactor : ptSakuzu(0).Y = ptSakuzu(0).Y * scaleFactor
-                        ptSakuzu(1).X = ptSakuzu(1).X * scaleFactor : ptSakuzu(1).Y = ptSakuzu(1).Y * scaleFactor
+                        ptSakuzu(0).X = ptSakuzu(0).X / GGSP * scaleFactor : ptSakuzu(0).Y = ptSakuzu(0).Y / GGSP * scaleFactor
+                        ptSakuzu(1).X = ptSakuzu(1).X / GGSP * scaleFactor : ptSakuzu(1).Y = ptSakuzu(1).Y / GGSP * scaleFactor
                         If SutiNyurokuDataCount <> 2 Then
-                            ptSakuzu(2).X = ptSakuzu(2).X * scaleFactor : ptSakuzu(2).Y = ptSakuzu(2).Y * scaleFactor
+                            ptSakuzu(2).X = ptSakuzu(2).X / GGSP * scaleFactor : ptSakuzu(2).Y = ptSakuzu(2).Y / GGSP * scaleFactor
                             If SutiNyurokuDataCount <> 3 Then
-                                ptSakuzu(3).X = ptSakuzu(3).X * scaleFactor : ptSakuzu(3).Y = ptSakuzu(3).Y * scaleFactor
+                                ptSakuzu(3).X = ptSakuzu(3).X / GGSP * scaleFactor : ptSakuzu(3).Y = ptSakuzu(3).Y / GGSP * scaleFactor
                             End If
                         End If
                     Else
@@ -218,12 +208,12 @@ Partial Public Class maincad
                         ptTotyu = main_bord.PointToScreen(ptTotyu)
                         ptStart.X = (TakakuX(TakakuCount - 1) - sxp1) * scaleFactor : ptStart.Y = (sgh1 - TakakuY(TakakuCount - 1)) * scaleFactor
                     ElseIf WorkStyle = 35 Then
-                        ptSakuzu(0).X = ptSakuzu(0).X * scaleFactor : ptSakuzu(0).Y = ptSakuzu(0).Y * scaleFactor
-                        ptSakuzu(1).X = ptSakuzu(1).X * scaleFactor : ptSakuzu(1).Y = ptSakuzu(1).Y * scaleFactor
+                        ptSakuzu(0).X = ptSakuzu(0).X / GGSP * scaleFactor : ptSakuzu(0).Y = ptSakuzu(0).Y / GGSP * scaleFactor
+                        ptSakuzu(1).X = ptSakuzu(1).X / GGSP * scaleFactor : ptSakuzu(1).Y = ptSakuzu(1).Y / GGSP * scaleFactor
                         If SutiNyurokuDataCount <> 2 Then
-                            ptSakuzu(2).X = ptSakuzu(2).X * scaleFactor : ptSakuzu(2).Y = ptSakuzu(2).Y * scaleFactor
+                            ptSakuzu(2).X = ptSakuzu(2).X / GGSP * scaleFactor : ptSakuzu(2).Y = ptSakuzu(2).Y / GGSP * scaleFactor
                             If SutiNyurokuDataCount <> 3 Then
-                                ptSakuzu(3).X = ptSakuzu(3).X * scaleFactor : ptSakuzu(3).Y = ptSakuzu(3).Y * scaleFactor
+                                ptSakuzu(3).X = ptSakuzu(3).X / GGSP * scaleFactor : ptSakuzu(3).Y = ptSakuzu(3).Y / GGSP * scaleFactor
                             End If
                         End If
                     Else
@@ -293,12 +283,12 @@ Partial Public Class maincad
                         ptTotyu = main_bord.PointToScreen(ptTotyu)
                         ptStart.X = (TakakuX(TakakuCount - 1) - sxp1) * scaleFactor : ptStart.Y = (sgh1 - TakakuY(TakakuCount - 1)) * scaleFactor
                     ElseIf WorkStyle = 35 Then
-                        ptSakuzu(0).X = ptSakuzu(0).X * scaleFactor : ptSakuzu(0).Y = ptSakuzu(0).Y * scaleFactor
-                        ptSakuzu(1).X = ptSakuzu(1).X * scaleFactor : ptSakuzu(1).Y = ptSakuzu(1).Y * scaleFactor
+                        ptSakuzu(0).X = ptSakuzu(0).X / GGSP * scaleFactor : ptSakuzu(0).Y = ptSakuzu(0).Y / GGSP * scaleFactor
+                        ptSakuzu(1).X = ptSakuzu(1).X / GGSP * scaleFactor : ptSakuzu(1).Y = ptSakuzu(1).Y / GGSP * scaleFactor
                         If SutiNyurokuDataCount <> 2 Then
-                            ptSakuzu(2).X = ptSakuzu(2).X * scaleFactor : ptSakuzu(2).Y = ptSakuzu(2).Y * scaleFactor
+                            ptSakuzu(2).X = ptSakuzu(2).X / GGSP * scaleFactor : ptSakuzu(2).Y = ptSakuzu(2).Y / GGSP * scaleFactor
                             If SutiNyurokuDataCount <> 3 Then
-                                ptSakuzu(3).X = ptSakuzu(3).X * scaleFactor : ptSakuzu(3).Y = ptSakuzu(3).Y * scaleFactor
+                                ptSakuzu(3).X = ptSakuzu(3).X / GGSP * scaleFactor : ptSakuzu(3).Y = ptSakuzu(3).Y / GGSP * scaleFactor
                             End If
                         End If
                     Else
