@@ -372,9 +372,8 @@ Partial Public Class maincad
 
                         If YukaJuhukuUMU = True Then
                             For ii = 1 To LineCount
-                                ' Only kind-2 rows are matched here. Kind-21 rows of the same
-                                ' shape are matched only in the later loop that tests both kinds.
-                                If CadData(ii, 0) = 2 And CadData(ii, 9) = Kaku4Count And CadData(ii, 8) = Kaisu Then
+                                ' Kind-2 and kind-21 rows of this shape are matched here.
+                                If (CadData(ii, 0) = 2 Or CadData(ii, 0) = 21) And CadData(ii, 9) = Kaku4Count And CadData(ii, 8) = Kaisu Then
                                     For ZZ = 0 To 15
                                         CadData(ii, ZZ) = 0
                                     Next
