@@ -163,9 +163,9 @@ Partial Public Class maincad
                         ElseIf CadData(LineCount, 12) = 4 Then
                             Dim isky3 As Object = 0
                             Dim isky4 As Object = 0
-                            ' When both lines run toward larger column 1, the same tests as kind 3
-                            ' are used, anchored at each line's start point.
-                            If CadData(LineCount, 1) < CadData(LineCount, 3) And CadData(i, 1) < CadData(i, 3) Then
+                            ' When the existing line runs toward larger column 1, the same tests as
+                            ' kind 3 are used, anchored at each line's start point.
+                            If CadData(i, 1) < CadData(i, 3) Then
                                 isky3 = (CadData(LineCount, 4) - CadData(LineCount, 2)) / (CadData(LineCount, 3) - CadData(LineCount, 1))
                                 isky4 = (CadData(i, 4) - CadData(i, 2)) / (CadData(i, 3) - CadData(i, 1))
 
@@ -187,8 +187,10 @@ Partial Public Class maincad
                                     End If
 
 
-                                    If CadData(i, 1) >= CadData(LineCount, 1) + p And CadData(i, 1) <= CadData(LineCount, 3) - p _
-                                        And CadData(i, 3) >= CadData(LineCount, 1) + p And CadData(i, 3) <= CadData(LineCount, 3) - p Then
+                                    If (CadData(i, 1) >= CadData(LineCount, 1) + p And CadData(i, 1) <= CadData(LineCount, 3) - p _
+                                        And CadData(i, 3) >= CadData(LineCount, 1) + p And CadData(i, 3) <= CadData(LineCount, 3) - p) _
+                                        Or (CadData(i, 1) >= CadData(LineCount, 3) + p And CadData(i, 1) <= CadData(LineCount, 1) - p _
+                                        And CadData(i, 3) >= CadData(LineCount, 3) + p And CadData(i, 3) <= CadData(LineCount, 1) - p) Then
 
                                         If CadData(i, 2) >= (CadData(i, 1) - CadData(LineCount, 1)) * isky4 + CadData(LineCount, 2) - p _
                                                             And CadData(i, 2) <= (CadData(i, 1) - CadData(LineCount, 1)) * isky4 + CadData(LineCount, 2) + p _
@@ -241,8 +243,10 @@ Partial Public Class maincad
                                     End If
 
 
-                                    If CadData(i, 3) >= CadData(LineCount, 3) + p And CadData(i, 3) <= CadData(LineCount, 1) - p _
-                                        And CadData(i, 1) >= CadData(LineCount, 3) + p And CadData(i, 1) <= CadData(LineCount, 1) - p Then
+                                    If (CadData(i, 3) >= CadData(LineCount, 3) + p And CadData(i, 3) <= CadData(LineCount, 1) - p _
+                                        And CadData(i, 1) >= CadData(LineCount, 3) + p And CadData(i, 1) <= CadData(LineCount, 1) - p) _
+                                        Or (CadData(i, 3) >= CadData(LineCount, 1) + p And CadData(i, 3) <= CadData(LineCount, 3) - p _
+                                        And CadData(i, 1) >= CadData(LineCount, 1) + p And CadData(i, 1) <= CadData(LineCount, 3) - p) Then
 
                                         If CadData(i, 4) >= (CadData(i, 3) - CadData(LineCount, 3)) * isky4 + CadData(LineCount, 4) - p _
                                                             And CadData(i, 4) <= (CadData(i, 3) - CadData(LineCount, 3)) * isky4 + CadData(LineCount, 4) + p _
