@@ -252,7 +252,8 @@ Partial Public Class maincad
             End If
         Next
 
-
+        f1.Dispose()
+        s.Dispose()
     End Sub
 
 End Class
