@@ -30,6 +30,8 @@ Partial Public Class maincad
         Dim textSize As SizeF
 
         If SinCount = 0 Then
+            drawFont.Dispose()
+            newFormat.Dispose()
             Exit Sub
         End If
 
@@ -152,6 +154,9 @@ Partial Public Class maincad
 
         Next i
 
+        drawFont.Dispose()
+        newFormat.Dispose()
+
     End Sub
 
     ''' <summary>
@@ -183,6 +188,8 @@ Partial Public Class maincad
         ' Cleared first so an earlier result never carries over. With no axes it stays False.
         TorisinHenNasiChk = False
         If SinCount = 0 Then
+            drawFont.Dispose()
+            newFormat.Dispose()
             Exit Sub
         End If
 
@@ -280,6 +287,9 @@ Partial Public Class maincad
             End If
 
         Next i
+
+        drawFont.Dispose()
+        newFormat.Dispose()
 
         ' A label hit takes precedence over the axis-line checks.
         If TorisinHenNasiChk = True Then
