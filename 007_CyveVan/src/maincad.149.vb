@@ -192,6 +192,8 @@ Loop507:        If SinData(i, 0) = 1 Then
 
             Next i
         End If
+        Fon.Dispose()
+        sf.Dispose()
     End Sub
 
     ''' <summary>
@@ -432,6 +434,8 @@ Loop509:                WWorkLine = i
 
             Next i
         End If
+        Fon.Dispose()
+        sf.Dispose()
     End Sub
 
 End Class
