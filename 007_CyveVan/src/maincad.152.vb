@@ -21,7 +21,9 @@ Partial Public Class maincad
         ' The bitmap becomes the box image first, so all drawing below lands in what the box
         ' shows.
         b = New Bitmap(Picture特殊壁.Width, Picture特殊壁.Height)
+        Dim oldImage As Image = Picture特殊壁.Image
         Picture特殊壁.Image = b
+        If oldImage IsNot Nothing Then oldImage.Dispose()
         g = Graphics.FromImage(Picture特殊壁.Image)
         g.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAliasGridFit
 
@@ -42,6 +44,7 @@ Partial Public Class maincad
 
             ' The larger font is for the entry letter only. It is switched back at the 9 pt line
             ' below, which is also the font the next entry's header uses.
+            font.Dispose()
             font = New Font("ＭＳ ゴシック", 10.5, FontStyle.Regular)
             If i = 0 Then pstr = "Ａ"
             If i = 1 Then pstr = "Ｂ"
@@ -75,6 +78,7 @@ Partial Public Class maincad
                 g.DrawString(pstr, font, Brushes.Black, stw, sth)
             End If
 
+            font.Dispose()
             font = New Font("ＭＳ ゴシック", 9, FontStyle.Regular)
             pstr = "壁倍率"
             sz = g.MeasureString(pstr, font, 1000, sf)
@@ -247,8 +251,9 @@ Partial Public Class maincad
 
         Next i
 
-        ' g is a class field. Only the Graphics is released; the bitmap stays as the box image.
+        ' g is a class field. The Graphics and the font are released; the bitmap stays as the box image.
         g.Dispose()
+        font.Dispose()
 
     End Sub
 
