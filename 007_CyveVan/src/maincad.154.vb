@@ -21,8 +21,11 @@ Partial Public Class maincad
         If GamenHyojiChk = True Then Exit Sub
         ' A new bitmap is made each call, so its size always follows the current picture box.
         Dim bm = New Bitmap(main_bord.Width, main_bord.Height)
+        Dim oldImage As Image = main_bord.Image
         main_bord.Image = bm
+        If oldImage IsNot Nothing Then oldImage.Dispose()
         'Graphicsオブジェクトを作成する
+        If g IsNot Nothing Then g.Dispose()
         g = Graphics.FromImage(main_bord.Image)
         g.TextRenderingHint = System.Drawing.Text.TextRenderingHint.AntiAliasGridFit
         '線を描く
