@@ -195,6 +195,13 @@ Partial Class maincad
         If Radio準６５.Checked = True Then Radio準６５.BackColor = Color.FromArgb(&HC0, &HFF, &HFF)
 
         Group耐風屋根勾配.Enabled = True
+        ' The floor-rigidity items grade 1 hid come back as the floor-rigidity (11) and
+        ' bearing-wall-line (8) modes show them.
+        If WorkSentakuSyile = 11 Then 床剛性一覧表ToolStripMenuItem.Visible = True
+        If WorkSentakuSyile = 11 Or WorkSentakuSyile = 8 Then
+            床剛性範囲下地塗ToolStripMenuItem.Visible = True
+            床剛性認識番号表示ToolStripMenuItem.Visible = True
+        End If
         ' These run last, after the regional and snow options are set. A WTasetuTiku value other
         ' than 1 or 2 calls neither wall quantity routine.
         If WTasetuTiku = 1 Then Call 性能耐震基本壁量()
@@ -265,6 +272,11 @@ Partial Class maincad
         If Radio準６５.Checked = True Then Radio準６５.BackColor = Color.FromArgb(&HC0, &HFF, &HFF)
 
         Group耐風屋根勾配.Enabled = True
+        If WorkSentakuSyile = 11 Then 床剛性一覧表ToolStripMenuItem.Visible = True
+        If WorkSentakuSyile = 11 Or WorkSentakuSyile = 8 Then
+            床剛性範囲下地塗ToolStripMenuItem.Visible = True
+            床剛性認識番号表示ToolStripMenuItem.Visible = True
+        End If
         If WTasetuTiku = 1 Then Call 性能耐震基本壁量()
         If WTasetuTiku = 2 Then Call 性能耐震多雪壁量()
         Check性能耐震地盤種別.Enabled = True
@@ -371,6 +383,11 @@ Partial Class maincad
 
         ' Grade 2 wind shows the sub-wall group whatever the seismic grade is.
         Group準耐力壁等.Visible = True
+        If WorkSentakuSyile = 11 Then 床剛性一覧表ToolStripMenuItem.Visible = True
+        If WorkSentakuSyile = 11 Or WorkSentakuSyile = 8 Then
+            床剛性範囲下地塗ToolStripMenuItem.Visible = True
+            床剛性認識番号表示ToolStripMenuItem.Visible = True
+        End If
         Group特殊床倍率.Visible = True
         ToolStripSeparator33.Visible = True
         ツールToolStripMenuItem.Visible = True
