@@ -222,7 +222,7 @@ Partial Public Class maincad
                 myPenT.Width = 80
                 ' With drawFlag False the routine leaves at once, so nothing is stepped back,
                 ' redrawn or disabled.
-                If drawFlag = False Then Exit Sub
+                If drawFlag = False Then myPenT.Dispose() : Exit Sub
                 ' With at least two vertices, one is stepped back and Exit Sub skips the final
                 ' redraw and the ItijiDataCount reset, leaving undo enabled. Otherwise the
                 ' unfinished polygon is dropped whole and its flags are reset.
@@ -241,6 +241,7 @@ Partial Public Class maincad
                         '赤line表示
                         g.DrawLine(myPenT, iX(1), iX(2), iX(3), iX(4))
                     Next i
+                    myPenT.Dispose()
 
                     PX1 = TakakuX(TakakuCount - 1)
                     PY1 = TakakuY(TakakuCount - 1)
@@ -265,6 +266,7 @@ Partial Public Class maincad
                     drawFlag = False
                     Sankaku = 0
                     TakakuNyurokuChk = False
+                    myPenT.Dispose()
                 End If
             Else   '2016/02/29追加 高床入力
 
@@ -299,7 +301,7 @@ Partial Public Class maincad
                 Dim Ix1, Iy1, Ix2, Iy2 As Integer
                 Dim myPenT As System.Drawing.Pen = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 0)))
                 myPenT.Width = 80
-                If drawFlag = False Then Exit Sub
+                If drawFlag = False Then myPenT.Dispose() : Exit Sub
                 If TakakuCount > 2 Then
                     GamenSaihyoji()
                     TakakuCount = TakakuCount - 1
@@ -311,6 +313,7 @@ Partial Public Class maincad
                         '赤line表示
                         g.DrawLine(myPenT, iX(1), iX(2), iX(3), iX(4))
                     Next i
+                    myPenT.Dispose()
 
                     PX1 = TakakuX(TakakuCount - 1)
                     PY1 = TakakuY(TakakuCount - 1)
@@ -335,6 +338,7 @@ Partial Public Class maincad
                     drawFlag = False
                     Sankaku = 0
                     TakakuNyurokuChk = False
+                    myPenT.Dispose()
                 End If
             Else   '2016/02/29追加 床配置
                 ' Same rule as the raised-floor undo, for kind 13 grouped by YukaGoseiCount.
@@ -438,7 +442,7 @@ Partial Public Class maincad
                 Dim iX(6) As Integer
                 Dim myPenT As System.Drawing.Pen = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 0)))
                 myPenT.Width = 80
-                If drawFlag = False Then Exit Sub
+                If drawFlag = False Then myPenT.Dispose() : Exit Sub
                 If TakakuCount > 2 Then
                     GamenSaihyoji()
                     TakakuCount = TakakuCount - 1
@@ -450,6 +454,7 @@ Partial Public Class maincad
                         '赤line表示
                         g.DrawLine(myPenT, iX(1), iX(2), iX(3), iX(4))
                     Next i
+                    myPenT.Dispose()
 
                     PX1 = TakakuX(TakakuCount - 1)
                     PY1 = TakakuY(TakakuCount - 1)
@@ -480,6 +485,7 @@ Partial Public Class maincad
                     drawFlag = False
                     Sankaku = 0
                     TakakuNyurokuChk = False
+                    myPenT.Dispose()
                 End If
             Else
 
@@ -576,7 +582,7 @@ Partial Public Class maincad
                 Dim myPenT As System.Drawing.Pen = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 0)))
                 ' Area polygons use a wider pen than the other polygon modes, 120 against 80.
                 myPenT.Width = 120
-                If drawFlag = False Then Exit Sub
+                If drawFlag = False Then myPenT.Dispose() : Exit Sub
                 If TakakuCount > 2 Then
                     GamenSaihyoji()
                     TakakuCount = TakakuCount - 1
@@ -588,6 +594,7 @@ Partial Public Class maincad
                         '赤line表示
                         g.DrawLine(myPenT, iX(1), iX(2), iX(3), iX(4))
                     Next i
+                    myPenT.Dispose()
 
                     PX1 = TakakuX(TakakuCount - 1)
                     PY1 = TakakuY(TakakuCount - 1)
@@ -612,12 +619,13 @@ Partial Public Class maincad
                     drawFlag = False
                     Sankaku = 0
                     TakakuNyurokuChk = False
+                    myPenT.Dispose()
                 End If
 
 
             Else
 
-                If MensekiData(MensekiCount, 8) = KobetuMensekiCount Then
+                If KobetuMensekiCount > 0 AndAlso MensekiData(MensekiCount - 1, 8) = KobetuMensekiCount Then
                     For i = 0 To MensekiCount - 1
                         If MensekiData(i, 8) = KobetuMensekiCount Then
                             For j = 0 To 9
@@ -630,7 +638,7 @@ Partial Public Class maincad
                 End If
 
                 ＤＡＴＡ整理()
-                If MensekiData(MensekiCount, 8) = KobetuMensekiCount Then
+                If KobetuMensekiCount > 0 AndAlso MensekiData(MensekiCount - 1, 8) = KobetuMensekiCount Then
                 Else
 
                     戻るToolStripMenuItem.Enabled = False    '戻る項目 enabled
@@ -661,7 +669,7 @@ Partial Public Class maincad
                 Dim Ix1, Iy1, Ix2, Iy2 As Integer
                 Dim myPenT As System.Drawing.Pen = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 0)))
                 myPenT.Width = 80
-                If drawFlag = False Then Exit Sub
+                If drawFlag = False Then myPenT.Dispose() : Exit Sub
                 If TakakuCount > 2 Then
                     GamenSaihyoji()
                     TakakuCount = TakakuCount - 1
@@ -675,6 +683,7 @@ Partial Public Class maincad
                             g.DrawLine(myPenT, iX(1), iX(2), iX(3), iX(4))
                         Next i
                     End If
+                    myPenT.Dispose()
                     PX1 = TakakuX(TakakuCount - 1)
                     PY1 = TakakuY(TakakuCount - 1)
 
@@ -694,6 +703,7 @@ Partial Public Class maincad
                     TakakuCount = 0
                     drawFlag = False
                     Sankaku = 0
+                    myPenT.Dispose()
                 End If
             Else
                 Dim iDATACount As Integer
