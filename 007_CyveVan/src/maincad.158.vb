@@ -116,6 +116,7 @@ Partial Public Class maincad
             WWWork_YNString(0) = WWWork(4)
             WWWork_YNString(1) = CadData(WWorkLine, 5)
             If WWWork_YNString(0) <> WWWork_YNString(1) Then
+                WWWork(4) = CadData(WWorkLine, 5)
                 HozonCHK = True
                 GamenSaihyoji()
             End If
