@@ -24,16 +24,19 @@ Partial Public Class maincad
         GyakuX = 0
         GyakuY = 0
 
+        WidthTMP = Int(main_bord.Width / scaleFactor)
+        HeightTMP = Int(main_bord.Height / scaleFactor)
         WidthPx1Int = Int((-WidthTMP) / 2 - WidthTMP * GentenX)
         WidthPy1Int = Int(HeightTMP / 2 + HeightTMP * GentenY)
 
         GyakuX = (ptStart.X / scaleFactor) + WidthPx1Int
         GyakuY = -ptStart.Y / scaleFactor + WidthPy1Int
 
-        ' The 全体画面 points are divided by the old factor here, before any key changes scaleFactor.
+        ' For the zoom and Home keys the 全体画面 points are divided by the old factor here, before
+        ' the key changes scaleFactor.
         ' The zoom and Home cases then multiply them by the new factor. Example: 400 px at 0.04 is
         ' 10000 drawing units, which shows as 450 px at 0.045.
-        If WorkStyle = 35 Then '全体画面
+        If WorkStyle = 35 And drawFlag = True And (e.KeyCode = Keys.PageDown Or e.KeyCode = Keys.PageUp Or e.KeyCode = Keys.Home) Then '全体画面
             ptSakuzu(0).X = ptSakuzu(0).X / scaleFactor
             ptSakuzu(0).Y = ptSakuzu(0).Y / scaleFactor
             ptSakuzu(1).X = ptSakuzu(1).X / scaleFactor
@@ -219,12 +222,14 @@ Partial Public Class maincad
                     scaleFactor = scaleFactor - 0.005!
                     If scaleFactor < 0.01 Then    '1cmで全体
                         scaleFactor = scaleFactorDefault
+                        ZentaiGamenModosu()
                         Exit Sub
                     End If
                 Else
                     scaleFactor = scaleFactor + 0.005!
                     If scaleFactor > 0.08 Then    '480cmで全体
                         scaleFactor = scaleFactorDefault
+                        ZentaiGamenModosu()
                         Exit Sub
                     End If
                 End If
@@ -359,12 +364,14 @@ Partial Public Class maincad
                     scaleFactor = scaleFactor + 0.005!
                     If scaleFactor > 0.08 Then    '480cmで全体
                         scaleFactor = scaleFactorDefault
+                        ZentaiGamenModosu()
                         Exit Sub
                     End If
                 Else
                     scaleFactor = scaleFactor - 0.005!
                     If scaleFactor < 0.01 Then    '1cmで全体
                         scaleFactor = scaleFactorDefault
+                        ZentaiGamenModosu()
                         Exit Sub
                     End If
                 End If
@@ -650,6 +657,25 @@ Partial Public Class maincad
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
 
 
+    End Sub
+
+    Private Sub ZentaiGamenModosu()
+        If WorkStyle = 35 And drawFlag = True Then '全体画面
+            ptSakuzu(0).X = ptSakuzu(0).X * scaleFactor
+            ptSakuzu(0).Y = ptSakuzu(0).Y * scaleFactor
+            ptSakuzu(1).X = ptSakuzu(1).X * scaleFactor
+            ptSakuzu(1).Y = ptSakuzu(1).Y * scaleFactor
+            If SutiNyurokuDataCount = 2 Then '鉄線
+            Else
+                ptSakuzu(2).X = ptSakuzu(2).X * scaleFactor
+                ptSakuzu(2).Y = ptSakuzu(2).Y * scaleFactor
+                If SutiNyurokuDataCount = 3 Then '筋交い
+                Else
+                    ptSakuzu(3).X = ptSakuzu(3).X * scaleFactor
+                    ptSakuzu(3).Y = ptSakuzu(3).Y * scaleFactor
+                End If
+            End If
+        End If
     End Sub
 
 
