@@ -1529,10 +1529,10 @@ PROCOK6:
 
                     ltmp3 = Replace(SaveFileDialog1.FileName, "/", "\")
 
-                    ' Each pass moves one leading "dir\" segment into WallstatDRIVE, up to 11
-                    ' segments. For example, "C:\a\b\plan.dat" leaves "plan.dat" in ltmp3 and
+                    ' Each pass moves one leading "dir\" segment into WallstatDRIVE, until no
+                    ' segments remain. For example, "C:\a\b\plan.dat" leaves "plan.dat" in ltmp3 and
                     ' "C:\a\b\" in WallstatDRIVE.
-                    For ccc = 0 To 10
+                    For ccc = 0 To Len(ltmp3)
 
                         If InStr(ltmp3, "\") > 0 Then
                             WallstatDRIVE = WallstatDRIVE & VB.Left(ltmp3, InStr(ltmp3, "\"))
