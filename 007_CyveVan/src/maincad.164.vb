@@ -404,6 +404,13 @@ Partial Public Class maincad
                         If YusenCHK = Windows.Forms.DialogResult.Yes Then
                             YusenCHK2 = MessageBox.Show("選択したファイルを、強制的に読み込みますか？", "確認", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) '
                             If YusenCHK2 = Windows.Forms.DialogResult.Yes Then
+                                If HAYAIMONOGATI AndAlso KanriPCname <> YomikomiFileName Then
+                                    KanriChk = Dir$(KanriPCname, FileAttribute.Hidden)
+                                    If KanriChk <> "" Then
+                                        SetAttr(KanriPCname, FileAttribute.Normal)
+                                        System.IO.File.Delete(KanriPCname)
+                                    End If
+                                End If
                                 HAYAIMONOGATI = True
                                 KanriPCname = YomikomiFileName
                             Else
@@ -416,6 +423,13 @@ Partial Public Class maincad
                         If Hostname <> ZZ(0) Then
                             YusenCHK = MessageBox.Show("既に、" & ZZ(0) & "で、開いています。" & vbCr & vbCr & "読込専用で、開きますか？" & vbCr & vbCr & "そのままのファイル名では、保存はできません。" & vbCr & "「名前を付けて保存」から、保存はできます。", "確認", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) '
                             If YusenCHK = vbYes Then
+                                If HAYAIMONOGATI AndAlso KanriPCname <> YomikomiFileName Then
+                                    KanriChk = Dir$(KanriPCname, FileAttribute.Hidden)
+                                    If KanriChk <> "" Then
+                                        SetAttr(KanriPCname, FileAttribute.Normal)
+                                        System.IO.File.Delete(KanriPCname)
+                                    End If
+                                End If
                                 ' Read-only opening: the lock is recorded but not owned, so it is
                                 ' never deleted from here.
                                 HAYAIMONOGATI = False
