@@ -86,8 +86,12 @@ Partial Public Class maincad
                 '１１階層以上は不可とする
                 If i > 11 Then
                     MessageBox.Show("フォルダの階層が深すぎて、読込できません。", "注意", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-                    ' This exit path does not re-enable the edit, grid-line edit, display or print
-                    ' menus. Only the display-mode branch above decides those.
+                    ' This exit path re-enables the edit, grid-line edit, display and print menus
+                    ' before the common cleanup.
+                    編集ToolStripMenuItem.Enabled = True
+                    通り芯編集ToolStripMenuItem.Enabled = True
+                    表示ToolStripMenuItem.Enabled = True
+                    印刷ToolStripMenuItem.Enabled = True
                     GoTo 読込終了
                 End If
             Loop
@@ -136,9 +140,11 @@ Partial Public Class maincad
                     Exit Do
                 End If
             Loop Until i > 10
-            ' Drops the trailing "\". For example, "C:\data\plan.dxf" gives "C:\data\", which
-            ' becomes "C:\data".
-            DXFDRIVE = VB.Left(DXFDRIVE, Len(DXFDRIVE) - 1)
+            ' Drops the trailing "\" unless the folder is a drive root. For example,
+            ' "C:\data\plan.dxf" gives "C:\data\", which becomes "C:\data".
+            If Not DXFDRIVE.EndsWith(":\") Then
+                DXFDRIVE = VB.Left(DXFDRIVE, Len(DXFDRIVE) - 1)
+            End If
         Else
             ファイルToolStripMenuItem.Enabled = True
             ' The load-history menu is enabled only when there is at least one history entry.
