@@ -28,25 +28,24 @@ Partial Public Class maincad
         Dim chk13 As Integer
         Dim tmpID As String
         Dim tmpZZZ As String
+        Dim prevID As String
         Dim i As Integer
         Dim j As Integer
         Dim k As Integer
         Dim k2 As Integer
-        ' MaxX1, MinX1, MaxY1, MinY1, WidthX and HeightY are Integer, so every value assigned to
-        ' them is rounded to a whole number. Visual Basic rounds .5 to the even neighbour here:
-        ' 12.5 gives 12 and 13.5 gives 14. The one-decimal truncations below are therefore rounded
-        ' again on assignment.
-        Dim MaxX1 As Integer
-        Dim MaxY1 As Integer
-        Dim MinX1 As Integer
-        Dim MinY1 As Integer
-        Dim WidthX As Integer
-        Dim HeightY As Integer
+        ' MaxX1, MinX1, MaxY1, MinY1, WidthX and HeightY are Double, so the one-decimal
+        ' truncations below are kept as they are.
+        Dim MaxX1 As Double
+        Dim MaxY1 As Double
+        Dim MinX1 As Double
+        Dim MinY1 As Double
+        Dim WidthX As Double
+        Dim HeightY As Double
 
         Dim Data(1000, 9)
 
-        ' Any runtime error jumps to the handler, which closes the file and restores the cursor
-        ' without any message. Rows already written stay in the table.
+        ' Any runtime error jumps to the handler, which closes the file, restores the cursor
+        ' and shows a message. Rows already written stay in the table.
         On Error GoTo Err_data_readDXF:
 
         ' YomiChk is set before the file check, so it is 2 even when the file is missing and the
@@ -89,10 +88,9 @@ Partial Public Class maincad
         ' the group just seen.
         Do Until EOF(fileNO)
             tmpID = LineInput(fileNO)
-            ' The keyword is matched on any line read while no entity is open, not only on a group
-            ' 0 value, and in any section. Entities inside block definitions are read too, and any
-            ' other line whose text equals one of these keywords also starts a row.
-            If chk1 = False And chk2 = False And chk7 = False Then
+            ' The keyword is matched only on a group 0 value read while no entity is open, in any
+            ' section. Entities inside block definitions are read too.
+            If chk1 = False And chk2 = False And chk7 = False And Trim(prevID) = "0" Then
                 ' Entity names are compared in upper case, but group codes and line type names
                 ' below are compared exactly as read.
                 If UCase(tmpID) = "LINE" Then
@@ -661,6 +659,7 @@ Partial Public Class maincad
                     chk7 = False
                 End If
             End If
+            prevID = tmpID
         Loop
         ' The file is closed before the rows are shifted and filtered. From here on only the
         ' arrays are used.
@@ -723,7 +722,7 @@ Partial Public Class maincad
             Next i
             ' X is centred on the midpoint of the X range, and Y is moved so its lowest point
             ' becomes 0. Example: X bounds -3 and 10 give (7 * 10) / 2 = 35, Fix 35, / 10 = 3.5,
-            ' which is stored in the Integer as 4. Each point's X then moves left by 4.
+            ' and each point's X then moves left by 3.5.
             WidthX = Fix(((MaxX1 + MinX1) * 10) / 2) / 10
             DxfWidthX(0) = MinX1 - WidthX
             DxfWidthX(1) = MaxX1 - WidthX
@@ -1178,5 +1177,6 @@ LAST_Change_DxfData:
 Err_data_readDXF:
         FileClose(fileNO)
         Cursor.Current = Cursors.Default
+        MessageBox.Show("ファイルの読込中にエラーが発生しました。" & vbCrLf & vbCrLf & Err.Description, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
     End Sub
 End Class
