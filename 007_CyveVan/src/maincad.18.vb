@@ -27,7 +27,7 @@ Partial Public Class maincad
         PtOrgY = -ptStart.Y / scaleFactor + CenterY      'CenterY=画面中心から見た実寸法
         '画面サイズ変更の準備
         '－－－－－－－－－－－－－
-        If WorkStyle = 35 Then    '２次元単位(-1,1)->(x1,y1)に変換
+        If WorkStyle = 35 AndAlso drawFlag = True AndAlso Control.ModifierKeys <> Keys.Shift AndAlso Control.ModifierKeys <> Keys.Control AndAlso ((e.Delta < 0 AndAlso Not (scaleFactor - 0.005F < 0.01)) OrElse (e.Delta >= 0 AndAlso Not (scaleFactor + 0.005F > 0.08))) Then    '２次元単位(-1,1)->(x1,y1)に変換
             ' This divides by the old scale. The WorkStyle 35 branches below multiply by the new
             ' scale, so a point at 100 px with a zoom from 0.02 to 0.025 ends at 125 px.
             ptSakuzu(0).X = (ptSakuzu(0).X / scaleFactor)
