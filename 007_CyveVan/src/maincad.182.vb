@@ -386,6 +386,7 @@ Partial Public Class maincad
                 GoTo L2
             Else
                 If JusikuKaiMenseki1(0, 3) > 0 Then
+                    s(1) = Fix((MaxTakakuMenseki(1, 2) - JusikuKoyaMenseki(1, 2) - JusikuKoyaMensekiTA1(2, 2) - JusikuKoyaMensekiTA1(3, 2)) * 100 + 0.5) / 100
                     GoTo L0
                 Else
                     ' Net floor area of floor 1 for this side. It is the largest area minus the
@@ -402,6 +403,7 @@ Partial Public Class maincad
                 GoTo L2
             Else
                 If JusikuKaiMenseki2(0, 3) > 0 Then
+                    s(1) = Fix((MaxTakakuMenseki(2, 2) - JusikuKoyaMenseki(2, 2) - JusikuKoyaMensekiTA2(3, 2)) * 100 + 0.5) / 100
                     GoTo L0
                 Else
                     ' Floor 2 subtracts only its own attic area and the part counted in from floor
@@ -805,6 +807,7 @@ L5:
                 PrintLine(fileNO, dMojiH)
                 PrintLine(fileNO, "  1")
                 PrintLine(fileNO, msg)
+                DXF_Hakidasi2()
                 msg = Format(SonotaJisinRyoku(1, 2), "0.00")
                 If Len(msg) < 6 Then
                     msg = Space(6 - Len(msg)) & msg
