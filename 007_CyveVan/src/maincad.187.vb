@@ -213,8 +213,9 @@ Partial Public Class maincad
             End If
             '　壁倍率
             If KabeYoso(i, 6) > 0 Then
-                ' The first two branches write the same two texts and differ only in their
-                ' condition. The last branch writes the ratio alone.
+                ' The first two branches write the ratio and an N-value text, taken from column 8
+                ' or, for a wall with its own N-value ratio, column 13. The last branch writes the
+                ' ratio alone.
                 If TokusyuKabeNkeisanChk And KabeYoso(i, 8) > 5 And Nchi50upChk Then
                     DXF_Hakidasi1()
                     M = Format(KabeYoso(i, 6), "0.00")
@@ -246,7 +247,7 @@ Partial Public Class maincad
                     PrintLine(fileNO, "  1")
                     PrintLine(fileNO, M)
                     DXF_Hakidasi2()
-                ElseIf Val(CadData(i, 9)) < Val(CadData(i, 13)) And Nchi50upChk Then
+                ElseIf Val(KabeYoso(i, 9)) = 1 And Val(KabeYoso(i, 6)) < Val(KabeYoso(i, 13)) And Nchi50upChk Then
                     DXF_Hakidasi1()
                     M = Format(KabeYoso(i, 6), "0.00")
                     PrintLine(fileNO, " 10")
@@ -263,7 +264,7 @@ Partial Public Class maincad
                     PrintLine(fileNO, M)
                     DXF_Hakidasi2()
                     DXF_Hakidasi1()
-                    M = "N値計算用 " & Format(KabeYoso(i, 8), "0.00")
+                    M = "N値計算用 " & Format(KabeYoso(i, 13), "0.00")
                     PrintLine(fileNO, " 10")
                     PrintLine(fileNO, dInjiLeft + 1900)
                     PrintLine(fileNO, " 20")
