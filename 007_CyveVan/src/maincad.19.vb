@@ -1,6 +1,9 @@
 Partial Public Class maincad
     Inherits Form
 
+    ' True while Shift is held on the main board, so key repeats do not toggle the guide again.
+    Private shiftKeyHeld As Boolean
+
     ''' <summary>
     ''' Marking arrows and Tab as input keys keeps them on this board for KeyDown instead of moving
     ''' focus to another control.
@@ -23,6 +26,8 @@ Partial Public Class maincad
 
                 '入力カーソル
             Case Keys.ShiftKey
+                If shiftKeyHeld Then Exit Sub
+                shiftKeyHeld = True
 
                 ' Shift toggles the horizontal/vertical guide only when WorkStyle is 0; in any
                 ' other mode the guide is forced off.
@@ -152,6 +157,12 @@ Partial Public Class maincad
 
         End Select
 
+    End Sub
+
+    Private Sub main_bord_ShiftKeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles main_bord.KeyUp
+        If e.KeyCode = Keys.ShiftKey Then
+            shiftKeyHeld = False
+        End If
     End Sub
 
 End Class
