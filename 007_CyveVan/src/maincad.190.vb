@@ -926,6 +926,9 @@ Partial Public Class maincad
                         Next TateYoko
                     End If
                 End If
+                戻るToolStripMenuItem.Enabled = True
+                ToolStrip戻る.Enabled = True
+                HozonCHK = True
             Else  '複写、履歴再書出の時　または　ユ－ザ－幅の時 床又は基礎の場合ユーザーの引寄せ、ユーザー幅の線分をデータの最後に複写
                 ' The original-plus-copy append happens only for WorkStyle 5 when ReHukusyaChk is
                 ' off. Every other case appends the shifted rows only.
