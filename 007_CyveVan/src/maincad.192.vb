@@ -140,6 +140,7 @@ Partial Public Class maincad
                 ' Rating 0.5 gives code 20 whatever button is pressed.
                 If ItijiData(ItijiHyoji, 9) = 0.5 Then
                     ItijiData(ItijiHyoji, 10) = 20
+                    CadData(ItijiData(ItijiHyoji, 0), 10) = 20
                 ElseIf ItijiData(ItijiHyoji, 9) = 1 Then
                     ' Rating 1 cycles 1, 2, 4 and back to 1; right runs it the other way. Any
                     ' other code is left as it is.
@@ -405,6 +406,7 @@ Partial Public Class maincad
                 ' Same as the other rating 0.5 case: any button gives code 20.
                 If ItijiData(ItijiHyoji, 9) = 0.5 Then
                     ItijiData(ItijiHyoji, 10) = 20
+                    CadData(ItijiData(ItijiHyoji, 0), 10) = 20
                 ElseIf ItijiData(ItijiHyoji, 9) = 1 Then
                     ' Rating 1 cycles 1, 2, 4, 20 and back to 1; right runs it the other way. Any
                     ' other code is left as it is.
