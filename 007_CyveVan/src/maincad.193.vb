@@ -39,7 +39,7 @@ Partial Public Class maincad
 
         'タイトルバー表示
         If FormNameChk = False Then
-            Me.Text = "壁Ｃｈｅｃｋ５　　　" & Komoku(0)
+            Me.Text = "壁Ｃｈｅｃｋ５　　　" & Text工事名称.Text
         Else
             Me.Text = "壁Ｃｈｅｃｋ５　　　" & FileName
         End If
