@@ -14,6 +14,7 @@ Partial Public Class maincad
         ' Covers the file opening and every read below, so a corrupt or short undo file ends at
         ' GamenEnd rather than raising an error to the caller.
         On Error GoTo GamenEnd
+        fileNO = FreeFile()
 
 
         'ファイルオープン
@@ -205,6 +206,7 @@ Partial Public Class maincad
         Exit Sub
 
 GamenEnd:
+        FileClose(fileNO)
         Me.Close()
 
     End Sub
