@@ -271,7 +271,7 @@ Aru3:
             SinData(SinCount + param + 1, 4) = 100000
             SinData(SinCount + param + 1, 7) = 9
 
-            SinData(SinCount + param + 1, 9) = param1
+            SinData(SinCount + param + 1, 9) = param + 1
             GoTo Nai4
 
 
@@ -282,7 +282,7 @@ Aru4:
             SinData(SinCount + param + 1, 2) = -100000
             SinData(SinCount + param + 1, 4) = 100000
             SinData(SinCount + param + 1, 7) = 2
-            SinData(SinCount + param + 1, 9) = param1
+            SinData(SinCount + param + 1, 9) = param + 1
 Nai4:
         Next
         SinCount = SinCount + ListBox1.Items.Count
