@@ -13,11 +13,11 @@ Partial Public Class maincad
         '床面積線描画
         Dim i As Integer
         ' With no rows nothing is drawn. The loops below would also run zero times.
-        If MensekiCount = 0 Then Exit Sub
+        If MensekiCount = 0 Then P1.Dispose() : Exit Sub
         For i = 0 To MensekiCount - 1
             If Val(MensekiData(i, 0)) = Kaisu Then
                 If Val(MensekiData(i, 7)) = 2 Then '外壁
-                    P1 = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(VB.RGB(153, 51, 204)))
+                    P1.Dispose() : P1 = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(VB.RGB(153, 51, 204)))
                     P1.Width = 120.0!
                     ' Columns 1 and 2 are the start point, and columns 4 and 5 are the end point.
                     ' Int rounds toward minus infinity, so -2.5 becomes -3.
@@ -27,7 +27,7 @@ Partial Public Class maincad
                     x(4) = Int(Val(MensekiData(i, 5)))
                     g.DrawLine(P1, x(1), x(2), x(3), x(4))
                 ElseIf Val(MensekiData(i, 7)) = 3 Then '二階
-                    P1 = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(VB.RGB(204, 153, 102)))
+                    P1.Dispose() : P1 = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(VB.RGB(204, 153, 102)))
                     P1.Width = 120.0!
                     x(1) = Int(Val(MensekiData(i, 1)))
                     x(2) = Int(Val(MensekiData(i, 2)))
@@ -45,7 +45,7 @@ Partial Public Class maincad
         For i = 0 To MensekiCount - 1
             If Val(MensekiData(i, 0)) = Kaisu Then
                 If Val(MensekiData(i, 7)) = 4 Then 'バルコニー
-                    P1 = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(VB.RGB(0, 128, 0)))
+                    P1.Dispose() : P1 = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(VB.RGB(0, 128, 0)))
                     P1.Width = 120.0!
                     x(1) = Int(Val(MensekiData(i, 1)))
                     x(2) = Int(Val(MensekiData(i, 2)))
@@ -58,7 +58,7 @@ Partial Public Class maincad
         For i = 0 To MensekiCount - 1
             If Val(MensekiData(i, 0)) = Kaisu Then
                 If Val(MensekiData(i, 7)) = 1 Then
-                    P1 = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(VB.RGB(0, 0, 255)))
+                    P1.Dispose() : P1 = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(VB.RGB(0, 0, 255)))
                     P1.Width = 120.0!
                     x(1) = Int(Val(MensekiData(i, 1)))
                     x(2) = Int(Val(MensekiData(i, 2)))
@@ -74,7 +74,7 @@ Partial Public Class maincad
         For i = 0 To MensekiCount - 1
             If Val(MensekiData(i, 0)) = Kaisu Then
                 If Val(MensekiData(i, 9)) = 5 Then 'バルコニー
-                    P1 = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(VB.RGB(255, 0, 255)))
+                    P1.Dispose() : P1 = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(VB.RGB(255, 0, 255)))
                     P1.Width = 120.0!
                     x(1) = Int(Val(MensekiData(i, 1)))
                     x(2) = Int(Val(MensekiData(i, 2)))
@@ -85,6 +85,7 @@ Partial Public Class maincad
             End If
         Next  '床面積
 
+        P1.Dispose()
     End Sub
 
     '追加壁面積線色表示
@@ -94,14 +95,14 @@ Partial Public Class maincad
         '追加長線描画
         Dim i As Integer
         ' With no rows nothing is drawn.
-        If KabetyoCount = 0 Then Exit Sub
+        If KabetyoCount = 0 Then P1.Dispose() : Exit Sub
         For i = 0 To KabetyoCount - 1
             If Val(KabetyoData(i, 0)) = Kaisu Then
                 If Val(KabetyoData(i, 7)) = 2 Then '外壁
                     If Val(KabetyoData(i, 9)) = 5 Then 'バルコニー
-                        P1 = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(VB.RGB(255, 0, 255)))
+                        P1.Dispose() : P1 = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(VB.RGB(255, 0, 255)))
                     Else
-                        P1 = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(VB.RGB(153, 51, 204)))
+                        P1.Dispose() : P1 = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(VB.RGB(153, 51, 204)))
                     End If
                     P1.Width = 120.0!
                     x(1) = Int(Val(KabetyoData(i, 1)))
@@ -117,9 +118,9 @@ Partial Public Class maincad
             If Val(KabetyoData(i, 0)) = Kaisu Then
                 If Val(KabetyoData(i, 7)) = 1 Then '内壁
                     If Val(KabetyoData(i, 9)) = 5 Then 'バルコニー
-                        P1 = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(VB.RGB(255, 0, 255)))
+                        P1.Dispose() : P1 = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(VB.RGB(255, 0, 255)))
                     Else
-                        P1 = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(VB.RGB(0, 0, 255)))
+                        P1.Dispose() : P1 = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(VB.RGB(0, 0, 255)))
                     End If
                     P1.Width = 120.0!
                     x(1) = Int(Val(KabetyoData(i, 1)))
@@ -131,6 +132,7 @@ Partial Public Class maincad
             End If
         Next
 
+        P1.Dispose()
     End Sub
     Private Sub 壁布基礎表示()
         Dim p3 As Double
@@ -219,6 +221,7 @@ Partial Public Class maincad
         ' This flip must run after the loop, because the transform on g persists into later
         ' drawing.
         g.ScaleTransform(1, -1)  'y軸方向反転を元に戻す
+        dFont.Dispose() : brs.Dispose() : sf.Dispose()
 
     End Sub
 
