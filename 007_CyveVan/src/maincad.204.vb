@@ -80,7 +80,7 @@ Partial Public Class maincad
                     Else
                         Text地耐力重量1.Text = Format(Wsum, "0.00")
                     End If
-                    Wsum = Val(Text外壁採用重量2.Text) + Val(Text内壁採用重量2.Text) + Val(Text床採用重量2.Text) + Val(Textバル採用重量2.Text)
+                    Wsum = Val(Text外壁採用重量2.Text) + Val(Text内壁採用重量2.Text) + Val(Text床採用重量2.Text) + Val(Textバル採用重量1.Text)
                     If Wsum = 0 Then
                         Exit Sub
                     Else
@@ -131,7 +131,7 @@ Partial Public Class maincad
                     Else
                         Text地耐力重量1.Text = Format(Wsum, "0.00")
                     End If
-                    Wsum = Val(Text外壁採用重量2.Text) + Val(Text内壁採用重量2.Text) + Val(Text床採用重量2.Text) + Val(Textバル採用重量2.Text)
+                    Wsum = Val(Text外壁採用重量2.Text) + Val(Text内壁採用重量2.Text) + Val(Text床採用重量2.Text) + Val(Textバル採用重量1.Text)
                     If Wsum = 0 Then
                         Exit Sub
                     Else
