@@ -158,7 +158,7 @@ Partial Public Class maincad
                 Text布必要地耐力平家.Text = ""
                 WD = 0
                 If Val(Text地耐力床面2.Text) > 0 Then
-                    WD = CSng(Val(Text地耐力重量2.Text) / Val(Text地耐力床面2.Text) + TKA)
+                    WD = CSng((Val(Text地耐力重量2.Text) + Val(Text地耐力重量3.Text)) / Val(Text地耐力床面2.Text) + TKA)
                 End If
                 WD = CSng(Fix(WD * 100 + 0.9) / 100)  '小数点第2位表示
                 Text布地耐力その他均.Text = Format(WD, "0.00")  '小数点第3以降四捨五入
@@ -170,7 +170,7 @@ Partial Public Class maincad
                 WD = 0
                 If Val(Text地耐力床面2.Text) > 0 Then
                     ' For three storeys, the floor-2 and floor-3 weights are summed over the
-                    ' floor-2 area. The equal-area branch above divides only the floor-2 weight.
+                    ' floor-2 area. The equal-area branch above does the same.
                     WD = CSng((Val(Text地耐力重量2.Text) + Val(Text地耐力重量3.Text)) / Val(Text地耐力床面2.Text) + TKA)
                 End If
                 WD = CSng(Fix(WD * 100 + 0.9) / 100)  '小数点第2位表示
