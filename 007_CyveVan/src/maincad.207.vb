@@ -51,7 +51,7 @@ Partial Public Class maincad
             ' second floor.
             smp1 = Val(重床面積(1)) - Val(重床面積(2))
 
-            If smp1 = 0 Then
+            If smp1 <= 0 Then
                 MessageBox.Show("１階と２階が同じ面積なので、屋根面積は存在しません。", "情報", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Text屋根面積3.Text = "0.00"
 
