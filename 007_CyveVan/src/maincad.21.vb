@@ -19,6 +19,7 @@ Partial Public Class maincad
         ' WX, WY, w and h that MouseDown last set.
         Dim WX As Object
         Dim WY As Object
+        If gMove IsNot Nothing Then gMove.Dispose()
         gMove = main_bord.CreateGraphics()
         Dim w As Integer
         Dim h As Integer
@@ -360,6 +361,7 @@ Partial Public Class maincad
     ''' </summary>
     Private Sub main_bord_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles main_bord.MouseDown
 
+        If gM IsNot Nothing Then gM.Dispose()
         gM = main_bord.CreateGraphics()
         w = main_bord.Width
         h = main_bord.Height
