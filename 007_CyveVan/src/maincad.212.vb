@@ -158,6 +158,7 @@ Partial Public Class maincad
             ' PrintableArea is in hundredths of an inch, and 0.254 converts it to millimetres,
             ' rounded when stored as Integer. For example, a width of 827 gives 210.058, stored as
             ' 210.
+            PrintDocument1.DefaultPageSettings.PaperSize = 用紙選択List.SelectedItem
             PrOffsetX = PrintDocument1.DefaultPageSettings.PrintableArea.X * 0.254
             PrOffsetY = PrintDocument1.DefaultPageSettings.PrintableArea.Y * 0.254
             PrWidth = PrintDocument1.DefaultPageSettings.PrintableArea.Width * 0.254
