@@ -916,7 +916,7 @@ L10:
 
         ' The opening column shows either 1 − opening ratio or an opening area. The header and the
         ' unit below change together to match.
-        If Check外壁開口面積率1.Checked = True Then
+        If (INSATUNO = 3 And Check外壁開口面積率1.Checked) Or (INSATUNO = 4 And Check外壁開口面積率2.Checked) Or (INSATUNO = 5 And Check外壁開口面積率3.Checked) Then
             yukax = "１－開口率"
         Else
             yukax = "開口面積"
@@ -957,7 +957,7 @@ L10:
         pointY = Sikiichi - sizeKomokuMoji.Height / 2
         g.DrawString(yukax, MojiKomoku, Brushes.Black, pointX, pointY)
 
-        If Check外壁開口面積率1.Checked = True Then
+        If (INSATUNO = 3 And Check外壁開口面積率1.Checked) Or (INSATUNO = 4 And Check外壁開口面積率2.Checked) Or (INSATUNO = 5 And Check外壁開口面積率3.Checked) Then
             yukax = "係数"
         Else
             yukax = "(㎡)"
@@ -1305,7 +1305,7 @@ L10:
         pointY = Sikiichi - sizeKomokuMoji.Height / 2
         g.DrawString(yukax, MojiKomoku, Brushes.Black, pointX, pointY)
 
-        If Check内壁開口面積率1.Checked = True Then
+        If (INSATUNO = 3 And Check内壁開口面積率1.Checked) Or (INSATUNO = 4 And Check内壁開口面積率2.Checked) Or (INSATUNO = 5 And Check内壁開口面積率3.Checked) Then
             yukax = "１－開口率"
         Else
             yukax = "開口面積"
@@ -1346,7 +1346,7 @@ L10:
         pointY = Sikiichi - sizeKomokuMoji.Height / 2
         g.DrawString(yukax, MojiKomoku, Brushes.Black, pointX, pointY)
 
-        If Check内壁開口面積率1.Checked = True Then
+        If (INSATUNO = 3 And Check内壁開口面積率1.Checked) Or (INSATUNO = 4 And Check内壁開口面積率2.Checked) Or (INSATUNO = 5 And Check内壁開口面積率3.Checked) Then
             yukax = "係数"
         Else
             yukax = "(㎡)"
