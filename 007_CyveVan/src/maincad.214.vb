@@ -878,7 +878,7 @@ Partial Public Class maincad
         Y1 = Y - (sz.Height / 2)
         g.DrawString(文字, 字体, Brushes.Black, X1, Y1)
 
-        If Check外壁開口面積率1.Checked = True Then
+        If (INSATUNO = 1 AndAlso Check外壁開口面積率1.Checked) OrElse (INSATUNO = 2 AndAlso Check外壁開口面積率2.Checked) OrElse (INSATUNO = 3 AndAlso Check外壁開口面積率3.Checked) Then
             文字 = "１－開口率"
         Else
             文字 = "開口面積"
@@ -920,7 +920,7 @@ Partial Public Class maincad
         Y1 = Y - (sz.Height / 2)
         g.DrawString(文字, 字体, Brushes.Black, X1, Y1)
 
-        If Check外壁開口面積率1.Checked = True Then
+        If (INSATUNO = 1 AndAlso Check外壁開口面積率1.Checked) OrElse (INSATUNO = 2 AndAlso Check外壁開口面積率2.Checked) OrElse (INSATUNO = 3 AndAlso Check外壁開口面積率3.Checked) Then
             文字 = "係数"
         Else
             文字 = "(㎡)"
@@ -1268,7 +1268,7 @@ Partial Public Class maincad
         Y1 = Y - (sz.Height / 2)
         g.DrawString(文字, 字体, Brushes.Black, X1, Y1)
 
-        If Check内壁開口面積率1.Checked = True Then
+        If (INSATUNO = 1 AndAlso Check内壁開口面積率1.Checked) OrElse (INSATUNO = 2 AndAlso Check内壁開口面積率2.Checked) OrElse (INSATUNO = 3 AndAlso Check内壁開口面積率3.Checked) Then
             文字 = "１－開口率"
         Else
             文字 = "開口面積"
@@ -1310,7 +1310,7 @@ Partial Public Class maincad
         Y1 = Y - (sz.Height / 2)
         g.DrawString(文字, 字体, Brushes.Black, X1, Y1)
 
-        If Check内壁開口面積率1.Checked = True Then
+        If (INSATUNO = 1 AndAlso Check内壁開口面積率1.Checked) OrElse (INSATUNO = 2 AndAlso Check内壁開口面積率2.Checked) OrElse (INSATUNO = 3 AndAlso Check内壁開口面積率3.Checked) Then
             文字 = "係数"
         Else
             文字 = "(㎡)"
