@@ -44,6 +44,7 @@ Partial Public Class maincad
 
         sTmp = "/壁Check５ " & VERSION & "/"
         FontSize = 8
+        drawFont.Dispose()
         drawFont = New Font(InsatuFont, FontSize, FontStyle.Regular)
         x = PLeft
         y = PTop - 5
@@ -58,6 +59,7 @@ Partial Public Class maincad
 
         g.DrawString(sTmp, drawFont, System.Drawing.Brushes.Black, x, y)
         FontSize = 12
+        drawFont.Dispose()
         drawFont = New Font(InsatuFont, FontSize, FontStyle.Regular)
 
         ' Any other combination, such as 2 with 4, leaves sTmp holding the project name, which is
@@ -87,6 +89,7 @@ Partial Public Class maincad
 
 
         FontSize = 10.5
+        drawFont.Dispose()
         drawFont = New Font(InsatuFont, FontSize, FontStyle.Regular)
         sTmp = "- " & PrintMaisu & " -"
         rect = g.MeasureString(sTmp, drawFont, 1000, strFormat)
@@ -96,6 +99,9 @@ Partial Public Class maincad
 
 
         g.DrawString(sTmp, drawFont, System.Drawing.Brushes.Black, x, y)
+        drawFont.Dispose()
+        myBrush.Dispose()
+        myPen.Dispose()
     End Sub
 
 
