@@ -29,6 +29,7 @@ Partial Public Class maincad
         'システムに印刷
         g.PageUnit = Drawing.GraphicsUnit.Millimeter
         N = 9
+        Font.Dispose()
         Font = New Drawing.Font(InsatuFont, N, System.Drawing.FontStyle.Regular)
         ' PageUnit is millimetres, so this is a 0.2 mm grid line. The font keeps its size in
         ' points.
@@ -346,5 +347,8 @@ Partial Public Class maincad
             End If
         End If
 
+        Font.Dispose()
+        BR.Dispose()
+        P.Dispose()
     End Sub
 End Class
