@@ -82,6 +82,7 @@ Partial Public Class maincad
         PLP(1) = Int(ww_width)
         PLP(2) = Int(ww_height)
 
+        p.Dispose()
         p = New Pen(Brushes.Black)
         p.Width = 30
 
@@ -98,11 +99,13 @@ Partial Public Class maincad
         g.DrawLine(p, 0, PLP(2), 0, -PLP(2))
         g.DrawLine(p, -PLP(1), 0, PLP(1), 0)
 
+        SB.Dispose()
         SB = New SolidBrush(Color.Black)
 
 
         g.ScaleTransform(1, -1)
 
+        myFont.Dispose()
         myStringSubuns = 900 / (1 + GridBairitu)
         If InsatuFont = "ＭＳ ゴシック" Then
             myFont = New System.Drawing.Font("ＭＳ Ｐゴシック", myStringSubuns, FontStyle.Regular)
@@ -126,8 +129,10 @@ Partial Public Class maincad
         g.ScaleTransform(1, -1)
         '目盛り線
 
+        SB.Dispose()
         SB = New SolidBrush(Color.Black)
 
+        myFont.Dispose()
         myStringSubuns = 600 / (1 + GridBairitu)
         If InsatuFont = "ＭＳ ゴシック" Then
             myFont = New System.Drawing.Font("ＭＳ Ｐゴシック", myStringSubuns, FontStyle.Regular)
@@ -162,6 +167,7 @@ Partial Public Class maincad
             End If
 
 
+            p.Dispose()
             p = New Pen(Brushes.Black)
             p.DashStyle = Drawing2D.DashStyle.Dot
             p.Width = 10
@@ -202,6 +208,7 @@ Partial Public Class maincad
             End If
 
 
+            p.Dispose()
             p = New Pen(Brushes.Black)
             p.DashStyle = Drawing2D.DashStyle.Dot
             p.Width = 10
@@ -215,6 +222,10 @@ Partial Public Class maincad
 条件分岐EXIT2:
             KurikaeshiX1 = KurikaeshiX1 + 1
         Loop While KurikaeshiX1 <= 100
+        p.Dispose()
+        SB.Dispose()
+        myFont.Dispose()
+        hin.Dispose()
     End Sub
 
     Private Sub グリッド作図取止(g As Graphics)
