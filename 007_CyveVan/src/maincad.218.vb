@@ -590,6 +590,7 @@ Partial Public Class maincad
                         moji2 = CadData(i, 5)
                     End If
                     If moji2 <> "Bal" Then
+                        pen01.Dispose()
                         pen01 = New Pen(ColorTranslator.FromOle(RGB(0, 128, 128)))
                         pen01.Width = 50
                         pen01.DashStyle = Drawing2D.DashStyle.Solid
@@ -685,9 +686,9 @@ Partial Public Class maincad
                                     If 部屋名表示ToolStripMenuItem.Checked = False Then
                                         Exit For
                                     End If
-                                    ' This pass has no check for a name of "0", unlike the three
-                                    ' passes below.
+                                    ' A name of "0" draws no label, as in the three passes below.
                                     If SitumeiHyoji = 1 Then Exit For
+                                    If moji = "0" Then Exit For
                                     g.ScaleTransform(1.0, -1.0)
                                     ' Same bounding-box centre as for the balcony labels.
                                     pdat(1) = CInt(Int((Val(wxx1) + Val(wxx2)) / 2))
