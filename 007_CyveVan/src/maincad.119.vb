@@ -504,9 +504,9 @@ JKR9030:
                     For j = 1 To LineCount
                         If CadData(j, 0) = 7 And CadData(j, 8) = 1 And CadData(j, 1) >= SinData(i, 1) - SakuzuGosa And CadData(j, 1) <= SinData(i, 1) + SakuzuGosa And CadData(j, 3) >= SinData(i, 1) - SakuzuGosa And CadData(j, 3) <= SinData(i, 1) + SakuzuGosa Then
                             Dim hRect2_0 As Rectangle
-                            hRect2_0.X = Fix(Val(CadData(j, 2)) - 50)
+                            hRect2_0.X = Fix(Math.Min(Val(CadData(j, 2)), Val(CadData(j, 4))) - 50)
                             hRect2_0.Y = 400
-                            hRect2_0.Width = Fix(Math.Abs(Val(CadData(j, 4)) + 50 - (Val(CadData(j, 2)) - 50)))
+                            hRect2_0.Width = Fix(Math.Abs(Val(CadData(j, 4)) - Val(CadData(j, 2))) + 100)
                             hRect2_0.Height = 100
                             gSub.DrawRectangle(ssPen, hRect2_0)
                             hRect2_0.Y = 3000
@@ -553,9 +553,9 @@ JKR5:
                     For j = 1 To LineCount
                         If CadData(j, 0) = 7 And CadData(j, 8) = 2 And CadData(j, 2) >= SinData(i, 2) - SakuzuGosa And CadData(j, 2) <= SinData(i, 2) + SakuzuGosa And CadData(j, 4) >= SinData(i, 2) - SakuzuGosa And CadData(j, 4) <= SinData(i, 2) + SakuzuGosa Then
                             Dim hRect3_0 As Rectangle
-                            hRect3_0.X = Fix(Val(CadData(j, 1)) - 50)
+                            hRect3_0.X = Fix(Math.Min(Val(CadData(j, 1)), Val(CadData(j, 3))) - 50)
                             hRect3_0.Y = 6000
-                            hRect3_0.Width = Fix(Math.Abs(Val(CadData(j, 3)) + 50 - (Val(CadData(j, 1)) - 50)))
+                            hRect3_0.Width = Fix(Math.Abs(Val(CadData(j, 3)) - Val(CadData(j, 1))) + 100)
                             hRect3_0.Height = 300
                             gSub.DrawRectangle(ssPen, hRect3_0)
                             HariXWidth2 = 1
@@ -583,9 +583,9 @@ JKR5:
                     For j = 1 To LineCount
                         If CadData(j, 0) = 7 And CadData(j, 8) = 2 And CadData(j, 1) >= SinData(i, 1) - SakuzuGosa And CadData(j, 1) <= SinData(i, 1) + SakuzuGosa And CadData(j, 3) >= SinData(i, 1) - SakuzuGosa And CadData(j, 3) <= SinData(i, 1) + SakuzuGosa Then
                             Dim hRect4_0 As Rectangle
-                            hRect4_0.X = Fix(Val(CadData(j, 2)) - 50)
+                            hRect4_0.X = Fix(Math.Min(Val(CadData(j, 2)), Val(CadData(j, 4))) - 50)
                             hRect4_0.Y = 6000
-                            hRect4_0.Width = Fix(Math.Abs(Val(CadData(j, 4)) + 50 - (Val(CadData(j, 2)) - 50)))
+                            hRect4_0.Width = Fix(Math.Abs(Val(CadData(j, 4)) - Val(CadData(j, 2))) + 100)
                             hRect4_0.Height = 300
                             gSub.DrawRectangle(ssPen, hRect4_0)
                             HariYWidth2 = 1
@@ -617,9 +617,9 @@ Jkr7:
                     For j = 1 To LineCount
                         If CadData(j, 0) = 7 And CadData(j, 8) = 3 And CadData(j, 2) >= SinData(i, 2) - SakuzuGosa And CadData(j, 2) <= SinData(i, 2) + SakuzuGosa And CadData(j, 4) >= SinData(i, 2) - SakuzuGosa And CadData(j, 4) <= SinData(i, 2) + SakuzuGosa Then
                             Dim hRect5_0 As Rectangle
-                            hRect5_0.X = Fix(Val(CadData(j, 1)) - 50)
+                            hRect5_0.X = Fix(Math.Min(Val(CadData(j, 1)), Val(CadData(j, 3))) - 50)
                             hRect5_0.Y = 9000
-                            hRect5_0.Width = Fix(Math.Abs(Val(CadData(j, 3)) + 50 - (Val(CadData(j, 1)) - 50)))
+                            hRect5_0.Width = Fix(Math.Abs(Val(CadData(j, 3)) - Val(CadData(j, 1))) + 100)
                             hRect5_0.Height = 300
                             gSub.DrawRectangle(ssPen, hRect5_0)
                             LLL = 1
@@ -646,9 +646,9 @@ Jkr7:
                     For j = 1 To LineCount
                         If CadData(j, 0) = 7 And CadData(j, 8) = 3 And CadData(j, 1) >= SinData(i, 1) - SakuzuGosa And CadData(j, 1) <= SinData(i, 1) + SakuzuGosa And CadData(j, 3) >= SinData(i, 1) - SakuzuGosa And CadData(j, 3) <= SinData(i, 1) + SakuzuGosa Then
                             Dim hRect6_0 As Rectangle
-                            hRect6_0.X = Fix(Val(CadData(j, 2)) - 50)
+                            hRect6_0.X = Fix(Math.Min(Val(CadData(j, 2)), Val(CadData(j, 4))) - 50)
                             hRect6_0.Y = 9000
-                            hRect6_0.Width = Fix(Math.Abs(Val(CadData(j, 4)) + 50 - (Val(CadData(j, 2)) - 50)))
+                            hRect6_0.Width = Fix(Math.Abs(Val(CadData(j, 4)) - Val(CadData(j, 2))) + 100)
                             hRect6_0.Height = 300
                             gSub.DrawRectangle(ssPen, hRect6_0)
                             LLL = 1
