@@ -510,6 +510,13 @@ Public Class BordTests
         Klik(0, 1820)
         Assert.Equal(1, NanameSinCount)
         Assert.Equal({3.0, 0.0, 1820.0, 3640.0, 0.0}, Enumerable.Range(0, 5).Select(Function(c) CDbl(NanameSinData(1, c))))
+        ' a second one on the line of the first: a click on it deletes it, not passed over for the first
+        Klik(7280, -1820)
+        Klik(3640, 0)
+        Main.RadioButton単線削除.Checked = True
+        Klik(5460, -910)
+        Assert.Equal(1, NanameSinCount)
+        Assert.Equal(1820.0, CDbl(NanameSinData(1, 2)))
     End Sub
 
     <Fact>
