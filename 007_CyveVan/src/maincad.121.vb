@@ -296,7 +296,7 @@ Partial Public Class maincad
                                 Call SujikaiHyoji()
 
                             ElseIf CadData(j, 0) = 41 And CadData(j, 2) >= (SinData(n, 2) - SakuzuGosa) And CadData(j, 2) <= (SinData(n, 2) + SakuzuGosa) _
-                                            And CadData(j, 4) >= (SinData(n, 2) - 50) And CadData(j, 4) <= (SinData(n, 2) + 50) Then
+                                            And CadData(j, 4) >= (SinData(n, 2) - SakuzuGosa) And CadData(j, 4) <= (SinData(n, 2) + SakuzuGosa) Then
 
                                 pn900 = New Pen(System.Drawing.ColorTranslator.FromOle(RGB(&H33, &H0, &HCC)))  '青linecolor
 
