@@ -41,7 +41,7 @@ Partial Public Class maincad
             ((JikuHyoji = 2) And YWidth2(0) = YWidth2(1) And HariYWidth2 = 0) Then
             ' In this case only one table is drawn. Otherwise a second table and the legend follow
             ' below it, so the board is made taller.
-            ShigutiSubBord.Height = 200
+            ShigutiSubBord.Height = 210
         Else
             ShigutiSubBord.Height = 460
         End If
