@@ -178,6 +178,32 @@ Public Class SetugoKeisanTests
         CyveVan.My.MyProject.Forms.SetugoKekka.Close()
     End Sub
 
+    ' X=1820 に通し柱。２階の壁 (1820,0)→(2730,30) は終点が通りから 30 ずれている（作図誤差 20）
+    <Fact>
+    Public Sub XFramingView_WallOffTheAxisAndTheThroughColumnsSideTable()
+        Frame()
+        Line(8, 1820, 0, 1820, 0)
+        Wall(1820, 2730, 2, 1) : CadData(LineCount, 4) = 30
+        Main.ToolStrip１階.PerformClick()
+        Dialogs.Answer(DialogResult.OK, DialogResult.OK)
+        Main.ToolStripＸ方向軸組.PerformClick()
+        ' ずれた壁は１階の帯と同じく始点だけ：２階の帯 (3300～6000) の X=2730 に壁の枠（青）はない
+        Dim s = DirectCast(Main.sub_bord.Image, Bitmap)
+        Dim P = Function(x As Double, y As Double) New Point(CInt(s.Width / 2 + s.Width * GentenX + x * scaleFactor), CInt(s.Height * 4 / 5 + s.Height * GentenY - y * scaleFactor))
+        Dim Iro = Function(a As Point, z As Point) From x In Enumerable.Range(a.X, z.X - a.X) From y In Enumerable.Range(a.Y, z.Y - a.Y) Select s.GetPixel(x, y).ToArgb()
+        Assert.Contains(Color.FromArgb(&H33, 0, &HCC).ToArgb(), Iro(P(1700, 5900), P(1900, 3400)))
+        Assert.DoesNotContain(Color.FromArgb(&H33, 0, &HCC).ToArgb(), Iro(P(2600, 5900), P(2860, 3400)))
+        ' 側表：通し柱 X2 の欄は２階の表の最後の行（告示 表三）までピンク、凡例も板の内（y 438～）
+        Dim b = DirectCast(Main.ShigutiSubBord.Image, Bitmap)
+        Assert.Equal(Color.FromArgb(255, 208, 255).ToArgb(), b.GetPixel(142, 190).ToArgb())
+        Assert.Contains((From x In Enumerable.Range(17, 80) From y In Enumerable.Range(440, 12) Select b.GetPixel(x, y).GetBrightness()), Function(v) v < 0.5)
+        ' ２階の壁がなければ表は１つ、その最下線（y 201）も板の内
+        CadData(2, 8) = 1 : CadData(5, 0) = 0 : CadData(LineCount, 0) = 0
+        Main.ToolStripＸ方向軸組.PerformClick()
+        b = DirectCast(Main.ShigutiSubBord.Image, Bitmap)
+        Assert.True(b.GetPixel(50, 201).GetBrightness() < 0.5)
+    End Sub
+
     Private Sub Line(ByVal syurui As Integer, ByVal x1 As Double, ByVal y1 As Double, ByVal x2 As Double, ByVal y2 As Double)
         LineCount += 1
         For j = 0 To 15
