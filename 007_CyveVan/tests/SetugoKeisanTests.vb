@@ -204,6 +204,21 @@ Public Class SetugoKeisanTests
         Assert.True(b.GetPixel(50, 201).GetBrightness() < 0.5)
     End Sub
 
+    ' 立面図 (DXF図面) X方向：色 (62) のない線の後の赤い線 (色1) も描かれる
+    <Fact>
+    Public Sub DxfElevation_DrawsTheLinesAfterOneWithoutAColour()
+        Main.ToolStrip１階.PerformClick()
+        Main.ToolStrip概要.PerformClick()
+        Main.Radio精算面積.Checked = True
+        DxfDataXcount = 2
+        For Each r In {({1, 1, 0, 500, 2000, 500, 0}), ({2, 1, 0, 1000, 2000, 1000, 4})}
+            For c = 0 To 5 : DxfDataX(r(0), c) = r(c + 1) : Next
+        Next
+        Main.ButtonＤＸＦ図面.PerformClick()
+        Dim b = DirectCast(Main.ritumen_bord.Image, Bitmap)
+        Assert.Contains(Color.Red.ToArgb(), From x In Enumerable.Range(0, b.Width) From y In Enumerable.Range(0, b.Height) Select b.GetPixel(x, y).ToArgb())
+    End Sub
+
     Private Sub Line(ByVal syurui As Integer, ByVal x1 As Double, ByVal y1 As Double, ByVal x2 As Double, ByVal y2 As Double)
         LineCount += 1
         For j = 0 To 15
