@@ -17,6 +17,8 @@ Partial Public Class maincad
         PtOrgX = 0
         PtOrgY = 0
         '原点位置取得
+        wid = Int(main_bord.Width / scaleFactor)
+        hgt = Int(main_bord.Height / scaleFactor)
         CenterX = Int(0 - wid / 2 - wid * GentenX)          'GentenX=Gamen Genten
         ' CenterX and CenterY are the real coordinates at the board's left and top edge. They are
         ' taken with the old scale, before any change, so PtOrgX/PtOrgY keep the real point under
