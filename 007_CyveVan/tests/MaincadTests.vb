@@ -172,6 +172,36 @@ Public Class MaincadTests
         Assert.Equal("0123", lines(11))
     End Sub
 
+    ' 線を描きかけ (始点は盤の中央)：Page Down でもホイールでも、拡大後の始点は同じ図面上の点
+    <Fact>
+    Public Sub ZoomByKeyAndWheel_KeepsTheStartPointOfALineInProgress()
+        Main.ToolStrip１階.PerformClick()
+        Dim centre = New Point(Main.main_bord.Width \ 2, Main.main_bord.Height \ 2)
+        drawFlag = True
+        For Each op As Object() In {New Object() {"OnKeyDown", New KeyEventArgs(Keys.PageDown)}, New Object() {"OnMouseWheel", New MouseEventArgs(MouseButtons.None, 0, 0, 0, 120)}}
+            ptStart = centre
+            Dialogs.CallRoutine(Main.main_bord, op(0), op(1))
+            Assert.InRange(ptStart.X, centre.X - 2, centre.X + 2)
+            Assert.InRange(ptStart.Y, centre.Y - 2, centre.Y + 2)
+        Next
+    End Sub
+
+    ' 数値入力の形が位置指定待ち：再表示・矢印キーの移動・上限で断られたホイール拡大では大きさそのまま、拡大ボタンでは倍率どおり
+    <Fact>
+    Public Sub NumericInputShape_KeepsItsSizeUntilTheScaleChanges()
+        Main.ToolStrip１階.PerformClick()
+        WorkStyle = 35 : SutiNyurokuDataCount = 4 : drawFlag = True
+        For i = 0 To 3 : ptSakuzu(i) = New Point(100, -100) : Next
+        Main.ToolStrip再表示.PerformClick()
+        Dialogs.CallRoutine(Main.main_bord, "OnKeyDown", New KeyEventArgs(Keys.Up))
+        scaleFactor = 0.08
+        Dialogs.CallRoutine(Main.main_bord, "OnMouseWheel", New MouseEventArgs(MouseButtons.None, 0, 0, 0, 120))
+        Assert.Equal(New Point(100, -100), ptSakuzu(3))
+        scaleFactor = 0.05
+        Main.ToolStrip拡大１.PerformClick()
+        Assert.Equal(New Point(CInt(100 / 0.05 * scaleFactor), CInt(-100 / 0.05 * scaleFactor)), ptSakuzu(3))
+    End Sub
+
     ' 柱の両側とも筋かい 40～43：倍率4 (4.5) 同士は α＝4、倍率4.5 と 2 なら 2
     <Fact>
     Public Sub BraceCorrection_LargeBracesOfCodes40To43AtBothEndsCount()
