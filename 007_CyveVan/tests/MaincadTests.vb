@@ -57,9 +57,11 @@ Public Class MaincadTests
         Main.ToolStrip１階.PerformClick()
         Main.ToolStrip概要.PerformClick()
         Main.Radio精算面積.Checked = True
+        Main.Text工事名称.Text = "壁の家"
         Main.ButtonＤＸＦ図面.PerformClick()
         Assert.True(DXF_HyojiChk)
         Assert.Equal(1, CInt(JibanSyubetuKeisuChk))
+        Assert.EndsWith("壁の家", Main.Text)
     End Sub
 
     <Fact>
