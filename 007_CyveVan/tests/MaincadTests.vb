@@ -204,6 +204,18 @@ Public Class MaincadTests
         Assert.Equal(New Point(CInt(100 / 0.05 * scaleFactor), CInt(-100 / 0.05 * scaleFactor)), ptSakuzu(3))
     End Sub
 
+    ' 属性編集中の値が変わると未保存に。その後保存済みに戻した図面を、タイマーが再び未保存にしない (耐力壁線)
+    <Fact>
+    Public Sub AttributeEditTimer_MarksAChangeUnsavedOnce()
+        WorkSentakuSyile = 8 : WWorkLine = 1 : CadData(1, 5) = 1
+        DirectCast(GetType(maincad).GetField("WWWork", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(Main), Object())(4) = 2
+        Dialogs.CallRoutine(Main, "Timer1_Tick", Main.Timer1, EventArgs.Empty)
+        Assert.True(HozonCHK)
+        HozonCHK = False
+        Dialogs.CallRoutine(Main, "Timer1_Tick", Main.Timer1, EventArgs.Empty)
+        Assert.False(HozonCHK)
+    End Sub
+
     ' 柱の両側とも筋かい 40～43：倍率4 (4.5) 同士は α＝4、倍率4.5 と 2 なら 2
     <Fact>
     Public Sub BraceCorrection_LargeBracesOfCodes40To43AtBothEndsCount()
