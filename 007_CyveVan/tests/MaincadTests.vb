@@ -216,6 +216,20 @@ Public Class MaincadTests
         Assert.False(HozonCHK)
     End Sub
 
+    ' 選択した床を属性移動で X に 100：動いて、未保存になり、戻るが使える
+    <Fact>
+    Public Sub FloorAttributeMove_MarksTheDrawingUnsavedAndOffersUndo()
+        Main.ToolStrip１階.PerformClick()
+        LineCount = 1
+        CadData(1, 0) = 2 : CadData(1, 1) = 0 : CadData(1, 2) = 0 : CadData(1, 3) = 910 : CadData(1, 4) = 910 : CadData(1, 8) = Kaisu : CadData(1, 9) = 1
+        WorkStyle = 6 : WorkSentakuSyile = 0 : SentakuZumiChk = True : SentakuKaku4Count = 1 : HozonCHK = False
+        Main.Text属性移動Ｘ.Text = "100"
+        Dialogs.CallRoutine(Main, "Button属性移動設定_Click", Main.Button属性移動設定, EventArgs.Empty)
+        Assert.Equal(100.0, CDbl(CadData(1, 1)))
+        Assert.True(HozonCHK)
+        Assert.True(Main.ToolStrip戻る.Enabled)
+    End Sub
+
     ' 柱の両側とも筋かい 40～43：倍率4 (4.5) 同士は α＝4、倍率4.5 と 2 なら 2
     <Fact>
     Public Sub BraceCorrection_LargeBracesOfCodes40To43AtBothEndsCount()
