@@ -230,6 +230,18 @@ Public Class MaincadTests
         Assert.True(Main.ToolStrip戻る.Enabled)
     End Sub
 
+    ' 軸組図で倍率 0.5 の壁をクリック：仕様 20 が軸組の表と図面データの両方に入る
+    <Fact>
+    Public Sub FramingClick_OnAHalfRatedWall_StoresCode20InThePlan()
+        LineCount = 1
+        CadData(1, 0) = 4 : CadData(1, 1) = 0 : CadData(1, 2) = 0 : CadData(1, 3) = 1820 : CadData(1, 4) = 0 : CadData(1, 10) = 4
+        GetType(maincad).GetField("ItijiDataCount", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(Main, 1)
+        Dim itiji = DirectCast(GetType(maincad).GetField("ItijiData", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(Main), Object(,))
+        itiji(1, 0) = 1 : itiji(1, 1) = -100000 : itiji(1, 2) = -100000 : itiji(1, 3) = 100000 : itiji(1, 4) = 100000 : itiji(1, 9) = 0.5 : itiji(1, 10) = 4
+        Dialogs.CallRoutine(Main.sub_bord, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 10, 10, 0))
+        Assert.Equal({20, 20}, {CInt(itiji(1, 10)), CInt(CadData(1, 10))})
+    End Sub
+
     ' 柱の両側とも筋かい 40～43：倍率4 (4.5) 同士は α＝4、倍率4.5 と 2 なら 2
     <Fact>
     Public Sub BraceCorrection_LargeBracesOfCodes40To43AtBothEndsCount()
