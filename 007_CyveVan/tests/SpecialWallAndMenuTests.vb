@@ -143,4 +143,18 @@ Public Class SpecialWallAndMenuTests
         Assert.True(Main.Panel座標面積.Enabled)
     End Sub
 
+    ' 耐震等級２で床剛性モード。概要で等級を１にして２に戻すと、床剛性の表示メニューはこのモードが出す分だけ戻る
+    <Fact>
+    Public Sub SeismicGrade1ThenBack_InTheFloorRigidityMode_ReturnsItsMenuItemsOnly()
+        Main.Radio耐震等級２.Checked = True
+        Main.ToolStrip１階.PerformClick()
+        Main.RadioButton床剛性.Checked = True
+        Main.ToolStrip概要.PerformClick()
+        Main.Radio耐震等級１.Checked = True
+        Main.Radio耐震等級２.Checked = True
+        Main.ToolStrip１階.PerformClick()
+        Assert.True(Main.床剛性一覧表ToolStripMenuItem.Available)
+        Assert.False(Main.床区画床剛性表示ToolStripMenuItem.Available)
+    End Sub
+
 End Class
