@@ -242,6 +242,22 @@ Public Class MaincadTests
         Assert.Equal({20, 20}, {CInt(itiji(1, 10)), CInt(CadData(1, 10))})
     End Sub
 
+    ' 斜め軸組を表示中、Ｘ通り芯の無いＸ方向軸組は断られる：斜め軸組のまま
+    <Fact>
+    Public Sub RefusedXFraming_WhileTheDiagonalFramingShows_KeepsTheDiagonalView()
+        Main.ToolStrip１階.PerformClick()
+        LineCount = 1
+        CadData(1, 0) = 4 : CadData(1, 3) = 1820 : CadData(1, 4) = 1820 : CadData(1, 8) = 1 : CadData(1, 9) = 2 : CadData(1, 10) = 4
+        NanameSinCount = 1
+        NanameSinData(1, 0) = 1 : NanameSinData(1, 3) = 1820 : NanameSinData(1, 4) = 1820 : NanameSinData(1, 8) = 1
+        Main.ToolStrip斜め軸組.PerformClick()
+        Dialogs.Answer()
+        Main.ToolStripＸ方向軸組.PerformClick()
+        Assert.Contains(Dialogs.Texts, Function(t) t.Contains("通り芯が、入力されていません"))
+        Assert.True(Main.ToolStrip斜め軸組.Checked)
+        Assert.Equal(3, JikuHyoji)
+    End Sub
+
     ' 柱の両側とも筋かい 40～43：倍率4 (4.5) 同士は α＝4、倍率4.5 と 2 なら 2
     <Fact>
     Public Sub BraceCorrection_LargeBracesOfCodes40To43AtBothEndsCount()
