@@ -258,6 +258,17 @@ Public Class MaincadTests
         Assert.Equal(3, JikuHyoji)
     End Sub
 
+    ' 壁倍率 3.5、仕様 4 (片筋かい 45*90＋木摺)：仕様リストは筋かいの名を略さない
+    <Fact>
+    Public Sub WallSpecList_Rating35Spec4_NamesTheBraceInFull()
+        KabeNyuryokujiSiyouChk = True : TutinuriKABEChk = False
+        Main.ToolStrip１階.PerformClick()
+        Main.RadioButton壁入力.Checked = True
+        Main.RadioButton壁35.Checked = True
+        Main.Radio壁仕様4.Checked = True
+        Assert.Equal({"壁倍率： 3.50", "　　　　 片筋かい 45*90", "　　　　 木摺"}, Main.ListBox8.Items.Cast(Of String))
+    End Sub
+
     ' 柱の両側とも筋かい 40～43：倍率4 (4.5) 同士は α＝4、倍率4.5 と 2 なら 2
     <Fact>
     Public Sub BraceCorrection_LargeBracesOfCodes40To43AtBothEndsCount()
