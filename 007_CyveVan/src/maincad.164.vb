@@ -531,9 +531,9 @@ Partial Public Class maincad
 
             dataname = Replace(OpenFileDialog1.FileName, "/", "\")
             RirekiName = OpenFileDialog1.FileName
-            ' Rebuilds the folder part of the path, up to 11 levels. The trailing backslash is
+            ' Rebuilds the folder part of the path, every level of it. The trailing backslash is
             ' dropped, so "C:\work\a.kkbn" gives "C:\work".
-            For starPos1 = 0 To 10
+            For starPos1 = 0 To Len(dataname)
                 If InStr(dataname, "\") > 0 Then
                     DATADRIVE = DATADRIVE & Strings.Left(dataname, InStr(dataname, "\")) ' フォルダの文字列を抜き出すときの開始位置
                     dataname = Mid(dataname, InStr(dataname, "\") + 1) ' フォルダ抽出＆開始位置の更新
