@@ -330,14 +330,16 @@ Partial Public Class maincad
                     Exit For
                 End If
             Next
-            ' This refusal re-enables only some menus. Edit, grid-line edit, view and print stay
-            ' disabled.
             If Fcount > 11 Then
                 MessageBox.Show("フォルダの階層が深すぎて、読込できません。", "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 ファイルToolStripMenuItem.Enabled = True  'ADD 2014/07/31AM
                 If KOJIFOLDACount > 0 Then 'ADD 2014/03/19
                     読込履歴ToolStripMenuItem.Enabled = True  'ADD 2014/07/31AM
                 End If
+                編集ToolStripMenuItem.Enabled = True
+                通り芯編集ToolStripMenuItem.Enabled = True
+                表示ToolStripMenuItem.Enabled = True
+                印刷ToolStripMenuItem.Enabled = True
 
                 ツールToolStripMenuItem.Enabled = True 'ADD 2014/07/31AM
                 環境設定ToolStripMenuItem.Enabled = True 'ADD 2014/09/30PM
