@@ -139,7 +139,7 @@ Partial Public Class maincad
                 Else
                     Exit Do
                 End If
-            Loop Until i > 10
+            Loop
             ' Drops the trailing "\" unless the folder is a drive root. For example,
             ' "C:\data\plan.dxf" gives "C:\data\", which becomes "C:\data".
             If Not DXFDRIVE.EndsWith(":\") Then
