@@ -239,12 +239,13 @@ Public Class DataReadTests
         Dialogs.CallRoutine(Main, "Panelドラッグドロップ_DragDrop", Main.Panelドラッグドロップ, New DragEventArgs(data, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
     End Sub
 
-    Private Function Dxf() As String
-        Dim path = KihonFolder & "\back.dxf"
-        Dim s As New Text.StringBuilder("  0" & vbCrLf & "SECTION" & vbCrLf & "  2" & vbCrLf & "ENTITIES" & vbCrLf)
+    ''' <summary>Three lines of a 4000 x 4000 frame from (1000, 2000), each point moved by d, after the sections given.</summary>
+    Private Function Dxf(Optional ByVal path As String = Nothing, Optional ByVal d As Double = 0, Optional ByVal sections As String = "") As String
+        If path Is Nothing Then path = KihonFolder & "\back.dxf"
+        Dim s As New Text.StringBuilder(sections & "  0" & vbCrLf & "SECTION" & vbCrLf & "  2" & vbCrLf & "ENTITIES" & vbCrLf)
         Dim l = {1000, 2000, 5000, 2000, 5000, 2000, 5000, 6000, 1000, 6000, 1000, 2000}
         For i = 0 To 8 Step 4
-            s.Append($"  0{vbCrLf}LINE{vbCrLf}  8{vbCrLf}0{vbCrLf} 10{vbCrLf}{l(i)}{vbCrLf} 20{vbCrLf}{l(i + 1)}{vbCrLf} 11{vbCrLf}{l(i + 2)}{vbCrLf} 21{vbCrLf}{l(i + 3)}{vbCrLf}")
+            s.Append($"  0{vbCrLf}LINE{vbCrLf}  8{vbCrLf}0{vbCrLf} 10{vbCrLf}{l(i) + d}{vbCrLf} 20{vbCrLf}{l(i + 1) + d}{vbCrLf} 11{vbCrLf}{l(i + 2) + d}{vbCrLf} 21{vbCrLf}{l(i + 3) + d}{vbCrLf}")
         Next
         File.WriteAllText(path, s.Append("  0" & vbCrLf & "ENDSEC" & vbCrLf & "  0" & vbCrLf & "EOF" & vbCrLf).ToString())
         Return path
@@ -261,6 +262,23 @@ Public Class DataReadTests
         Pick(path)
         Main.原点左下ToolStripMenuItem.PerformClick()
         Assert.Equal({0.0, 0.0, 4000.0, 0.0}, Enumerable.Range(1, 4).Select(Function(c) CDbl(DxfData1(1, c))))
+    End Sub
+
+    ' More than 11 levels down, with "/" as Mono's dialog gives it.
+    Private Function Deep() As String
+        Return Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.Personal) & "/a/b/c/d/e/f/g/h/i/j/k").FullName
+    End Function
+
+    <Fact>
+    Public Sub NewDxf_DeepFolder_ALayerNamedText_EveryLineRead_HalfUnitCornerAtZero_FolderRemembered()
+        Dim tables = String.Join(vbCrLf, "  0", "SECTION", "  2", "TABLES", "  0", "TABLE", "  2", "LAYER", "  0", "LAYER", "  2", "TEXT", " 70", "0", " 62", "7", "  6", "CONTINUOUS", "  0", "ENDTAB", "  0", "ENDSEC", "")
+        Dim path = Dxf(Deep() & "/deep.dxf", 0.5, tables)
+        JikuHyoji = 0 : Kaisu = 1
+        Pick(path)
+        Main.原点左下ToolStripMenuItem.PerformClick()
+        Assert.Equal(3, DxfData1count)
+        Assert.Equal({0.0, 0.0, 4000.0, 0.0}, Enumerable.Range(1, 4).Select(Function(c) CDbl(DxfData1(1, c))))
+        Assert.Equal(Deep().Replace("/", "\"), DXFDRIVE)
     End Sub
 
     <Fact>
