@@ -282,6 +282,18 @@ Public Class DataReadTests
     End Sub
 
     <Fact>
+    Public Sub Open_APlanMoreThanElevenLevelsDeep_FileNameHoldsNoFolder()
+        Dim path = Deep() & "/deep.kkbn"
+        File.Copy(Plan("deep.kkbn"), path, True)
+        File.Delete(Deep() & "/deep.$kbn")
+        Dialogs.Answer()
+        Pick(path)
+        Main.開くToolStripMenuItem.PerformClick()
+        Assert.Equal("deep.kkbn", FileName)
+        Assert.Equal(Deep(), DATADRIVE.Replace("\", "/"))
+    End Sub
+
+    <Fact>
     Public Sub BackData_SavedDiscardedAndLoadedAgain()
         Main.OpenFileDialog1.FileName = Dxf()
         JikuHyoji = 0 : Kaisu = 1
