@@ -294,6 +294,35 @@ Public Class DataReadTests
     End Sub
 
     <Fact>
+    Public Sub Open_AnotherPlanLockedReadOnlyOrTakenOver_ReleasesTheLockHeldBefore()
+        Dim a = Plan("held.kkbn"), b = Plan("other.kkbn"), c = Plan("mine.kkbn")
+        File.Delete(KihonFolder & "/held.$kbn")
+        File.WriteAllLines(KihonFolder & "/other.$kbn", {"OTHERPC", "", ""})
+        Dialogs.Answer()
+        Pick(a)
+        Main.開くToolStripMenuItem.PerformClick()
+        Assert.True(File.Exists(KihonFolder & "/held.$kbn"))
+        Dialogs.Answer(DialogResult.Yes)
+        Pick(b)
+        Main.開くToolStripMenuItem.PerformClick()
+        Assert.False(HAYAIMONOGATI)
+        Assert.False(File.Exists(KihonFolder & "/held.$kbn"))
+
+        ' the same for a lock of this PC taken over, after a plan of its own
+        File.Delete(KihonFolder & "/held.$kbn")
+        Dialogs.Answer()
+        Pick(a)
+        Main.開くToolStripMenuItem.PerformClick()
+        File.WriteAllLines(KihonFolder & "/mine.$kbn", {My.Computer.Name, "", ""})
+        Dialogs.Answer(DialogResult.Yes, DialogResult.Yes)
+        Pick(c)
+        Main.開くToolStripMenuItem.PerformClick()
+        Assert.True(HAYAIMONOGATI)
+        Assert.False(File.Exists(KihonFolder & "/held.$kbn"))
+        Assert.True(File.Exists(KihonFolder & "/mine.$kbn"))
+    End Sub
+
+    <Fact>
     Public Sub BackData_SavedDiscardedAndLoadedAgain()
         Main.OpenFileDialog1.FileName = Dxf()
         JikuHyoji = 0 : Kaisu = 1
