@@ -147,6 +147,31 @@ Public Class OtherFormsTests
         k.Close()
     End Sub
 
+    <Fact>
+    Public Sub DxfExport_WallRatioRowsAndSpecialWallNValues_WrittenAndEveryTextClosed()
+        ' Behind the trial check, as the export runs it for the file chosen: floor 1 of three storeys, one special wall A.
+        Dim file = IO.Path.Combine(IO.Path.GetTempPath(), "ratio_sheet.dxf")
+        Main.SaveFileDialog1.FileName = file
+        CadData(1, 0) = 4 : CadData(1, 1) = 0 : CadData(1, 2) = 0 : CadData(1, 3) = 1820 : CadData(1, 4) = 0
+        CadData(1, 8) = 1 : CadData(1, 9) = 2.5 : CadData(1, 10) = 30 : CadData(1, 15) = 1
+        LineCount = 1 : Kaidate = 2
+        GetType(maincad).GetField("MMKai", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(Main, 1)
+        GetType(maincad).GetField("JusokuDxfChk", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(Main, True)
+        ' first row: the right half only; third row (３階建１階): the left half
+        JusikuKaiMenseki1(0, 3) = 1 : JusikuKaiMenseki1(0, 2) = 0 : MaxTakakuMenseki(1, 2) = 33.17
+        JusikuKaiMenseki1(1, 3) = 1 : MaxTakakuMenseki(1, 3) = 21.43
+        ' A has its own N-value ratio 3.5; B's 6.5 above 5 counts only with the N-value calculation, which is off
+        KabeYoso(0, 6) = 2.5 : KabeYoso(0, 9) = 1 : KabeYoso(0, 13) = 3.5
+        KabeYoso(1, 6) = 5 : KabeYoso(1, 8) = 6.5
+        Nchi50upChk = True : TokusyuKabeNkeisanChk = False
+        Dialogs.CallRoutine(Main, "SaveFileDXF")
+        Dim lines = IO.File.ReadAllLines(file)
+        Assert.Contains(" 33.17", lines)
+        Assert.Contains("N値計算用 3.50", lines)
+        Assert.DoesNotContain("N値計算用 6.50", lines)
+        Assert.All(Enumerable.Range(1, lines.Length - 1).Where(Function(i) lines(i) = "TEXT"), Sub(i) Assert.Equal("  0", lines(i - 1)))
+    End Sub
+
     ' Ｘ0 に通り芯が２本 (番号は同じＸ1)：一覧に各１行、付けた名前が残る
     <Fact>
     Public Sub SankozuSansyo_AxisNames_TwoLinesAtOneCoordinateKeepTheirName()
