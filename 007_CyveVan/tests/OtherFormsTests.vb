@@ -172,6 +172,21 @@ Public Class OtherFormsTests
         Assert.All(Enumerable.Range(1, lines.Length - 1).Where(Function(i) lines(i) = "TEXT"), Sub(i) Assert.Equal("  0", lines(i - 1)))
     End Sub
 
+    <Fact>
+    Public Sub Undo_HelperLineUndoFileUnreadable_OffersToCloseAndTheFileIsDeleted()
+        Dim field = Function(n As String) GetType(maincad).GetField(n, BindingFlags.Instance Or BindingFlags.NonPublic)
+        Dim undo = CStr(field("TempPath").GetValue(Main)) & "KCadDataUndo1.DAT"
+        field("KidoPCdaiTotalNo").SetValue(Main, 1)
+        field("HojoHensyu").SetValue(Main, 1)
+        IO.File.WriteAllBytes(undo, {255, 255, 255, 255, 1, 2, 3})
+        FozonHenkoChk2 = False
+        Dialogs.Answer(DialogResult.No)
+        Main.戻るToolStripMenuItem.Enabled = True
+        Main.戻るToolStripMenuItem.PerformClick()
+        Assert.Contains("終了します", Dialogs.Texts(0))
+        Assert.False(IO.File.Exists(undo))
+    End Sub
+
     ' Ｘ0 に通り芯が２本 (番号は同じＸ1)：一覧に各１行、付けた名前が残る
     <Fact>
     Public Sub SankozuSansyo_AxisNames_TwoLinesAtOneCoordinateKeepTheirName()
