@@ -66,6 +66,7 @@ Partial Public Class maincad
 
         s = "壁Ｃｈｅｃｋ５　" & VERSION
         em = 10.5
+        f.Dispose()
         f = New Font(InsatuFont, em, FontStyle.Regular)
         SS = g.MeasureString(s, f, 5000, sf)
         i = PLeft + (180 - SS.Width) / 2
@@ -74,6 +75,7 @@ Partial Public Class maincad
 
         s = Komoku(0)
         em = 15
+        f.Dispose()
         f = New Font(InsatuFont, em, FontStyle.Regular)
         SS = g.MeasureString(s, f, 5000, sf)
         i = PLeft + (180 - SS.Width) / 2
@@ -97,6 +99,7 @@ Partial Public Class maincad
         If Komoku(9) <> "" Then
             s = Komoku(9)
             em = 12
+            f.Dispose()
             f = New Font(InsatuFont, em, FontStyle.Regular)
             SS = g.MeasureString(s, f, 5000, sf)
             i = PLeft + (180 - SS.Width) / 2
@@ -111,6 +114,7 @@ Partial Public Class maincad
         End If
 
         em = 10.5
+        f.Dispose()
         f = New Font(InsatuFont, em, FontStyle.Regular)
         ' Each printed row first adds 6 mm (4 mm for continuation lines), so empty fields leave no
         ' blank row. Rows print in the order 1, 2, 6, 3, 7, 4, 5, not in index order.
@@ -232,6 +236,9 @@ Partial Public Class maincad
             j = PTop + InsatuY
             g.DrawString(s, f, Brushes.Black, i, j)
         End If
+        f.Dispose()
+        sf.Dispose()
+        p.Dispose()
     End Sub
 
     Private Sub プリンター選択Combo_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles プリンター選択Combo.TextChanged
