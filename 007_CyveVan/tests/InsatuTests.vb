@@ -468,4 +468,26 @@ Public Class InsatuTests
         Assert.Equal(Labels(1), Labels(3))
     End Sub
 
+    <Fact>
+    Public Sub BearingCapacity_ThreeStoreys_TakesEachBalconyOnce_AndBothUpperStoreysOverEqualAreas()
+        ' The three-storey edition. Every adopted weight 1 kN, the 3rd floor's balcony (box 1) 10, the 2nd floor's (box 2) 20.
+        PTypeChk = 2789200 : Kaidate = 2
+        For Each t In {Main.Text屋根採用重量1, Main.Text屋根採用重量2, Main.Text屋根採用重量3, Main.Text外壁採用重量1, Main.Text外壁採用重量2, Main.Text外壁採用重量3,
+                       Main.Text内壁採用重量1, Main.Text内壁採用重量2, Main.Text内壁採用重量3, Main.Text床採用重量1, Main.Text床採用重量2, Main.Text床採用重量3}
+            t.Text = "1"
+        Next
+        Main.Textバル採用重量1.Text = "10" : Main.Textバル採用重量2.Text = "20"
+        ' As the sheet prints them: the 2nd floor's balcony with the roofs and the 1st floor, the 3rd floor's with the 2nd floor.
+        For Each strip In {False, True}
+            Main.Check布基礎概算.Checked = strip
+            Dialogs.CallRoutine(Main, "Button布基礎重量計算_Click", Main.Button布基礎重量計算, EventArgs.Empty)
+            Assert.Equal({If(strip, "25.00", "26.00"), "13.00", "3.00"}, {Main.Text地耐力重量1.Text, Main.Text地耐力重量2.Text, Main.Text地耐力重量3.Text})
+        Next
+        ' Equal areas: the 2nd and 3rd floors' 13 + 3 over the 2nd floor's 50 m², on the 1st floor's 25 / 50.
+        Main.Text地耐力床面1.Text = "50" : Main.Text地耐力床面2.Text = "50"
+        Dialogs.Answer()
+        Dialogs.CallRoutine(Main, "Button布地耐力算定_Click", Main, EventArgs.Empty)
+        Assert.Equal("0.82", Main.Text布地耐力その他均.Text)
+    End Sub
+
 End Class
