@@ -490,4 +490,12 @@ Public Class InsatuTests
         Assert.Equal("0.82", Main.Text布地耐力その他均.Text)
     End Sub
 
+    <Fact>
+    Public Sub RoofAreaButton_NoOutlineAndTheSecondFloorLarger_GivesNoFirstFloorRoof()
+        重床面積(1) = 50 : 重床面積(2) = 60
+        Dialogs.Answer()
+        Dialogs.CallRoutine(Main, "Button屋根面積計算3_Click", Main, EventArgs.Empty)
+        Assert.Equal("0.00", Main.Text屋根面積3.Text)
+    End Sub
+
 End Class
