@@ -29,7 +29,7 @@ Public Class InsatuTests
     End Property
 
     ''' <summary>Draws one page routine on an A4/A3 bitmap (mm units, or the transform given) and counts the dark pixels in the area given in mm.</summary>
-    Private Function Draw(ByVal routine As String, ByVal area As RectangleF, Optional ByVal model As Boolean = False) As Integer
+    Private Function Draw(ByVal routine As String, ByVal area As RectangleF, Optional ByVal model As Boolean = False, Optional ByVal target As Object = Nothing) As Integer
         Using bmp As New Bitmap(1600, 1130), g = Graphics.FromImage(bmp)
             g.Clear(Color.White)
             g.PageUnit = GraphicsUnit.Millimeter
@@ -38,7 +38,7 @@ Public Class InsatuTests
                 g.TranslateTransform(100, 150)
                 g.ScaleTransform(0.0085F, -0.0085F)
             End If
-            Dialogs.CallRoutine(P, routine, g)
+            Dialogs.CallRoutine(If(target, P), routine, g)
             Dim n = 0
             For x = CInt(area.Left * 96 / 25.4) To CInt(area.Right * 96 / 25.4) - 1
                 For y = CInt(area.Top * 96 / 25.4) To CInt(area.Bottom * 96 / 25.4) - 1
@@ -496,6 +496,21 @@ Public Class InsatuTests
         Dialogs.Answer()
         Dialogs.CallRoutine(Main, "Button屋根面積計算3_Click", Main, EventArgs.Empty)
         Assert.Equal("0.00", Main.Text屋根面積3.Text)
+    End Sub
+
+    <Fact>
+    Public Sub BearingSheet_OpeningColumnHeaders_FollowThePrintedStoreysOwnMode()
+        ' Two storeys, the 1st floor's page (boxes ending in 2) in ratio mode: the 2nd floor's mode changes nothing on it.
+        Kaidate = 1
+        Main.Check外壁開口面積率2.Checked = True : Main.Check内壁開口面積率2.Checked = True
+        Dim Page = Function(upper As Boolean)
+                       Main.Check外壁開口面積率1.Checked = upper : Main.Check内壁開口面積率1.Checked = upper
+                       For Each f In {"INSATUNO", "PrintMaisu"}
+                           GetType(maincad).GetField(f, BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(Main, If(f = "INSATUNO", 4, 0))
+                       Next
+                       Return Draw("プリンタベタ基礎地耐力出力", New RectangleF(0, 0, 210, 297), False, Main)
+                   End Function
+        Assert.Equal(Page(True), Page(False))
     End Sub
 
 End Class
