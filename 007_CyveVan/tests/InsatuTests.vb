@@ -513,4 +513,24 @@ Public Class InsatuTests
         Assert.Equal(Page(True), Page(False))
     End Sub
 
+    <Fact>
+    Public Sub BearingSheetPlan_ARoomWithoutAName_DrawsNoZeroForIt()
+        ' A room on floor 1 with no name, which the plan stores as 0: the same plan as with names off.
+        Kaku4Count = 1
+        Dim pt = {0, 0, 8000, 0, 8000, 6000, 0, 6000}
+        For k = 0 To 3
+            LineCount += 1
+            For Each c In {New Object() {0, 2}, New Object() {1, pt(2 * k)}, New Object() {2, pt(2 * k + 1)}, New Object() {3, pt((2 * k + 2) Mod 8)}, New Object() {4, pt((2 * k + 3) Mod 8)},
+                           New Object() {5, 0}, New Object() {8, 1}, New Object() {9, 1}}
+                CadData(LineCount, c(0)) = c(1)
+            Next
+        Next
+        GetType(maincad).GetField("MMKai", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(Main, 1)
+        Dim Plan = Function(names As Boolean)
+                       Main.部屋名表示ToolStripMenuItem.Checked = names
+                       Return Draw("一般床作図", New RectangleF(0, 0, 420, 297), True, Main)
+                   End Function
+        Assert.Equal(Plan(False), Plan(True))
+    End Sub
+
 End Class
