@@ -560,4 +560,31 @@ Public Class YukaKabeRyoTests
         Assert.Equal(Enumerable.Range(0, 4).Select(Function(s) CDec(MaxTakakuMenseki(1, s))), Box.Select(Function(b) b.Value))
     End Sub
 
+    ' A click on the board at plan point x, y, as the board converts it.
+    Private Sub Klik(ByVal x As Double, ByVal y As Double, Optional ByVal b As MouseButtons = MouseButtons.Left)
+        Dim w = Int(Main.main_bord.Width / scaleFactor), h = Int(Main.main_bord.Height / scaleFactor)
+        Dim a = New MouseEventArgs(b, 1, CInt((x - Int(-w / 2 - w * GentenX)) * scaleFactor), CInt((Int(h / 2 + h * GentenY) - y) * scaleFactor), 0)
+        Dialogs.CallRoutine(Main, "main_bord_MouseDown", Main.main_bord, a)
+        Dialogs.CallRoutine(Main, "main_bord_MouseUp", Main.main_bord, a)
+    End Sub
+
+    <Fact>
+    Public Sub AreaLine_UndoTakesTheNewestAreaBack_ThenTurnsItselfOff()
+        Plan()
+        Main.ToolStrip概要.Checked = False
+        Routine("GamenSaihyoji")
+        Main.RadioButton面積ライン.Checked = True
+        Main.RadioButton床面積ライン.Checked = True
+        For Each p In {({0, 0}), ({1820, 0}), ({1820, 1820})}
+            Klik(p(0), p(1))
+        Next
+        Klik(0, 1820, MouseButtons.Right)
+        Assert.Equal(4, MensekiCount)
+        Main.ToolStrip戻る.PerformClick()
+        ' the area's rows cleared, no group left, and no further step offered
+        Assert.All(Enumerable.Range(0, 4), Sub(i) Assert.Equal(0, CInt(MensekiData(i, 8))))
+        Assert.Equal(0, KobetuMensekiCount)
+        Assert.False(Main.ToolStrip戻る.Enabled)
+    End Sub
+
 End Class
