@@ -587,4 +587,24 @@ Public Class YukaKabeRyoTests
         Assert.False(Main.ToolStrip戻る.Enabled)
     End Sub
 
+    <Fact>
+    Public Sub QuarterMode_BalconyTrianglesCountTheirPartsBeyondTheQuarterLines()
+        Plan()
+        ' balcony triangles: two 2 m x 1 m above the room with their apex on the quarter lines x = 2000 and 6000, one 6 m x 1 m below it across both
+        Kaku3Count = 3
+        Dim t = {{1000, 6000, 2000, 7000, 3000, 6000}, {6000, 7000, 5000, 6000, 7000, 6000}, {1000, 0, 7000, 0, 4000, -1000}}
+        For g = 0 To 2
+            For j = 0 To 2
+                Gyo(5, t(g, 2 * j), t(g, 2 * j + 1), t(g, (2 * j + 2) Mod 6), t(g, (2 * j + 3) Mod 6), "Bal", 1, 7, 1, g + 1, 8)
+            Next
+        Next
+        Main.ToolStrip概要.Checked = False
+        Routine("GamenSaihyoji")
+        Main.RadioButton床面積入力.Checked = True
+        FloorTab()
+        ' 左 x <= 2000: 12 m2 + (0.5 + 0.1667) m2 x 0.4; 右 x >= 6000 the same
+        Assert.Equal({12.27D, 12.27D}, {Main.Numeric１階壁率面積左.Value, Main.Numeric１階壁率面積右.Value})
+        Assert.Equal({0.27, 0.27}, {CDbl(JusikuBalMenseki(1, 0)), CDbl(JusikuBalMenseki(1, 1))})
+    End Sub
+
 End Class
