@@ -607,4 +607,39 @@ Public Class YukaKabeRyoTests
         Assert.Equal({0.27, 0.27}, {CDbl(JusikuBalMenseki(1, 0)), CDbl(JusikuBalMenseki(1, 1))})
     End Sub
 
+    ' A floor of lx x ly by numbers in the mode of r, turned by angle degrees about its lower left corner, placed by a click at (x, y).
+    Private Sub Suti(ByVal r As RadioButton, ByVal lx As Integer, ByVal ly As Integer, ByVal angle As Integer, ByVal x As Integer, ByVal y As Integer)
+        Dim z = CyveVan.My.MyProject.Forms.zokuseihensyu
+        r.Checked = True
+        Main.RadioButton数値入力.Checked = True
+        z.TextＸ方向長.Text = lx : z.TextＹ方向長.Text = ly
+        z.Radio基準ＬＤ.Checked = True
+        z.CheckBox1.Checked = angle <> 0 : z.Text回転角度.Text = angle
+        z.Button設定.PerformClick()
+        Klik(x, y)
+    End Sub
+
+    <Fact>
+    Public Sub FloorOverlap_ARectangleInsideATurnedFloorIsFlagged_ATurnedBalconyAnsweredYesGoes()
+        ' a new drawing: a 1F floor by numbers, 4 m x 2 m turned 30 degrees about (0, 0)
+        Dialogs.Answer(DialogResult.Yes)
+        Main.新規作成ToolStripMenuItem.PerformClick()
+        Main.ToolStrip概要.Checked = False
+        Routine("GamenSaihyoji")
+        Main.Text単位グリッド.Text = "910"
+        Main.RadioButtonグリッド.Checked = True
+        Suti(Main.RadioButton床入力, 4000, 2000, 30, 0, 0)
+        ' a rectangle 910 x 910 wholly inside it, its centre (455, 1365) in the turned floor: flagged, Yes takes it back
+        Dialogs.Answer(DialogResult.Yes)
+        Suti(Main.RadioButton床入力, 910, 910, 0, 0, 910)
+        Assert.Contains(Dialogs.Texts, Function(t) t.StartsWith("床が重複しています。"))
+        Assert.Equal(1, Kaku4Count)
+        ' the same turned shape as a balcony (kind 21) on it: flagged, Yes takes its rows back
+        Dialogs.Answer(DialogResult.Yes)
+        Suti(Main.RadioButtonバルコニー, 4000, 2000, 30, 0, 0)
+        Assert.Contains(Dialogs.Texts, Function(t) t.StartsWith("床が重複しています。"))
+        Assert.Equal(0, Enumerable.Range(1, LineCount).Count(Function(i) CadData(i, 0) = 21))
+        CyveVan.My.MyProject.Forms.zokuseihensyu.Close()
+    End Sub
+
 End Class
