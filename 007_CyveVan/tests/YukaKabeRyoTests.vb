@@ -642,4 +642,24 @@ Public Class YukaKabeRyoTests
         CyveVan.My.MyProject.Forms.zokuseihensyu.Close()
     End Sub
 
+    <Fact>
+    Public Sub FloorOverlap_ATriangleInsideATriangleIsFlagged_ItsCentreLevelWithTheMiddleCorner()
+        ' a new drawing: a triangle floor (0, 0), (5460, 1820), (5460, 3640) clicked in turn, then one inside it centred at y = 1820
+        Dialogs.Answer(DialogResult.Yes)
+        Main.新規作成ToolStripMenuItem.PerformClick()
+        Main.ToolStrip概要.Checked = False
+        Routine("GamenSaihyoji")
+        Main.Text単位グリッド.Text = "455"
+        Main.RadioButtonグリッド.Checked = True
+        Main.RadioButton床入力.Checked = True
+        Main.RadioButton三角床.Checked = True
+        Dialogs.Answer(DialogResult.Yes)
+        Dim p = {0, 0, 5460, 1820, 5460, 3640, 3640, 1365, 4550, 1820, 4550, 2275}
+        For k = 0 To 10 Step 2
+            Klik(p(k), p(k + 1))
+        Next
+        Assert.Contains(Dialogs.Texts, Function(t) t.StartsWith("床が重複しています。"))
+        Assert.Equal(1, Kaku3Count)
+    End Sub
+
 End Class
