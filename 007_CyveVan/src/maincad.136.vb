@@ -598,10 +598,10 @@ nexxt:
                                     ' 交点があった場合、座標が2線上にあるかチェック 
                                     If aaaX(ii) = aaaX(ii + 1) Then
                                         If aaaY(ii) <= aaaY(ii + 1) And aaaY(ii) <= aaaY(5) And _
-                                    aaaY(5) <= aaaY(ii + 1) Then
+                                    aaaY(5) < aaaY(ii + 1) Then
                                         Else
                                             If aaaY(ii) > aaaY(ii + 1) And aaaY(ii) > aaaY(5) And _
-                                        aaaY(5) > aaaY(ii + 1) Then
+                                        aaaY(5) >= aaaY(ii + 1) Then
                                             Else
                                                 GoTo nexttt
                                             End If
@@ -610,23 +610,23 @@ nexxt:
                                         If aaaX(ii) <= aaaX(ii + 1) And aaaX(ii) <= aaaX(5) And _
                                     aaaX(5) <= aaaX(ii + 1) Then
                                             If aaaY(ii) <= aaaY(ii + 1) And aaaY(ii) <= aaaY(5) And _
-                                       aaaY(5) <= aaaY(ii + 1) Then
+                                       aaaY(5) < aaaY(ii + 1) Then
                                             Else
                                                 If aaaY(ii) > aaaY(ii + 1) And aaaY(ii) > aaaY(5) And _
-                                            aaaY(5) > aaaY(ii + 1) Then
+                                            aaaY(5) >= aaaY(ii + 1) Then
                                                 Else
                                                     GoTo nexttt
                                                 End If
                                             End If
 
                                         Else
-                                            If aaaX(ii) > aaaX(ii + 1) And aaaX(ii) > aaaX(5) And _
-                                            aaaX(5) > aaaX(ii + 1) Then
+                                            If aaaX(ii) > aaaX(ii + 1) And aaaX(ii) >= aaaX(5) And _
+                                            aaaX(5) >= aaaX(ii + 1) Then
                                                 If aaaY(ii) <= aaaY(ii + 1) And aaaY(ii) <= aaaY(5) And _
-                                           aaaY(5) <= aaaY(ii + 1) Then
+                                           aaaY(5) < aaaY(ii + 1) Then
                                                 Else
                                                     If aaaY(ii) > aaaY(ii + 1) And aaaY(ii) > aaaY(5) And _
-                                                aaaY(5) > aaaY(ii + 1) Then
+                                                aaaY(5) >= aaaY(ii + 1) Then
                                                     Else
                                                         GoTo nexttt
                                                     End If
