@@ -662,4 +662,26 @@ Public Class YukaKabeRyoTests
         Assert.Equal(1, Kaku3Count)
     End Sub
 
+    <Fact>
+    Public Sub FloorOverlap_ARectangleCentredLevelWithTheSideCornersOfATurnedFloorIsFlagged()
+        ' a new drawing with one floor turned 45 degrees (column 11), corners (0, 1820), (1820, 0), (3640, 1820), (1820, 3640)
+        Dialogs.Answer(DialogResult.Yes)
+        Main.新規作成ToolStripMenuItem.PerformClick()
+        Kaku4Count = 1
+        Dim p = {0, 1820, 1820, 0, 3640, 1820, 1820, 3640}
+        For k = 0 To 3
+            Gyo(2, p(2 * k), p(2 * k + 1), p((2 * k + 2) Mod 8), p((2 * k + 3) Mod 8), "", 1, 7, 1, 1, 8, 45)
+        Next
+        Main.ToolStrip概要.Checked = False
+        Routine("GamenSaihyoji")
+        Main.Text単位グリッド.Text = "455"
+        Main.RadioButtonグリッド.Checked = True
+        ' a rectangle 910 x 910 inside it centred at (1365, 1820): flagged, Yes takes it back
+        Dialogs.Answer(DialogResult.Yes)
+        Suti(Main.RadioButton床入力, 910, 910, 0, 910, 1365)
+        Assert.Contains(Dialogs.Texts, Function(t) t.StartsWith("床が重複しています。"))
+        Assert.Equal(1, Kaku4Count)
+        CyveVan.My.MyProject.Forms.zokuseihensyu.Close()
+    End Sub
+
 End Class
