@@ -1303,9 +1303,7 @@ aakuninss3:
             ' folder, kept without its trailing backslash, and the bare file name. For example,
             ' "C:\a\b.kkbn" gives DATADRIVE "C:\a" and FileName "b.kkbn".
             path2 = Microsoft.VisualBasic.Replace(SaveFileDialog1.FileName, "/", "\")
-            ' At most 11 separators are consumed. With a deeper path the remaining folders stay in
-            ' FileName.
-            For io = 0 To 10
+            For io = 0 To Len(path2)
                 If InStr(path2, "\") > 0 Then
                     DATADRIVE = DATADRIVE & Microsoft.VisualBasic.Left(path2, InStr(path2, "\"))
                     path2 = Microsoft.VisualBasic.Mid(path2, InStr(path2, "\") + 1)
@@ -1344,7 +1342,7 @@ aakuninss3:
             shkc = SaveFileDialog1.FileName
             K2DATADRIVE = ""
             path2 = Microsoft.VisualBasic.Replace(SaveFileDialog1.FileName, "/", "\")
-            For io = 0 To 10
+            For io = 0 To Len(path2)
                 If InStr(path2, "\") > 0 Then
                     K2DATADRIVE = K2DATADRIVE & Microsoft.VisualBasic.Left(path2, InStr(path2, "\"))
                     path2 = Microsoft.VisualBasic.Mid(path2, InStr(path2, "\") + 1)
