@@ -106,11 +106,10 @@ Partial Public Class maincad
         DestFnameBASE = SaveFileDialog1.FileName
 
         ' Each pass peels off one folder. DXFDRIVE collects the folder part and aDir keeps what
-        ' follows the last separator found. Only 11 separators are handled, so for deeper paths
-        ' aDir still holds part of the folder.
+        ' follows the last separator.
         DXFDRIVE = ""
         aDir = Replace(SaveFileDialog1.FileName, "/", "\")
-        For I = 0 To 10
+        For I = 0 To Len(aDir)
             If InStr(aDir, "\") > 0 Then
                 DXFDRIVE = DXFDRIVE & Strings.Left(aDir, InStr(aDir, "\"))
                 aDir = Mid(aDir, InStr(aDir, "\") + 1)
@@ -120,9 +119,12 @@ Partial Public Class maincad
 
         Next
 
-        ' Drops the trailing backslash. The path must contain at least one backslash or "/";
-        ' otherwise Len is 0 and Strings.Left gets -1, which throws ArgumentException.
-        DXFDRIVE = Strings.Left(DXFDRIVE, Len(DXFDRIVE) - 1)
+        ' Drops the trailing backslash unless the folder is a drive root. The path must contain at
+        ' least one backslash or "/"; otherwise Len is 0 and Strings.Left gets -1, which throws
+        ' ArgumentException.
+        If Not DXFDRIVE.EndsWith(":\") Then
+            DXFDRIVE = Strings.Left(DXFDRIVE, Len(DXFDRIVE) - 1)
+        End If
 
         ' When the Templates folder exists and FozonHenkoChk is False, the file is written there
         ' under the same name and copied to the chosen path at the end. Otherwise it is written to
