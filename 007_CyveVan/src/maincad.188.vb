@@ -423,6 +423,13 @@ Partial Public Class maincad
                                 If YusenkenChk = True Then
                                 ElseIf Hostname = ZZ(0) Then
                                     '''2016/05/30
+                                    If HAYAIMONOGATI AndAlso KanriPCname <> YomikomiFileName Then
+                                        OpenFname = Dir(KanriPCname, FileAttribute.Hidden)
+                                        If OpenFname <> "" Then
+                                            SetAttr(KanriPCname, FileAttribute.Normal)
+                                            File.Delete(KanriPCname)
+                                        End If
+                                    End If
                                     HAYAIMONOGATI = True
                                     KanriPCname = YomikomiFileName
                                 ElseIf Hostname <> ZZ(0) Then
