@@ -89,6 +89,13 @@ Partial Public Class maincad
                                        MessageBoxButtons.YesNo, _
                                        MessageBoxIcon.Question, _
                                        MessageBoxDefaultButton.Button2) <> Windows.Forms.DialogResult.Yes Then Exit Sub
+                        If HAYAIMONOGATI AndAlso KanriPCname <> YomikomiFileName Then
+                            ChkFileName = Dir(KanriPCname, FileAttribute.Hidden)
+                            If ChkFileName <> "" Then
+                                SetAttr(KanriPCname, FileAttribute.Normal)
+                                File.Delete(KanriPCname)
+                            End If
+                        End If
                         HAYAIMONOGATI = True
                         KanriPCname = YomikomiFileName
                     Else
@@ -101,6 +108,13 @@ Partial Public Class maincad
                         MessageBoxButtons.YesNo, _
                         MessageBoxIcon.Question, _
                         MessageBoxDefaultButton.Button1) <> Windows.Forms.DialogResult.Yes Then Exit Sub
+                            If HAYAIMONOGATI AndAlso KanriPCname <> YomikomiFileName Then
+                                ChkFileName = Dir(KanriPCname, FileAttribute.Hidden)
+                                If ChkFileName <> "" Then
+                                    SetAttr(KanriPCname, FileAttribute.Normal)
+                                    File.Delete(KanriPCname)
+                                End If
+                            End If
                             ' Read-only opening. False keeps this instance from ever deleting the
                             ' other PC's lock.
                             HAYAIMONOGATI = False
@@ -183,9 +197,8 @@ Partial Public Class maincad
         strTempFilePath = Replace(ListBox1.Items(0).ToString, "/", "\")
         RirekiName = ListBox1.Items(0).ToString()
         ' Moves everything up to the last backslash into DATADRIVE, and the remainder becomes
-        ' FileName. For example, C:\a\b.kkbn gives DATADRIVE C:\a and FileName b.kkbn. At most 11
-        ' separators are split.
-        For j As Integer = 0 To 10
+        ' FileName. For example, C:\a\b.kkbn gives DATADRIVE C:\a and FileName b.kkbn.
+        For j As Integer = 0 To Len(strTempFilePath)
             If InStr(strTempFilePath, "\") > 0 Then
                 DATADRIVE = DATADRIVE & Microsoft.VisualBasic.Left(strTempFilePath, InStr(strTempFilePath, "\"))
                 strTempFilePath = Microsoft.VisualBasic.Mid(strTempFilePath, InStr(strTempFilePath, "\") + 1)
