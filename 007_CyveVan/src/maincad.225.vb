@@ -166,6 +166,13 @@ Partial Public Class maincad
                                     ' Each No path from here on re-enables the controls disabled
                                     ' above before leaving. Otherwise the window would stay
                                     ' locked.
+                                    If HAYAIMONOGATI AndAlso KanriPCname <> YomikomiFileName Then
+                                        kanriname = Dir(KanriPCname, FileAttribute.Hidden)
+                                        If kanriname <> "" Then
+                                            SetAttr(KanriPCname, FileAttribute.Normal)
+                                            System.IO.File.Delete(KanriPCname)
+                                        End If
+                                    End If
                                     HAYAIMONOGATI = True
                                     KanriPCname = YomikomiFileName
                                 Else
@@ -213,6 +220,13 @@ Partial Public Class maincad
                             ' other PC's lock file is left in place.
                             If MessageBox.Show("既に、" & ZZ(0) & "で、開いています。" & vbCr & vbCr & _
                                                "読込専用で、開きますか？" & vbCr & "保存はできません。", "情報", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = DialogResult.Yes Then
+                                If HAYAIMONOGATI AndAlso KanriPCname <> YomikomiFileName Then
+                                    kanriname = Dir(KanriPCname, FileAttribute.Hidden)
+                                    If kanriname <> "" Then
+                                        SetAttr(KanriPCname, FileAttribute.Normal)
+                                        System.IO.File.Delete(KanriPCname)
+                                    End If
+                                End If
                                 HAYAIMONOGATI = False
                                 KanriPCname = YomikomiFileName
                             Else
@@ -310,9 +324,8 @@ Partial Public Class maincad
                 DATADRIVE = ""
                 R_TMP = Replace(RirekiName, "/", "\")
                 ' The path is split at each "\" or "/". For example, "C:\a\b\x.kkb" gives
-                ' DATADRIVE "C:\a\b" and FileName "x.kkb". At most 11 separators are consumed, so
-                ' anything beyond that stays in FileName.
-                For m1 = 0 To 10 '階層は、11まで
+                ' DATADRIVE "C:\a\b" and FileName "x.kkb".
+                For m1 = 0 To Len(R_TMP)
                     If InStr(R_TMP, "\") > 0 Then
                         DATADRIVE = DATADRIVE & Microsoft.VisualBasic.Left(R_TMP, InStr(R_TMP, "\"))
                         R_TMP = Mid(R_TMP, InStr(R_TMP, "\") + 1)
