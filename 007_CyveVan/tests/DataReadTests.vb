@@ -291,6 +291,9 @@ Public Class DataReadTests
         Main.開くToolStripMenuItem.PerformClick()
         Assert.Equal("deep.kkbn", FileName)
         Assert.Equal(Deep(), DATADRIVE.Replace("\", "/"))
+        ' and dropped on the window, which has no depth refusal
+        Drop(path, DialogResult.Yes, DialogResult.Yes)
+        Assert.Equal("deep.kkbn", FileName)
     End Sub
 
     <Fact>
@@ -320,6 +323,9 @@ Public Class DataReadTests
         Assert.True(HAYAIMONOGATI)
         Assert.False(File.Exists(KihonFolder & "/held.$kbn"))
         Assert.True(File.Exists(KihonFolder & "/mine.$kbn"))
+        ' and a read-only open from the history releases it
+        History({b}, MouseButtons.Left, DialogResult.Yes)
+        Assert.False(File.Exists(KihonFolder & "/mine.$kbn"))
     End Sub
 
     <Fact>
