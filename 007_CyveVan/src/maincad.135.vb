@@ -93,22 +93,21 @@ Partial Public Class maincad
 
                                 'A分岐
                                 If aaaX(Lcnt1 + 0) = aaaX(Lcnt1 + 1) Then
-                                    ' Ascending ranges include both ends and descending ranges
-                                    ' exclude both, so a crossing exactly on a corner counts only
-                                    ' on an ascending edge.
-                                    If aaaY(Lcnt1 + 0) <= aaaY(Lcnt1 + 1) And aaaY(Lcnt1 + 0) <= aaaY(4) And aaaY(4) <= aaaY(Lcnt1 + 1) Then
-                                    ElseIf aaaY(Lcnt1 + 0) > aaaY(Lcnt1 + 1) And aaaY(Lcnt1 + 0) > aaaY(4) And aaaY(4) > aaaY(Lcnt1 + 1) Then
+                                    ' Each side includes the corner it starts from and excludes the one it ends
+                                    ' at, so a crossing exactly on a corner counts once.
+                                    If aaaY(Lcnt1 + 0) <= aaaY(Lcnt1 + 1) And aaaY(Lcnt1 + 0) <= aaaY(4) And aaaY(4) < aaaY(Lcnt1 + 1) Then
+                                    ElseIf aaaY(Lcnt1 + 0) > aaaY(Lcnt1 + 1) And aaaY(Lcnt1 + 0) >= aaaY(4) And aaaY(4) > aaaY(Lcnt1 + 1) Then
                                     Else : GoTo SANKAKUNOKOUCHOKU2YUKAJUUHUU
                                     End If
                                 Else
                                     If aaaX(Lcnt1 + 0) <= aaaX(Lcnt1 + 1) And aaaX(Lcnt1 + 0) <= aaaX(4) And aaaX(4) <= aaaX(Lcnt1 + 1) Then
-                                        If aaaY(Lcnt1 + 0) <= aaaY(Lcnt1 + 1) And aaaY(Lcnt1 + 0) <= aaaY(4) And aaaY(4) <= aaaY(Lcnt1 + 1) Then
-                                        ElseIf aaaY(Lcnt1 + 0) > aaaY(Lcnt1 + 1) And aaaY(Lcnt1 + 0) > aaaY(4) And aaaY(4) > aaaY(Lcnt1 + 1) Then
+                                        If aaaY(Lcnt1 + 0) <= aaaY(Lcnt1 + 1) And aaaY(Lcnt1 + 0) <= aaaY(4) And aaaY(4) < aaaY(Lcnt1 + 1) Then
+                                        ElseIf aaaY(Lcnt1 + 0) > aaaY(Lcnt1 + 1) And aaaY(Lcnt1 + 0) >= aaaY(4) And aaaY(4) > aaaY(Lcnt1 + 1) Then
                                         Else : GoTo SANKAKUNOKOUCHOKU2YUKAJUUHUU
                                         End If
-                                    ElseIf aaaX(Lcnt1 + 0) > aaaX(Lcnt1 + 1) And aaaX(Lcnt1 + 0) > aaaX(4) And aaaX(4) > aaaX(Lcnt1 + 1) Then
-                                        If aaaY(Lcnt1 + 0) <= aaaY(Lcnt1 + 1) And aaaY(Lcnt1 + 0) <= aaaY(4) And aaaY(4) <= aaaY(Lcnt1 + 1) Then
-                                        ElseIf aaaY(Lcnt1 + 0) > aaaY(Lcnt1 + 1) And aaaY(Lcnt1 + 0) > aaaY(4) And aaaY(4) > aaaY(Lcnt1 + 1) Then
+                                    ElseIf aaaX(Lcnt1 + 0) > aaaX(Lcnt1 + 1) And aaaX(Lcnt1 + 0) >= aaaX(4) And aaaX(4) >= aaaX(Lcnt1 + 1) Then
+                                        If aaaY(Lcnt1 + 0) <= aaaY(Lcnt1 + 1) And aaaY(Lcnt1 + 0) <= aaaY(4) And aaaY(4) < aaaY(Lcnt1 + 1) Then
+                                        ElseIf aaaY(Lcnt1 + 0) > aaaY(Lcnt1 + 1) And aaaY(Lcnt1 + 0) >= aaaY(4) And aaaY(4) > aaaY(Lcnt1 + 1) Then
                                         Else : GoTo SANKAKUNOKOUCHOKU2YUKAJUUHUU
                                         End If
                                     Else
