@@ -476,7 +476,7 @@ Partial Public Class insatu
                     pn.DashStyle = Drawing2D.DashStyle.DashDotDot
                 End If
 
-                If DxfLineHaba(DxfDataX(kx, 5) - 1) = 1 Then
+                If DxfDataX(kx, 5) >= 1 AndAlso DxfLineHaba(DxfDataX(kx, 5) - 1) = 1 Then
                     pn.Width = 40
                 Else
                     pn.Width = 10
@@ -576,7 +576,7 @@ Partial Public Class insatu
                     pn.DashStyle = Drawing2D.DashStyle.DashDotDot
                 End If
 
-                If DxfLineHaba(DxfDataY(kx, 5) - 1) = 1 Then
+                If DxfDataY(kx, 5) >= 1 AndAlso DxfLineHaba(DxfDataY(kx, 5) - 1) = 1 Then
                     pn.Width = 40
                 Else
                     pn.Width = 10
