@@ -194,14 +194,14 @@ NinsyouEnd3:
                             End If
 
                             myPen.Width = 1000 / 50
-                            rect.X = Int(Val(CadData(j, 1)) - 100 / 2)
+                            rect.X = Int(Math.Min(Val(CadData(j, 1)), Val(CadData(j, 3))) - 100 / 2)
                             rect.Y = 400
-                            rect.Width = Int(Math.Abs(Val(CadData(j, 1)) - 100 / 2 - (Val(CadData(j, 3)) + 100 / 2)))
+                            rect.Width = Int(Math.Abs(Val(CadData(j, 3)) - Val(CadData(j, 1))) + 100)
                             rect.Height = 100
                             g.DrawRectangle(myPen, rect)
-                            rect.X = Int(Val(CadData(j, 1)) - 100 / 2)
+                            rect.X = Int(Math.Min(Val(CadData(j, 1)), Val(CadData(j, 3))) - 100 / 2)
                             rect.Y = 3000
-                            rect.Width = Int(Math.Abs(Val(CadData(j, 1)) - 100 / 2 - (Val(CadData(j, 3)) + 100 / 2)))
+                            rect.Width = Int(Math.Abs(Val(CadData(j, 3)) - Val(CadData(j, 1))) + 100)
                             rect.Height = 300
                             g.DrawRectangle(myPen, rect)
                             LLL = 1
@@ -257,14 +257,14 @@ NinsyouEnd3:
                                 myPen = New Pen(Brushes.Black)
                             End If
                             myPen.Width = 1000 / 50
-                            rect.X = Int(Val(CadData(j, 2)) - 100 / 2)
+                            rect.X = Int(Math.Min(Val(CadData(j, 2)), Val(CadData(j, 4))) - 100 / 2)
                             rect.Y = 400
-                            rect.Width = Int(Math.Abs(Val(CadData(j, 2)) - 100 / 2 - (Val(CadData(j, 4)) + 100 / 2)))
+                            rect.Width = Int(Math.Abs(Val(CadData(j, 4)) - Val(CadData(j, 2))) + 100)
                             rect.Height = 100
                             g.DrawRectangle(myPen, rect)
-                            rect.X = Int(Val(CadData(j, 2)) - 100 / 2)
+                            rect.X = Int(Math.Min(Val(CadData(j, 2)), Val(CadData(j, 4))) - 100 / 2)
                             rect.Y = 3000
-                            rect.Width = Int(Math.Abs(Val(CadData(j, 2)) - 100 / 2 - (Val(CadData(j, 4)) + 100 / 2)))
+                            rect.Width = Int(Math.Abs(Val(CadData(j, 4)) - Val(CadData(j, 2))) + 100)
                             rect.Height = 300
                             g.DrawRectangle(myPen, rect)
                             LLL = 1
@@ -333,9 +333,9 @@ Start3:
                             End If
                             myPen.Width = 1000 / 50
                             HariXWidth2 = 1
-                            rect.X = Int(Val(CadData(j, 1)) - 100 / 2)
+                            rect.X = Int(Math.Min(Val(CadData(j, 1)), Val(CadData(j, 3))) - 100 / 2)
                             rect.Y = 6000
-                            rect.Width = Int(Math.Abs(Val(CadData(j, 1)) - 100 / 2 - (Val(CadData(j, 3)) + 100 / 2)))
+                            rect.Width = Int(Math.Abs(Val(CadData(j, 3)) - Val(CadData(j, 1))) + 100)
                             rect.Height = 300
                             g.DrawRectangle(myPen, rect)
 
@@ -391,9 +391,9 @@ Start3:
 
                             myPen.Width = 1000 / 50
                             HariYWidth2 = 1
-                            rect.X = Int(Val(CadData(j, 2)) - 100 / 2)
+                            rect.X = Int(Math.Min(Val(CadData(j, 2)), Val(CadData(j, 4))) - 100 / 2)
                             rect.Y = 6000
-                            rect.Width = Int(Math.Abs(Val(CadData(j, 2)) - 100 / 2 - (Val(CadData(j, 4)) + 100 / 2)))
+                            rect.Width = Int(Math.Abs(Val(CadData(j, 4)) - Val(CadData(j, 2))) + 100)
                             rect.Height = 300
                             g.DrawRectangle(myPen, rect)
 
@@ -456,9 +456,9 @@ Start2:
                             End If
 
                             myPen.Width = 1000 / 50
-                            rect.X = Int(Val(CadData(j, 1)) - 100 / 2)
+                            rect.X = Int(Math.Min(Val(CadData(j, 1)), Val(CadData(j, 3))) - 100 / 2)
                             rect.Y = 9000
-                            rect.Width = Int(Math.Abs(Val(CadData(j, 1)) - 100 / 2 - (Val(CadData(j, 3)) + 100 / 2)))
+                            rect.Width = Int(Math.Abs(Val(CadData(j, 3)) - Val(CadData(j, 1))) + 100)
                             rect.Height = 300
                             g.DrawRectangle(myPen, rect)
 
@@ -511,9 +511,9 @@ Start2:
                                 myPen = New Pen(Brushes.Black)
                             End If
                             myPen.Width = 1000 / 50
-                            rect.X = Int(Val(CadData(j, 2)) - 100 / 2)
+                            rect.X = Int(Math.Min(Val(CadData(j, 2)), Val(CadData(j, 4))) - 100 / 2)
                             rect.Y = 9000
-                            rect.Width = Int(Math.Abs(Val(CadData(j, 2)) - 100 / 2 - (Val(CadData(j, 4)) + 100 / 2)))
+                            rect.Width = Int(Math.Abs(Val(CadData(j, 4)) - Val(CadData(j, 2))) + 100)
                             rect.Height = 300
                             g.DrawRectangle(myPen, rect)
                             LLL = 1
