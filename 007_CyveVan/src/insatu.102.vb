@@ -679,20 +679,17 @@ Partial Public Class insatu
                                 End If
                                 KenkokuSetugo1(ChkI + 1, 15) = "有"
 
-                            ElseIf ((CadData(i1, 0) = 4 Or CadData(i1, 0) = 41) And _
-                                (CadData(i1, 2) >= (CadData(i1, 1) - NanameSinData(NTori, 1)) * Sekiritu + NanameSinData(NTori, 2) - SakuzuGosa And _
+                            ElseIf (CadData(i1, 0) = 4 Or CadData(i1, 0) = 41) And _
+                                ((CadData(i1, 2) >= (CadData(i1, 1) - NanameSinData(NTori, 1)) * Sekiritu + NanameSinData(NTori, 2) - SakuzuGosa And _
                                  CadData(i1, 2) <= (CadData(i1, 1) - NanameSinData(NTori, 1)) * Sekiritu + NanameSinData(NTori, 2) + SakuzuGosa And _
                                  CadData(i1, 1) >= (Val(ListBox3.Items(ChkI).ToString) - 500000) / 10 - SakuzuGosa And _
-                                 CadData(i1, 1) <= (Val(ListBox3.Items(ChkI).ToString) - 500000) / 10 + SakuzuGosa)) Or _
+                                 CadData(i1, 1) <= (Val(ListBox3.Items(ChkI).ToString) - 500000) / 10 + SakuzuGosa) Or _
                                 (CadData(i1, 4) >= (CadData(i1, 3) - NanameSinData(NTori, 1)) * Sekiritu + NanameSinData(NTori, 2) - SakuzuGosa And _
                                  CadData(i1, 4) <= (CadData(i1, 3) - NanameSinData(NTori, 1)) * Sekiritu + NanameSinData(NTori, 2) + SakuzuGosa And _
                                  CadData(i1, 3) >= (Val(ListBox3.Items(ChkI).ToString) - 500000) / 10 - SakuzuGosa And _
-                                 CadData(i1, 3) <= (Val(ListBox3.Items(ChkI).ToString) - 500000) / 10 + SakuzuGosa) Then
+                                 CadData(i1, 3) <= (Val(ListBox3.Items(ChkI).ToString) - 500000) / 10 + SakuzuGosa)) Then
                                 ' This branch takes a wall with only one end on the diagonal at
-                                ' this junction. The kind test binds only the first end's
-                                ' condition. The second end's condition stands alone after Or, so
-                                ' any kind the outer test allows, including 6, can enter here
-                                ' through its second end.
+                                ' this junction.
                                 For iSin As Integer = 1 To SinCount
                                     If SinData(iSin, 0) = 1 And _
                                         (SinData(iSin, 1) >= (Val(ListBox3.Items(ChkI).ToString) - 500000) / 10 - SakuzuGosa And _
@@ -868,15 +865,15 @@ Partial Public Class insatu
 
                                 KenkokuSetugo2(ChkI + 1, 15) = "有"
 
-                            ElseIf ((CadData(i1, 0) = 4 Or CadData(i1, 0) = 41) And _
-                                (CadData(i1, 2) >= (CadData(i1, 1) - NanameSinData(NTori, 1)) * Sekiritu + NanameSinData(NTori, 2) - SakuzuGosa And _
+                            ElseIf (CadData(i1, 0) = 4 Or CadData(i1, 0) = 41) And _
+                                ((CadData(i1, 2) >= (CadData(i1, 1) - NanameSinData(NTori, 1)) * Sekiritu + NanameSinData(NTori, 2) - SakuzuGosa And _
                                  CadData(i1, 2) <= (CadData(i1, 1) - NanameSinData(NTori, 1)) * Sekiritu + NanameSinData(NTori, 2) + SakuzuGosa And _
                                  CadData(i1, 1) >= (Val(ListBox3.Items(ChkI).ToString) - 500000) / 10 - SakuzuGosa And _
-                                 CadData(i1, 1) <= (Val(ListBox3.Items(ChkI).ToString) - 500000) / 10 + SakuzuGosa)) Or _
+                                 CadData(i1, 1) <= (Val(ListBox3.Items(ChkI).ToString) - 500000) / 10 + SakuzuGosa) Or _
                                 (CadData(i1, 4) >= (CadData(i1, 3) - NanameSinData(NTori, 1)) * Sekiritu + NanameSinData(NTori, 2) - SakuzuGosa And _
                                  CadData(i1, 4) <= (CadData(i1, 3) - NanameSinData(NTori, 1)) * Sekiritu + NanameSinData(NTori, 2) + SakuzuGosa And _
                                  CadData(i1, 3) >= (Val(ListBox3.Items(ChkI).ToString) - 500000) / 10 - SakuzuGosa And _
-                                 CadData(i1, 3) <= (Val(ListBox3.Items(ChkI).ToString) - 500000) / 10 + SakuzuGosa) Then
+                                 CadData(i1, 3) <= (Val(ListBox3.Items(ChkI).ToString) - 500000) / 10 + SakuzuGosa)) Then
                                 For iSin As Integer = 1 To SinCount
                                     If SinData(iSin, 0) = 1 And _
                                         (SinData(iSin, 1) >= (Val(ListBox3.Items(ChkI).ToString) - 500000) / 10 - SakuzuGosa And _
@@ -1091,15 +1088,15 @@ Partial Public Class insatu
                                 End If
                                 KenkokuSetugo1(ChkI + 1, 15) = "有"
 
-                            ElseIf ((CadData(i1, 0) = 4 Or CadData(i1, 0) = 41) And _
-                                (CadData(i1, 1) >= (CadData(i1, 2) - NanameSinData(NTori, 2)) * Sekiritu + NanameSinData(NTori, 1) - SakuzuGosa And _
+                            ElseIf (CadData(i1, 0) = 4 Or CadData(i1, 0) = 41) And _
+                                ((CadData(i1, 1) >= (CadData(i1, 2) - NanameSinData(NTori, 2)) * Sekiritu + NanameSinData(NTori, 1) - SakuzuGosa And _
                                  CadData(i1, 1) <= (CadData(i1, 2) - NanameSinData(NTori, 2)) * Sekiritu + NanameSinData(NTori, 1) + SakuzuGosa And _
                                  CadData(i1, 2) >= (Val(ListBox3.Items(ChkI).ToString) - 500000) / 10 - SakuzuGosa And _
-                                 CadData(i1, 2) <= (Val(ListBox3.Items(ChkI).ToString) - 500000) / 10 + SakuzuGosa)) Or _
+                                 CadData(i1, 2) <= (Val(ListBox3.Items(ChkI).ToString) - 500000) / 10 + SakuzuGosa) Or _
                                 (CadData(i1, 3) >= (CadData(i1, 4) - NanameSinData(NTori, 2)) * Sekiritu + NanameSinData(NTori, 1) - SakuzuGosa And _
                                  CadData(i1, 3) <= (CadData(i1, 4) - NanameSinData(NTori, 2)) * Sekiritu + NanameSinData(NTori, 1) + SakuzuGosa And _
                                  CadData(i1, 4) >= (Val(ListBox3.Items(ChkI).ToString) - 500000) / 10 - SakuzuGosa And _
-                                 CadData(i1, 4) <= (Val(ListBox3.Items(ChkI).ToString) - 500000) / 10 + SakuzuGosa) Then
+                                 CadData(i1, 4) <= (Val(ListBox3.Items(ChkI).ToString) - 500000) / 10 + SakuzuGosa)) Then
                                 For iSin As Integer = 1 To SinCount
                                     If SinData(iSin, 0) = 2 And _
                                          (SinData(iSin, 2) >= (Val(ListBox3.Items(ChkI).ToString) - 500000) / 10 - SakuzuGosa And _
@@ -1289,15 +1286,15 @@ Partial Public Class insatu
                                 End If
                                 KenkokuSetugo2(ChkI + 1, 15) = "有"
 
-                            ElseIf ((CadData(i1, 0) = 4 Or CadData(i1, 0) = 41) And _
-                                (CadData(i1, 1) >= (CadData(i1, 2) - NanameSinData(NTori, 2)) * Sekiritu + NanameSinData(NTori, 1) - SakuzuGosa And _
+                            ElseIf (CadData(i1, 0) = 4 Or CadData(i1, 0) = 41) And _
+                                ((CadData(i1, 1) >= (CadData(i1, 2) - NanameSinData(NTori, 2)) * Sekiritu + NanameSinData(NTori, 1) - SakuzuGosa And _
                                  CadData(i1, 1) <= (CadData(i1, 2) - NanameSinData(NTori, 2)) * Sekiritu + NanameSinData(NTori, 1) + SakuzuGosa And _
                                  CadData(i1, 2) >= (Val(ListBox3.Items(ChkI).ToString) - 500000) / 10 - SakuzuGosa And _
-                                 CadData(i1, 2) <= (Val(ListBox3.Items(ChkI).ToString) - 500000) / 10 + SakuzuGosa)) Or _
+                                 CadData(i1, 2) <= (Val(ListBox3.Items(ChkI).ToString) - 500000) / 10 + SakuzuGosa) Or _
                                 (CadData(i1, 3) >= (CadData(i1, 4) - NanameSinData(NTori, 2)) * Sekiritu + NanameSinData(NTori, 1) - SakuzuGosa And _
                                  CadData(i1, 3) <= (CadData(i1, 4) - NanameSinData(NTori, 2)) * Sekiritu + NanameSinData(NTori, 1) + SakuzuGosa And _
                                  CadData(i1, 4) >= (Val(ListBox3.Items(ChkI).ToString) - 500000) / 10 - SakuzuGosa And _
-                                 CadData(i1, 4) <= (Val(ListBox3.Items(ChkI).ToString) - 500000) / 10 + SakuzuGosa) Then
+                                 CadData(i1, 4) <= (Val(ListBox3.Items(ChkI).ToString) - 500000) / 10 + SakuzuGosa)) Then
                                 For iSin As Integer = 1 To SinCount
                                     If SinData(iSin, 0) = 2 And _
                                          (SinData(iSin, 2) >= (Val(ListBox3.Items(ChkI).ToString) - 500000) / 10 - SakuzuGosa And _
