@@ -19,10 +19,8 @@ Partial Public Class maincad
         ' Fix truncates to one decimal, e.g. 910.57 becomes 910.5.
         GRID = Fix(Val(Text単位グリッド.Text) * 10) / 10
         GaiyoSetteiCHK = False  '概要設定ボタンの　クリック済み
-        ' This title uses Komoku(0) before it is overwritten below, so it shows the previous
-        ' project name, not the one just typed.
         If FormNameChk = 0 Then
-            Me.Text = "壁Ｃｈｅｃｋ５　　　" & Komoku(0)
+            Me.Text = "壁Ｃｈｅｃｋ５　　　" & Text工事名称.Text
         Else
             Me.Text = "壁Ｃｈｅｃｋ５　　　" & FileName
         End If
