@@ -340,10 +340,9 @@ Radio1:
                                 "情報", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Else
                 ' The exposed roof is the lower floor area minus the floor above. It is treated as
-                ' missing only when both are 0; a difference of 0 sets the box to 0.00. A larger
-                ' upper floor gives a negative result, and the rounding below keeps it negative.
+                ' missing only when both are 0; a difference of 0 or less sets the box to 0.00.
                 Menseki = Val(重床面積(2)) - Val(重床面積(3))
-                If Menseki = 0 Then
+                If Menseki <= 0 Then
                     MessageBox.Show("２階と３階が同じ面積なので、屋根面積は存在しません。", _
                                     "情報", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
@@ -366,7 +365,7 @@ Radio1:
                                 "情報", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Else
                 Menseki = Val(重床面積(1)) - Val(重床面積(2))
-                If Menseki = 0 Then
+                If Menseki <= 0 Then
                     MessageBox.Show("１階と２階が同じ面積なので、屋根面積は存在しません。", _
                                     "情報", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
