@@ -154,6 +154,22 @@ Public Class InsatuTests
     End Function
 
     <Fact>
+    Public Sub ElevationPage_DrawsADxfLineWithoutAColour()
+        ' The X elevation read in 精算 mode from a DXF whose one line has no colour (group 62).
+        Main.ToolStrip概要.PerformClick()
+        Main.Radio精算面積.Checked = True
+        Main.ButtonＤＸＦ図面.PerformClick()
+        Dim file = Path.Combine(Path.GetTempPath(), "elevation.dxf")
+        IO.File.WriteAllText(file, String.Join(vbCrLf, "  0", "SECTION", "  2", "ENTITIES", "  0", "LINE", "  8", "0", " 10", "0", " 20", "0", " 11", "4000", " 21", "0", "  0", "ENDSEC", "  0", "EOF", ""))
+        Dialogs.Pick(Main.OpenFileDialog1, file)
+        Main.原点左下ToolStripMenuItem.PerformClick()
+        Dim Page = Function() Draw("精算立面図作成", New RectangleF(0, 0, 210, 297))
+        Dim withLine = Page()
+        DxfDataX(1, 0) = 0
+        Assert.True(withLine > Page())
+    End Sub
+
+    <Fact>
     Public Sub WallQuantityPages_NoteThatASpecialWallOverFiveCountsInEccentricityAndSideParts()
         TokusyuPlan()
         ' All three 特殊壁 options on: the ratio over 5 for the N values, the eccentricity and the side parts.
