@@ -23,20 +23,12 @@ Public Class BordTests
         Up(x, y, b)
     End Sub
 
-    Private Function Args(ByVal x As Double, ByVal y As Double, ByVal b As MouseButtons) As MouseEventArgs
-        Dim w = Int(Main.main_bord.Width / scaleFactor)
-        Dim h = Int(Main.main_bord.Height / scaleFactor)
-        Dim w1 = Int((0 - w) / 2 - w * GentenX)
-        Dim h1 = Int(h / 2 + h * GentenY)
-        Return New MouseEventArgs(b, 1, CInt((x - w1) * scaleFactor), CInt((h1 - y) * scaleFactor), 0)
-    End Function
-
     Private Sub Down(ByVal x As Double, ByVal y As Double, Optional ByVal b As MouseButtons = MouseButtons.Left)
-        Dialogs.CallRoutine(Main, "main_bord_MouseDown", Main.main_bord, Args(x, y, b))
+        Dialogs.CallRoutine(Main, "main_bord_MouseDown", Main.main_bord, BordArgs(Main, x, y, b))
     End Sub
 
     Private Sub Up(ByVal x As Double, ByVal y As Double, Optional ByVal b As MouseButtons = MouseButtons.Left)
-        Dialogs.CallRoutine(Main, "main_bord_MouseUp", Main.main_bord, Args(x, y, b))
+        Dialogs.CallRoutine(Main, "main_bord_MouseUp", Main.main_bord, BordArgs(Main, x, y, b))
     End Sub
 
     ''' <summary>The rows of kind k on floor Kaisu.</summary>
@@ -486,7 +478,7 @@ Public Class BordTests
         Klik(3640, 5460)
         Klik(1820, 910)
         Dialogs.CallRoutine(Main, "前に戻る")
-        Assert.Equal(Args(3640, 5460, MouseButtons.Left).Location, ptStart)
+        Assert.Equal(BordArgs(Main, 3640, 5460, MouseButtons.Left).Location, ptStart)
         Klik(3640, 7280)
         Klik(0, 7280, MouseButtons.Right)
         Assert.Equal(4, JusokuCount)

@@ -32,6 +32,15 @@ Public Module Cad
         Return main
     End Function
 
+    ''' <summary>The mouse event of a button b at drawing point x, y of main's board, converted as the board converts it.</summary>
+    Public Function BordArgs(ByVal main As maincad, ByVal x As Double, ByVal y As Double, ByVal b As MouseButtons) As MouseEventArgs
+        Dim w = Int(main.main_bord.Width / scaleFactor)
+        Dim h = Int(main.main_bord.Height / scaleFactor)
+        Dim w1 = Int((0 - w) / 2 - w * GentenX)
+        Dim h1 = Int(h / 2 + h * GentenY)
+        Return New MouseEventArgs(b, 1, CInt((x - w1) * scaleFactor), CInt((h1 - y) * scaleFactor), 0)
+    End Function
+
     Public Sub Close(Optional ByVal answer As DialogResult = DialogResult.Yes)
         Dialogs.Answer(answer)
         CyveVan.My.MyProject.Forms.maincad.Close()

@@ -562,8 +562,7 @@ Public Class YukaKabeRyoTests
 
     ' A click on the board at plan point x, y, as the board converts it.
     Private Sub Klik(ByVal x As Double, ByVal y As Double, Optional ByVal b As MouseButtons = MouseButtons.Left)
-        Dim w = Int(Main.main_bord.Width / scaleFactor), h = Int(Main.main_bord.Height / scaleFactor)
-        Dim a = New MouseEventArgs(b, 1, CInt((x - Int(-w / 2 - w * GentenX)) * scaleFactor), CInt((Int(h / 2 + h * GentenY) - y) * scaleFactor), 0)
+        Dim a = BordArgs(Main, x, y, b)
         Dialogs.CallRoutine(Main, "main_bord_MouseDown", Main.main_bord, a)
         Dialogs.CallRoutine(Main, "main_bord_MouseUp", Main.main_bord, a)
     End Sub
