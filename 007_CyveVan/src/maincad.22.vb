@@ -759,7 +759,7 @@ CONTIN:
                     If Kaidate = 0 Then
                         MessageBox.Show("「属性編集」で、１階部分の壁（外壁・内壁）を" & vbCr & "次の内容で設定できます。" & vbCr & vbCr & "平家建部分の布基礎を設ける壁" & vbCr & "布基礎を設けない壁", "情報", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                     End If
-                    If Kaidate > 1 Then
+                    If Kaidate > 0 Then
                         MessageBox.Show("「属性編集」で、１階部分の壁（外壁・内壁）を" & vbCr & "次の内容で設定できます。" & vbCr & vbCr & "平家建部分の布基礎を設ける壁" & vbCr & "２階建部分の布基礎を設ける壁" & vbCr & "布基礎を設けない壁", "情報", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                     End If
                 End If
