@@ -93,12 +93,16 @@ Partial Public Class maincad
                     And CadData(LoopCnt, 9) = CadData(BaseNum, 9) _
                     And CadData(LoopCnt, 2) = CadData(LoopCnt, 4) Then
                         'Y座標の値は全部同じ
-                        If XW1 = 0 Then
+                        If XW1 <> 1 Then
                             ' The first horizontal line seeds both the lowest and the highest
                             ' edge, so a one-line section has equal min and max.
+                            If XW1 = 0 Or Y_Zahyo(0) > CadData(LoopCnt, 2) Then
+                                Y_Zahyo(0) = CadData(LoopCnt, 2)
+                            End If
+                            If XW1 = 0 Or Y_Zahyo(1) < CadData(LoopCnt, 2) Then
+                                Y_Zahyo(1) = CadData(LoopCnt, 2)
+                            End If
                             XW1 = 1
-                            Y_Zahyo(0) = CadData(LoopCnt, 2)
-                            Y_Zahyo(1) = CadData(LoopCnt, 2)
                             X_Zahyo(0) = CadData(LoopCnt, 1)
                             X_Zahyo(1) = CadData(LoopCnt, 3)
                             X_Zahyo(2) = CadData(LoopCnt, 1)
@@ -121,10 +125,14 @@ Partial Public Class maincad
                     And CadData(LoopCnt, 9) = CadData(BaseNum, 9) _
                     And CadData(LoopCnt, 1) = CadData(LoopCnt, 3) Then
                         'X座標の値は全部同じ
-                        If XW1 = 0 Then
+                        If XW1 <> 1 Then
+                            If XW1 = 0 Or X_Zahyo(0) > CadData(LoopCnt, 1) Then
+                                X_Zahyo(0) = CadData(LoopCnt, 1)
+                            End If
+                            If XW1 = 0 Or X_Zahyo(1) < CadData(LoopCnt, 1) Then
+                                X_Zahyo(1) = CadData(LoopCnt, 1)
+                            End If
                             XW1 = 1
-                            X_Zahyo(0) = CadData(LoopCnt, 1)
-                            X_Zahyo(1) = CadData(LoopCnt, 1)
                             Y_Zahyo(0) = CadData(LoopCnt, 2)
                             Y_Zahyo(1) = CadData(LoopCnt, 4)
                             Y_Zahyo(2) = CadData(LoopCnt, 2)
@@ -148,6 +156,11 @@ Partial Public Class maincad
                     And CadData(LoopCnt, 9) = CadData(BaseNum, 9) Then
                         ' Non-horizontal lines of the section only widen the Y range, and only by
                         ' their start point (column 2).
+                        If XW1 = 0 Then
+                            XW1 = 2
+                            Y_Zahyo(0) = CadData(LoopCnt, 2)
+                            Y_Zahyo(1) = CadData(LoopCnt, 2)
+                        End If
                         If Y_Zahyo(0) > CadData(LoopCnt, 2) Then
                             Y_Zahyo(0) = CadData(LoopCnt, 2)
                         End If
@@ -158,6 +171,11 @@ Partial Public Class maincad
                     ElseIf CadData(LoopCnt, 0) = 14 _
                     And CadData(BaseNum, 6) = 2 _
                     And CadData(LoopCnt, 9) = CadData(BaseNum, 9) Then
+                        If XW1 = 0 Then
+                            XW1 = 2
+                            X_Zahyo(0) = CadData(LoopCnt, 1)
+                            X_Zahyo(1) = CadData(LoopCnt, 1)
+                        End If
                         If X_Zahyo(0) > CadData(LoopCnt, 1) Then
                             X_Zahyo(0) = CadData(LoopCnt, 1)
                         End If
@@ -171,9 +189,9 @@ Partial Public Class maincad
                 XW1 = 0
                 YW1 = 0
                 ' Second pass: finds a line on the low edge (slots 4/5) or the high edge (slots
-                ' 6/7) whose ends differ from the ones recorded above. Exit For ends the whole
-                ' pass at the first edge line whose ends match the recorded ones, so edge lines
-                ' after it are not examined.
+                ' 6/7) whose ends differ from the ones recorded above. Continue For skips an
+                ' edge line whose ends match the recorded ones, and the pass goes on to the
+                ' lines after it.
                 For LoopCnt = 1 To LineCount
                     If CadData(LoopCnt, 0) = 14 _
                     And CadData(BaseNum, 6) = 1 _
@@ -182,7 +200,7 @@ Partial Public Class maincad
                     And CadData(LoopCnt, 2) = Y_Zahyo(0) Then
 
                         If (X_Zahyo(0) = CadData(LoopCnt, 1)) And (X_Zahyo(1) = CadData(LoopCnt, 3)) Then
-                            Exit For
+                            Continue For
                         Else
                             If XW1 = 0 Then
                                 XW1 = 1
@@ -197,7 +215,7 @@ Partial Public Class maincad
                     And CadData(LoopCnt, 2) = Y_Zahyo(1) Then
 
                         If (X_Zahyo(2) = CadData(LoopCnt, 1)) And (X_Zahyo(3) = CadData(LoopCnt, 3)) Then
-                            Exit For
+                            Continue For
                         Else
                             If YW1 = 0 Then
                                 YW1 = 1
@@ -216,7 +234,7 @@ Partial Public Class maincad
                     And CadData(LoopCnt, 1) = X_Zahyo(0) Then
 
                         If (Y_Zahyo(0) = CadData(LoopCnt, 2)) And (Y_Zahyo(1) = CadData(LoopCnt, 4)) Then
-                            Exit For
+                            Continue For
                         Else
                             If XW1 = 0 Then
                                 XW1 = 1
@@ -231,7 +249,7 @@ Partial Public Class maincad
                     And CadData(LoopCnt, 1) = X_Zahyo(1) Then
 
                         If Y_Zahyo(2) = CadData(LoopCnt, 2) And (Y_Zahyo(3) = CadData(LoopCnt, 4)) Then
-                            Exit For
+                            Continue For
                         Else
                             If YW1 = 0 Then
                                 YW1 = 1
