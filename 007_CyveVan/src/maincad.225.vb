@@ -259,6 +259,22 @@ Partial Public Class maincad
                     ElseIf LCase(Microsoft.VisualBasic.Right(R_TMP, 4)) = "ta5n" Then
                     Else
                         MessageBox.Show("読込可能なファイルではありません。", "注意", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                        ファイルToolStripMenuItem.Enabled = True
+                        読込履歴ToolStripMenuItem.Enabled = True
+                        編集ToolStripMenuItem.Enabled = True
+                        通り芯編集ToolStripMenuItem.Enabled = True
+                        表示ToolStripMenuItem.Enabled = True
+                        印刷ToolStripMenuItem.Enabled = True
+                        ツールToolStripMenuItem.Enabled = True
+                        環境設定ToolStripMenuItem.Enabled = True
+                        ヘルプToolStripMenuItem.Enabled = True
+
+                        GroupBox1.Enabled = True
+                        GroupBox2.Enabled = True
+                        ToolStrip1.Enabled = True
+                        main_bord.Enabled = True
+
+                        TabControl1.Enabled = True
                         Exit Sub
                     End If
                     ' Opening a file type without a lock still releases any lock this PC holds
@@ -409,6 +425,7 @@ Partial Public Class maincad
                 e.Font, myBrush, New RectangleF(e.Bounds.X, e.Bounds.Y, _
                 e.Bounds.Width, e.Bounds.Height))
         End If
+        myBrush.Dispose()
         e.DrawFocusRectangle()
     End Sub
 
