@@ -349,7 +349,7 @@ SKIP_A:
 
         If PW1 = 0 Then
             LabelＮ値倍率計.Text = ""
-        ElseIf Val(Label壁仕倍率計.Text) = PW1 Then
+        ElseIf Label壁仕倍率計.Text = Format(PW1, "0.00") Then
             LabelＮ値倍率計.Text = ""
         Else
             LabelＮ値倍率計.Text = Format(PW1, "0.00")
