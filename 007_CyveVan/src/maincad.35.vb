@@ -386,21 +386,25 @@ Partial Public Class maincad
             ' stored as 0.6499999 becomes 650.0999, which truncates to 650 and shows 0.650 rather
             ' than 0.649.
             LabelΣ重量軽.Text = Format(Fix(重量 * 1000 + 0.1) / 1000, "0.000")
-            面積 = Val(Text太陽Ｐ重量.Text) * 100 / 重量
-            Label面積増加軽.Text = Format(Fix(面積 * 10) / 10, "0.0")
-            ' The adopted area rounds up to the next whole number unless the fraction is below
-            ' 0.09. So 20.05 gives 20, but 20.1 gives 21. Any manual edit of this box is
-            ' overwritten on the next change.
-            Text面積採用軽.Text = Fix(面積 + 0.91)
+            If 重量 > 0 Then
+                面積 = Val(Text太陽Ｐ重量.Text) * 100 / 重量
+                Label面積増加軽.Text = Format(Fix(面積 * 10) / 10, "0.0")
+                ' The adopted area rounds up to the next whole number unless the fraction is below
+                ' 0.09. So 20.05 gives 20, but 20.1 gives 21. Any manual edit of this box is
+                ' overwritten on the next change.
+                Text面積採用軽.Text = Fix(面積 + 0.91)
+            End If
 
             重量 = Val(Text屋根重量重.Text)
             If Val(Text外壁重量重.Text) > 0 Then
                 重量 = 重量 + Val(Text外壁重量重.Text) / 2
             End If
             LabelΣ重量重.Text = Format(Fix(重量 * 1000 + 0.1) / 1000, "0.000")
-            面積 = Val(Text太陽Ｐ重量.Text) * 100 / 重量
-            Label面積増加重.Text = Format(Fix(面積 * 10) / 10, "0.0")
-            Text面積採用重.Text = Fix(面積 + 0.91)
+            If 重量 > 0 Then
+                面積 = Val(Text太陽Ｐ重量.Text) * 100 / 重量
+                Label面積増加重.Text = Format(Fix(面積 * 10) / 10, "0.0")
+                Text面積採用重.Text = Fix(面積 + 0.91)
+            End If
         End If
     End Sub
 
@@ -417,9 +421,11 @@ Partial Public Class maincad
                 重量 = 重量 + Val(Text外壁重量軽.Text) / 2
             End If
             LabelΣ重量軽.Text = Format(Fix(重量 * 1000 + 0.1) / 1000, "0.000")
-            面積 = Val(Text太陽Ｐ重量.Text) * 100 / 重量
-            Label面積増加軽.Text = Format(Fix(面積 * 10) / 10, "0.0")
-            Text面積採用軽.Text = Fix(面積 + 0.91)
+            If 重量 > 0 Then
+                面積 = Val(Text太陽Ｐ重量.Text) * 100 / 重量
+                Label面積増加軽.Text = Format(Fix(面積 * 10) / 10, "0.0")
+                Text面積採用軽.Text = Fix(面積 + 0.91)
+            End If
         End If
     End Sub
 
@@ -435,9 +441,11 @@ Partial Public Class maincad
                 重量 = 重量 + Val(Text外壁重量重.Text) / 2
             End If
             LabelΣ重量重.Text = Format(Fix(重量 * 1000 + 0.1) / 1000, "0.000")
-            面積 = Val(Text太陽Ｐ重量.Text) * 100 / 重量
-            Label面積増加重.Text = Format(Fix(面積 * 10) / 10, "0.0")
-            Text面積採用重.Text = Fix(面積 + 0.91)
+            If 重量 > 0 Then
+                面積 = Val(Text太陽Ｐ重量.Text) * 100 / 重量
+                Label面積増加重.Text = Format(Fix(面積 * 10) / 10, "0.0")
+                Text面積採用重.Text = Fix(面積 + 0.91)
+            End If
         End If
     End Sub
 
