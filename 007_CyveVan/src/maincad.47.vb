@@ -71,8 +71,8 @@ Partial Public Class maincad
             wy1 = Val(ListBox1.Items.Item(i1).ToString) - 50000
             wy2 = Val(ListBox1.Items.Item(i1 + 1).ToString) - 50000
             ' These start the other way round, so the first matching line sets both the minimum
-            ' and the maximum. If no line passes the test, the sentinels stay and are written as
-            ' the outline. Coordinates are expected to lie inside ±50000.
+            ' and the maximum. If no line passes the test, the sentinels stay and no section is
+            ' written. Coordinates are expected to lie inside ±50000.
             wx1 = 50000
             wx2 = -50000
             For b = 1 To LineCount
@@ -121,6 +121,7 @@ Partial Public Class maincad
 Line101:
                 End If
             Next
+            If wx1 > wx2 Then Continue For
             ' There are five points with point 5 equal to point 1, so the loop below can use j + 1
             ' to close the rectangle.
             TakakuX(1) = wx1
@@ -229,6 +230,7 @@ Line20:
 Line111:
                 End If
             Next
+            If wx1 > wx2 Then Continue For
             TakakuX(1) = wx1
             TakakuY(1) = wy2
             TakakuX(2) = wx1
@@ -324,6 +326,7 @@ Line10:
 Line102:
                 End If
             Next
+            If wx1 > wx2 Then Continue For
             ' In the Y direction the names are swapped: wy1 and wy2 hold the X positions of the
             ' wall lines, and wx1 and wx2 hold the Y extent. They are put back on their real axes
             ' here, so TakakuX takes the wy values.
@@ -420,6 +423,7 @@ Line1000:
 Line112:
                 End If
             Next
+            If wx1 > wx2 Then Continue For
             ' The axes are swapped back here, as for the 1st-floor Y sections.
             TakakuX(1) = wy1
             TakakuY(1) = wx1
