@@ -36,6 +36,7 @@ Partial Public Class maincad
 
 chk1:   '「室名一覧.DAT」ファイルが壊れている
 
+        FileClose(fileNO)
         MessageBox.Show("「室名一覧.DAT」のファイルが、壊れている可能性があります。" & vbCr & vbCr & "一旦フォルダから削除し、新しい「室名一覧.DAT」を、入れて下さい。", "読込不能", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
     End Sub
