@@ -622,6 +622,9 @@ Partial Public Class maincad
 
         ' A second flip cancels the first. Without it, later drawing on g would be mirrored.
         g.ScaleTransform(1, -1)
+        HENSINBOX_COLOR.Dispose()
+        font.Dispose()
+        sf.Dispose()
         SetugoKekkaHyoji = 2
         Sankozu = 1
         ファイルToolStripMenuItem.Enabled = False
