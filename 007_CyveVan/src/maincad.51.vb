@@ -76,11 +76,13 @@ Partial Public Class maincad
                 SumSinseiMenseki(3) = SumYukaMensekiB(3) - _
                                   SumKoryoMenseki(3) - _
                                   SumKoyauraMenseki(3) - _
+                                  SumKoyauraSakujoMenseki(3) - _
                                   SumHukiMenseki(3)
 
             Else
                 SumSinseiMenseki(3) = SumYukaMensekiB(3) - _
                                   SumKoyauraMenseki(3) - _
+                                  SumKoyauraSakujoMenseki(3) - _
                                   SumHukiMenseki(3)
             End If
         End If
