@@ -220,11 +220,11 @@ Partial Public Class maincad
                     End If
             End Select
             If YukamensekiKoryoChk Then
-                ' On the third storey, the excluded area is always subtracted, but the attic area
+                ' On the third storey, the attic area is always subtracted, but the excluded area
                 ' is subtracted only when YukamensekiKoryoChk is set.
                 TyokuSinseiMenseki(3) = Val(Numeric３階床面積.Value) - Val(Numeric３階考無床.Value) - Val(Numeric３階小屋裏.Value) - Val(Numeric３階吹抜.Value)
             Else
-                TyokuSinseiMenseki(3) = Val(Numeric３階床面積.Value) - Val(Numeric３階考無床.Value) - Val(Numeric３階吹抜.Value)
+                TyokuSinseiMenseki(3) = Val(Numeric３階床面積.Value) - Val(Numeric３階小屋裏.Value) - Val(Numeric３階吹抜.Value)
             End If
             Label３階申請床.Text = Format(TyokuSinseiMenseki(3), "0.00")
 
