@@ -222,9 +222,13 @@ l15:        For i1 = 1 To Count
                 GoTo l27
             End If
         Else
-            ' Floors other than 1 to 3 find no background points and beep without searching drawn
-            ' lines, even though the drawn-line search handles floor 4.
-            GoTo l35
+            ' Floors other than 1 to 3 find no background points, so they go on to the drawn
+            ' lines when 一般バックデータ表示 is checked and beep otherwise.
+            If 一般バックデータ表示ToolStripMenuItem.Checked = False Then
+                GoTo l35
+            Else
+                GoTo l27
+            End If
         End If
 
 ' This is reached only when both background items are unchecked.
@@ -235,9 +239,8 @@ l25:    If 一般表示ToolStripMenuItem.Checked = False Then
 ' Count is never reset between stages. Rows already in Bu stay and are compared again in later
 ' selection passes, with distances measured from whatever WX, WY was when they were stored.
 l27:
-        ' With no drawn lines the routine leaves here, so temporary lines are not searched and
-        ' there is no beep.
-        If LineCount = 0 Then Exit Sub
+        ' With no drawn lines the search goes straight on to the temporary lines.
+        If LineCount = 0 Then GoTo l30
 
 l28:    For i1 = 1 To LineCount
 
