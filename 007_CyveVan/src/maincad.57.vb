@@ -328,7 +328,7 @@ AmariTen03:
                 aa = X2 - X1 : bb = Y2 - Y1
                 cc = -bb : dd = aa : ee = X1 * Y2 - X2 * Y1
                 For J = 1 To (WLineCount - I)
-                    If (CadData(I + J, 0) = 1 Or CadData(I + J, 8) = 1) Or ((CadData(I + J, 0) = 2 Or CadData(I + J, 0) = 5) And (CadData(I + J, 8) = 1 Or CadData(I + J, 8) = 2)) Then
+                    If (CadData(I + J, 0) = 1 Or CadData(I + J, 8) = 1) Or ((CadData(I + J, 0) = 2 Or CadData(I + J, 0) = 5 Or CadData(I + J, 0) = 500) And (CadData(I + J, 8) = 1 Or CadData(I + J, 8) = 2)) Then
                         '120220追加1
                         If 補助線表示ToolStripMenuItem.Checked = False And CadData(I + J, 0) = 1 Then GoTo SinKeep
                         '線分のデータを設定
