@@ -119,13 +119,13 @@ Partial Public Class maincad
                             Continue For
                         End If
                     End If
-                    ' The count rises before the cap test. When a 4001st crossing is found, the
-                    ' routine leaves with KotenCount at 4001, only rows 1 to 4000 filled and all
+                    ' The cap is tested before the count rises. When a 4001st crossing is found, the
+                    ' routine leaves with KotenCount at 4000, rows 1 to 4000 filled and all
                     ' remaining pairs untested.
-                    KotenCount = KotenCount + 1
-                    If KotenCount > 4000 Then
+                    If KotenCount >= 4000 Then
                         Exit Sub
                     End If
+                    KotenCount = KotenCount + 1
                     KotenData(KotenCount, 0) = delKx
                     KotenData(KotenCount, 1) = delKy
                 Next j
@@ -192,10 +192,10 @@ Partial Public Class maincad
                             Continue For
                         End If
                     End If
-                    KotenCount = KotenCount + 1
-                    If KotenCount > 4000 Then
+                    If KotenCount >= 4000 Then
                         Exit Sub
                     End If
+                    KotenCount = KotenCount + 1
                     KotenData(KotenCount, 0) = delKx
                     KotenData(KotenCount, 1) = delKy
                 Next j
@@ -262,10 +262,10 @@ Partial Public Class maincad
                             Continue For
                         End If
                     End If
-                    KotenCount = KotenCount + 1
-                    If KotenCount > 4000 Then
+                    If KotenCount >= 4000 Then
                         Exit Sub
                     End If
+                    KotenCount = KotenCount + 1
                     KotenData(KotenCount, 0) = delKx
                     KotenData(KotenCount, 1) = delKy
                 Next j
