@@ -241,14 +241,17 @@ SI1:
                 ip.Height = Int(Math.Abs(Val(wyy1) - Val(wyy2)))
                 ' WorkStyle 1 paints the area white and draws no label.
                 If WorkStyle = 1 Then
+                    myBrush.Dispose()
                     myBrush = New System.Drawing.SolidBrush(System.Drawing.Color.White)
                     g.FillRectangle(myBrush, ip)
 
                 ElseIf WorkStyle = 6 Then
+                    myBrush.Dispose()
                     myBrush = New System.Drawing.SolidBrush(ColorTranslator.FromOle(RGB(255, 204, 255)))
                     g.FillRectangle(myBrush, ip)
 
 
+                    myPen.Dispose()
                     myPen = New Pen(ColorTranslator.FromOle(RGB(255, 0, 255)))
 
                     g.DrawRectangle(myPen, ip)
@@ -259,6 +262,7 @@ SI1:
                         ' stay paired with this one, or later drawing is mirrored.
                         g.ScaleTransform(1, -1)
 
+                        myBrush.Dispose()
                         myBrush = New System.Drawing.SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 255)))
                         MyResult = g.MeasureString(Heyamei, f1, 3000, stringFormat1)
                         ' The label is centred on the rectangle. For x 1000..3000 and a text width
@@ -270,6 +274,7 @@ SI1:
                         g.ScaleTransform(1, -1)
                     ElseIf WorkSentakuSyile = 6 Then
                         g.ScaleTransform(1, -1)
+                        myBrush.Dispose()
                         myBrush = New System.Drawing.SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 255)))
                         ' ro comes from column 15 of the second row. A value of 1 labels a solar
                         ' panel; any other value labels the height, e.g. "h=2.400".
@@ -284,10 +289,12 @@ SI1:
 
                 ElseIf WorkStyle = 4 Or WorkStyle = 5 Then
                     ' WorkStyle 4 and 5 draw the same highlight on gM instead of g.
+                    myBrush.Dispose()
                     myBrush = New System.Drawing.SolidBrush(ColorTranslator.FromOle(RGB(255, 204, 255)))
                     gM.FillRectangle(myBrush, ip)
 
 
+                    myPen.Dispose()
                     myPen = New Pen(ColorTranslator.FromOle(RGB(255, 0, 255)))
                     gM.DrawRectangle(myPen, ip)
 
@@ -295,6 +302,7 @@ SI1:
                     If WorkSentakuSyile = 0 Or WorkSentakuSyile = 10 Then
                         gM.ScaleTransform(1, -1)
 
+                        myBrush.Dispose()
                         myBrush = New System.Drawing.SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 255)))
                         MyResult = gM.MeasureString(Heyamei, f1, 3000, stringFormat1)
                         SizeX = Int((Val(wxx1) + Val(wxx2)) / 2) - System.Math.Round(MyResult.Width / 2, 0)
@@ -306,6 +314,7 @@ SI1:
                     ElseIf WorkSentakuSyile = 6 Then
                         gM.ScaleTransform(1, -1)
 
+                        myBrush.Dispose()
                         myBrush = New System.Drawing.SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 255)))
                         If ro = 1 Then Heyamei = "太陽光P" Else Heyamei = "h=" & Heyamei
 
@@ -334,6 +343,10 @@ SI2:
         SentakuKaku4Count = 0
         ItijiDataCount = 0
 SIT:
+        myPen.Dispose()
+        myBrush.Dispose()
+        stringFormat1.Dispose()
+        f1.Dispose()
 
     End Sub
 End Class
