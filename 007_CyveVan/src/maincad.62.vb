@@ -498,8 +498,8 @@ P12Line7:
                                         ItijiDataCount = 3
 
                                         ' Situmei is replaced by "1" or an empty string, according
-                                        ' to column 5 of the hit record as it reads at this point.
-                                        If CadData(lineNo, 5) = 1 Then
+                                        ' to column 5 of the hit record as read before any move.
+                                        If Situmei2 = "Bal" Then
                                             Situmei = "1"
                                         Else
                                             Situmei = ""
