@@ -292,6 +292,8 @@ Partial Public Class maincad
                                                         ' Every matched type is highlighted with the same
                                                         ' magenta outline and light magenta fill in these
                                                         ' work styles, regardless of YukaZokuSei.
+                                                        penPoligon.Dispose()
+                                                        panelColor.Dispose()
                                                         penPoligon = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255)))
                                                         panelColor = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 204, 255)))
                                                         g.FillPolygon(panelColor, StPosArray, Drawing2D.FillMode.Winding)
@@ -307,6 +309,7 @@ Partial Public Class maincad
                                                             ' before the flip, so the flip is never left in
                                                             ' place.
                                                             g.ScaleTransform(1, -1)
+                                                            panelColor.Dispose()
                                                             panelColor = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255)))
                                                             SitumeiSize = gM.MeasureString(Situmei, TextFont, 3000, TextStringFormat)    'プラットフォームサイズ取得
                                                             ' The label is centred on the midpoint of opposite
@@ -350,6 +353,8 @@ Partial Public Class maincad
                                                 Case 10
                                                     StPosArray = New Point() {New Point(UpdIntersectionX(0), UpdIntersectionY(0)), New Point(UpdIntersectionX(1), UpdIntersectionY(1)), New Point(UpdIntersectionX(2), UpdIntersectionY(2)), New Point(UpdIntersectionX(3), UpdIntersectionY(3))}
                                                     If WorkStyle = 4 Or WorkStyle = 5 Or WorkStyle = 6 Then
+                                                        penPoligon.Dispose()
+                                                        panelColor.Dispose()
                                                         penPoligon = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255)))
                                                         panelColor = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 204, 255)))
                                                         g.FillPolygon(panelColor, StPosArray, Drawing2D.FillMode.Winding)
@@ -373,6 +378,7 @@ Partial Public Class maincad
                                                         g.DrawPolygon(penPoligon, StPosArray)
                                                     End If
                                                     g.ScaleTransform(1, -1)
+                                                    panelColor.Dispose()
                                                     panelColor = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255)))
                                                     If 太陽Ｐkugiri = 1 Then
                                                         Situmei = "太陽光P"
@@ -392,6 +398,8 @@ Partial Public Class maincad
                                                 Case 21
                                                     StPosArray = New Point() {New Point(UpdIntersectionX(0), UpdIntersectionY(0)), New Point(UpdIntersectionX(1), UpdIntersectionY(1)), New Point(UpdIntersectionX(2), UpdIntersectionY(2)), New Point(UpdIntersectionX(3), UpdIntersectionY(3))}
                                                     If WorkStyle = 4 Or WorkStyle = 5 Or WorkStyle = 6 Then
+                                                        penPoligon.Dispose()
+                                                        panelColor.Dispose()
                                                         penPoligon = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255)))
                                                         panelColor = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 204, 255)))
                                                         g.FillPolygon(panelColor, StPosArray, Drawing2D.FillMode.Winding)
@@ -421,6 +429,7 @@ Partial Public Class maincad
                                                         ' shown is "Bal". Heyamei is not checked here.
                                                         If Situmei = "1" Or Situmei = "Bal" Then
                                                             g.ScaleTransform(1, -1)
+                                                            panelColor.Dispose()
                                                             panelColor = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255)))
                                                             Situmei = "Bal"
                                                             SitumeiSize = g.MeasureString(Situmei, TextFont, 3000, TextStringFormat)    'プラットフォームサイズ取得
@@ -455,5 +464,9 @@ Line1ChkEnd:
         SentakuKaku4Count = 0
         ItijiDataCount = 0
 Line2ChkEndPoint2:
+        TextFont.Dispose()
+        TextStringFormat.Dispose()
+        penPoligon.Dispose()
+        panelColor.Dispose()
     End Sub
 End Class
