@@ -90,21 +90,21 @@ Partial Public Class maincad
                             ' A vertical edge is tested on y alone; any other edge must hold the
                             ' crossing inside both its x span and its y span.
                             If aaaX(Kai) = aaaX(Kai + 1) Then
-                                If aaaY(Kai) <= aaaY(Kai + 1) And aaaY(Kai) <= aaaY(30) And aaaY(30) <= aaaY(Kai + 1) Then
-                                ElseIf aaaY(Kai) > aaaY(Kai + 1) And aaaY(Kai) > aaaY(30) And aaaY(30) > aaaY(Kai + 1) Then
+                                If aaaY(Kai) <= aaaY(Kai + 1) And aaaY(Kai) <= aaaY(30) And aaaY(30) < aaaY(Kai + 1) Then
+                                ElseIf aaaY(Kai) > aaaY(Kai + 1) And aaaY(Kai) > aaaY(30) And aaaY(30) >= aaaY(Kai + 1) Then
                                 Else
                                     GoTo aaaa
                                 End If
                             Else
                                 If aaaX(Kai) <= aaaX(Kai + 1) And aaaX(Kai) <= aaaX(30) And aaaX(30) <= aaaX(Kai + 1) Then
-                                    If aaaY(Kai) <= aaaY(Kai + 1) And aaaY(Kai) <= aaaY(30) And aaaY(30) <= aaaY(Kai + 1) Then
-                                    ElseIf aaaY(Kai) > aaaY(Kai + 1) And aaaY(Kai) > aaaY(30) And aaaY(30) > aaaY(Kai + 1) Then
+                                    If aaaY(Kai) <= aaaY(Kai + 1) And aaaY(Kai) <= aaaY(30) And aaaY(30) < aaaY(Kai + 1) Then
+                                    ElseIf aaaY(Kai) > aaaY(Kai + 1) And aaaY(Kai) > aaaY(30) And aaaY(30) >= aaaY(Kai + 1) Then
                                     Else
                                         GoTo aaaa
                                     End If
-                                ElseIf aaaX(Kai) > aaaX(Kai + 1) And aaaX(Kai) > aaaX(30) And aaaX(30) > aaaX(Kai + 1) Then
-                                    If aaaY(Kai) <= aaaY(Kai + 1) And aaaY(Kai) <= aaaY(30) And aaaY(30) <= aaaY(Kai + 1) Then
-                                    ElseIf aaaY(Kai) > aaaY(Kai + 1) And aaaY(Kai) > aaaY(30) And aaaY(30) > aaaY(Kai + 1) Then
+                                ElseIf aaaX(Kai) > aaaX(Kai + 1) And aaaX(Kai) >= aaaX(30) And aaaX(30) >= aaaX(Kai + 1) Then
+                                    If aaaY(Kai) <= aaaY(Kai + 1) And aaaY(Kai) <= aaaY(30) And aaaY(30) < aaaY(Kai + 1) Then
+                                    ElseIf aaaY(Kai) > aaaY(Kai + 1) And aaaY(Kai) > aaaY(30) And aaaY(30) >= aaaY(Kai + 1) Then
                                     Else
                                         GoTo aaaa
                                     End If
@@ -181,21 +181,21 @@ aaaa:
                             aaaY(30) = Fix((C * T - A * E) / CX * 10) / 10
 
                             If aaaX(Kai) = aaaX(Kai + 1) Then
-                                If aaaY(Kai) <= aaaY(Kai + 1) And aaaY(Kai) <= aaaY(30) And aaaY(30) <= aaaY(Kai + 1) Then
-                                ElseIf aaaY(Kai) > aaaY(Kai + 1) And aaaY(Kai) > aaaY(30) And aaaY(30) > aaaY(Kai + 1) Then
+                                If aaaY(Kai) <= aaaY(Kai + 1) And aaaY(Kai) <= aaaY(30) And aaaY(30) < aaaY(Kai + 1) Then
+                                ElseIf aaaY(Kai) > aaaY(Kai + 1) And aaaY(Kai) > aaaY(30) And aaaY(30) >= aaaY(Kai + 1) Then
                                 Else
                                     GoTo aaaa8
                                 End If
                             Else
                                 If aaaX(Kai) <= aaaX(Kai + 1) And aaaX(Kai) <= aaaX(30) And aaaX(30) <= aaaX(Kai + 1) Then
-                                    If aaaY(Kai) <= aaaY(Kai + 1) And aaaY(Kai) <= aaaY(30) And aaaY(30) <= aaaY(Kai + 1) Then
-                                    ElseIf aaaY(Kai) > aaaY(Kai + 1) And aaaY(Kai) > aaaY(30) And aaaY(30) > aaaY(Kai + 1) Then
+                                    If aaaY(Kai) <= aaaY(Kai + 1) And aaaY(Kai) <= aaaY(30) And aaaY(30) < aaaY(Kai + 1) Then
+                                    ElseIf aaaY(Kai) > aaaY(Kai + 1) And aaaY(Kai) > aaaY(30) And aaaY(30) >= aaaY(Kai + 1) Then
                                     Else
                                         GoTo aaaa8
                                     End If
-                                ElseIf aaaX(Kai) > aaaX(Kai + 1) And aaaX(Kai) > aaaX(30) And aaaX(30) > aaaX(Kai + 1) Then
-                                    If aaaY(Kai) <= aaaY(Kai + 1) And aaaY(Kai) <= aaaY(30) And aaaY(30) <= aaaY(Kai + 1) Then
-                                    ElseIf aaaY(Kai) > aaaY(Kai + 1) And aaaY(Kai) > aaaY(30) And aaaY(30) > aaaY(Kai + 1) Then
+                                ElseIf aaaX(Kai) > aaaX(Kai + 1) And aaaX(Kai) >= aaaX(30) And aaaX(30) >= aaaX(Kai + 1) Then
+                                    If aaaY(Kai) <= aaaY(Kai + 1) And aaaY(Kai) <= aaaY(30) And aaaY(30) < aaaY(Kai + 1) Then
+                                    ElseIf aaaY(Kai) > aaaY(Kai + 1) And aaaY(Kai) > aaaY(30) And aaaY(30) >= aaaY(Kai + 1) Then
                                     Else
                                         GoTo aaaa8
                                     End If
@@ -280,21 +280,21 @@ aaaa8:
                             aaaY(30) = Fix((C * T - A * E) / CX * 10) / 10
                             'ここも同じで個数を数えるのに範囲を広げるのは完結してればＯＫだがしていないのだ
                             If aaaX(Kai) = aaaX(Kai + 1) Then
-                                If aaaY(Kai) <= aaaY(Kai + 1) And aaaY(Kai) <= aaaY(30) And aaaY(30) <= aaaY(Kai + 1) Then
-                                ElseIf aaaY(Kai) > aaaY(Kai + 1) And aaaY(Kai) > aaaY(30) And aaaY(30) > aaaY(Kai + 1) Then
+                                If aaaY(Kai) <= aaaY(Kai + 1) And aaaY(Kai) <= aaaY(30) And aaaY(30) < aaaY(Kai + 1) Then
+                                ElseIf aaaY(Kai) > aaaY(Kai + 1) And aaaY(Kai) > aaaY(30) And aaaY(30) >= aaaY(Kai + 1) Then
                                 Else
                                     GoTo aaaa0
                                 End If
                             Else
                                 If aaaX(Kai) <= aaaX(Kai + 1) And aaaX(Kai) <= aaaX(30) And aaaX(30) <= aaaX(Kai + 1) Then
-                                    If aaaY(Kai) <= aaaY(Kai + 1) And aaaY(Kai) <= aaaY(30) And aaaY(30) <= aaaY(Kai + 1) Then
-                                    ElseIf aaaY(Kai) > aaaY(Kai + 1) And aaaY(Kai) > aaaY(30) And aaaY(30) > aaaY(Kai + 1) Then
+                                    If aaaY(Kai) <= aaaY(Kai + 1) And aaaY(Kai) <= aaaY(30) And aaaY(30) < aaaY(Kai + 1) Then
+                                    ElseIf aaaY(Kai) > aaaY(Kai + 1) And aaaY(Kai) > aaaY(30) And aaaY(30) >= aaaY(Kai + 1) Then
                                     Else
                                         GoTo aaaa0
                                     End If
-                                ElseIf aaaX(Kai) > aaaX(Kai + 1) And aaaX(Kai) > aaaX(30) And aaaX(30) > aaaX(Kai + 1) Then
-                                    If aaaY(Kai) <= aaaY(Kai + 1) And aaaY(Kai) <= aaaY(30) And aaaY(30) <= aaaY(Kai + 1) Then
-                                    ElseIf aaaY(Kai) > aaaY(Kai + 1) And aaaY(Kai) > aaaY(30) And aaaY(30) > aaaY(Kai + 1) Then
+                                ElseIf aaaX(Kai) > aaaX(Kai + 1) And aaaX(Kai) >= aaaX(30) And aaaX(30) >= aaaX(Kai + 1) Then
+                                    If aaaY(Kai) <= aaaY(Kai + 1) And aaaY(Kai) <= aaaY(30) And aaaY(30) < aaaY(Kai + 1) Then
+                                    ElseIf aaaY(Kai) > aaaY(Kai + 1) And aaaY(Kai) > aaaY(30) And aaaY(30) >= aaaY(Kai + 1) Then
                                     Else
                                         GoTo aaaa0
                                     End If
@@ -402,21 +402,21 @@ aaaa0:
                             aaaY(30) = Fix((C * T - A * E) / CX * 10) / 10
 
                             If aaaX(Kai) = aaaX(Kai + 1) Then
-                                If aaaY(Kai) <= aaaY(Kai + 1) And aaaY(Kai) <= aaaY(30) And aaaY(30) <= aaaY(Kai + 1) Then
-                                ElseIf aaaY(Kai) > aaaY(Kai + 1) And aaaY(Kai) > aaaY(30) And aaaY(30) > aaaY(Kai + 1) Then
+                                If aaaY(Kai) <= aaaY(Kai + 1) And aaaY(Kai) <= aaaY(30) And aaaY(30) < aaaY(Kai + 1) Then
+                                ElseIf aaaY(Kai) > aaaY(Kai + 1) And aaaY(Kai) > aaaY(30) And aaaY(30) >= aaaY(Kai + 1) Then
                                 Else
                                     GoTo aaaaZZ
                                 End If
                             Else
                                 If aaaX(Kai) <= aaaX(Kai + 1) And aaaX(Kai) <= aaaX(30) And aaaX(30) <= aaaX(Kai + 1) Then
-                                    If aaaY(Kai) <= aaaY(Kai + 1) And aaaY(Kai) <= aaaY(30) And aaaY(30) <= aaaY(Kai + 1) Then
-                                    ElseIf aaaY(Kai) > aaaY(Kai + 1) And aaaY(Kai) > aaaY(30) And aaaY(30) > aaaY(Kai + 1) Then
+                                    If aaaY(Kai) <= aaaY(Kai + 1) And aaaY(Kai) <= aaaY(30) And aaaY(30) < aaaY(Kai + 1) Then
+                                    ElseIf aaaY(Kai) > aaaY(Kai + 1) And aaaY(Kai) > aaaY(30) And aaaY(30) >= aaaY(Kai + 1) Then
                                     Else
                                         GoTo aaaaZZ
                                     End If
-                                ElseIf aaaX(Kai) > aaaX(Kai + 1) And aaaX(Kai) > aaaX(30) And aaaX(30) > aaaX(Kai + 1) Then
-                                    If aaaY(Kai) <= aaaY(Kai + 1) And aaaY(Kai) <= aaaY(30) And aaaY(30) <= aaaY(Kai + 1) Then
-                                    ElseIf aaaY(Kai) > aaaY(Kai + 1) And aaaY(Kai) > aaaY(30) And aaaY(30) > aaaY(Kai + 1) Then
+                                ElseIf aaaX(Kai) > aaaX(Kai + 1) And aaaX(Kai) >= aaaX(30) And aaaX(30) >= aaaX(Kai + 1) Then
+                                    If aaaY(Kai) <= aaaY(Kai + 1) And aaaY(Kai) <= aaaY(30) And aaaY(30) < aaaY(Kai + 1) Then
+                                    ElseIf aaaY(Kai) > aaaY(Kai + 1) And aaaY(Kai) > aaaY(30) And aaaY(30) >= aaaY(Kai + 1) Then
                                     Else
                                         GoTo aaaaZZ
                                     End If
@@ -459,27 +459,26 @@ aaaaZZ:
 		For Kai = 1 To LineCount
 			If CadData(Kai, 8) = Kaisu And CadData(Kai, 0) = 7 Then
 
-				' The margin of 60 is taken from the first endpoint and added to the second before
-				' the pair is ordered below.
-				wxx1 = CadData(Kai, 1) - 60
-				wyy1 = CadData(Kai, 2) - 60
-				wxx2 = CadData(Kai, 3) + 60
-				wyy2 = CadData(Kai, 4) + 60
+				' The margin of 60 is applied once the pair is ordered below.
+				wxx1 = CadData(Kai, 1)
+				wyy1 = CadData(Kai, 2)
+				wxx2 = CadData(Kai, 3)
+				wyy2 = CadData(Kai, 4)
 
 				If wxx1 < wxx2 Then
-					XX1 = wxx1
-					XX2 = wxx2
+					XX1 = wxx1 - 60
+					XX2 = wxx2 + 60
 				Else
-					XX2 = wxx1
-					XX1 = wxx2
+					XX2 = wxx1 + 60
+					XX1 = wxx2 - 60
 				End If
 
 				If wyy1 < wyy2 Then
-					YY1 = wyy1
-					YY2 = wyy2
+					YY1 = wyy1 - 60
+					YY2 = wyy2 + 60
 				Else
-					YY2 = wyy1
-					YY1 = wyy2
+					YY2 = wyy1 + 60
+					YY1 = wyy2 - 60
 				End If
 
 				' Comparisons are strict, so a click exactly on the widened box edge is a miss.
