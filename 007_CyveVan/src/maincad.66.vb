@@ -59,7 +59,7 @@ Partial Public Class maincad
                         Call 多角形点内外()
                         If WorkLine > 0 Then
                             For c = 0 To MensekiCount - 1
-                                If MensekiData(c, 8) = WorkLine Then MensekiData(c, 9) = 5
+                                If MensekiData(c, 8) = WorkLine And MensekiData(c, 0) = Kaisu Then MensekiData(c, 9) = 5
                             Next c
                             GamenSaihyoji()
                             If MessageBox.Show("選択した面積ラインを編集します。" & vbCr & vbCr &
