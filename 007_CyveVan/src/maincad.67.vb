@@ -40,7 +40,7 @@ Partial Public Class maincad
         End If
         kjFont = New Font("ＭＳ Ｐゴシック", fontSize, FontStyle.Regular)
         fmt = New StringFormat
-
+        Try
         ' The pen is solid unless the kind-41 branch switches it to dashed.
         SPen.DashStyle = Drawing2D.DashStyle.Solid
 
@@ -346,7 +346,7 @@ Partial Public Class maincad
             If scaleFactor > 0.04 Then
                 fontSize = Fix(fontSize * 0.04 / scaleFactor)
             End If
-            kjFont = New Font("ＭＳ ゴシック", fontSize, FontStyle.Bold)
+            kjFont.Dispose() : kjFont = New Font("ＭＳ ゴシック", fontSize, FontStyle.Bold)
             g.ScaleTransform(1, -1) 'Y軸を反転（スクリーン座標に合わせる）
             kSize = g.MeasureString(mojiB, kjFont, 5000, fmt)
             ' The label is centred on the bounding box, not on the selected line.
@@ -354,7 +354,7 @@ Partial Public Class maincad
             FmojiY = -Int((Val(wyy1) + Val(wyy2)) / 2) - Math.Round(kSize.Height / 2, 0)
             g.DrawString(mojiB, kjFont, gBrush, FmojiX, FmojiY)
             g.ScaleTransform(1, -1) 'Y軸を反転（スクリーン座標に合わせる）
-            kjFont = New Font("ＭＳ ゴシック", fontSize, FontStyle.Regular)
+            kjFont.Dispose() : kjFont = New Font("ＭＳ ゴシック", fontSize, FontStyle.Regular)
 
         ElseIf CadData(KabeNumber, 0) = 14 Then '基準線
             ' Same as the axis-line branch, except the label text is taken from column 5.
@@ -411,14 +411,14 @@ Partial Public Class maincad
             If scaleFactor > 0.04 Then
                 fontSize = Fix(fontSize * 0.04 / scaleFactor)
             End If
-            kjFont = New Font("ＭＳ ゴシック", fontSize, FontStyle.Bold)
+            kjFont.Dispose() : kjFont = New Font("ＭＳ ゴシック", fontSize, FontStyle.Bold)
             g.ScaleTransform(1, -1) 'Y軸を反転（スクリーン座標に合わせる）
             kSize = g.MeasureString(mojiB, kjFont, 5000, fmt)
             FmojiX = Int((Val(wxx1) + Val(wxx2)) / 2 - Math.Round(kSize.Width / 2, 0))
             FmojiY = -Int((Val(wyy1) + Val(wyy2)) / 2) - Math.Round(kSize.Height / 2, 0)
             g.DrawString(mojiB, kjFont, gBrush, FmojiX, FmojiY)
             g.ScaleTransform(1, -1) 'Y軸を反転（スクリーン座標に合わせる）
-            kjFont = New Font("ＭＳ ゴシック", fontSize, FontStyle.Regular)
+            kjFont.Dispose() : kjFont = New Font("ＭＳ ゴシック", fontSize, FontStyle.Regular)
         ElseIf CadData(KabeNumber, 0) = 1 Then
             SPen.Width = 80
             For i = 1 To 4
@@ -436,14 +436,14 @@ Partial Public Class maincad
                 If CadData(KabeNumber, 1) = CadData(KabeNumber, 3) Then
                     ' The rectangle is centred on X, 75 units to each side.
                     kr.X = Int(Val(CadData(KabeNumber, 1)) - 75)
-                    kr.Y = Int(Val(CadData(KabeNumber, 2)))
+                    kr.Y = Int(Math.Min(Val(CadData(KabeNumber, 2)), Val(CadData(KabeNumber, 4))))
                     kr.Width = 150
-                    ' The height is the absolute length, but the top edge is Y1 and not the
+                    ' The height is the absolute length, and the top edge is the
                     ' smaller of the two Y values.
                     kr.Height = Int(Math.Abs(Val(CadData(KabeNumber, 2)) - Val(CadData(KabeNumber, 4))))
                     g.DrawRectangle(SPen, kr)
                 ElseIf CadData(KabeNumber, 2) = CadData(KabeNumber, 4) Then
-                    kr.X = Int(Val(CadData(KabeNumber, 1)))
+                    kr.X = Int(Math.Min(Val(CadData(KabeNumber, 1)), Val(CadData(KabeNumber, 3))))
                     kr.Y = Int(Val(CadData(KabeNumber, 2)) - 75)
                     kr.Width = Int(Math.Abs(Val(CadData(KabeNumber, 1)) - Val(CadData(KabeNumber, 3))))
                     kr.Height = 150
@@ -733,7 +733,7 @@ Partial Public Class maincad
             If scaleFactor > 0.04 Then
                 fontSize = Fix(fontSize * 0.04 / scaleFactor)
             End If
-            kjFont = New Font("ＭＳ Ｐゴシック", fontSize, FontStyle.Regular)
+            kjFont.Dispose() : kjFont = New Font("ＭＳ Ｐゴシック", fontSize, FontStyle.Regular)
 
             ' This flip is undone at 713. No Exit Sub lies between the two.
             g.ScaleTransform(1, -1) 'Y軸を反転（スクリーン座標に合わせる）
@@ -808,6 +808,12 @@ Partial Public Class maincad
 
             g.DrawLine(SPen, SENTEN(1), SENTEN(2), SENTEN(3), SENTEN(4))
         End If
+        Finally
+            SPen.Dispose()
+            gBrush.Dispose()
+            kjFont.Dispose()
+            fmt.Dispose()
+        End Try
     End Sub
 
 
