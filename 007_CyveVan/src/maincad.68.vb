@@ -75,6 +75,7 @@ Partial Public Class maincad
                     CadData(i, 7) = 5
                     WS(1) = Int(Val(CadData(i, 1)))
                     WS(2) = Int(Val(CadData(i, 2)))
+                    c_Pen.Dispose()
                     c_Pen = New Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))
                     g.DrawEllipse(c_Pen, WS(1) - 250, WS(2) - 250, 500, 500)
                     ' In this mode the row index and its coordinates are kept for the following
@@ -97,6 +98,7 @@ Partial Public Class maincad
                     CadData(i, 7) = 5
                     WS(1) = Int(Val(CadData(i, 1)))
                     WS(2) = Int(Val(CadData(i, 2)))
+                    c_SBrush.Dispose()
                     c_SBrush = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 255)))
                     g.FillEllipse(c_SBrush, WS(1) - 100, WS(2) - 100, 200, 200)
                     If WorkStyle = 6 Then
@@ -115,6 +117,7 @@ Partial Public Class maincad
                         CadData(i, 7) = 5
                         WS(1) = Int(Val(CadData(i, 1)))
                         WS(2) = Int(Val(CadData(i, 2)))
+                        c_SBrush.Dispose()
                         c_SBrush = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 255)))
                         g.FillRectangle(c_SBrush, WS(1) - 80, WS(2) - 80, 160, 160)
                         If WorkStyle = 6 Then
@@ -134,6 +137,8 @@ Partial Public Class maincad
             SentakuZumiChk = True          '点が選択されていたらTrue
             WorkLine = 0
         End If
+        c_SBrush.Dispose()
+        c_Pen.Dispose()
     End Sub
 
     '********************************************************************************
@@ -152,6 +157,7 @@ Partial Public Class maincad
                 CadData(i, 7) = 26
                 WS(1) = Int(Val(CadData(i, 1)))
                 WS(2) = Int(Val(CadData(i, 2)))
+                c_SBrush.Dispose()
                 c_SBrush = New SolidBrush(ColorTranslator.FromOle(RGB(0, 153, 153)))
                 g.FillRectangle(c_SBrush, WS(1) - 80, WS(2) - 80, 160, 160)
 
@@ -159,6 +165,7 @@ Partial Public Class maincad
                 CadData(i, 7) = 18
                 WS(1) = Int(Val(CadData(i, 1)))
                 WS(2) = Int(Val(CadData(i, 2)))
+                c_SBrush.Dispose()
                 c_SBrush = New SolidBrush(ColorTranslator.FromOle(RGB(0, 0, 255)))
                 g.FillEllipse(c_SBrush, WS(1) - 100, WS(2) - 100, 200, 200)
 
@@ -166,10 +173,13 @@ Partial Public Class maincad
                 CadData(i, 7) = 27
                 WS(1) = Int(Val(CadData(i, 1)))
                 WS(2) = Int(Val(CadData(i, 2)))
+                c_Pen.Dispose()
                 c_Pen = New Pen(ColorTranslator.FromOle(RGB(255, 0, 0)))
                 g.DrawEllipse(c_Pen, WS(1) - 250, WS(2) - 250, 500, 500)
             End If
         Next i
+        c_SBrush.Dispose()
+        c_Pen.Dispose()
     End Sub
 
 End Class
