@@ -225,10 +225,10 @@ label1:
                 ' The hit box is the beam's end points widened by 60 on each side. A beam from
                 ' (1000,2000) to (3000,2000) is hit for 940 < x < 3060 and 1940 < y < 2060. Clicks
                 ' exactly on the edge miss.
-                wxx1 = Val(CadData(i, 1)) - 60
-                wyy1 = Val(CadData(i, 2)) - 60
-                wxx2 = Val(CadData(i, 3)) + 60
-                wyy2 = Val(CadData(i, 4)) + 60
+                wxx1 = Math.Min(Val(CadData(i, 1)), Val(CadData(i, 3))) - 60
+                wyy1 = Math.Min(Val(CadData(i, 2)), Val(CadData(i, 4))) - 60
+                wxx2 = Math.Max(Val(CadData(i, 1)), Val(CadData(i, 3))) + 60
+                wyy2 = Math.Max(Val(CadData(i, 2)), Val(CadData(i, 4))) + 60
                 If (wxx1 < WX) And (WX < wxx2) And (wyy1 < WY) And (WY < wyy2) Then
                     CadData(i, 7) = 5
                     CadData(i, 10) = (4)
@@ -248,8 +248,10 @@ label1:
                     End If
                     rect.Width = (Int(Math.Abs(Val(CadData(i, 1)) - Val(CadData(i, 3)))) + 120)
                     rect.Height = (Int(Math.Abs(Val(CadData(i, 2)) - Val(CadData(i, 4)))) + 120)
+                    BR.Dispose()
                     BR = New SolidBrush(ColorTranslator.FromOle(RGB(255, 204, 255)))
                     g.FillRectangle(BR, rect)
+                    C.Dispose()
                     C = New Pen(ColorTranslator.FromOle(RGB(255, 0, 255)))
                     g.DrawRectangle(C, rect)
                     WWxx1 = CadData(i, 1)
@@ -269,6 +271,8 @@ label2:
         属性編集ToolStripMenuItem.Enabled = True
         SentakuZumiChk = True
 label1:
+        C.Dispose()
+        BR.Dispose()
     End Sub
     Private Sub HariSentakuKaijo()
         Dim I As Integer
