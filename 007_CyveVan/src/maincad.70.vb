@@ -137,7 +137,7 @@ Partial Public Class maincad
                                 SankakuData(sankakucount, 2) = MensekiData(mj, 2)
                             End If
                         Else
-                            For m2 = 1 To sankakucount
+                            For m2 = 1 To Math.Min(sankakucount, 100)
                                 ' Duplicates are found by exact equality of both coordinates.
                                 ' Points that differ by any amount are both kept.
                                 If SankakuData(m2, 1) = MensekiData(mj, 1) And SankakuData(m2, 2) = MensekiData(mj, 2) Then
@@ -165,7 +165,7 @@ rabel7:
                                     SankakuData(sankakucount, 2) = MensekiData(mj, 5)
                                 End If
                             Else
-                                For m2 = 1 To sankakucount
+                                For m2 = 1 To Math.Min(sankakucount, 100)
                                     If SankakuData(m2, 1) = MensekiData(mj, 4) And SankakuData(m2, 2) = MensekiData(mj, 5) Then
                                         ' A duplicate second point ends the row, because rabel16
                                         ' is the end of the loop body.
@@ -190,7 +190,7 @@ rabel7:
                                 SankakuData(sankakucount, 2) = MensekiData(mj, 5)
                             End If
                         Else
-                            For m2 = 1 To sankakucount
+                            For m2 = 1 To Math.Min(sankakucount, 100)
                                 If SankakuData(m2, 1) = MensekiData(mj, 4) And SankakuData(m2, 2) = MensekiData(mj, 5) Then
                                     GoTo rabel1
                                 End If
@@ -212,7 +212,7 @@ rabel1:
                                     SankakuData(sankakucount, 2) = MensekiData(mj, 2)
                                 End If
                             Else
-                                For m2 = 1 To sankakucount
+                                For m2 = 1 To Math.Min(sankakucount, 100)
                                     If SankakuData(m2, 1) = MensekiData(mj, 1) And SankakuData(m2, 2) = MensekiData(mj, 2) Then
                                         GoTo rabel16
                                     End If
@@ -236,7 +236,7 @@ rabel1:
                             SankakuData(sankakucount, 2) = MensekiData(mj, 2)
                         End If
                     Else
-                        For m2 = 1 To sankakucount
+                        For m2 = 1 To Math.Min(sankakucount, 100)
                             If SankakuData(m2, 1) = MensekiData(mj, 1) And SankakuData(m2, 2) = MensekiData(mj, 2) Then
                                 GoTo rabel2
                             End If
@@ -257,7 +257,7 @@ rabel2:
                                 SankakuData(sankakucount, 2) = MensekiData(mj, 5)
                             End If
                         Else
-                            For m2 = 1 To sankakucount
+                            For m2 = 1 To Math.Min(sankakucount, 100)
                                 If SankakuData(m2, 1) = MensekiData(mj, 4) And SankakuData(m2, 2) = MensekiData(mj, 5) Then
                                     GoTo rabel16
                                 End If
@@ -278,7 +278,7 @@ rabel2:
                             SankakuData(sankakucount, 2) = MensekiData(mj, 5)
                         End If
                     Else
-                        For m2 = 1 To sankakucount
+                        For m2 = 1 To Math.Min(sankakucount, 100)
                             If SankakuData(m2, 1) = MensekiData(mj, 4) And SankakuData(m2, 2) = MensekiData(mj, 5) Then
                                 GoTo rabel3
                             End If
@@ -299,7 +299,7 @@ rabel3:
                                 SankakuData(sankakucount, 2) = MensekiData(mj, 2)
                             End If
                         Else
-                            For m2 = 1 To sankakucount
+                            For m2 = 1 To Math.Min(sankakucount, 100)
                                 If SankakuData(m2, 1) = MensekiData(mj, 1) And SankakuData(m2, 2) = MensekiData(mj, 2) Then
                                     GoTo rabel16
                                 End If
@@ -356,7 +356,7 @@ rabel16:
                                     SankakuData(sankakucount, 2) = CadData(mj, 2)
                                 End If
                             Else
-                                For m2 = 1 To sankakucount
+                                For m2 = 1 To Math.Min(sankakucount, 100)
                                     If SankakuData(m2, 1) = CadData(mj, 1) And SankakuData(m2, 2) = CadData(mj, 2) Then
                                         GoTo rabel40
                                     End If
@@ -380,7 +380,7 @@ rabel40:
                                         SankakuData(sankakucount, 2) = CadData(mj, 4)
                                     End If
                                 Else
-                                    For m2 = 1 To sankakucount
+                                    For m2 = 1 To Math.Min(sankakucount, 100)
                                         If SankakuData(m2, 1) = CadData(mj, 3) And SankakuData(m2, 2) = CadData(mj, 4) Then
                                             ' Jumping to rabel27 ends the row without the
                                             ' whole-row copy at rabel26. Snap-point branches never
@@ -405,7 +405,7 @@ rabel40:
                                     SankakuData(sankakucount, 2) = CadData(mj, 4)
                                 End If
                             Else
-                                For m2 = 1 To sankakucount
+                                For m2 = 1 To Math.Min(sankakucount, 100)
                                     If SankakuData(m2, 1) = CadData(mj, 3) And SankakuData(m2, 2) = CadData(mj, 4) Then
                                         GoTo rabel41
                                     End If
@@ -427,7 +427,7 @@ rabel41:
                                         SankakuData(sankakucount, 2) = CadData(mj, 2)
                                     End If
                                 Else
-                                    For m2 = 1 To sankakucount
+                                    For m2 = 1 To Math.Min(sankakucount, 100)
                                         If SankakuData(m2, 1) = CadData(mj, 1) And SankakuData(m2, 2) = CadData(mj, 2) Then
                                             GoTo rabel27
                                         End If
@@ -463,7 +463,7 @@ rabel41:
                                         SankakuData(sankakucount, 2) = CadData(mj, 2)
                                     End If
                                 Else
-                                    For m2 = 1 To sankakucount
+                                    For m2 = 1 To Math.Min(sankakucount, 100)
                                         If SankakuData(m2, 1) = CadData(mj, 1) And SankakuData(m2, 2) = CadData(mj, 2) Then
                                             GoTo rabel42
                                         End If
@@ -485,7 +485,7 @@ rabel42:
                                             SankakuData(sankakucount, 2) = CadData(mj, 4)
                                         End If
                                     Else
-                                        For m2 = 1 To sankakucount
+                                        For m2 = 1 To Math.Min(sankakucount, 100)
                                             If SankakuData(m2, 1) = CadData(mj, 3) And SankakuData(m2, 2) = CadData(mj, 4) Then
                                                 GoTo rabel27
                                             End If
@@ -507,7 +507,7 @@ rabel42:
                                         SankakuData(sankakucount, 2) = CadData(mj, 4)
                                     End If
                                 Else
-                                    For m2 = 1 To sankakucount
+                                    For m2 = 1 To Math.Min(sankakucount, 100)
                                         If SankakuData(m2, 1) = CadData(mj, 3) And SankakuData(m2, 2) = CadData(mj, 4) Then
                                             GoTo rabel43
                                         End If
@@ -529,7 +529,7 @@ rabel43:
                                             SankakuData(sankakucount, 2) = CadData(mj, 2)
                                         End If
                                     Else
-                                        For m2 = 1 To sankakucount
+                                        For m2 = 1 To Math.Min(sankakucount, 100)
                                             If SankakuData(m2, 1) = CadData(mj, 1) And SankakuData(m2, 2) = CadData(mj, 2) Then
                                                 GoTo rabel27
                                             End If
@@ -552,7 +552,7 @@ rabel43:
                                     SankakuData(sankakucount, 2) = CadData(mj, 2)
                                 End If
                             Else
-                                For m2 = 1 To sankakucount
+                                For m2 = 1 To Math.Min(sankakucount, 100)
                                     If SankakuData(m2, 1) = CadData(mj, 1) And SankakuData(m2, 2) = CadData(mj, 2) Then
                                         GoTo rabel44
                                     End If
@@ -574,7 +574,7 @@ rabel44:
                                         SankakuData(sankakucount, 2) = CadData(mj, 4)
                                     End If
                                 Else
-                                    For m2 = 1 To sankakucount
+                                    For m2 = 1 To Math.Min(sankakucount, 100)
                                         If SankakuData(m2, 1) = CadData(mj, 3) And SankakuData(m2, 2) = CadData(mj, 4) Then
                                             GoTo rabel27
                                         End If
@@ -596,7 +596,7 @@ rabel44:
                                     SankakuData(sankakucount, 2) = CadData(mj, 4)
                                 End If
                             Else
-                                For m2 = 1 To sankakucount
+                                For m2 = 1 To Math.Min(sankakucount, 100)
                                     If SankakuData(m2, 1) = CadData(mj, 3) And SankakuData(m2, 2) = CadData(mj, 4) Then
                                         GoTo rabel45
                                     End If
@@ -618,7 +618,7 @@ rabel45:
                                         SankakuData(sankakucount, 2) = CadData(mj, 2)
                                     End If
                                 Else
-                                    For m2 = 1 To sankakucount
+                                    For m2 = 1 To Math.Min(sankakucount, 100)
                                         If SankakuData(m2, 1) = CadData(mj, 1) And SankakuData(m2, 2) = CadData(mj, 2) Then
                                             GoTo rabel27
                                         End If
@@ -647,7 +647,7 @@ rabel45:
                                     SankakuData(sankakucount, 2) = CadData(mj, 2)
                                 End If
                             Else
-                                For m2 = 1 To sankakucount
+                                For m2 = 1 To Math.Min(sankakucount, 100)
                                     If SankakuData(m2, 1) = CadData(mj, 1) And SankakuData(m2, 2) = CadData(mj, 2) Then
                                         GoTo rabel46
                                     End If
@@ -669,7 +669,7 @@ rabel46:
                                         SankakuData(sankakucount, 2) = CadData(mj, 4)
                                     End If
                                 Else
-                                    For m2 = 1 To sankakucount
+                                    For m2 = 1 To Math.Min(sankakucount, 100)
                                         If SankakuData(m2, 1) = CadData(mj, 3) And SankakuData(m2, 2) = CadData(mj, 4) Then
                                             GoTo rabel27
                                         End If
@@ -691,7 +691,7 @@ rabel46:
                                     SankakuData(sankakucount, 2) = CadData(mj, 4)
                                 End If
                             Else
-                                For m2 = 1 To sankakucount
+                                For m2 = 1 To Math.Min(sankakucount, 100)
                                     If SankakuData(m2, 1) = CadData(mj, 3) And SankakuData(m2, 2) = CadData(mj, 4) Then
                                         GoTo rabel47
                                     End If
@@ -713,7 +713,7 @@ rabel47:
                                         SankakuData(sankakucount, 2) = CadData(mj, 2)
                                     End If
                                 Else
-                                    For m2 = 1 To sankakucount
+                                    For m2 = 1 To Math.Min(sankakucount, 100)
                                         If SankakuData(m2, 1) = CadData(mj, 1) And SankakuData(m2, 2) = CadData(mj, 2) Then
                                             GoTo rabel27
                                         End If
@@ -741,7 +741,7 @@ rabel47:
                                 SankakuData(sankakucount, 2) = CadData(mj, 2)
                             End If
                         Else
-                            For m2 = 1 To sankakucount
+                            For m2 = 1 To Math.Min(sankakucount, 100)
                                 If SankakuData(m2, 1) = CadData(mj, 1) And SankakuData(m2, 2) = CadData(mj, 2) Then
                                     GoTo rabel48
                                 End If
@@ -763,7 +763,7 @@ rabel48:
                                     SankakuData(sankakucount, 2) = CadData(mj, 4)
                                 End If
                             Else
-                                For m2 = 1 To sankakucount
+                                For m2 = 1 To Math.Min(sankakucount, 100)
                                     If SankakuData(m2, 1) = CadData(mj, 3) And SankakuData(m2, 2) = CadData(mj, 4) Then
                                         GoTo rabel27
                                     End If
@@ -785,7 +785,7 @@ rabel48:
                                 SankakuData(sankakucount, 2) = CadData(mj, 4)
                             End If
                         Else
-                            For m2 = 1 To sankakucount
+                            For m2 = 1 To Math.Min(sankakucount, 100)
                                 If SankakuData(m2, 1) = CadData(mj, 3) And SankakuData(m2, 2) = CadData(mj, 4) Then
                                     GoTo rabel49
                                 End If
@@ -807,7 +807,7 @@ rabel49:
                                     SankakuData(sankakucount, 2) = CadData(mj, 2)
                                 End If
                             Else
-                                For m2 = 1 To sankakucount
+                                For m2 = 1 To Math.Min(sankakucount, 100)
                                     If SankakuData(m2, 1) = CadData(mj, 1) And SankakuData(m2, 2) = CadData(mj, 2) Then
                                         GoTo rabel27
                                     End If
@@ -836,7 +836,7 @@ rabel49:
                                     SankakuData(sankakucount, 2) = CadData(mj, 2)
                                 End If
                             Else
-                                For m2 = 1 To sankakucount
+                                For m2 = 1 To Math.Min(sankakucount, 100)
                                     If SankakuData(m2, 1) = CadData(mj, 1) And SankakuData(m2, 2) = CadData(mj, 2) Then
                                         ' A duplicate here ends the row, because no second point
                                         ' is tried for these types.
@@ -859,7 +859,7 @@ rabel49:
                                     SankakuData(sankakucount, 2) = CadData(mj, 4)
                                 End If
                             Else
-                                For m2 = 1 To sankakucount
+                                For m2 = 1 To Math.Min(sankakucount, 100)
                                     If SankakuData(m2, 1) = CadData(mj, 3) And SankakuData(m2, 2) = CadData(mj, 4) Then
                                         GoTo rabel27
                                     End If
@@ -883,7 +883,7 @@ rabel49:
                                 SankakuData(sankakucount, 2) = CadData(mj, 2)
                             End If
                         Else
-                            For m2 = 1 To sankakucount
+                            For m2 = 1 To Math.Min(sankakucount, 100)
                                 If SankakuData(m2, 1) = CadData(mj, 1) And SankakuData(m2, 2) = CadData(mj, 2) Then
                                     GoTo rabel27
                                 End If
@@ -904,7 +904,7 @@ rabel49:
                                 SankakuData(sankakucount, 2) = CadData(mj, 4)
                             End If
                         Else
-                            For m2 = 1 To sankakucount
+                            For m2 = 1 To Math.Min(sankakucount, 100)
                                 If SankakuData(m2, 1) = CadData(mj, 3) And SankakuData(m2, 2) = CadData(mj, 4) Then
                                     GoTo rabel27
                                 End If
@@ -927,7 +927,7 @@ rabel49:
                                 SankakuData(sankakucount, 2) = CadData(mj, 2)
                             End If
                         Else
-                            For m2 = 1 To sankakucount
+                            For m2 = 1 To Math.Min(sankakucount, 100)
                                 If SankakuData(m2, 1) = CadData(mj, 1) And SankakuData(m2, 2) = CadData(mj, 2) Then
                                     GoTo rabel50
                                 End If
@@ -949,7 +949,7 @@ rabel50:
                                     SankakuData(sankakucount, 2) = CadData(mj, 4)
                                 End If
                             Else
-                                For m2 = 1 To sankakucount
+                                For m2 = 1 To Math.Min(sankakucount, 100)
                                     If SankakuData(m2, 1) = CadData(mj, 3) And SankakuData(m2, 2) = CadData(mj, 4) Then
                                         GoTo rabel27
                                     End If
@@ -971,7 +971,7 @@ rabel50:
                                 SankakuData(sankakucount, 2) = CadData(mj, 4)
                             End If
                         Else
-                            For m2 = 1 To sankakucount
+                            For m2 = 1 To Math.Min(sankakucount, 100)
                                 If SankakuData(m2, 1) = CadData(mj, 3) And SankakuData(m2, 2) = CadData(mj, 4) Then
                                     GoTo rabel51
                                 End If
@@ -993,7 +993,7 @@ rabel51:
                                     SankakuData(sankakucount, 2) = CadData(mj, 2)
                                 End If
                             Else
-                                For m2 = 1 To sankakucount
+                                For m2 = 1 To Math.Min(sankakucount, 100)
                                     If SankakuData(m2, 1) = CadData(mj, 1) And SankakuData(m2, 2) = CadData(mj, 2) Then
                                         GoTo rabel27
                                     End If
@@ -1021,7 +1021,7 @@ rabel51:
                                     SankakuData(sankakucount, 2) = CadData(mj, 2)
                                 End If
                             Else
-                                For m2 = 1 To sankakucount
+                                For m2 = 1 To Math.Min(sankakucount, 100)
                                     If SankakuData(m2, 1) = CadData(mj, 1) And SankakuData(m2, 2) = CadData(mj, 2) Then
                                         GoTo rabel27
                                     End If
@@ -1042,7 +1042,7 @@ rabel51:
                                     SankakuData(sankakucount, 2) = CadData(mj, 4)
                                 End If
                             Else
-                                For m2 = 1 To sankakucount
+                                For m2 = 1 To Math.Min(sankakucount, 100)
                                     If SankakuData(m2, 1) = CadData(mj, 3) And SankakuData(m2, 2) = CadData(mj, 4) Then
                                         GoTo rabel27
                                     End If
@@ -1064,7 +1064,7 @@ rabel51:
                                 SankakuData(sankakucount, 2) = CadData(mj, 2)
                             End If
                         Else
-                            For m2 = 1 To sankakucount
+                            For m2 = 1 To Math.Min(sankakucount, 100)
                                 If SankakuData(m2, 1) = CadData(mj, 1) And SankakuData(m2, 2) = CadData(mj, 2) Then
                                     GoTo rabel27
                                 End If
@@ -1085,7 +1085,7 @@ rabel51:
                                 SankakuData(sankakucount, 2) = CadData(mj, 4)
                             End If
                         Else
-                            For m2 = 1 To sankakucount
+                            For m2 = 1 To Math.Min(sankakucount, 100)
                                 If SankakuData(m2, 1) = CadData(mj, 3) And SankakuData(m2, 2) = CadData(mj, 4) Then
                                     GoTo rabel27
                                 End If
@@ -1106,7 +1106,7 @@ rabel51:
                                 SankakuData(sankakucount, 2) = CadData(mj, 2)
                             End If
                         Else
-                            For m2 = 1 To sankakucount
+                            For m2 = 1 To Math.Min(sankakucount, 100)
                                 If SankakuData(m2, 1) = CadData(mj, 1) And SankakuData(m2, 2) = CadData(mj, 2) Then
                                     GoTo rabel52
                                 End If
@@ -1128,7 +1128,7 @@ rabel52:
                                     SankakuData(sankakucount, 2) = CadData(mj, 4)
                                 End If
                             Else
-                                For m2 = 1 To sankakucount
+                                For m2 = 1 To Math.Min(sankakucount, 100)
                                     If SankakuData(m2, 1) = CadData(mj, 3) And SankakuData(m2, 2) = CadData(mj, 4) Then
                                         GoTo rabel27
                                     End If
@@ -1150,7 +1150,7 @@ rabel52:
                                 SankakuData(sankakucount, 2) = CadData(mj, 4)
                             End If
                         Else
-                            For m2 = 1 To sankakucount
+                            For m2 = 1 To Math.Min(sankakucount, 100)
                                 If SankakuData(m2, 1) = CadData(mj, 3) And SankakuData(m2, 2) = CadData(mj, 4) Then
                                     GoTo rabel53
                                 End If
@@ -1172,7 +1172,7 @@ rabel53:
                                     SankakuData(sankakucount, 2) = CadData(mj, 2)
                                 End If
                             Else
-                                For m2 = 1 To sankakucount
+                                For m2 = 1 To Math.Min(sankakucount, 100)
                                     If SankakuData(m2, 1) = CadData(mj, 1) And SankakuData(m2, 2) = CadData(mj, 2) Then
                                         GoTo rabel27
                                     End If
@@ -1202,7 +1202,7 @@ rabel53:
                                         SankakuData(sankakucount, 2) = CadData(mj, 2)
                                     End If
                                 Else
-                                    For m2 = 1 To sankakucount
+                                    For m2 = 1 To Math.Min(sankakucount, 100)
                                         If SankakuData(m2, 1) = CadData(mj, 1) And SankakuData(m2, 2) = CadData(mj, 2) Then
                                             GoTo rabel54
                                         End If
@@ -1224,7 +1224,7 @@ rabel54:
                                             SankakuData(sankakucount, 2) = CadData(mj, 4)
                                         End If
                                     Else
-                                        For m2 = 1 To sankakucount
+                                        For m2 = 1 To Math.Min(sankakucount, 100)
                                             If SankakuData(m2, 1) = CadData(mj, 3) And SankakuData(m2, 2) = CadData(mj, 4) Then
                                                 GoTo rabel27
                                             End If
@@ -1246,7 +1246,7 @@ rabel54:
                                         SankakuData(sankakucount, 2) = CadData(mj, 4)
                                     End If
                                 Else
-                                    For m2 = 1 To sankakucount
+                                    For m2 = 1 To Math.Min(sankakucount, 100)
                                         If SankakuData(m2, 1) = CadData(mj, 3) And SankakuData(m2, 2) = CadData(mj, 4) Then
                                             GoTo rabel55
                                         End If
@@ -1268,7 +1268,7 @@ rabel55:
                                             SankakuData(sankakucount, 2) = CadData(mj, 2)
                                         End If
                                     Else
-                                        For m2 = 1 To sankakucount
+                                        For m2 = 1 To Math.Min(sankakucount, 100)
                                             If SankakuData(m2, 1) = CadData(mj, 1) And SankakuData(m2, 2) = CadData(mj, 2) Then
                                                 GoTo rabel27
                                             End If
@@ -1292,7 +1292,7 @@ rabel55:
                                     SankakuData(sankakucount, 2) = CadData(mj, 2)
                                 End If
                             Else
-                                For m2 = 1 To sankakucount
+                                For m2 = 1 To Math.Min(sankakucount, 100)
                                     If SankakuData(m2, 1) = CadData(mj, 1) And SankakuData(m2, 2) = CadData(mj, 2) Then
                                         GoTo rabel56
                                     End If
@@ -1314,7 +1314,7 @@ rabel56:
                                         SankakuData(sankakucount, 2) = CadData(mj, 4)
                                     End If
                                 Else
-                                    For m2 = 1 To sankakucount
+                                    For m2 = 1 To Math.Min(sankakucount, 100)
                                         If SankakuData(m2, 1) = CadData(mj, 3) And SankakuData(m2, 2) = CadData(mj, 4) Then
                                             GoTo rabel27
                                         End If
@@ -1336,7 +1336,7 @@ rabel56:
                                     SankakuData(sankakucount, 2) = CadData(mj, 4)
                                 End If
                             Else
-                                For m2 = 1 To sankakucount
+                                For m2 = 1 To Math.Min(sankakucount, 100)
                                     If SankakuData(m2, 1) = CadData(mj, 3) And SankakuData(m2, 2) = CadData(mj, 4) Then
                                         GoTo rabel57
                                     End If
@@ -1358,7 +1358,7 @@ rabel57:
                                         SankakuData(sankakucount, 2) = CadData(mj, 2)
                                     End If
                                 Else
-                                    For m2 = 1 To sankakucount
+                                    For m2 = 1 To Math.Min(sankakucount, 100)
                                         If SankakuData(m2, 1) = CadData(mj, 1) And SankakuData(m2, 2) = CadData(mj, 2) Then
                                             GoTo rabel27
                                         End If
@@ -1400,7 +1400,7 @@ rabel57:
                                 SankakuData(sankakucount, 2) = CadData(mj, 2)
                             End If
                         Else
-                            For m2 = 1 To sankakucount
+                            For m2 = 1 To Math.Min(sankakucount, 100)
                                 If SankakuData(m2, 1) = CadData(mj, 1) And SankakuData(m2, 2) = CadData(mj, 2) Then
                                     GoTo rabel58
                                 End If
@@ -1422,7 +1422,7 @@ rabel58:
                                     SankakuData(sankakucount, 2) = CadData(mj, 4)
                                 End If
                             Else
-                                For m2 = 1 To sankakucount
+                                For m2 = 1 To Math.Min(sankakucount, 100)
                                     If SankakuData(m2, 1) = CadData(mj, 3) And SankakuData(m2, 2) = CadData(mj, 4) Then
                                         GoTo rabel27
                                     End If
@@ -1444,7 +1444,7 @@ rabel58:
                                 SankakuData(sankakucount, 2) = CadData(mj, 4)
                             End If
                         Else
-                            For m2 = 1 To sankakucount
+                            For m2 = 1 To Math.Min(sankakucount, 100)
                                 If SankakuData(m2, 1) = CadData(mj, 3) And SankakuData(m2, 2) = CadData(mj, 4) Then
                                     GoTo rabel59
                                 End If
@@ -1466,7 +1466,7 @@ rabel59:
                                     SankakuData(sankakucount, 2) = CadData(mj, 2)
                                 End If
                             Else
-                                For m2 = 1 To sankakucount
+                                For m2 = 1 To Math.Min(sankakucount, 100)
                                     If SankakuData(m2, 1) = CadData(mj, 1) And SankakuData(m2, 2) = CadData(mj, 2) Then
                                         GoTo rabel27
                                     End If
