@@ -65,6 +65,8 @@ Partial Public Class maincad
                         ' WorkSentakuSyile 8 highlight is on. A new pen and brush are made for
                         ' each segment, and the brush from the zone's last segment colours its
                         ' label.
+                        myPen.Dispose()
+                        myBrush.Dispose()
                         If CadData(i, 7) = 5 Then
                             myPen = New Pen(ColorTranslator.FromOle(RGB(255, 0, 255)))
                             myBrush = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 255)))
@@ -220,6 +222,7 @@ Partial Public Class maincad
                 ' why my is negated. Every inversion must be undone, or all later drawing on g
                 ' comes out mirrored top to bottom.
                 If YukaGoseiChk <> 0 Then
+                    mojiF.Dispose()
 
                     'センタリング
 
@@ -257,6 +260,7 @@ Partial Public Class maincad
 
                         ' Same scaling as the circled number but from a base of 400, so a
                         ' scaleFactor of 0.08 gives 200.
+                        mojiF.Dispose()
                         mojisize = 400
                         If scaleFactor > 0.04 Then
                             mojisize = Fix(mojisize * 0.04 / scaleFactor)
@@ -294,6 +298,8 @@ Partial Public Class maincad
 
                     If CadData(i, 9) = DanChk And CadData(i, 8) = Kaisu And CadData(i, 0) = 13 And CadData(i, 7) = 5 Then
 
+                        myPen.Dispose()
+                        myBrush.Dispose()
                         myPen = New Pen(ColorTranslator.FromOle(RGB(255, 0, 255)))
                         myBrush = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 255)))
 
@@ -436,6 +442,7 @@ Partial Public Class maincad
 
 
                 If YukaGoseiChk <> 0 Then
+                    mojiF.Dispose()
 
 
                     'センタリング
@@ -465,6 +472,7 @@ Partial Public Class maincad
 
                         g.ScaleTransform(1.0F, -1.0F)
 
+                        mojiF.Dispose()
                         mojisize = 400
                         If scaleFactor > 0.04 Then
                             mojisize = Fix(mojisize * 0.04 / scaleFactor)
@@ -489,6 +497,10 @@ Partial Public Class maincad
 
         End If
 
+        myPen.Dispose()
+        myBrush.Dispose()
+        mojiF.Dispose()
+        Sf.Dispose()
 
     End Sub
 
