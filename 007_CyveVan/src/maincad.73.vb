@@ -619,6 +619,9 @@ NextLine:
             Next line_cnt
         End If
 
+        SolidBrush2.Dispose()
+        Pen1.Dispose()
+
     End Sub
 
 End Class
