@@ -13,6 +13,7 @@ Partial Public Class maincad
         Dim pointXY(30, 4)
         Dim j As Integer
         Dim jStart As Integer
+        Dim jFirst As Integer
         Dim bf As System.Drawing.Font              '描画フォント
         Dim MojiSize As Integer
 
@@ -81,6 +82,7 @@ Partial Public Class maincad
                             ' The room name, the name-display flag and the label position come
                             ' from the first row of the floor only. The same columns on later rows
                             ' of that floor are ignored.
+                            jFirst = j
                             Heyamei = CadData(j, 5)
                             SitumeiHyoji = CadData(j, 14)
                             pointX = CadData(j, 12)
@@ -647,9 +649,10 @@ Partial Public Class maincad
                         ' Column 15 chooses the fill. The value 1 gives a pale blue-violet, 2
                         ' gives light grey, and any other value gives the same default tint that
                         ' brushY starts with.
-                        If CadData(j, 15) = 1 Then
+                        brushY.Dispose()
+                        If CadData(jFirst, 15) = 1 Then
                             brushY = New SolidBrush(ColorTranslator.FromOle(RGB(215, 215, 255)))
-                        ElseIf CadData(j, 15) = 2 Then
+                        ElseIf CadData(jFirst, 15) = 2 Then
                             brushY = New SolidBrush(ColorTranslator.FromOle(RGB(235, 235, 235)))
                         Else
                             brushY = New SolidBrush(ColorTranslator.FromOle(RGB(245, 255, 255)))
@@ -660,6 +663,7 @@ Partial Public Class maincad
                     End If
                     ' The outline is drawn after the fill so the fill cannot cover it. This pen
                     ' replaces the grey one set at the start before anything is drawn.
+                    Pen1.Dispose()
                     Pen1 = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
                     g.DrawPolygon(Pen1, pens)
                     ' The label comes last so it sits on top of both fill and outline. A display
@@ -670,6 +674,7 @@ Partial Public Class maincad
                             ' down. That is why the y below is -pointY rather than pointY.
                             g.ScaleTransform(1.0#, -1.0#)
                             ' The name uses the same blue-violet as the outline.
+                            brushY.Dispose()
                             brushY = New SolidBrush(ColorTranslator.FromOle(RGB(51, 0, 204)))
                             ' The text is measured with the same font it is drawn with, so the
                             ' half-width and half-height below match the drawn string.
@@ -694,5 +699,9 @@ Partial Public Class maincad
 skip120:
             Next
         End If
+        brushY.Dispose()
+        Pen1.Dispose()
+        bf.Dispose()
+        sf.Dispose()
     End Sub
 End Class
