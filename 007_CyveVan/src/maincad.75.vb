@@ -103,7 +103,7 @@ Partial Public Class maincad
                     cnt += 1
                     ' A 31st corner ends the method before anything is drawn. The polygon and the
                     ' label are both skipped, rather than the shape being cut to 30 corners.
-                    If cnt = 31 Then Exit Sub
+                    If cnt = 31 Then fnt.Dispose() : br.Dispose() : pn.Dispose() : Exit Sub
                     For i = 1 To 2 ' 0:順番 1.-6000 2,3 帖  5:帖
                         ' Val reads the leading number of the text and gives 0 when there is none.
                         ' Int rounds down toward negative infinity, e.g. "1234.7" gives 1234 and
@@ -133,7 +133,7 @@ Partial Public Class maincad
                         cnt += 1
                         ' Only matching rows advance cnt. The limit is therefore 30 matching rows,
                         ' however many rows CadData holds in total.
-                        If cnt = 31 Then Exit Sub
+                        If cnt = 31 Then fnt.Dispose() : br.Dispose() : pn.Dispose() : Exit Sub
                         For i = 1 To 2 ' 0:順番 1.-6000 2,3 帖 5:帖
                             ' Same Val and Int conversion as in the ItijiData branch, e.g. "-12.5"
                             ' gives -13.
@@ -1194,12 +1194,12 @@ Partial Public Class maincad
                 'ウィザード選択時プレビュー用(選択部屋の面積の色を変える　上記)___________________
 
 
-                If 部屋名表示ToolStripMenuItem.Checked = False Then Exit Sub
+                If 部屋名表示ToolStripMenuItem.Checked = False Then fnt.Dispose() : br.Dispose() : pn.Dispose() : Exit Sub
 
                 ' The label is skipped when the room-name menu item just above is unchecked, or
                 ' when the first corner's column 14 value is 1. The polygon has already been drawn
                 ' in either case.
-                If SitumeiHyoji = 1 Then Exit Sub
+                If SitumeiHyoji = 1 Then fnt.Dispose() : br.Dispose() : pn.Dispose() : Exit Sub
 
                 ' The y axis is mirrored only for the text and mirrored back below. Between the
                 ' two calls, drawing at -Y1 lands on Y1. Errors do not leave the method at this
@@ -1209,6 +1209,7 @@ Partial Public Class maincad
 
                 ' The text gets a new brush in the outline colour. The fill brush is not used
                 ' again after this point.
+                br.Dispose()
                 br = New System.Drawing.SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 255)))
                 ' 3000 is the widest the measured layout may be. A name wider than that wraps in
                 ' the measurement, and the reported height grows.
@@ -1230,6 +1231,9 @@ Partial Public Class maincad
 
             End If
         End If
+        fnt.Dispose()
+        br.Dispose()
+        pn.Dispose()
     End Sub
 
 
