@@ -65,6 +65,8 @@ Partial Public Class maincad
                     ' current storey, column 0 is 14, and column 6 matches the chosen direction (1
                     ' or 2). Rows matching none of these are skipped.
                     If YukaKukakuHoko = 1 And CadData(i, 9) = j And CadData(i, 8) = Kaisu And CadData(i, 0) = 14 And CadData(i, 6) = 1 Then
+                        pen1.Dispose()
+                        brushYellow.Dispose()
                         ' Column 7 = 5 makes both the line and the label magenta, whatever the
                         ' other columns hold.
                         If CadData(i, 7) = 5 Then
@@ -138,6 +140,8 @@ Partial Public Class maincad
                         ' row of the zone. Earlier rows only add to the extent.
                         Str1 = CadData(i, 5)
                     ElseIf YukaKukakuHoko = 2 And CadData(i, 9) = j And CadData(i, 8) = Kaisu And CadData(i, 0) = 14 And CadData(i, 6) = 2 Then
+                        pen1.Dispose()
+                        brushYellow.Dispose()
                         If CadData(i, 7) = 5 Then
                             pen1 = New Pen(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255)))
                             brushYellow = New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255)))
@@ -198,6 +202,7 @@ Partial Public Class maincad
                 ' A zone with no matching row draws no label, so no extent or brush from an
                 ' earlier zone is used for it.
                 If StrFlg <> 0 Then '線があれば文字の表示をする'
+                    fonto.Dispose()
                     ' Flips y so the label is drawn upright in this y-up drawing; that is why q
                     ' negates the y centre. The second ScaleTransform after DrawString restores
                     ' the transform, so the two calls must stay paired with nothing between them
@@ -221,7 +226,7 @@ Partial Public Class maincad
                     ' to 1600 in the drawing.
                     p = CSng(a(1) - Math.Round(StrLen.Width / 2, 0))
                     q = -a(2) - Math.Round(StrLen.Height / 2, 0)
-                    g.DrawString(Str1, fonto, brushYellow, p, q)
+                    g.DrawString(Str1, fonto, brushYellow, New RectangleF(p, q, 3000.0F, StrLen.Height), drawFormat)
                     g.ScaleTransform(1.0F, -1.0F)
                 End If
             Next j
@@ -236,6 +241,8 @@ Partial Public Class maincad
                 For i = 1 To LineCount
                     ' Same filter as the first pass, plus column 7 = 5.
                     If YukaKukakuHoko = 1 And CadData(i, 9) = j And CadData(i, 8) = Kaisu And CadData(i, 0) = 14 And CadData(i, 6) = 1 And CadData(i, 7) = 5 Then
+                        pen1.Dispose()
+                        brushYellow.Dispose()
 
                         pen1 = New Pen(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255)))
                         brushYellow = New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255)))
@@ -281,6 +288,8 @@ Partial Public Class maincad
 
                         Str1 = CadData(i, 5)
                     ElseIf YukaKukakuHoko = 2 And CadData(i, 9) = j And CadData(i, 8) = Kaisu And CadData(i, 0) = 14 And CadData(i, 6) = 2 And CadData(i, 7) = 5 Then
+                        pen1.Dispose()
+                        brushYellow.Dispose()
 
                         pen1 = New Pen(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255)))
                         brushYellow = New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255)))
@@ -328,6 +337,7 @@ Partial Public Class maincad
                 Next i
                 ' The label is drawn again in magenta so it is not covered by the redrawn line.
                 If StrFlg <> 0 Then '線があれば文字の表示をする'
+                    fonto.Dispose()
                     g.ScaleTransform(1.0F, -1.0F)
                     nMoji = 500
                     If scaleFactor > 0.04 Then nMoji = Fix(nMoji * 0.04 / scaleFactor)
@@ -337,11 +347,14 @@ Partial Public Class maincad
                     StrLen = g.MeasureString(Str1, fonto, 3000, drawFormat)
                     p = CSng(a(1) - Math.Round(StrLen.Width / 2, 0))
                     q = -a(2) - Math.Round(StrLen.Height / 2, 0)
-                    g.DrawString(Str1, fonto, brushYellow, p, q)
+                    g.DrawString(Str1, fonto, brushYellow, New RectangleF(p, q, 3000.0F, StrLen.Height), drawFormat)
                     g.ScaleTransform(1.0F, -1.0F)
                 End If
             Next j
         End If
+        pen1.Dispose()
+        brushYellow.Dispose()
+        fonto.Dispose()
 
     End Sub
 
