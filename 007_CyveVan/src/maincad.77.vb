@@ -41,6 +41,8 @@ Partial Public Class maincad
         ipens = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
         ibrs = New SolidBrush(ColorTranslator.FromOle(RGB(245, 255, 255)))
 
+        ipens.Dispose()
+        ibrs.Dispose()
         ipens = New Pen(ColorTranslator.FromOle(RGB(204, 153, 102)))
         ibrs = New SolidBrush(ColorTranslator.FromOle(RGB(204, 153, 102)))
 
@@ -181,6 +183,7 @@ Partial Public Class maincad
                         sizes = Fix(sizes * 0.04 / scaleFactor)
                     End If
 
+                    fontss.Dispose()
                     fontss = New Font("ＭＳ ゴシック", sizes, FontStyle.Bold)
 
                     ' For example, X from 1000 to 3000 gives a centre of 2000.
@@ -206,6 +209,11 @@ Partial Public Class maincad
             Next ip
 
         End If
+
+        fontss.Dispose()
+        sf.Dispose()
+        ibrs.Dispose()
+        ipens.Dispose()
 
     End Sub
 
