@@ -91,6 +91,7 @@ Partial Public Class maincad
                             Rect.Height = Int(Math.Abs(Val(wyy1) - Val(wyy2)))
                             ' Column 5 of the fourth row decides the balcony tint and label for
                             ' the whole rectangle.
+                            Br.Dispose()
                             If CadData(j, 5) = 1 Then
                                 Br = New SolidBrush(ColorTranslator.FromOle(RGB(255, 255, 235)))
                             Else
@@ -103,7 +104,9 @@ Partial Public Class maincad
                             End If
                             ' The brush is switched to the outline colour so the label text
                             ' matches the border.
+                            Br.Dispose()
                             Br = New SolidBrush(ColorTranslator.FromOle(RGB(51, 0, 204)))
+                            Pf.Dispose()
                             Pf = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
                             g.DrawRectangle(Pf, Rect)
                             If CadData(j, 5) = 1 Then
@@ -159,6 +162,8 @@ Partial Public Class maincad
                             Next k
                             ypoints = New Point() {New Point(jpoint(0), kpoint(0)), New Point(jpoint(1), kpoint(1)), New Point(jpoint(2), kpoint(2))}
 
+                            Pf.Dispose()
+                            Br.Dispose()
                             If CadData(j, 5) = 1 Then
                                 Pf = New Pen(ColorTranslator.FromOle(RGB(255, 255, 235)))
                                 Br = New SolidBrush(ColorTranslator.FromOle(RGB(255, 255, 235)))
@@ -169,12 +174,14 @@ Partial Public Class maincad
                             ' Unlike rectangles, triangles are always filled, whatever the menu
                             ' setting.
                             g.FillPolygon(Br, ypoints, Drawing2D.FillMode.Winding)
+                            Pf.Dispose()
                             Pf = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
                             g.DrawPolygon(Pf, ypoints)
 
                             If CadData(j, 5) = 1 Then
                                 StrDraw = "Bal"
                                 g.ScaleTransform(1, -1)
+                                Br.Dispose()
                                 Br = New SolidBrush(ColorTranslator.FromOle(RGB(51, 0, 204)))
                                 ' The label sits at the centroid. For corners (0,0), (3000,0) and
                                 ' (0,3000) it lands at (1000,1000).
@@ -191,6 +198,10 @@ Partial Public Class maincad
                 Next
             Next
         End If
+        Pf.Dispose()
+        Br.Dispose()
+        hs3.Dispose()
+        hFont.Dispose()
     End Sub
     Private Sub JUNHeyaHiHyoji()
         Dim Pf As Pen
