@@ -39,7 +39,12 @@ Partial Public Class maincad
         ReDim MyKabe4PointF(4)
 
         ' Loft zones are not drawn while the solar-panel option is selected.
-        If Radio太陽Ｐ.Checked = True Then Exit Sub
+        If Radio太陽Ｐ.Checked = True Then
+            MyPen.Dispose()
+            MyBrush.Dispose()
+            myFont.Dispose()
+            Exit Sub
+        End If
 
         If LineCount > 0 And Kaku4Count > 0 Then
 
@@ -120,9 +125,11 @@ Partial Public Class maincad
                                 ' The fill is drawn before the outline below so it never covers
                                 ' the border.
                                 If 床入力時塗床表示ToolStripMenuItem.Checked = True Then
+                                    MyBrush.Dispose()
                                     MyBrush = New SolidBrush(ColorTranslator.FromOle(RGB(245, 255, 255)))
                                     g.FillRectangle(MyBrush, myRespect)
                                 Else
+                                    MyPen.Dispose()
                                     MyPen = New Pen(ColorTranslator.FromOle(RGB(255, 0, 0)))
                                     MyPen.DashStyle = Drawing2D.DashStyle.Dash
                                     MyPen.Width = 30
@@ -132,6 +139,7 @@ Partial Public Class maincad
                                     g.DrawLine(MyPen, MyKabe4PointF(1), MyKabe4PointF(4), MyKabe4PointF(3), MyKabe4PointF(2))
                                 End If
 
+                                MyPen.Dispose()
                                 MyPen = New Pen(ColorTranslator.FromOle(RGB(255, 0, 0)))
                                 MyPen.DashStyle = Drawing2D.DashStyle.Solid
                                 MyPen.Width = 30
@@ -141,6 +149,7 @@ Partial Public Class maincad
                                 ' The second flip below restores the transform, so the two calls
                                 ' must stay paired.
                                 g.ScaleTransform(1, -1)
+                                MyBrush.Dispose()
                                 MyBrush = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 0)))
                                 Heyamei = "h=" & Heyamei
                                 ' Text wider than 3000 drawing units wraps, which changes the
@@ -175,6 +184,9 @@ Partial Public Class maincad
 
         End If
 
+        MyPen.Dispose()
+        MyBrush.Dispose()
+        myFont.Dispose()
 
     End Sub
     ''' <summary>
@@ -206,7 +218,11 @@ Partial Public Class maincad
         ReDim MyKabe4PointF(4)
 
         ' Solar panels are not drawn while the loft option is selected.
-        If Radio小屋裏.Checked = True Then Exit Sub
+        If Radio小屋裏.Checked = True Then
+            MyPen.Dispose()
+            MyBrush.Dispose()
+            Exit Sub
+        End If
 
         If LineCount > 0 And Kaku4Count > 0 Then
 
@@ -269,10 +285,12 @@ Partial Public Class maincad
                                     MyKabe4PointF(4) = Int(Val(wyy2))
 
                                     If 床入力時塗床表示ToolStripMenuItem.Checked = True Then
+                                        MyBrush.Dispose()
                                         MyBrush = New SolidBrush(ColorTranslator.FromOle(RGB(235, 255, 220)))
                                         g.FillRectangle(MyBrush, myRespect)
                                     Else
 
+                                        MyPen.Dispose()
                                         MyPen = New Pen(ColorTranslator.FromOle(RGB(4, 124, 32)))
                                         MyPen.DashStyle = Drawing2D.DashStyle.Dash
                                         MyPen.Width = 30
@@ -281,12 +299,14 @@ Partial Public Class maincad
 
                                     End If
 
+                                    MyPen.Dispose()
                                     MyPen = New Pen(ColorTranslator.FromOle(RGB(4, 124, 32)))
                                     MyPen.DashStyle = Drawing2D.DashStyle.Solid
                                     MyPen.Width = 30
                                     g.DrawRectangle(MyPen, myRespect)
 
                                     g.ScaleTransform(1, -1)
+                                    MyBrush.Dispose()
                                     MyBrush = New SolidBrush(ColorTranslator.FromOle(RGB(4, 124, 32)))
                                     Heyamei = "太陽光P"
                                     sto1 = g.MeasureString(Heyamei, myFont, 3000, sf)
@@ -313,6 +333,8 @@ Partial Public Class maincad
 
         End If
 
+        MyPen.Dispose()
+        MyBrush.Dispose()
 
     End Sub
 
