@@ -16,7 +16,10 @@ Partial Public Class maincad
         Aline = New Pen(ColorTranslator.FromOle( _
                                         RGB(&H33, &H0, &HCC)))
 
-        If LineCount = 0 Then Exit Sub
+        If LineCount = 0 Then
+            Aline.Dispose()
+            Exit Sub
+        End If
 
         For a = 1 To LineCount
             If CadData(a, 8) = Kaisu Then
@@ -36,6 +39,7 @@ Partial Public Class maincad
                          CadData(a, 0) = 5 Or _
                          CadData(a, 0) = 500) And _
                          District <> "Bal" Then
+                        Aline.Dispose()
                         Aline = New Pen(ColorTranslator.FromOle( _
                                              RGB(&H33, &H0, &HCC)))
                         Aline.DashStyle = Drawing2D.DashStyle.Solid
@@ -49,6 +53,7 @@ Partial Public Class maincad
                          CadData(a, 0) = 5 Or _
                          CadData(a, 0) = 500) And _
                              District = "Bal" Then
+                        Aline.Dispose()
                         Aline = New Pen(ColorTranslator.FromOle( _
                                           RGB(100, 100, 100)))
                         Aline.DashStyle = Drawing2D.DashStyle.Dot
@@ -62,6 +67,7 @@ Partial Public Class maincad
                     If CadData(a, 0) = 2 Or _
                         CadData(a, 0) = 5 Or _
                         CadData(a, 0) = 500 Then
+                        Aline.Dispose()
                         Aline = New Pen(ColorTranslator.FromOle( _
                                              RGB(&H33, &H0, &HCC)))
                         Aline.DashStyle = Drawing2D.DashStyle.Solid
@@ -74,5 +80,6 @@ Partial Public Class maincad
             End If
         Next
 
+        Aline.Dispose()
     End Sub
 End Class
