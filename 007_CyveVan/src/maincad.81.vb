@@ -37,7 +37,10 @@ Partial Public Class maincad
 
         ' With no line rows there is nothing to draw. Floor 1 skips the next block, so it gets no
         ' reference layer from a floor below.
-        If LineCount = 0 Then Exit Sub
+        If LineCount = 0 Then
+            p.Dispose() : soridb2.Dispose() : pencil.Dispose()
+            Exit Sub
+        End If
         '通り芯以外
         If Kaisu <> 1 Then
 
@@ -67,7 +70,7 @@ Partial Public Class maincad
                         ' compare equal to "Bal".
                         strs = "" : If Val(CadData(j, 5)) = 0 Then strs = CadData(j, 5)
                         If strs <> "Bal" Then
-                            pencil = New Pen(ColorTranslator.FromOle(RGB(100, 100, 100)))
+                            pencil.Color = ColorTranslator.FromOle(RGB(100, 100, 100))
                             pencil.DashStyle = Drawing2D.DashStyle.Solid
                             '壁を描く
                             For k = 1 To 4
@@ -76,7 +79,7 @@ Partial Public Class maincad
                             Next
                             g.DrawLine(pencil, ibuf(1), ibuf(2), ibuf(3), ibuf(4))
                         Else
-                            pencil = New Pen(ColorTranslator.FromOle(RGB(153, 0, 204)))
+                            pencil.Color = ColorTranslator.FromOle(RGB(153, 0, 204))
                             pencil.DashStyle = Drawing2D.DashStyle.Solid
                             '壁を描く
                             For k = 1 To 4
@@ -89,7 +92,7 @@ Partial Public Class maincad
             Next
 
             '  '囲み部屋
-            soridb2 = New SolidBrush(ColorTranslator.FromOle(RGB(153, 0, 204)))
+            soridb2.Dispose() : soridb2 = New SolidBrush(ColorTranslator.FromOle(RGB(153, 0, 204)))
             ' On the reference floor, only balcony groups get a label, always the fixed text
             ' "Bal". Room names from that floor are never drawn.
             If Kaku4Count > 0 Then
@@ -298,11 +301,11 @@ Partial Public Class maincad
                         ' Column 15 = 1 marks a solar-panel area, drawn in green. Anything else is
                         ' an attic area, drawn in red.
                         If CadData(j, 15) = 1 Then
-                            pencil = New Pen(ColorTranslator.FromOle(RGB(4, 124, 32)))
+                            pencil.Dispose() : pencil = New Pen(ColorTranslator.FromOle(RGB(4, 124, 32)))
                             pencil.DashStyle = Drawing2D.DashStyle.Solid
                             pencil.Width = 40
                         Else
-                            pencil = New Pen(ColorTranslator.FromOle(RGB(255, 0, 0)))
+                            pencil.Dispose() : pencil = New Pen(ColorTranslator.FromOle(RGB(255, 0, 0)))
                             pencil.DashStyle = Drawing2D.DashStyle.Solid
                             pencil.Width = 40
                         End If
@@ -364,10 +367,10 @@ Partial Public Class maincad
                                 ' soridb2 keeps this colour for later groups until it is reset
                                 ' before the floor Kaisu labels.
                                 If CadData(j, 15) = 1 Then
-                                    soridb2 = New SolidBrush(ColorTranslator.FromOle(RGB(4, 124, 32)))
+                                    soridb2.Dispose() : soridb2 = New SolidBrush(ColorTranslator.FromOle(RGB(4, 124, 32)))
                                     Heyamei = "太陽光Ｐ"
                                 Else
-                                    soridb2 = New SolidBrush(ColorTranslator.FromOle(RGB(200, 0, 0)))
+                                    soridb2.Dispose() : soridb2 = New SolidBrush(ColorTranslator.FromOle(RGB(200, 0, 0)))
                                     Heyamei = "小屋裏"
                                 End If
                                 If 部屋名表示ToolStripMenuItem.Checked = False Then Exit For
@@ -406,10 +409,10 @@ Partial Public Class maincad
                                 YukaZahyo(3, 0) = CadData(j, 1)
                                 YukaZahyo(3, 1) = CadData(j, 2)
                                 If CadData(j, 15) = 1 Then
-                                    soridb2 = New SolidBrush(ColorTranslator.FromOle(RGB(4, 124, 32)))
+                                    soridb2.Dispose() : soridb2 = New SolidBrush(ColorTranslator.FromOle(RGB(4, 124, 32)))
                                     Heyamei = "太陽光Ｐ"
                                 Else
-                                    soridb2 = New SolidBrush(ColorTranslator.FromOle(RGB(200, 0, 0)))
+                                    soridb2.Dispose() : soridb2 = New SolidBrush(ColorTranslator.FromOle(RGB(200, 0, 0)))
                                     Heyamei = "小屋裏"
                                 End If
                                 If 部屋名表示ToolStripMenuItem.Checked = False Then Exit For
@@ -430,12 +433,15 @@ Partial Public Class maincad
 
             ' Floor 4 shows only the reference layer. The walls and rooms of floor Kaisu itself
             ' are not drawn.
-            If Kaisu = 4 Then Exit Sub
+            If Kaisu = 4 Then
+                p.Dispose() : soridb2.Dispose() : pencil.Dispose()
+                Exit Sub
+            End If
         End If
 
         '通り芯
         '壁の色指定
-        pencil = New Pen(ColorTranslator.FromOle(RGB(0, 128, 128)))
+        pencil.Dispose() : pencil = New Pen(ColorTranslator.FromOle(RGB(0, 128, 128)))
         pencil.Width = 50
         pencil.DashStyle = Drawing2D.DashStyle.Solid
 
@@ -459,7 +465,7 @@ Partial Public Class maincad
         Next
 
         '囲み部屋
-        soridb2 = New SolidBrush(ColorTranslator.FromOle(RGB(0, 128, 128)))
+        soridb2.Dispose() : soridb2 = New SolidBrush(ColorTranslator.FromOle(RGB(0, 128, 128)))
         If Kaku4Count > 0 Then
             '平以外
             For ksuu = 1 To Kaku4Count
@@ -655,6 +661,7 @@ Partial Public Class maincad
         End If
 
 
+        p.Dispose() : soridb2.Dispose() : pencil.Dispose()
     End Sub
 #End Region
 
