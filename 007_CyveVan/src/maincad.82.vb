@@ -11,7 +11,10 @@ Partial Public Class maincad
         WPen = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(0, 208, 0)))
 
         ' Green highlighting is drawn only while Kaisu is below 2.
-        If Kaisu >= 2 Then Exit Sub
+        If Kaisu >= 2 Then
+            WPen.Dispose()
+            Exit Sub
+        End If
 
         If LineCount <> 0 Then
             For j1 As Integer = 1 To LineCount
@@ -31,6 +34,7 @@ Partial Public Class maincad
             Next j1
         End If
 
+        WPen.Dispose()
     End Sub
 
     '取り込んだDXF図形の処理
@@ -109,7 +113,9 @@ Partial Public Class maincad
                         ' Same scaling as ScaleConst. Example: height 10 with scaleFactor 0.08
                         ' gives 5. Fix truncates toward zero.
                         If scaleFactor > 0.04 Then fs = Fix(fs * 0.04 / scaleFactor) '表示変更時のDXF背景文字大きさ設定用
+                        If fs < 1 Then fs = 1
 
+                        Font1.Dispose()
                         Font1 = New System.Drawing.Font("ＭＳ Ｐゴシック", fs, FontStyle.Regular)
                         msz = DxfData1(j, 6)
 
@@ -168,7 +174,9 @@ Partial Public Class maincad
 
                         fs = DxfData2(j, 3)       '文字サイズ取得           
                         If scaleFactor > 0.04 Then fs = Fix(fs * 0.04 / scaleFactor) '表示変更時のDXF背景文字大きさ設定用
+                        If fs < 1 Then fs = 1
 
+                        Font1.Dispose()
                         Font1 = New System.Drawing.Font("ＭＳ Ｐゴシック", fs, FontStyle.Regular)
                         msz = DxfData2(j, 6)        'テキスト文字列取得
 
@@ -222,7 +230,9 @@ Partial Public Class maincad
 
                         fs = DxfData3(j, 3)
                         If scaleFactor > 0.04 Then fs = Fix(fs * 0.04 / scaleFactor) '表示変更時のDXF背景文字大きさ設定用
+                        If fs < 1 Then fs = 1
 
+                        Font1.Dispose()
                         Font1 = New System.Drawing.Font("ＭＳ Ｐゴシック", fs, FontStyle.Regular)
                         msz = DxfData3(j, 6)
 
@@ -245,6 +255,10 @@ Partial Public Class maincad
             End If
         End If
 
+        Font1.Dispose()
+        string_format.Dispose()
+        Brush1.Dispose()
+        WPen.Dispose()
     End Sub
 
 End Class
