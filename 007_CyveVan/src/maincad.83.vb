@@ -43,6 +43,10 @@ Partial Public Class maincad
         If RadioButton下階.Checked = True Then
             kai = Kaisu - 1
         ElseIf RadioButton当階.Checked = True Then
+            myFont.Dispose()
+            PenM1.Dispose()
+            brush.Dispose()
+            sf.Dispose()
             Exit Sub
         ElseIf RadioButton上階.Checked = True Then
             kai = Kaisu + 1
@@ -96,6 +100,8 @@ Partial Public Class maincad
                         If scaleFactor > 0.04 Then
                             moji = Fix(moji * 0.04 / scaleFactor)
                         End If
+                        If moji < 1 Then moji = 1
+                        myFont.Dispose()
                         myFont = New System.Drawing.Font("ＭＳ Ｐゴシック", moji, FontStyle.Regular)
                         strBuf = DxfData1(i, 6)
                         For r = 1 To 2
@@ -153,6 +159,8 @@ Partial Public Class maincad
                         If scaleFactor > 0.04 Then
                             moji = Fix(moji * 0.04 / scaleFactor)
                         End If
+                        If moji < 1 Then moji = 1
+                        myFont.Dispose()
                         myFont = New System.Drawing.Font("ＭＳ Ｐゴシック", moji, FontStyle.Regular)
                         strBuf = DxfData2(i, 6)
                         For r = 1 To 2
@@ -206,6 +214,8 @@ Partial Public Class maincad
                         If scaleFactor > 0.04 Then
                             moji = Fix(moji * 0.04 / scaleFactor)
                         End If
+                        If moji < 1 Then moji = 1
+                        myFont.Dispose()
                         myFont = New System.Drawing.Font("ＭＳ Ｐゴシック", moji, FontStyle.Regular)
                         strBuf = DxfData3(i, 6)
                         For r = 1 To 2
@@ -226,6 +236,10 @@ Partial Public Class maincad
 
         End If
 
+        myFont.Dispose()
+        PenM1.Dispose()
+        brush.Dispose()
+        sf.Dispose()
     End Sub
 
 
@@ -245,13 +259,12 @@ Partial Public Class maincad
             For O1 = 1 To LineCount
                 If CadData(O1, 8) = Kaisu AndAlso CadData(O1, 0) = 10 Then
                     If CadData(O1, 15) = 1 Then
-                        ' A new pen is built for each line before drawing, so the pen made above
-                        ' never draws.
-                        PenM1 = New Pen(ColorTranslator.FromOle(RGB(4, 124, 32)))
+                        ' The pen colour is set for each line before drawing.
+                        PenM1.Color = ColorTranslator.FromOle(RGB(4, 124, 32))
                         PenM1.DashStyle = Drawing2D.DashStyle.Dash
                         PenM1.Width = 30
                     Else
-                        PenM1 = New Pen(ColorTranslator.FromOle(RGB(255, 0, 0)))
+                        PenM1.Color = ColorTranslator.FromOle(RGB(255, 0, 0))
                         PenM1.DashStyle = Drawing2D.DashStyle.Dash
                         PenM1.Width = 30
                     End If
@@ -265,6 +278,7 @@ Partial Public Class maincad
 
         End If
 
+        PenM1.Dispose()
     End Sub
 
 End Class
