@@ -47,7 +47,12 @@ Partial Public Class maincad
 
         Dim aaKigou As String = ""
 
-        If 部屋名表示ToolStripMenuItem.Checked = False Then Exit Sub
+        If 部屋名表示ToolStripMenuItem.Checked = False Then
+            SolidBL.Dispose()
+            fll.Dispose()
+            strFormat.Dispose()
+            Exit Sub
+        End If
 
         ' Each rectangle numbered p is built from the lines with type 2 on this floor whose column
         ' 9 equals p.
@@ -216,6 +221,10 @@ Partial Public Class maincad
                 Next
             Next
         End If
+
+        SolidBL.Dispose()
+        fll.Dispose()
+        strFormat.Dispose()
 
     End Sub
 
