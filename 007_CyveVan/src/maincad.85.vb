@@ -49,6 +49,9 @@ Partial Public Class maincad
         '''''室名表示
 
         If 部屋名表示ToolStripMenuItem.Checked = False Then
+            UseFont.Dispose()
+            myBrush.Dispose()
+            Fmt.Dispose()
             Exit Sub
         ElseIf LineCount > 0 And Kaku4Count > 0 Then  '部屋名表示、
 
@@ -202,6 +205,9 @@ Partial Public Class maincad
             Next
         End If
 
+        UseFont.Dispose()
+        myBrush.Dispose()
+        Fmt.Dispose()
     End Sub
 
     ''' <summary>
@@ -213,7 +219,7 @@ Partial Public Class maincad
         Dim PP2(4) As Integer
         Dim pCL As Pen = New Pen(ColorTranslator.FromOle(RGB(100, 100, 100)))
 
-        If LineCount = 0 Then Exit Sub
+        If LineCount = 0 Then pCL.Dispose() : Exit Sub
         For i = 1 To LineCount
             If CadData(i, 0) = 2 Or CadData(i, 0) = 5 Or CadData(i, 0) = 500 Then
                 For j = 1 To 4
@@ -222,6 +228,7 @@ Partial Public Class maincad
                 g.DrawLine(pCL, PP2(1), PP2(2), PP2(3), PP2(4))
             End If
         Next
+        pCL.Dispose()
     End Sub
 
 End Class
