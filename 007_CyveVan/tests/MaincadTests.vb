@@ -326,4 +326,16 @@ Public Class MaincadTests
         Assert.Equal(0.6, CDbl(KenkokuSetugo1(1, 9)))
     End Sub
 
+    ' 読込履歴の１件目が読めない種類のファイル (plan.txt)：断られた後も、メニュー・ツールバー・図面・タブは使える
+    <Fact>
+    Public Sub History_AFileOfAnotherKind_IsRefusedAndTheWindowStaysUsable()
+        Dim path = KihonFolder & "/plan.txt"
+        File.WriteAllText(path, "")
+        KOJIFOLDA(0) = path : KOJIFOLDACount = 1
+        Dialogs.Answer()
+        Dialogs.CallRoutine(Main, "読込履歴ToolStripMenuItem_MouseUp", Main.読込履歴01ToolStripMenuItem, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+        Assert.Contains(Dialogs.Texts, Function(t) t.Contains("読込可能なファイルではありません"))
+        Assert.True(Main.ファイルToolStripMenuItem.Enabled And Main.ToolStrip1.Enabled And Main.main_bord.Enabled And Main.TabControl1.Enabled)
+    End Sub
+
 End Class
