@@ -338,4 +338,17 @@ Public Class MaincadTests
         Assert.True(Main.ファイルToolStripMenuItem.Enabled And Main.ToolStrip1.Enabled And Main.main_bord.Enabled And Main.TabControl1.Enabled)
     End Sub
 
+    ' 軽い屋根の家：軽い屋根 0.6 だけ入れ、重い屋根・外壁の欄は空、太陽光Ｐ 0.5：重い側の採用面積に∞が入らない
+    <Fact>
+    Public Sub SolarPanel_OnlyTheLightRoofEntered_TheHeavyAreaIsNotInfinite()
+        Main.Text太陽Ｐ重量.Text = ""
+        For Each box In {Main.Text屋根重量重, Main.Text外壁重量重, Main.Text面積採用重, Main.Text外壁重量軽}
+            box.Text = ""
+        Next
+        Main.Text屋根重量軽.Text = "0.6"
+        Main.Text太陽Ｐ重量.Text = "0.5"
+        Assert.Equal("84", Main.Text面積採用軽.Text)
+        Assert.Equal("", Main.Text面積採用重.Text)
+    End Sub
+
 End Class
