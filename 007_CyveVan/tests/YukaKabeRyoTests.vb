@@ -683,4 +683,24 @@ Public Class YukaKabeRyoTests
         CyveVan.My.MyProject.Forms.zokuseihensyu.Close()
     End Sub
 
+    <Fact>
+    Public Sub FloorZones_AllAtOnce_AStoreyWithNoFloorBetweenTwoWallLinesGetsNoZoneThere()
+        Plan()
+        Main.Radio２階建.Checked = True
+        Gaiyo()
+        ' 2F only over y 0..3.64 m; the X bearing-wall lines y 0, 3.64 and 6 m serve both storeys; floor rigidity on 1F
+        Shikaku(2, 0, 0, 8000, 3640, "洋室", 2, 2)
+        Shikaku(13, 0, 0, 8000, 6000, "", 1, 3)
+        For Each y In {0, 3640, 6000}
+            SinCount += 1
+            SinData(SinCount, 0) = 2 : SinData(SinCount, 2) = y : SinData(SinCount, 8) = 5 : SinData(SinCount, 10) = 1 : SinData(SinCount, 11) = 1
+        Next
+        Dialogs.Answer(DialogResult.Yes)
+        Main.床区画一括作成ToolStripMenuItem.PerformClick()
+        ' 2F: one zone, 8 m x 3.64 m, none between 3.64 and 6 m
+        Dim zone = Enumerable.Range(1, LineCount).Where(Function(i) CadData(i, 0) = 14 And CadData(i, 8) = 2).ToList()
+        Assert.Equal(4, zone.Count)
+        Assert.All(zone, Sub(i) Assert.Equal(29.12, CDbl(CadData(i, 10)), 2))
+    End Sub
+
 End Class
