@@ -703,4 +703,20 @@ Public Class YukaKabeRyoTests
         Assert.All(zone, Sub(i) Assert.Equal(29.12, CDbl(CadData(i, 10)), 2))
     End Sub
 
+    <Fact>
+    Public Sub FloorAreaTab_ThirdStorey_AnEntryStillTakesTheAtticOffTheFiledArea()
+        Plan()
+        Main.Radio３階建.Checked = True
+        Gaiyo()
+        ' 2F and 3F rooms 8 m x 6 m, on 3F an attic 4 m x 2 m, h 1.05 m: 4 m2 in the floor area and taken off again
+        Shikaku(2, 0, 0, 8000, 6000, "洋室", 2, 2)
+        Shikaku(2, 0, 0, 8000, 6000, "洋室", 3, 3)
+        Shikaku(10, 0, 0, 4000, 2000, 1.05, 3, 4)
+        FloorTab()
+        Assert.Equal({"52.0000", "4.0000", "48.00"}, {Main.LabelＤＦ３階床面積.Text, Main.LabelＤＦ３階小屋裏.Text, Main.Label３階申請床.Text})
+        Main.Numeric３階床面積.Value = 52.02D
+        Assert.Equal("48.02", Main.Label３階申請床.Text)
+    End Sub
+
+
 End Class
