@@ -216,10 +216,10 @@ AmariTen01:
                                 GoTo SinKeep3
                             End If
                         End If
+                        ' The cap is tested before the count rises, so KotenCount stops at 4000, the
+                        ' last row written.
+                        If KotenCount >= 4000 Then Exit Sub
                         KotenCount += 1
-                        ' The row that would be 4001 is never written, and KotenCount is left at
-                        ' 4001; KohTen clamps it back to 4000.
-                        If KotenCount > 4000 Then Exit Sub
                         KotenData(KotenCount, 0) = TenX
                         KotenData(KotenCount, 1) = TenY
                     End If
@@ -387,8 +387,8 @@ AmariTen03:
                                 GoTo SinKeep3
                             End If
                         End If
+                        If KotenCount >= 4000 Then Exit Sub
                         KotenCount += 1
-                        If KotenCount > 4000 Then Exit Sub
                         KotenData(KotenCount, 0) = TenX
                         KotenData(KotenCount, 1) = TenY
                     End If
