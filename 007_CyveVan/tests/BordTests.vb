@@ -596,4 +596,33 @@ Public Class BordTests
         o.Close()
     End Sub
 
+
+    <Fact>
+    Public Sub Rigidity_CrossingSnap_FindsWhereAnUpperPolygonFloorDrawnLaterCrossesTheLowerFloor()
+        Main.RadioButton床入力.Checked = True
+        Main.RadioButton四角床.Checked = True
+        Klik(0, 0)
+        Klik(7280, 5460)
+        ' 2F, drawn after: a polygon floor across the 1F edge y = 0
+        Kaisu = 2
+        Main.RadioButton多角入力.Checked = True
+        Klik(3640, -1820)
+        Klik(5460, -1820)
+        Klik(5460, 1820)
+        Klik(3640, 1820, MouseButtons.Right)
+        Kaisu = 1
+        ' a brace on 1F, columns and walls hidden, snapped to the crossing (3640, 0)
+        Main.RadioButton床剛性.Checked = True
+        Main.床小屋裏床剛性入力時柱壁表示ToolStripMenuItem.PerformClick()
+        Main.RadioButton火打.Checked = True
+        HiutiNO = 1
+        OsetHiuti(0) = 0
+        OsetHiuti(1) = 0
+        Main.RadioButton交点.Checked = True
+        Klik(3700, 60)
+        Dim r = Rows(12).Single()
+        Assert.Equal({4387.0, -153.0, 3793.0, -747.0}, {CDbl(CadData(r, 1)), CDbl(CadData(r, 2)), CDbl(CadData(r, 3)), CDbl(CadData(r, 4))})
+        CyveVan.My.MyProject.Forms.OffsetBord.Close()
+    End Sub
+
 End Class
