@@ -127,29 +127,30 @@ Partial Public Class maincad
                                     aaaY(4) = Fix((D * C - A * F) / ss * 10) / 10
 
                                     ' A vertical edge is checked on y only. Any other edge must
-                                    ' hold the crossing inside both its x and y range. The bounds
-                                    ' are inclusive where the coordinate rises along the edge and
-                                    ' strict where it falls.
+                                    ' hold the crossing inside both its x and y range. An edge
+                                    ' holds its lower end and not its upper one, so a corner level
+                                    ' with WY counts once where the edges pass it and not at all
+                                    ' where both edges rise or fall from it.
                                     If aaaX(k) = aaaX(k + 1) Then
-                                        If aaaY(k) <= aaaY(k + 1) And aaaY(k) <= aaaY(4) And aaaY(4) <= aaaY(k + 1) Then
+                                        If aaaY(k) <= aaaY(k + 1) And aaaY(k) <= aaaY(4) And aaaY(4) < aaaY(k + 1) Then
                                             GoTo P12Line
-                                        ElseIf aaaY(k) > aaaY(k + 1) And aaaY(k) > aaaY(4) And aaaY(4) > aaaY(k + 1) Then
+                                        ElseIf aaaY(k) > aaaY(k + 1) And aaaY(k) > aaaY(4) And aaaY(4) >= aaaY(k + 1) Then
                                             GoTo P12Line
                                         Else
                                             GoTo GoNext
                                         End If
                                     ElseIf aaaX(k) <= aaaX(k + 1) And aaaX(k) <= aaaX(4) And aaaX(4) <= aaaX(k + 1) Then
-                                        If aaaY(k) <= aaaY(k + 1) And aaaY(k) <= aaaY(4) And aaaY(4) <= aaaY(k + 1) Then
+                                        If aaaY(k) <= aaaY(k + 1) And aaaY(k) <= aaaY(4) And aaaY(4) < aaaY(k + 1) Then
                                             GoTo P12Line
-                                        ElseIf aaaY(k) > aaaY(k + 1) And aaaY(k) > aaaY(4) And aaaY(4) > aaaY(k + 1) Then
+                                        ElseIf aaaY(k) > aaaY(k + 1) And aaaY(k) > aaaY(4) And aaaY(4) >= aaaY(k + 1) Then
                                             GoTo P12Line
                                         Else
                                             GoTo GoNext
                                         End If
-                                    ElseIf aaaX(k) > aaaX(k + 1) And aaaX(k) > aaaX(4) And aaaX(4) > aaaX(k + 1) Then
-                                        If aaaY(k) <= aaaY(k + 1) And aaaY(k) <= aaaY(4) And aaaY(4) <= aaaY(k + 1) Then
+                                    ElseIf aaaX(k) > aaaX(k + 1) And aaaX(k) >= aaaX(4) And aaaX(4) >= aaaX(k + 1) Then
+                                        If aaaY(k) <= aaaY(k + 1) And aaaY(k) <= aaaY(4) And aaaY(4) < aaaY(k + 1) Then
                                             GoTo P12Line
-                                        ElseIf aaaY(k) > aaaY(k + 1) And aaaY(k) > aaaY(4) And aaaY(4) > aaaY(k + 1) Then
+                                        ElseIf aaaY(k) > aaaY(k + 1) And aaaY(k) > aaaY(4) And aaaY(4) >= aaaY(k + 1) Then
                                             GoTo P12Line
                                         Else
                                             GoTo GoNext
@@ -367,25 +368,25 @@ GoNext:
                                     aaaY(4) = Fix((D * C - A * F) / ss * 10) / 10
 
                                     If aaaX(k) = aaaX(k + 1) Then
-                                        If aaaY(k) <= aaaY(k + 1) And aaaY(k) <= aaaY(4) And aaaY(4) <= aaaY(k + 1) Then
+                                        If aaaY(k) <= aaaY(k + 1) And aaaY(k) <= aaaY(4) And aaaY(4) < aaaY(k + 1) Then
                                             GoTo P12Line7
-                                        ElseIf aaaY(k) > aaaY(k + 1) And aaaY(k) > aaaY(4) And aaaY(4) > aaaY(k + 1) Then
+                                        ElseIf aaaY(k) > aaaY(k + 1) And aaaY(k) > aaaY(4) And aaaY(4) >= aaaY(k + 1) Then
                                             GoTo P12Line7
                                         Else
                                             GoTo GoNext7
                                         End If
                                     ElseIf aaaX(k) <= aaaX(k + 1) And aaaX(k) <= aaaX(4) And aaaX(4) <= aaaX(k + 1) Then
-                                        If aaaY(k) <= aaaY(k + 1) And aaaY(k) <= aaaY(4) And aaaY(4) <= aaaY(k + 1) Then
+                                        If aaaY(k) <= aaaY(k + 1) And aaaY(k) <= aaaY(4) And aaaY(4) < aaaY(k + 1) Then
                                             GoTo P12Line7
-                                        ElseIf aaaY(k) > aaaY(k + 1) And aaaY(k) > aaaY(4) And aaaY(4) > aaaY(k + 1) Then
+                                        ElseIf aaaY(k) > aaaY(k + 1) And aaaY(k) > aaaY(4) And aaaY(4) >= aaaY(k + 1) Then
                                             GoTo P12Line7
                                         Else
                                             GoTo GoNext7
                                         End If
-                                    ElseIf aaaX(k) > aaaX(k + 1) And aaaX(k) > aaaX(4) And aaaX(4) > aaaX(k + 1) Then
-                                        If aaaY(k) <= aaaY(k + 1) And aaaY(k) <= aaaY(4) And aaaY(4) <= aaaY(k + 1) Then
+                                    ElseIf aaaX(k) > aaaX(k + 1) And aaaX(k) >= aaaX(4) And aaaX(4) >= aaaX(k + 1) Then
+                                        If aaaY(k) <= aaaY(k + 1) And aaaY(k) <= aaaY(4) And aaaY(4) < aaaY(k + 1) Then
                                             GoTo P12Line7
-                                        ElseIf aaaY(k) > aaaY(k + 1) And aaaY(k) > aaaY(4) And aaaY(4) > aaaY(k + 1) Then
+                                        ElseIf aaaY(k) > aaaY(k + 1) And aaaY(k) > aaaY(4) And aaaY(4) >= aaaY(k + 1) Then
                                             GoTo P12Line7
                                         Else
                                             GoTo GoNext7
