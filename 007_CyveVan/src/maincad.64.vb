@@ -180,25 +180,24 @@ Partial Public Class maincad
                                     UpdIntersectionX(5) = Fix((Line1Bv * Line2Dv - Line2Bv * Line1Dv) / Ckpos * 10) / 10
                                     UpdIntersectionY(5) = Fix((Line2Av * Line1Dv - Line1Av * Line2Dv) / Ckpos * 10) / 10
                                     If UpdIntersectionX(Posc) = UpdIntersectionX(Posc + 1) Then
-                                        If UpdIntersectionY(Posc) <= UpdIntersectionY(Posc + 1) And UpdIntersectionY(Posc) <= UpdIntersectionY(5) And UpdIntersectionY(5) <= UpdIntersectionY(Posc + 1) Then
-                                        ElseIf UpdIntersectionY(Posc) > UpdIntersectionY(Posc + 1) And UpdIntersectionY(Posc) > UpdIntersectionY(5) And UpdIntersectionY(5) > UpdIntersectionY(Posc + 1) Then
+                                        If UpdIntersectionY(Posc) <= UpdIntersectionY(Posc + 1) And UpdIntersectionY(Posc) <= UpdIntersectionY(5) And UpdIntersectionY(5) < UpdIntersectionY(Posc + 1) Then
+                                        ElseIf UpdIntersectionY(Posc) > UpdIntersectionY(Posc + 1) And UpdIntersectionY(Posc) > UpdIntersectionY(5) And UpdIntersectionY(5) >= UpdIntersectionY(Posc + 1) Then
                                         Else
                                             '2線分は交差していない
                                             GoTo Line2ChkEndPoint3
                                         End If
                                     Else
                                         If UpdIntersectionX(Posc) <= UpdIntersectionX(Posc + 1) And UpdIntersectionX(Posc) <= UpdIntersectionX(5) And UpdIntersectionX(5) <= UpdIntersectionX(Posc + 1) Then
-                                        ElseIf UpdIntersectionX(Posc) > UpdIntersectionX(Posc + 1) And UpdIntersectionX(Posc) > UpdIntersectionX(5) And UpdIntersectionX(5) > UpdIntersectionX(Posc + 1) Then
+                                        ElseIf UpdIntersectionX(Posc) > UpdIntersectionX(Posc + 1) And UpdIntersectionX(Posc) >= UpdIntersectionX(5) And UpdIntersectionX(5) >= UpdIntersectionX(Posc + 1) Then
                                         Else
                                             GoTo Line2ChkEndPoint3
                                         End If
                                     End If
-                                    ' Endpoints count as on the edge only for the ascending test,
-                                    ' which uses <=. The descending test uses strict comparisons,
-                                    ' so the same corner can be accepted on one edge and rejected
-                                    ' on its neighbour depending on the direction of travel.
-                                    If UpdIntersectionY(Posc) <= UpdIntersectionY(Posc + 1) And UpdIntersectionY(Posc) <= UpdIntersectionY(5) And UpdIntersectionY(5) <= UpdIntersectionY(Posc + 1) Then
-                                    ElseIf UpdIntersectionY(Posc) > UpdIntersectionY(Posc + 1) And UpdIntersectionY(Posc) > UpdIntersectionY(5) And UpdIntersectionY(5) > UpdIntersectionY(Posc + 1) Then
+                                    ' An edge holds its lower end and not its upper one, so a
+                                    ' corner level with WY is crossed once where the edges pass
+                                    ' it, and not at all where both rise or fall from it.
+                                    If UpdIntersectionY(Posc) <= UpdIntersectionY(Posc + 1) And UpdIntersectionY(Posc) <= UpdIntersectionY(5) And UpdIntersectionY(5) < UpdIntersectionY(Posc + 1) Then
+                                    ElseIf UpdIntersectionY(Posc) > UpdIntersectionY(Posc + 1) And UpdIntersectionY(Posc) > UpdIntersectionY(5) And UpdIntersectionY(5) >= UpdIntersectionY(Posc + 1) Then
                                     Else
                                         '2線分は交差していない
                                         GoTo Line2ChkEndPoint3
