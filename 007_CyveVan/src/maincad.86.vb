@@ -99,13 +99,13 @@ Partial Public Class maincad
                                 ' Draws an outline 150 wide centred on the wall line, 75 on each
                                 ' side.
                                 renrakusen.X = Int(Val(CadData(i, 1))) - 75
-                                renrakusen.Y = Int(Val(CadData(i, 2)))
+                                renrakusen.Y = Int(Math.Min(Val(CadData(i, 2)), Val(CadData(i, 4))))
                                 renrakusen.Width = 150
                                 renrakusen.Height = Int(Math.Abs(Val(CadData(i, 2)) - Val(CadData(i, 4))))
                                 g.DrawRectangle(Pen1, renrakusen)
 
                             ElseIf CadData(i, 2) = CadData(i, 4) Then
-                                renrakusen.X = Int(Val(CadData(i, 1)))
+                                renrakusen.X = Int(Math.Min(Val(CadData(i, 1)), Val(CadData(i, 3))))
                                 renrakusen.Y = Int(Val(CadData(i, 2))) - 75
                                 renrakusen.Width = Int(Math.Abs(Val(CadData(i, 1)) - Val(CadData(i, 3))))
                                 renrakusen.Height = 150
@@ -150,13 +150,13 @@ Partial Public Class maincad
                             Pen1.Width = 40
                             If CadData(i, 1) = CadData(i, 3) Then
                                 renrakusen.X = Int(Val(CadData(i, 1))) - 75
-                                renrakusen.Y = Int(Val(CadData(i, 2)))
+                                renrakusen.Y = Int(Math.Min(Val(CadData(i, 2)), Val(CadData(i, 4))))
                                 renrakusen.Width = 150
                                 renrakusen.Height = Int(Math.Abs(Val(CadData(i, 2)) - Val(CadData(i, 4))))
                                 g.DrawRectangle(Pen1, renrakusen)
 
                             ElseIf CadData(i, 2) = CadData(i, 4) Then
-                                renrakusen.X = Int(Val(CadData(i, 1)))
+                                renrakusen.X = Int(Math.Min(Val(CadData(i, 1)), Val(CadData(i, 3))))
                                 renrakusen.Y = Int(Val(CadData(i, 2))) - 75
                                 renrakusen.Width = Int(Math.Abs(Val(CadData(i, 1)) - Val(CadData(i, 3))))
                                 renrakusen.Height = 150
