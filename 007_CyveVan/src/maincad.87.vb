@@ -145,7 +145,7 @@ Partial Public Class maincad
                         Dim R As New Rectangle
 
                         R.X = Int(Val(CadData(d, 1))) - 75
-                        R.Y = Int(Val(CadData(d, 2)))
+                        R.Y = Int(Math.Min(Val(CadData(d, 2)), Val(CadData(d, 4))))
                         R.Width = 150
                         R.Height = Int(Abs(Val(CadData(d, 2)) - Val(CadData(d, 4))))
                         g.DrawRectangle(mp, R)
@@ -153,7 +153,7 @@ Partial Public Class maincad
                     ElseIf CadData(d, 2) = CadData(d, 4) Then
                         Dim R As New Rectangle
 
-                        R.X = Int(Val(CadData(d, 1)))
+                        R.X = Int(Math.Min(Val(CadData(d, 1)), Val(CadData(d, 3))))
                         R.Y = Int(Val(CadData(d, 2))) - 75
                         R.Width = Int(Abs(Val(CadData(d, 1)) - Val(CadData(d, 3))))
                         R.Height = 150
