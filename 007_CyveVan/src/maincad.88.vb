@@ -35,13 +35,13 @@ Partial Public Class maincad
                     '横の線の場合
                     If CadData(i, 1) = CadData(i, 3) Then
                         ccc2.X = Int(Val(CadData(i, 1))) - 75
-                        ccc2.Y = Int(Val(CadData(i, 2)))
+                        ccc2.Y = Int(Math.Min(Val(CadData(i, 2)), Val(CadData(i, 4))))
                         ccc2.Width = 150
                         ccc2.Height = Int(Math.Abs(Val(CadData(i, 2)) - Val(CadData(i, 4))))
                         g.DrawRectangle(aaa, ccc2)
                         '縦の線の場合
                     ElseIf CadData(i, 2) = CadData(i, 4) Then
-                        ccc2.X = Int(Val(CadData(i, 1)))
+                        ccc2.X = Int(Math.Min(Val(CadData(i, 1)), Val(CadData(i, 3))))
                         ccc2.Y = Int(Val(CadData(i, 2))) - 75
                         ccc2.Width = Int(Math.Abs(Val(CadData(i, 1)) - Val(CadData(i, 3))))
                         ccc2.Height = 150
@@ -175,13 +175,13 @@ Partial Public Class maincad
                     '横の線の場合
                     If CadData(i, 1) = CadData(i, 3) Then
                         ccc2.X = Int(Val(CadData(i, 1))) - 75
-                        ccc2.Y = Int(Val(CadData(i, 2)))
+                        ccc2.Y = Int(Math.Min(Val(CadData(i, 2)), Val(CadData(i, 4))))
                         ccc2.Width = 150
                         ccc2.Height = Int(Math.Abs(Val(CadData(i, 2)) - Val(CadData(i, 4))))
                         g.DrawRectangle(aaa, ccc2)
                         '縦の線の場合
                     ElseIf CadData(i, 2) = CadData(i, 4) Then
-                        ccc2.X = Int(Val(CadData(i, 1)))
+                        ccc2.X = Int(Math.Min(Val(CadData(i, 1)), Val(CadData(i, 3))))
                         ccc2.Y = Int(Val(CadData(i, 2))) - 75
                         ccc2.Width = Int(Math.Abs(Val(CadData(i, 1)) - Val(CadData(i, 3))))
                         ccc2.Height = 150
