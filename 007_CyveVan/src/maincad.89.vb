@@ -41,12 +41,12 @@ Partial Public Class maincad
                         ' 150 / 2 is 75, so the rectangle is centred on x. For example, x=1000
                         ' gives X=925 and a width of 150.
                         GetuRect.X = Int(Val(CadData(i, 1))) - (150 / 2)
-                        GetuRect.Y = Int(Val(CadData(i, 2)))
+                        GetuRect.Y = Int(Math.Min(Val(CadData(i, 2)), Val(CadData(i, 4))))
                         GetuRect.Width = 150
                         GetuRect.Height = Int(Math.Abs(Val(CadData(i, 2)) - Val(CadData(i, 4))))
                         g.DrawRectangle(yp, GetuRect)
                     ElseIf CadData(i, 2) = CadData(i, 4) Then '上下に引いた場合
-                        GetuRect.X = Int(Val(CadData(i, 1)))
+                        GetuRect.X = Int(Math.Min(Val(CadData(i, 1)), Val(CadData(i, 3))))
                         GetuRect.Y = Int(Val(CadData(i, 2))) - (150 / 2)
                         GetuRect.Width = Int(Math.Abs(Val(CadData(i, 1)) - Val(CadData(i, 3))))
                         GetuRect.Height = 150
@@ -160,13 +160,13 @@ Partial Public Class maincad
                     End If
                     If CadData(i, 1) = CadData(i, 3) Then '左右に引いた場合
                         GetuRect.X = Int(Val(CadData(i, 1))) - (150 / 2)
-                        GetuRect.Y = Int(Val(CadData(i, 2)))
+                        GetuRect.Y = Int(Math.Min(Val(CadData(i, 2)), Val(CadData(i, 4))))
                         GetuRect.Width = 150
                         GetuRect.Height = Int(Math.Abs(Val(CadData(i, 2)) - Val(CadData(i, 4))))
                         g.DrawRectangle(yp, GetuRect)
 
                     ElseIf CadData(i, 2) = CadData(i, 4) Then '上下に引いた場合
-                        GetuRect.X = Int(Val(CadData(i, 1)))
+                        GetuRect.X = Int(Math.Min(Val(CadData(i, 1)), Val(CadData(i, 3))))
                         GetuRect.Y = Int(Val(CadData(i, 2))) - (150 / 2)
 
                         GetuRect.Width = Int(Math.Abs(Val(CadData(i, 1)) - Val(CadData(i, 3))))
