@@ -78,15 +78,15 @@ Partial Public Class insatu
                         End If
                         p.Width = 40
                         ' Equal x ends mean a vertical wall, drawn as a rectangle 150 wide centred
-                        ' on the line (x - 75), with its top edge at y1.
+                        ' on the line (x - 75), with its top edge at the smaller y.
                         If CadData(i, 1) = CadData(i, 3) Then
                             r.X = Int(Val(CadData(i, 1))) - 75
-                            r.Y = Int(Val(CadData(i, 2)))
+                            r.Y = Int(Math.Min(Val(CadData(i, 2)), Val(CadData(i, 4))))
                             r.Width = 150
                             r.Height = Int(Math.Abs(CDbl(Val(CadData(i, 2))) - CDbl(Val(CadData(i, 4)))))
                             g.DrawRectangle(p, r)
                         ElseIf CadData(i, 2) = CadData(i, 4) Then
-                            r.X = Int(Val(CadData(i, 1)))
+                            r.X = Int(Math.Min(Val(CadData(i, 1)), Val(CadData(i, 3))))
                             r.Y = Int(Val(CadData(i, 2))) - 75
                             r.Width = Int(Math.Abs(CDbl(Val(CadData(i, 1))) - CDbl(Val(CadData(i, 3)))))
                             r.Height = 150
