@@ -267,7 +267,7 @@ Pass_HeikinGairyou:
                             ' The outline is 150 wide, centred on the wall line (X - 75). This
                             ' matches the 75 offset used for slanted walls below.
                             d.X = Val(CadData(i, 1)) - 75	'----切欠4
-                            d.Y = Val(CadData(i, 2))
+                            d.Y = Math.Min(Val(CadData(i, 2)), Val(CadData(i, 4)))
                             d.Width = 150  '----切欠4
 
                             ' Rectangle fields are integers, so the wall length is truncated to a
@@ -276,7 +276,7 @@ Pass_HeikinGairyou:
                             g.DrawRectangle(Gpn, d)
                             ''横壁
                         ElseIf CadData(i, 2) = CadData(i, 4) Then
-                            d.X = Val(CadData(i, 1))
+                            d.X = Math.Min(Val(CadData(i, 1)), Val(CadData(i, 3)))
                             d.Y = Val(CadData(i, 2)) - 75     '----切欠4
                             d.Width = Int(Math.Abs(Val(CadData(i, 1)) - Val(CadData(i, 3))))    '--0725
                             d.Height = 150  '----切欠4
