@@ -219,6 +219,33 @@ Public Class SetugoKeisanTests
         Assert.Contains(Color.Red.ToArgb(), From x In Enumerable.Range(0, b.Width) From y In Enumerable.Range(0, b.Height) Select b.GetPixel(x, y).ToArgb())
     End Sub
 
+    ' １階に多角床 2730×1820 を４クリックで描き、属性編集で「面積考慮有・重心考慮無」にすると、塗りはその床の薄い青紫
+    <Fact>
+    Public Sub PolygonFloor_IsFilledInTheColourOfTheKindSetInTheAttributeEditor()
+        Dialogs.Answer(DialogResult.Yes)
+        Main.新規作成ToolStripMenuItem.PerformClick()
+        Main.ToolStrip１階.PerformClick()
+        Main.RadioButtonグリッド.Checked = True
+        Main.RadioButton床入力.Checked = True
+        Main.RadioButton多角入力.Checked = True
+        Dim Klik = Sub(x As Double, y As Double, m As MouseButtons)
+                       Dialogs.CallRoutine(Main, "main_bord_MouseDown", Main.main_bord, BordArgs(Main, x, y, m))
+                       Dialogs.CallRoutine(Main, "main_bord_MouseUp", Main.main_bord, BordArgs(Main, x, y, m))
+                   End Sub
+        Klik(0, 0, MouseButtons.Left) : Klik(2730, 0, MouseButtons.Left) : Klik(2730, 1820, MouseButtons.Left) : Klik(0, 1820, MouseButtons.Right)
+        Main.RadioButton選択.Checked = True
+        Klik(1365, 910, MouseButtons.Left)
+        Dim z = CyveVan.My.MyProject.Forms.zokuseihensyu
+        Dialogs.CallRoutine(z, "Timer1_Tick", z, EventArgs.Empty)
+        z.Radio面積考慮有重心考慮無.Checked = True
+        z.Button設定.PerformClick()
+        z.Close()
+        Main.RadioButton床入力.Checked = True
+        Dim b = DirectCast(Main.main_bord.Image, Bitmap)
+        Dim P = b.GetPixel(CInt(b.Width / 2 + b.Width * GentenX + 400 * scaleFactor), CInt(b.Height / 2 + b.Height * GentenY - 400 * scaleFactor))
+        Assert.Equal(Color.FromArgb(215, 215, 255).ToArgb(), P.ToArgb())
+    End Sub
+
     Private Sub Line(ByVal syurui As Integer, ByVal x1 As Double, ByVal y1 As Double, ByVal x2 As Double, ByVal y2 As Double)
         LineCount += 1
         For j = 0 To 15
