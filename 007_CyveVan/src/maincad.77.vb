@@ -196,7 +196,7 @@ Partial Public Class maincad
                     x1 = CType(xx(1) - Math.Round(s1.Width / 2, 0), Single)
                     y1 = CType(0 - xx(2) - Math.Round(s1.Height / 2, 0), Single)
 
-                    g.DrawString(Yukaname, fontss, ibrs, x1, y1)
+                    g.DrawString(Yukaname, fontss, ibrs, New RectangleF(x1, y1, 3000.0F, s1.Height), sf)
 
 
                     ' A second mirror cancels the first, so the next area's lines use the
