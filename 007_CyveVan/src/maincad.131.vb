@@ -143,6 +143,7 @@ Partial Public Class maincad
                     If scaleFactor > 0.04 Then
                         fonthight = Fix((fonthight * 0.04) / scaleFactor)
                     End If
+                    If fonthight < 1 Then fonthight = 1
                     f1.Dispose()
                     f1 = New System.Drawing.Font("ＭＳ Ｐゴシック", fonthight, FontStyle.Regular)
                     For j = 1 To 2
@@ -219,6 +220,7 @@ Partial Public Class maincad
                     If scaleFactor > 0.04 Then
                         fonthight = Fix((fonthight * 0.04) / scaleFactor)
                     End If
+                    If fonthight < 1 Then fonthight = 1
                     f1 = New System.Drawing.Font("ＭＳ Ｐゴシック", fonthight, FontStyle.Regular)
 
                     For j = 1 To 2
