@@ -549,4 +549,40 @@ Public Class InsatuTests
         Assert.Equal(Plan(False), Plan(True))
     End Sub
 
+    ' A DXF of a dimension text half a unit high, then a line of colour 5 (blue) from (0, 1000) to (4000, 1000).
+    Private Function SmallTextDxf() As String
+        Dim file = Path.Combine(Path.GetTempPath(), "smalltext.dxf")
+        IO.File.WriteAllText(file, String.Join(vbCrLf, "  0", "SECTION", "  2", "ENTITIES", "  0", "TEXT", "  8", "0", " 10", "0", " 20", "0", " 40", "0.5", "  1", "3640",
+                                               "  0", "LINE", "  8", "0", " 62", "5", " 10", "0", " 20", "1000", " 11", "4000", " 21", "1000", "  0", "ENDSEC", "  0", "EOF", ""))
+        Return file
+    End Function
+
+    Private Function Ink(ByVal board As PictureBox, ByVal c As Color) As Integer
+        Dim bmp = DirectCast(board.Image, Bitmap)
+        Return (From x In Enumerable.Range(0, bmp.Width) From y In Enumerable.Range(0, bmp.Height) Where bmp.GetPixel(x, y).ToArgb() = c.ToArgb()).Count()
+    End Function
+
+    <Fact>
+    Public Sub BackDxf_ATextUnderOneUnitHigh_LeavesTheLineAfterItDrawn()
+        ' The background of floor 1, then seen from floor 2 as the floor below.
+        Main.ToolStrip１階.PerformClick()
+        Dialogs.Pick(Main.OpenFileDialog1, SmallTextDxf())
+        Main.原点左下ToolStripMenuItem.PerformClick()
+        Assert.True(Ink(Main.main_bord, Color.FromArgb(51, 153, 255)) > 100)
+        Kaidate = 1
+        Main.ToolStrip２階.PerformClick()
+        Main.RadioButton下階.Checked = True
+        Assert.True(Ink(Main.main_bord, Color.FromArgb(51, 51, 0)) > 100)
+    End Sub
+
+    <Fact>
+    Public Sub ElevationDxf_ATextUnderOneUnitHigh_LeavesTheLineAfterItDrawn()
+        Main.ToolStrip概要.PerformClick()
+        Main.Radio精算面積.Checked = True
+        Main.ButtonＤＸＦ図面.PerformClick()
+        Dialogs.Pick(Main.OpenFileDialog1, SmallTextDxf())
+        Main.原点左下ToolStripMenuItem.PerformClick()
+        Assert.True(Ink(Main.ritumen_bord, Color.Blue) > 100)
+    End Sub
+
 End Class
