@@ -8,13 +8,7 @@ Public Class BordTests
 
     Public Sub New()
         Main = Cad.Shown()
-        FileNew()
-        ' the plan of floor 1 shown, as the 1F button shows it
-        GetType(maincad).GetField("GamenHyojiChk", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(Main, False)
-        Kaisu = 1
-        Main.ToolStrip概要.Checked = False
-        Dialogs.CallRoutine(Main, "GamenSaihyoji")
-        Main.RadioButtonグリッド.Checked = True
+        Floor1(Main)
     End Sub
 
     ''' <summary>A button press and release at drawing point x, y, converted as the board converts it.</summary>
@@ -595,7 +589,6 @@ Public Class BordTests
         Assert.Equal(40.0, CDbl(OsetHiuti(1)))
         o.Close()
     End Sub
-
 
     <Fact>
     Public Sub Rigidity_CrossingSnap_FindsWhereAnUpperPolygonFloorDrawnLaterCrossesTheLowerFloor()

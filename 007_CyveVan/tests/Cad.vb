@@ -41,6 +41,23 @@ Public Module Cad
         Return New MouseEventArgs(b, 1, CInt((x - w1) * scaleFactor), CInt((h1 - y) * scaleFactor), 0)
     End Function
 
+    ''' <summary>A press and release of button b at drawing point x, y of main's board.</summary>
+    Public Sub Klik(ByVal main As maincad, ByVal x As Double, ByVal y As Double, Optional ByVal b As MouseButtons = MouseButtons.Left)
+        Dim a = BordArgs(main, x, y, b)
+        Dialogs.CallRoutine(main, "main_bord_MouseDown", main.main_bord, a)
+        Dialogs.CallRoutine(main, "main_bord_MouseUp", main.main_bord, a)
+    End Sub
+
+    ''' <summary>A new drawing with the plan of floor 1 shown on main's board, as the 1F button shows it, snapping to the grid.</summary>
+    Public Sub Floor1(ByVal main As maincad)
+        FileNew()
+        GetType(maincad).GetField("GamenHyojiChk", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(main, False)
+        Kaisu = 1
+        main.ToolStrip概要.Checked = False
+        Dialogs.CallRoutine(main, "GamenSaihyoji")
+        main.RadioButtonグリッド.Checked = True
+    End Sub
+
     Public Sub Close(Optional ByVal answer As DialogResult = DialogResult.Yes)
         Dialogs.Answer(answer)
         CyveVan.My.MyProject.Forms.maincad.Close()

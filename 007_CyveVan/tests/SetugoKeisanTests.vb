@@ -228,13 +228,9 @@ Public Class SetugoKeisanTests
         Main.RadioButtonグリッド.Checked = True
         Main.RadioButton床入力.Checked = True
         Main.RadioButton多角入力.Checked = True
-        Dim Klik = Sub(x As Double, y As Double, m As MouseButtons)
-                       Dialogs.CallRoutine(Main, "main_bord_MouseDown", Main.main_bord, BordArgs(Main, x, y, m))
-                       Dialogs.CallRoutine(Main, "main_bord_MouseUp", Main.main_bord, BordArgs(Main, x, y, m))
-                   End Sub
-        Klik(0, 0, MouseButtons.Left) : Klik(2730, 0, MouseButtons.Left) : Klik(2730, 1820, MouseButtons.Left) : Klik(0, 1820, MouseButtons.Right)
+        Klik(Main, 0, 0) : Klik(Main, 2730, 0) : Klik(Main, 2730, 1820) : Klik(Main, 0, 1820, MouseButtons.Right)
         Main.RadioButton選択.Checked = True
-        Klik(1365, 910, MouseButtons.Left)
+        Klik(Main, 1365, 910)
         Dim z = CyveVan.My.MyProject.Forms.zokuseihensyu
         Dialogs.CallRoutine(z, "Timer1_Tick", z, EventArgs.Empty)
         z.Radio面積考慮有重心考慮無.Checked = True

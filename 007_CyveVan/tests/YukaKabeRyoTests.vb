@@ -560,13 +560,6 @@ Public Class YukaKabeRyoTests
         Assert.Equal(Enumerable.Range(0, 4).Select(Function(s) CDec(MaxTakakuMenseki(1, s))), Box.Select(Function(b) b.Value))
     End Sub
 
-    ' A click on the board at plan point x, y, as the board converts it.
-    Private Sub Klik(ByVal x As Double, ByVal y As Double, Optional ByVal b As MouseButtons = MouseButtons.Left)
-        Dim a = BordArgs(Main, x, y, b)
-        Dialogs.CallRoutine(Main, "main_bord_MouseDown", Main.main_bord, a)
-        Dialogs.CallRoutine(Main, "main_bord_MouseUp", Main.main_bord, a)
-    End Sub
-
     <Fact>
     Public Sub AreaLine_UndoTakesTheNewestAreaBack_ThenTurnsItselfOff()
         Plan()
@@ -575,9 +568,9 @@ Public Class YukaKabeRyoTests
         Main.RadioButton面積ライン.Checked = True
         Main.RadioButton床面積ライン.Checked = True
         For Each p In {({0, 0}), ({1820, 0}), ({1820, 1820})}
-            Klik(p(0), p(1))
+            Klik(Main, p(0), p(1))
         Next
-        Klik(0, 1820, MouseButtons.Right)
+        Klik(Main, 0, 1820, MouseButtons.Right)
         Assert.Equal(4, MensekiCount)
         Main.ToolStrip戻る.PerformClick()
         ' the area's rows cleared, no group left, and no further step offered
@@ -615,7 +608,7 @@ Public Class YukaKabeRyoTests
         z.Radio基準ＬＤ.Checked = True
         z.CheckBox1.Checked = angle <> 0 : z.Text回転角度.Text = angle
         z.Button設定.PerformClick()
-        Klik(x, y)
+        Klik(Main, x, y)
     End Sub
 
     <Fact>
@@ -655,7 +648,7 @@ Public Class YukaKabeRyoTests
         Dialogs.Answer(DialogResult.Yes)
         Dim p = {0, 0, 5460, 1820, 5460, 3640, 3640, 1365, 4550, 1820, 4550, 2275}
         For k = 0 To 10 Step 2
-            Klik(p(k), p(k + 1))
+            Klik(Main, p(k), p(k + 1))
         Next
         Assert.Contains(Dialogs.Texts, Function(t) t.StartsWith("床が重複しています。"))
         Assert.Equal(1, Kaku3Count)

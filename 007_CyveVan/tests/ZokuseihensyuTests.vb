@@ -28,23 +28,8 @@ Public Class ZokuseihensyuTests
         Next
     End Sub
 
-    ' The plan of floor 1 on a new drawing, as the 1F button shows it, and presses of the left button on it.
-    Private Sub Plan()
-        FileNew()
-        GetType(maincad).GetField("GamenHyojiChk", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(Main, False)
-        Kaisu = 1
-        Main.ToolStrip概要.Checked = False
-        Dialogs.CallRoutine(Main, "GamenSaihyoji")
-        Main.RadioButtonグリッド.Checked = True
-    End Sub
-
     Private Sub Bord(ByVal handler As String, ByVal x As Double, ByVal y As Double)
         Dialogs.CallRoutine(Main, handler, Main.main_bord, Cad.BordArgs(Main, x, y, MouseButtons.Left))
-    End Sub
-
-    Private Sub Klik(ByVal x As Double, ByVal y As Double)
-        Bord("main_bord_MouseDown", x, y)
-        Bord("main_bord_MouseUp", x, y)
     End Sub
 
     <Fact>
@@ -354,32 +339,32 @@ Public Class ZokuseihensyuTests
 
     <Fact>
     Public Sub Beam_SlantedDownToTheRight_ClickedNearItsLowEndOpensTheEditor_AndDeleteTakesIt()
-        Plan()
+        Floor1(Main)
         Main.RadioButton梁入力.Checked = True
         Main.RadioButton梁配置.Checked = True
-        Klik(0, 1820)
-        Klik(3640, 0)               ' kept from its left end, so its first y is the larger
+        Klik(Main, 0, 1820)
+        Klik(Main, 3640, 0)         ' kept from its left end, so its first y is the larger
         Dim r = Enumerable.Range(1, LineCount).Single(Function(i) CadData(i, 0) = 7)
         Main.RadioButton選択.Checked = True
-        Klik(3580, 30)              ' on the beam, 30 above its low end
+        Klik(Main, 3580, 30)        ' on the beam, 30 above its low end
         Assert.Equal(5, CInt(CadData(r, 7)))
         Dim z = CyveVan.My.MyProject.Forms.zokuseihensyu
         Assert.True(z.Visible)
         z.Button終了.PerformClick()
         Main.RadioButton単線削除.Checked = True
-        Klik(3580, 30)
+        Klik(Main, 3580, 30)
         Assert.DoesNotContain(7, Enumerable.Range(1, LineCount).Select(Function(i) CInt(CadData(i, 0))))
     End Sub
 
     <Fact>
     Public Sub VertexEdit_AnAreaAroundMoreThanAHundredWallEnds_TakesTheFirstHundred()
-        Plan()
+        Floor1(Main)
         Main.RadioButton壁入力.Checked = True
         Main.RadioButton壁10.Checked = True
         For m = 0 To 2              ' 51 walls on the grid, 102 ends
             For k = 1 To 17
-                Klik(455 * k, 1820 * m)
-                Klik(455 * k, 1820 * m + 910)
+                Klik(Main, 455 * k, 1820 * m)
+                Klik(Main, 455 * k, 1820 * m + 910)
             Next
         Next
         Main.RadioButton三角編集.Checked = True
