@@ -24,7 +24,7 @@ Partial Public Class maincad
 
             For i = 1 To LineCount
                 If CadData(i, 8) = Kaisu And CadData(i, 0) = 4 Then
-                    Pen1 = New Pen(Brushes.White)
+                    KabeSwap(Pen1, New Pen(Brushes.White))
                     Pen1.Width = 160
                     ' A vertical wall is drawn using x1 only. Both x values are equal here.
                     If CadData(i, 1) = CadData(i, 3) Then
@@ -58,37 +58,37 @@ Partial Public Class maincad
                     ' Only types 10 to 20 set a new pen. Any other type keeps the pen left by the
                     ' previous record.
                     If CadData(i, 7) = 10 Then
-                        Pen1 = New Pen(ColorTranslator.FromOle(RGB(255, 153, 204)))
+                        KabeSwap(Pen1, New Pen(ColorTranslator.FromOle(RGB(255, 153, 204))))
                     End If
                     If CadData(i, 7) = 11 Then
-                        Pen1 = New Pen(ColorTranslator.FromOle(RGB(153, 102, 50)))
+                        KabeSwap(Pen1, New Pen(ColorTranslator.FromOle(RGB(153, 102, 50))))
                     End If
                     If CadData(i, 7) = 12 Then
-                        Pen1 = New Pen(ColorTranslator.FromOle(RGB(0, 255, 255)))
+                        KabeSwap(Pen1, New Pen(ColorTranslator.FromOle(RGB(0, 255, 255))))
                     End If
                     If CadData(i, 7) = 13 Then
-                        Pen1 = New Pen(ColorTranslator.FromOle(RGB(255, 0, 102)))
+                        KabeSwap(Pen1, New Pen(ColorTranslator.FromOle(RGB(255, 0, 102))))
                     End If
                     If CadData(i, 7) = 14 Then
-                        Pen1 = New Pen(ColorTranslator.FromOle(RGB(51, 255, 51)))
+                        KabeSwap(Pen1, New Pen(ColorTranslator.FromOle(RGB(51, 255, 51))))
                     End If
                     If CadData(i, 7) = 15 Then
-                        Pen1 = New Pen(ColorTranslator.FromOle(RGB(153, 0, 204)))
+                        KabeSwap(Pen1, New Pen(ColorTranslator.FromOle(RGB(153, 0, 204))))
                     End If
                     If CadData(i, 7) = 16 Then
-                        Pen1 = New Pen(ColorTranslator.FromOle(RGB(204, 0, 0)))
+                        KabeSwap(Pen1, New Pen(ColorTranslator.FromOle(RGB(204, 0, 0))))
                     End If
                     If CadData(i, 7) = 17 Then
-                        Pen1 = New Pen(ColorTranslator.FromOle(RGB(0, 102, 50)))
+                        KabeSwap(Pen1, New Pen(ColorTranslator.FromOle(RGB(0, 102, 50))))
                     End If
                     If CadData(i, 7) = 18 Then
-                        Pen1 = New Pen(ColorTranslator.FromOle(RGB(0, 0, 255)))
+                        KabeSwap(Pen1, New Pen(ColorTranslator.FromOle(RGB(0, 0, 255))))
                     End If
                     If CadData(i, 7) = 19 Then
-                        Pen1 = New Pen(ColorTranslator.FromOle(RGB(255, 0, 0)))
+                        KabeSwap(Pen1, New Pen(ColorTranslator.FromOle(RGB(255, 0, 0))))
                     End If
                     If CadData(i, 7) = 20 Then
-                        Pen1 = New Pen(ColorTranslator.FromOle(RGB(119, 119, 119)))
+                        KabeSwap(Pen1, New Pen(ColorTranslator.FromOle(RGB(119, 119, 119))))
                     End If
 
                     If Check枠組壁工法.Checked = True Then
@@ -139,13 +139,13 @@ Partial Public Class maincad
                             ' walls are grey. A sloped wall whose x or y span is under 50 is red,
                             ' under 100 is pink, and anything else is cyan.
                             If CadData(i, 1) = CadData(i, 3) Or CadData(i, 2) = CadData(i, 4) Then
-                                Pen1 = New Pen(ColorTranslator.FromOle(RGB(100, 100, 100)))
+                                KabeSwap(Pen1, New Pen(ColorTranslator.FromOle(RGB(100, 100, 100))))
                             ElseIf Math.Abs(CadData(i, 1) - CadData(i, 3)) < 50 Or Math.Abs(CadData(i, 2) - CadData(i, 4)) < 50 Then
-                                Pen1 = New Pen(ColorTranslator.FromOle(RGB(255, 0, 0)))
+                                KabeSwap(Pen1, New Pen(ColorTranslator.FromOle(RGB(255, 0, 0))))
                             ElseIf Math.Abs(CadData(i, 1) - CadData(i, 3)) < 100 Or Math.Abs(CadData(i, 2) - CadData(i, 4)) < 100 Then
-                                Pen1 = New Pen(ColorTranslator.FromOle(RGB(255, 208, 255)))
+                                KabeSwap(Pen1, New Pen(ColorTranslator.FromOle(RGB(255, 208, 255))))
                             Else
-                                Pen1 = New Pen(ColorTranslator.FromOle(RGB(128, 255, 255)))
+                                KabeSwap(Pen1, New Pen(ColorTranslator.FromOle(RGB(128, 255, 255))))
                             End If
                             Pen1.Width = 40
                             If CadData(i, 1) = CadData(i, 3) Then
@@ -194,13 +194,13 @@ Partial Public Class maincad
 
                         ElseIf KabeSiyoHyoji = 1 Then
                             If CadData(i, 1) = CadData(i, 3) Or CadData(i, 2) = CadData(i, 4) Then
-                                Pen1 = New Pen(ColorTranslator.FromOle(RGB(100, 100, 100)))
+                                KabeSwap(Pen1, New Pen(ColorTranslator.FromOle(RGB(100, 100, 100))))
                             ElseIf Math.Abs(CadData(i, 1) - CadData(i, 3)) < 50 Or Math.Abs(CadData(i, 2) - CadData(i, 4)) < 50 Then
-                                Pen1 = New Pen(ColorTranslator.FromOle(RGB(255, 0, 0)))
+                                KabeSwap(Pen1, New Pen(ColorTranslator.FromOle(RGB(255, 0, 0))))
                             ElseIf Math.Abs(CadData(i, 1) - CadData(i, 3)) < 100 Or Math.Abs(CadData(i, 2) - CadData(i, 4)) < 100 Then
-                                Pen1 = New Pen(ColorTranslator.FromOle(RGB(255, 208, 255)))
+                                KabeSwap(Pen1, New Pen(ColorTranslator.FromOle(RGB(255, 208, 255))))
                             Else
-                                Pen1 = New Pen(ColorTranslator.FromOle(RGB(128, 255, 255)))
+                                KabeSwap(Pen1, New Pen(ColorTranslator.FromOle(RGB(128, 255, 255))))
                             End If
                             Pen1.Width = 80
                             For j = 1 To 4
@@ -322,9 +322,9 @@ Partial Public Class maincad
                         If CadData(i, 7) = 5 Then
                             ' Records whose column 7 is 5 are filled magenta instead of the normal
                             ' colour.
-                            sbr = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 255)))
+                            KabeSwap(sbr, New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 255))))
                         Else
-                            sbr = New SolidBrush(ColorTranslator.FromOle(RGB(0, 153, 153)))
+                            KabeSwap(sbr, New SolidBrush(ColorTranslator.FromOle(RGB(0, 153, 153))))
                         End If
                         For j = 1 To 2
                             dai(j) = Int(Val(CadData(i, j)))
@@ -337,7 +337,7 @@ Partial Public Class maincad
 
                 For i = 1 To LineCount
                     If CadData(i, 8) = Kaisu And CadData(i, 0) = 9 Then
-                        Pen1 = New Pen(ColorTranslator.FromOle(RGB(0, 0, 255)))
+                        KabeSwap(Pen1, New Pen(ColorTranslator.FromOle(RGB(0, 0, 255))))
                         For j = 1 To 2
                             dai(j) = Int(Val(CadData(i, j)))
                         Next j
@@ -351,9 +351,9 @@ Partial Public Class maincad
                 For i = 1 To LineCount
                     If CadData(i, 8) = Kaisu And CadData(i, 0) = 400 Then
                         If CadData(i, 7) = 5 Then
-                            sbr = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 255)))
+                            KabeSwap(sbr, New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 255))))
                         Else
-                            sbr = New SolidBrush(ColorTranslator.FromOle(RGB(0, 0, 255)))
+                            KabeSwap(sbr, New SolidBrush(ColorTranslator.FromOle(RGB(0, 0, 255))))
                         End If
                         For j = 1 To 2
                             dai(j) = Int(Val(CadData(i, j)))
@@ -368,7 +368,7 @@ Partial Public Class maincad
                 ' This loop does not filter on Kaisu, so these circles are drawn on every floor.
                 For i = 1 To LineCount
                     If CadData(i, 0) = 8 Then
-                        Pen1 = New Pen(ColorTranslator.FromOle(RGB(255, 0, 0)))
+                        KabeSwap(Pen1, New Pen(ColorTranslator.FromOle(RGB(255, 0, 0))))
                         For j = 1 To 2
                             dai(j) = Int(Val(CadData(i, j)))
                         Next j
@@ -388,6 +388,13 @@ Partial Public Class maincad
             End If
         End If
 
+        Pen1.Dispose()
+        sbr.Dispose()
+    End Sub
+
+    Private Sub KabeSwap(Of T As {Class, IDisposable})(ByRef target As T, ByVal value As T)
+        If target IsNot Nothing Then target.Dispose()
+        target = value
     End Sub
 
 End Class
