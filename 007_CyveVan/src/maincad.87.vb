@@ -26,6 +26,7 @@ Partial Public Class maincad
 
         mp = New Pen(ColorTranslator.FromOle(RGB(&H33, &H0, &HCC)))
         mb = New SolidBrush(ColorTranslator.FromOle(RGB(&HF5, &HFF, &HFF)))
+        Try
 
         ' Hardware display is off, so nothing is drawn, not even the loop.
         If DanperUMUchk = False Then Exit Sub
@@ -36,6 +37,7 @@ Partial Public Class maincad
         For d = 1 To LineCount
             If CadData(d, 8) = Kaisu And CadData(d, 0) = 200 Then
                 If CadData(d, 10) = 0 Or CadData(d, 10) = 4 Then
+                    mb.Dispose()
                     If CadData(d, 10) = 0 Then
                         mb = New SolidBrush(ColorTranslator.FromOle(RGB(&H0, &HFF, &H0)))
                     Else
@@ -55,6 +57,7 @@ Partial Public Class maincad
                     g.FillPolygon(mb, p, FillMode.Winding)
                     g.DrawPolygon(Pens.Black, p)
                 ElseIf CadData(d, 10) = 1 Or CadData(d, 10) = 5 Then
+                    mb.Dispose()
                     If CadData(d, 10) = 1 Then
                         mb = New SolidBrush(ColorTranslator.FromOle(RGB(&H0, &HFF, &H0)))
                     Else
@@ -73,6 +76,7 @@ Partial Public Class maincad
                     g.FillPolygon(mb, p, FillMode.Winding)
                     g.DrawPolygon(Pens.Black, p)
                 ElseIf CadData(d, 10) = 2 Or CadData(d, 10) = 6 Then
+                    mb.Dispose()
                     If CadData(d, 10) = 2 Then
                         mb = New SolidBrush(ColorTranslator.FromOle(RGB(&H0, &HFF, &H0)))
                     Else
@@ -90,6 +94,7 @@ Partial Public Class maincad
                     g.FillPolygon(mb, p, FillMode.Winding)
                     g.DrawPolygon(Pens.Black, p)
                 ElseIf CadData(d, 10) = 3 Or CadData(d, 10) = 7 Then
+                    mb.Dispose()
                     If CadData(d, 10) = 3 Then
                         mb = New SolidBrush(ColorTranslator.FromOle(RGB(&H0, &HFF, &H0)))
                     Else
@@ -109,6 +114,10 @@ Partial Public Class maincad
                 End If
             End If
         Next d
+        Finally
+            mb.Dispose()
+            mp.Dispose()
+        End Try
     End Sub
 
     ''' <summary>
