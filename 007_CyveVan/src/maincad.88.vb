@@ -124,6 +124,7 @@ Partial Public Class maincad
         aaa = New Pen(ColorTranslator.FromOle(RGB(178, 178, 178)))
         ccc = New Pen(ColorTranslator.FromOle(RGB(255, 255, 255)))
         ddd = New SolidBrush(ColorTranslator.FromOle(RGB(178, 178, 178)))
+        Try
 
         ' If none of the three buttons is checked, Kaisu2 stays 0 and only rows for floor 0 are
         ' drawn.
@@ -236,6 +237,11 @@ Partial Public Class maincad
                 g.DrawRectangle(aaa, Renga(1) - 280, Renga(2) - 280, 560, 560)
             End If
         Next
+        Finally
+            aaa.Dispose()
+            ccc.Dispose()
+            ddd.Dispose()
+        End Try
     End Sub
 
 End Class
