@@ -23,28 +23,34 @@ Partial Public Class maincad
         UnderLineFont = New Font("ＭＳ Ｐゴシック", fontsz2, FontStyle.Regular)
 
         Dim strf As New StringFormat
-        If LineCount = 0 Then Exit Sub
+        If LineCount = 0 Then UnderLineFont.Dispose() : strf.Dispose() : Pen1.Dispose() : brush.Dispose() : Exit Sub
         For i = 1 To LineCount
             ' Only rows on the current floor (Kaisu) whose kind is 41 are drawn.
             If CadData(i, 8) = Kaisu And CadData(i, 0) = 41 Then
                 ' If the type is not 36 to 41, the pen from the previous wall is kept, starting
                 ' with grey.
                 If CadData(i, 7) = 36 Then
+                    Pen1.Dispose()
                     Pen1 = New Pen(ColorTranslator.FromOle(RGB(204, 0, 204)))
                 End If
                 If CadData(i, 7) = 37 Then
+                    Pen1.Dispose()
                     Pen1 = New Pen(ColorTranslator.FromOle(RGB(0, 0, 204)))
                 End If
                 If CadData(i, 7) = 38 Then
+                    Pen1.Dispose()
                     Pen1 = New Pen(ColorTranslator.FromOle(RGB(0, 153, 153)))
                 End If
                 If CadData(i, 7) = 39 Then
+                    Pen1.Dispose()
                     Pen1 = New Pen(ColorTranslator.FromOle(RGB(204, 51, 51)))
                 End If
                 If CadData(i, 7) = 40 Then
+                    Pen1.Dispose()
                     Pen1 = New Pen(ColorTranslator.FromOle(RGB(51, 0, 0)))
                 End If
                 If CadData(i, 7) = 41 Then
+                    Pen1.Dispose()
                     Pen1 = New Pen(ColorTranslator.FromOle(RGB(128, 128, 0)))
                 End If
                 Pen1.DashStyle = Drawing.Drawing2D.DashStyle.Dash
@@ -107,6 +113,7 @@ Partial Public Class maincad
 
                 ' The brush is reset to orange for every wall. Types outside 36 to 41 therefore
                 ' get an orange label.
+                brush.Dispose()
                 brush = New SolidBrush(ColorTranslator.FromOle(RGB(255, 102, 0)))
                 ' Each end gets a 160 by 160 square centred on its point.
                 g.FillRectangle(brush, KabeZahyo(1) - 80, KabeZahyo(2) - 80, 160, 160)
@@ -114,21 +121,27 @@ Partial Public Class maincad
 
 
                 If CadData(i, 7) = 36 Then
+                    brush.Dispose()
                     brush = New SolidBrush(ColorTranslator.FromOle(RGB(204, 0, 204)))
                 End If
                 If CadData(i, 7) = 37 Then
+                    brush.Dispose()
                     brush = New SolidBrush(ColorTranslator.FromOle(RGB(0, 0, 204)))
                 End If
                 If CadData(i, 7) = 38 Then
+                    brush.Dispose()
                     brush = New SolidBrush(ColorTranslator.FromOle(RGB(0, 153, 153)))
                 End If
                 If CadData(i, 7) = 39 Then
+                    brush.Dispose()
                     brush = New SolidBrush(ColorTranslator.FromOle(RGB(204, 51, 51)))
                 End If
                 If CadData(i, 7) = 40 Then
+                    brush.Dispose()
                     brush = New SolidBrush(ColorTranslator.FromOle(RGB(51, 0, 0)))
                 End If
                 If CadData(i, 7) = 41 Then
+                    brush.Dispose()
                     brush = New SolidBrush(ColorTranslator.FromOle(RGB(128, 128, 0)))
                 End If
 
@@ -224,6 +237,10 @@ Partial Public Class maincad
                 Call TansenSentakuHyoji()
             End If
         Next i
+        UnderLineFont.Dispose()
+        strf.Dispose()
+        Pen1.Dispose()
+        brush.Dispose()
     End Sub
     ''' <summary>
     ''' Draws the same walls in plain grey. Here, sloped walls are shifted by +80 in X and -80 in Y,
@@ -233,7 +250,7 @@ Partial Public Class maincad
         Dim ii, i As Integer
         Dim KabeZahyo(6) As Integer
         Dim Pen1 As New Pen(ColorTranslator.FromOle(RGB(100, 100, 100)))
-        If LineCount = 0 Then Exit Sub
+        If LineCount = 0 Then Pen1.Dispose() : Exit Sub
         For ii = 1 To LineCount
             If CadData(ii, 8) = Kaisu And CadData(ii, 0) = 41 Then
                 Pen1.DashStyle = Drawing.Drawing2D.DashStyle.Dash
@@ -255,6 +272,7 @@ Partial Public Class maincad
                 End If
             End If
         Next ii
+        Pen1.Dispose()
 
     End Sub
 End Class
