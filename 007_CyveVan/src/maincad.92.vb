@@ -32,6 +32,7 @@ Partial Public Class maincad
 
         If SetugoKekkaKeisanCHK = False Then
 
+            DrawFont.Dispose()
             DrawFont = New Font("ＭＳ Ｐゴシック", FontSize, FontStyle.Bold)
 
             For i = 1 To LineCount
@@ -42,6 +43,7 @@ Partial Public Class maincad
                     ' The flip makes text read upright, so y must be negated when placing it; the
                     ' second flip restores the transform for later drawing.
                     g.ScaleTransform(1, -1)
+                    fontbr.Dispose()
                     fontbr = New SolidBrush(ColorTranslator.FromOle(RGB(51, 0, 204)))
                     X(1) = Int(Val(CadData(i, 1)))
                     X(2) = Int(Val(CadData(i, 2)))
@@ -57,12 +59,18 @@ Partial Public Class maincad
 
             ' Mode 3 hides every joint result, circles included.
             If KanaHyojiCHK = 3 Then
+                fontbr.Dispose()
+                DrawFont.Dispose()
+                myPen.Dispose()
+                strFormat.Dispose()
                 Exit Sub
             End If
 
             For i = 0 To SetugoTenX - 1
                 For j = 0 To SetugoTenY - 1
+                    fontbr.Dispose()
                     fontbr = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 0)))
+                    DrawFont.Dispose()
                     DrawFont = New Font("ＭＳ Ｐゴシック", FontSize, FontStyle.Regular)
                     If Kaisu = 1 Then
                         INForStr = Hyo3Kekka1(i + 2, j + 2)
@@ -77,7 +85,9 @@ Partial Public Class maincad
                             If FugoPrn2Chk = 0 Then
                                 INForStr = Mid(INForStr, 2)
                             End If
+                            fontbr.Dispose()
                             fontbr = New SolidBrush(ColorTranslator.FromOle(RGB(0, 0, 255)))
+                            DrawFont.Dispose()
                             DrawFont = New Font("ＭＳ Ｐゴシック", FontSize, FontStyle.Bold)
                         End If
                     ElseIf Kaisu = 2 Then
@@ -89,7 +99,9 @@ Partial Public Class maincad
                             If FugoPrn2Chk = 0 Then
                                 INForStr = Mid(INForStr, 2)
                             End If
+                            fontbr.Dispose()
                             fontbr = New SolidBrush(ColorTranslator.FromOle(RGB(0, 0, 255)))
+                            DrawFont.Dispose()
                             DrawFont = New Font("ＭＳ Ｐゴシック", FontSize, FontStyle.Bold)
                         End If
                     End If
@@ -114,7 +126,9 @@ Partial Public Class maincad
 
                         ' Reset the colour and font, because an "@" label switches them to bold
                         ' blue.
+                        fontbr.Dispose()
                         fontbr = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 0)))
+                        DrawFont.Dispose()
                         DrawFont = New Font("ＭＳ Ｐゴシック", FontSize, FontStyle.Regular)
                         If KanaHyojiCHK = 2 Then
                             If Kaisu = 1 Then
@@ -138,7 +152,9 @@ Partial Public Class maincad
 KEP:
 
                         ' Reset the pen, which the previous post may have left red.
+                        myPen.Dispose()
                         myPen = New System.Drawing.Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))
+                        fontbr.Dispose()
                         fontbr = New SolidBrush(ColorTranslator.FromOle(RGB(128, 128, 128)))
 
                         If Kaisu = 1 Then
@@ -161,7 +177,9 @@ SP1:
                             ' A post with no fitting label gets a red outline and pink fill;
                             ' otherwise the gray fill and black pen set above are used.
                             If Hyo3Kekka1(i + 2, j + 2) = "" Then
+                                myPen.Dispose()
                                 myPen = New System.Drawing.Pen(ColorTranslator.FromOle(RGB(255, 0, 0)))
+                                fontbr.Dispose()
                                 fontbr = New SolidBrush(ColorTranslator.FromOle(RGB(255, 204, 255)))
                             End If
                             X(1) = Int(Val(Hyo3Kekka1(i + 2, 0)))
@@ -192,6 +210,11 @@ Nashi2:
                 Next
             Next
         End If
+
+        fontbr.Dispose()
+        DrawFont.Dispose()
+        myPen.Dispose()
+        strFormat.Dispose()
 
     End Sub
 
