@@ -29,19 +29,21 @@ Partial Public Class maincad
                     ' Code 5 frames are filled and edged in magenta, while the others get an
                     ' outline only.
                     If CadData(intNum, 7) = 5 Then
-                        Brush = New SolidBrush(ColorTranslator.FromOle(RGB(&HFF, &HCC, &HFF)))
+                        Brush.Color = ColorTranslator.FromOle(RGB(&HFF, &HCC, &HFF))
                         g.FillRectangle(Brush, rect)
 
-                        myPen = New Pen(ColorTranslator.FromOle(RGB(&HFF, 0, &HFF)))
+                        myPen.Color = ColorTranslator.FromOle(RGB(&HFF, 0, &HFF))
                         g.DrawRectangle(myPen, rect)
                     Else
-                        myPen = New Pen(ColorTranslator.FromOle(RGB(&HCC, 0, &HFF)))
+                        myPen.Color = ColorTranslator.FromOle(RGB(&HCC, 0, &HFF))
                         g.DrawRectangle(myPen, rect)
 
                     End If
                 End If
             Next
         End If
+        myPen.Dispose()
+        Brush.Dispose()
     End Sub
     Private Sub HiutiHyoji()
         Dim pt1, pt2, pt3, pt4 As Integer
@@ -80,12 +82,12 @@ Partial Public Class maincad
                     '筋種別によって色変更
                     If CadData(intNum, 7) = 25 Then
                         If Val(CadData(intNum, 9)) < 3 Then
-                            myPen = New Pen(ColorTranslator.FromOle(RGB(0, 192, 0)))
+                            myPen.Color = ColorTranslator.FromOle(RGB(0, 192, 0))
                         Else
-                            myPen = New Pen(ColorTranslator.FromOle(RGB(&HFF, &H99, 0)))
+                            myPen.Color = ColorTranslator.FromOle(RGB(&HFF, &H99, 0))
                         End If
                     Else
-                        myPen = New Pen(ColorTranslator.FromOle(RGB(&HFF, 0, &HFF)))
+                        myPen.Color = ColorTranslator.FromOle(RGB(&HFF, 0, &HFF))
                     End If
                     myPen.Width = 50
 
@@ -147,6 +149,7 @@ Partial Public Class maincad
         If WorkSentakuSyile = 11 Then
             Label壁量Ｘ.Text = SashiSum
         End If
+        myPen.Dispose()
 
     End Sub
 
