@@ -571,10 +571,9 @@ Partial Public Class maincad
             'データ整理
             '開口データ整理 2007/04/18
             work = 0
-            ' Only type 2 or 10 rows keep Kaku4Count. If the only four-corner rows are type 21,
-            ' Kaku4Count becomes 0 and their renumbering is skipped.
+            ' Rows of type 2, 10 or 21 keep Kaku4Count. With none of them, Kaku4Count becomes 0.
             For i = 1 To LineCount
-                If CadData(i, 0) = 2 Or CadData(i, 0) = 10 Then
+                If CadData(i, 0) = 2 Or CadData(i, 0) = 10 Or CadData(i, 0) = 21 Then
                     work = 1
                     Exit For
                 End If
