@@ -25,11 +25,14 @@ Partial Class maincad
         Dim Brush1 As New System.Drawing.SolidBrush(ColorTranslator.FromOle(RGB(245, 255, 255)))
         Dim Pxy As Single
         Dim Pxx As Single
+        Try
 
         ' Modes 1 and 3 use black and mode 0 grey; any other mode keeps the light fill set above.
         If WorkSentakuSyile = 1 Or WorkSentakuSyile = 3 Then
+            Brush1.Dispose()
             Brush1 = New System.Drawing.SolidBrush(Color.Black)
         ElseIf WorkSentakuSyile = 0 Then
+            Brush1.Dispose()
             Brush1 = New System.Drawing.SolidBrush(ColorTranslator.FromOle(RGB(100, 100, 100)))
         End If
 
@@ -85,6 +88,7 @@ Partial Class maincad
         ' Labels are drawn only in modes 1 and 3; the brush chosen above for mode 0 is not used
         ' for text.
         If WorkSentakuSyile = 1 Or WorkSentakuSyile = 3 Then
+            Brush1.Dispose()
             Brush1 = New System.Drawing.SolidBrush(Color.Black)
 
             Dim mozisu As String
@@ -398,7 +402,12 @@ Partial Class maincad
             End If
             g.ScaleTransform(1, -1)
         End If
-        Font1.Dispose()
+        Finally
+            Font1.Dispose()
+            Pen1.Dispose()
+            Brush1.Dispose()
+            format1.Dispose()
+        End Try
     End Sub
 
 
