@@ -80,9 +80,8 @@ Partial Public Class zokuseihensyu
             ファイル名 = Dir(KihonFolder & "\室名一覧.DAT")
             If ファイル名 <> "" Then
                 For i = 0 To 100
-                    ' The first empty entry ends the list, so a blank line in the file hides every
-                    ' name after it.
-                    If aaa(i) = "" Then Exit For
+                    ' The lines read from the file end the list; blank lines among them are kept.
+                    If i >= n Then Exit For
                     If Combo部屋名.Text = aaa(i) Then
                         MessageBox.Show("既に登録済みです。", "情報", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
                         Exit Sub
@@ -185,6 +184,7 @@ Partial Public Class zokuseihensyu
         End If
         Exit Sub
 L1:
+        If FNo <> 0 Then FileClose(FNo)
         MessageBox.Show("「室名一覧.DAT」のファイルが、壊れている可能性があります。" & vbCr & vbCr & "一旦フォルダから削除し、新しい「室名一覧.DAT」を、入れて下さい。", "読込不能", MessageBoxButtons.OK, MessageBoxIcon.Hand)
     End Sub
     Private Sub Button大きさ長さ算定_Click(ByVal sender As Object, ByVal e As System.EventArgs) _
