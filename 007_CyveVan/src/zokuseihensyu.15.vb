@@ -501,7 +501,7 @@ Partial Public Class zokuseihensyu
 
         ' The direction choice is enabled only if FindString finds an item that begins with this
         ' text. When the list is empty it stays disabled.
-        Ba = ListBox8.FindString("　片筋かい")
+        Ba = ListBox8.FindString("　　　　 片筋かい")
         If Ba = -1 Then
             Group筋かい方向.Enabled = False
         Else
