@@ -395,9 +395,13 @@ Partial Public Class zokuseihensyu
                     End If
 
                     If Kijunten = 1 Then Radio基準ＣＵ.Checked = True
+                    If Kijunten = 2 Then Radio基準ＣＤ.Checked = True
                     If Kijunten = 3 Then Radio基準ＬＭ.Checked = True
+                    If Kijunten = 4 Then Radio基準ＲＭ.Checked = True
                     If Kijunten = 5 Then Radio基準ＲＵ.Checked = True
                     If Kijunten = 6 Then Radio基準ＲＤ.Checked = True
+                    If Kijunten = 7 Then Radio基準ＬＤ.Checked = True
+                    If Kijunten = 8 Then Radio基準ＬＵ.Checked = True
 
                     ' Element type 4 shows the multiplier group and the specification reload box.
                     ' Other types hide both.
