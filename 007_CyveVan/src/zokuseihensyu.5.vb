@@ -2253,6 +2253,8 @@ KijunEND4:
                 ' No marker is drawn while rotating.
                 gZO.DrawEllipse(p, Array_P(1) - 50, Array_P(2) - 50, 100, 100)
             End If
+            p.Dispose()
+            gZO.Dispose()
 
         End If
 
