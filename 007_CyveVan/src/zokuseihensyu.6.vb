@@ -10,6 +10,7 @@ Partial Public Class zokuseihensyu
         End If
         Dim CenterPoint(2) As Integer             '入力された基準座標（円の中心）
         Dim ZahyoPen As New Pen(ColorTranslator.FromOle(RGB(245, 255, 255)))
+        Dim YukaZahyoHenkou As Boolean = SentakuYukaZahyo(1) <> WWxx1 Or SentakuYukaZahyo(2) <> WWxx2 Or SentakuYukaZahyo(3) <> WWyy1 Or SentakuYukaZahyo(4) <> WWyy2
 
         ' Marks drawn through CreateGraphics are not kept and vanish when the board repaints.
         gZO = maincad.main_bord.CreateGraphics()
@@ -37,6 +38,7 @@ Partial Public Class zokuseihensyu
             Else
                 If TextＸ座標基準.Text = Format((WWxx1 + WWxx2) / 2, "0.0") And TextＹ座標基準.Text = Format((WWyy1 + WWyy2) / 2, "0.0") Then
                 Else
+                    ZahyoPen.Dispose()
                     ZahyoPen = New Pen(ColorTranslator.FromOle(RGB(255, 255, 255)))
                     ZahyoPen.Width = 50                 '0からセットしないと、指定通りにセットされない？
                     gZO.DrawEllipse(ZahyoPen, CenterPoint(1) - 50, CenterPoint(2) - 50, 100, 100)                     'x座標・y座標位置に円を書く
@@ -51,6 +53,7 @@ Partial Public Class zokuseihensyu
                 SentakuYukaZahyo(3) = WWyy1
                 SentakuYukaZahyo(4) = WWyy2
             Else
+                ZahyoPen.Dispose()
                 ZahyoPen = New Pen(ColorTranslator.FromOle(RGB(255, 255, 255)))
                 ZahyoPen.Width = 50                 '0からセットしないと、指定通りにセットされない？
                 gZO.DrawEllipse(ZahyoPen, CenterPoint(1) - 50, CenterPoint(2) - 50, 100, 100)                     'x座標・y座標位置に円を書く
@@ -158,6 +161,7 @@ Partial Public Class zokuseihensyu
 
         '座標表示用の仮の円を書く
 
+        ZahyoPen.Dispose()
         ZahyoPen = New Pen(ColorTranslator.FromOle(RGB(0, 0, 255)))
         ' Reread from the formatted text, so the marker sits at the one-decimal value truncated to
         ' an integer.
@@ -168,12 +172,14 @@ Partial Public Class zokuseihensyu
         ' Wall selections draw no new marker here.
         If WorkSentakuSyile = 1 Or WorkSentakuSyile = 9 Then
         ElseIf WorkSentakuSyile = 0 Or WorkSentakuSyile = 6 Or WorkSentakuSyile = 10 Then
-            If SentakuYukaZahyo(1) <> WWxx1 Or SentakuYukaZahyo(2) <> WWxx2 Or SentakuYukaZahyo(3) <> WWyy1 Or SentakuYukaZahyo(4) <> WWyy2 Then
+            If YukaZahyoHenkou Then
                 If KaitenChk = False Then                   '回転により数量を切りなおすときは仮のポインタは消さない
                     gZO.DrawEllipse(ZahyoPen, CenterPoint(1) - 50, CenterPoint(2) - 50, 100, 100)                 'x座標・y座標位置に円を書く
                 End If
             End If
         End If
+        ZahyoPen.Dispose()
+        gZO.Dispose()
 
     End Sub
 
