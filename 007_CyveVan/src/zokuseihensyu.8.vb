@@ -210,11 +210,11 @@ Partial Public Class zokuseihensyu
         ' position with different ends. Only the first such line is kept for each end.
         For A = 1 To LineCount
             If CadData(A, 0) = 14 And CadData(WWorkLine, 6) = 1 And CadData(A, 9) = CadData(WWorkLine, 9) And CadData(A, 2) = CadData(A, 4) And CadData(A, 2) = Y_Zahyo(0) Then                '開始位置更新
-                ' A line equal to the one already recorded ends the whole scan, so lines after it
-                ' are not looked at for either end.
+                ' A line equal to the one already recorded is skipped, and the scan goes on with
+                ' the lines after it for either end.
                 If X_Zahyo(0) = CadData(A, 1) And X_Zahyo(1) = CadData(A, 3) Then
 
-                    Exit For
+                    Continue For
                 End If
                 If namida_kaishi_flg = 0 Then
                     namida_kaishi_flg = 1
@@ -224,7 +224,7 @@ Partial Public Class zokuseihensyu
                 End If
             ElseIf CadData(A, 0) = 14 And CadData(WWorkLine, 6) = 1 And CadData(A, 9) = CadData(WWorkLine, 9) And CadData(A, 2) = CadData(A, 4) And CadData(A, 2) = Y_Zahyo(1) Then
                 If X_Zahyo(2) = CadData(A, 1) And X_Zahyo(3) = CadData(A, 3) Then
-                    Exit For
+                    Continue For
                 End If
                 If namida_owari_flg = 0 Then
                     namida_owari_flg = 1
@@ -235,7 +235,7 @@ Partial Public Class zokuseihensyu
             End If
             If CadData(A, 0) = 14 And CadData(WWorkLine, 6) = 2 And CadData(A, 9) = CadData(WWorkLine, 9) And CadData(A, 1) = CadData(A, 3) And CadData(A, 1) = X_Zahyo(0) Then               '開始位置更新
                 If Y_Zahyo(0) = CadData(A, 2) And Y_Zahyo(1) = CadData(A, 4) Then
-                    Exit For            '一致
+                    Continue For            '一致
                 End If
                 If namida_kaishi_flg = 0 Then
                     namida_kaishi_flg = 1
@@ -244,7 +244,7 @@ Partial Public Class zokuseihensyu
                 End If
             ElseIf CadData(A, 0) = 14 And CadData(WWorkLine, 6) = 2 And CadData(A, 9) = CadData(WWorkLine, 9) And CadData(A, 1) = CadData(A, 3) And CadData(A, 1) = X_Zahyo(1) Then
                 If Y_Zahyo(2) = CadData(A, 2) And Y_Zahyo(3) = CadData(A, 4) Then
-                    Exit For
+                    Continue For
                 End If
                 If namida_owari_flg = 0 Then
                     namida_owari_flg = 1
