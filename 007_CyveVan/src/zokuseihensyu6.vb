@@ -24,7 +24,7 @@ Partial Public Class zokuseihensyu
             ListBox8.Items.Add("基準壁倍率： " + Format(床倍率, "0.00"))
 
             ' Codes 13, 14 and 15 take row 0 first, and codes 23, 24 and 25 take row 1 first. The
-            ' second row is 2, 3, 3, 2, 3 and 4 in that order.
+            ' second row is 2, 3, 4, 2, 3 and 4 in that order.
             If MenZaiSeino(5, 0) = "13" Then
                 If MenZaiSeino(0, 0) = "" Then
                     ListBox8.Items.Add("　")
@@ -48,9 +48,9 @@ Partial Public Class zokuseihensyu
                     ListBox8.Items.Add("　")
                 Else : ListBox8.Items.Add("　　　　 　　" & MenZaiSeino(0, 0))
                 End If
-                If MenZaiSeino(3, 0) = "" Then
+                If MenZaiSeino(4, 0) = "" Then
                     ListBox8.Items.Add("　")
-                Else : ListBox8.Items.Add("　　　　 　　" & MenZaiSeino(3, 0))
+                Else : ListBox8.Items.Add("　　　　 　　" & MenZaiSeino(4, 0))
                 End If
             ElseIf MenZaiSeino(5, 0) = "23" Then
                 If MenZaiSeino(1, 0) = "" Then
