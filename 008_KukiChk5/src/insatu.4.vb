@@ -45,6 +45,7 @@ Partial Public Class insatu
             PTop = 10
         End If
         W = DATEprint
+        InjiFont1.Dispose()
         InjiForSize = 8
         InjiFont1 = New Font(InsatuFont, InjiForSize, FontStyle.Regular)
         Ftem = PLeft
@@ -56,6 +57,7 @@ Partial Public Class insatu
         Gtem = PTop - 7
         g.DrawString(W, InjiFont1, Brushes.Black, Ftem, Gtem)
         '頁表示
+        InjiFont1.Dispose()
         InjiForSize = 10.5
         InjiFont1 = New Font(InsatuFont, InjiForSize, FontStyle.Regular)
         W = "- " & PrintMaisu & ""
@@ -71,6 +73,7 @@ Partial Public Class insatu
 
         '-------体験版のときだけ書く--------
         If YukoKigenChk2 = False Then
+            InjiFont1.Dispose()
             InjiForSize = 72
             InjiFont1 = New Font("ＭＳ ゴシック", InjiForSize, FontStyle.Bold)
             W = "体験版"
@@ -96,6 +99,7 @@ Partial Public Class insatu
         End If
 
 
+        InjiFont1.Dispose()
         InjiForSize = 12
         InjiFont1 = New Font(InsatuFont, InjiForSize, FontStyle.Regular)
         W = "空　気　環　境"
@@ -106,6 +110,7 @@ Partial Public Class insatu
         Gtem = PTop + 5
         g.DrawString(W, InjiFont1, Brushes.Black, Ftem, Gtem)
         InjiTop = PTop + 15
+        InjiFont1.Dispose()
         InjiForSize = 9
         InjiFont1 = New Font(InsatuFont, InjiForSize, FontStyle.Regular)
         W = "*"
@@ -796,6 +801,9 @@ JumpNext01:
         g.DrawLine(myPen, PLeft, InjiTop, PLeft + 180, InjiTop)
         g.DrawLine(myPen, PLeft, InjiWW1, PLeft, InjiTop)
         g.DrawLine(myPen, PLeft + 180, InjiWW1, PLeft + 180, InjiTop)
+        InjiFont1.Dispose()
+        myPen.Dispose()
+        strFormat.Dispose()
 
     End Sub
 End Class
