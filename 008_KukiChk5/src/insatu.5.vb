@@ -46,6 +46,7 @@ Partial Public Class insatu
 
 
         PFsize = 8
+        PF.Dispose()
         PF = New Font(InsatuFont, PFsize, FontStyle.Regular)
         PosX1 = PLeft
         ' The header sits above the page top: the date at PTop - 10 and Komoku(0) at PTop - 7,
@@ -60,6 +61,7 @@ Partial Public Class insatu
         g.DrawString(W, PF, Brushes.Black, PosX1, PoSY1)
 
         PFsize = 10.5
+        PF.Dispose()
         PF = New Font(InsatuFont, PFsize, FontStyle.Regular)
         W = "- " & PrintMaisu
         ' The text is built before the increment, so the first call prints the starting value
@@ -78,6 +80,7 @@ Partial Public Class insatu
         ' drawn before the table, so the black text lands on top of the silver.
         If YukoKigenChk2 = False Then
             PFsize = 72
+            PF.Dispose()
             PF = New Font("ＭＳ ゴシック", PFsize, FontStyle.Bold)
             W = "体験版"
             PSize = g.MeasureString(W, PF, 5000, fmt)
@@ -114,6 +117,7 @@ Partial Public Class insatu
 
 
         PFsize = 12
+        PF.Dispose()
         PF = New Font(InsatuFont, PFsize, FontStyle.Regular)
 
         W = "空　気　環　境"
@@ -130,6 +134,7 @@ Partial Public Class insatu
         InjiTop = PTop + 15
 
         PFsize = 9
+        PF.Dispose()
         PF = New Font(InsatuFont, PFsize, FontStyle.Regular)
         ' Only the height of "*" is used here. It is the line height that every 9 pt row is
         ' centred on (InjiTop - height / 2), up to the local ventilation table, which
@@ -588,6 +593,9 @@ KimituJutakuLabel:
         InjiTop = InjiTop + 4
 
         W = "　・空気の温度差を利用して換気を行うことをいい、住宅の気密性の程度に応じて必要な大きさの換気口を設けます。"
+        PosX1 = PLeft + 2
+        PoSY1 = InjiTop - (PSize.Height / 2)
+        g.DrawString(W, PF, Brushes.Black, PosX1, PoSY1)
 
         InjiTop = InjiTop + 4
 
@@ -1308,6 +1316,10 @@ kyosyoLabel:
         ' known.
         g.DrawLine(p1, PLeft + 40, InjiWW1, PLeft + 40, InjiTop)
         g.DrawLine(p1, PLeft + 80, InjiWW1, PLeft + 80, InjiTop)
+
+        PF.Dispose()
+        fmt.Dispose()
+        p1.Dispose()
     End Sub
 
 End Class
