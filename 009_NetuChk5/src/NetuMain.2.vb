@@ -314,7 +314,7 @@ Partial Public Class NetuMain
         DriList = Replace(SaveFileDialog1.FileName, "/", "\")
         ' Splits the chosen path into folder and file name. Example: "C:\a\b\x.dat" gives
         ' DATADRIVE "C:\a\b\" and DriList "x.dat".
-        For idx = 0 To 10
+        For idx = 0 To Len(DriList)
             If InStr(DriList, "\") > 0 Then
                 DATADRIVE = DATADRIVE + Strings.Left(DriList, InStr(DriList, "\"))
                 DriList = Mid(DriList, InStr(DriList, "\") + 1)
