@@ -315,6 +315,14 @@ Partial Public Class NetuMain
                 DannetuT(4, 4) = "-"
                 DannetuT(5, 4) = "-"
                 DannetuT(6, 4) = "-"
+                'タンネットの最大出力　水平面
+                DannetuT(0, 5) = "-"
+                DannetuT(1, 5) = "-"
+                DannetuT(2, 5) = "-"
+                DannetuT(3, 5) = "-"
+                DannetuT(4, 5) = "-"
+                DannetuT(5, 5) = "-"
+                DannetuT(6, 5) = "-"
             End If
         ElseIf Kimitu = 2 Then
             If Chiiki = 1 Then
@@ -569,6 +577,14 @@ Partial Public Class NetuMain
                 DannetuT(4, 4) = "-"
                 DannetuT(5, 4) = "-"
                 DannetuT(6, 4) = "-"
+                'タンネットの最大出力　水平面
+                DannetuT(0, 5) = "-"
+                DannetuT(1, 5) = "-"
+                DannetuT(2, 5) = "-"
+                DannetuT(3, 5) = "-"
+                DannetuT(4, 5) = "-"
+                DannetuT(5, 5) = "-"
+                DannetuT(6, 5) = "-"
             End If
         End If
     End Sub
