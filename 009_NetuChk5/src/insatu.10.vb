@@ -46,6 +46,7 @@ Partial Class insatu
 
         FontSc = 8
 
+        f.Dispose()
         f = New System.Drawing.Font(InsatuFont, FontSc, FontStyle.Regular)
         SI = PLeft
         SWj = PTop - 10
@@ -58,6 +59,7 @@ Partial Class insatu
 
         FontSc = 10.5
 
+        f.Dispose()
         f = New System.Drawing.Font(InsatuFont, FontSc, FontStyle.Regular)
         ' The page number is read before the increment, so the first page shows the starting value
         ' of PrintMaisu.
@@ -75,6 +77,7 @@ Partial Class insatu
         If YukoKigenChk2 = False Then
             FontSc = 72
 
+            f.Dispose()
             f = New System.Drawing.Font("ＭＳ ゴシック", FontSc, System.Drawing.FontStyle.Bold)
             W = "体験版"
 
@@ -108,6 +111,7 @@ Partial Class insatu
 
         FontSc = 12
 
+        f.Dispose()
         f = New System.Drawing.Font(InsatuFont, FontSc, FontStyle.Regular)
         W = "温熱環境表"
         sz = g.MeasureString(W, f, 5000, sf)
@@ -119,6 +123,7 @@ Partial Class insatu
 
         FontSc = 9
 
+        f.Dispose()
         f = New System.Drawing.Font(InsatuFont, FontSc, FontStyle.Regular)
         ' Only the height of this measure is used, to centre each line on InjiTop.
         W = "*"
@@ -150,9 +155,11 @@ Partial Class insatu
         ' Only the region name uses the proportional variant; the font is reset straight after the
         ' name is drawn.
         If InsatuFont = "ＭＳ ゴシック" Then
+            f.Dispose()
             f = New System.Drawing.Font("ＭＳ Ｐゴシック", FontSc)
         End If
         If InsatuFont = "ＭＳ 明朝" Then
+            f.Dispose()
             f = New System.Drawing.Font("ＭＳ Ｐ明朝", FontSc)
         End If
 
@@ -180,6 +187,7 @@ Partial Class insatu
         SWj = InjiTop - (sz.Height / 2)
         g.DrawString(W, f, System.Drawing.Brushes.Black, SI, SWj)
 
+        f.Dispose()
         f = New System.Drawing.Font(InsatuFont, FontSc, FontStyle.Regular)
 
         InjiTop = InjiTop + 3.5
@@ -335,6 +343,9 @@ Partial Class insatu
         SWj = InjiTop - (sz.Height / 2)
         g.DrawString(W, f, System.Drawing.Brushes.Black, SI, SWj)
 
+        f.Dispose()
+        p.Dispose()
+        sf.Dispose()
     End Sub
 
 End Class
