@@ -19,7 +19,7 @@ Partial Public Class insatu
 
         '年月日作成
         W = DATEprint
-        Fontsz = 8 : myFont = New Font(InsatuFont, Fontsz, FontStyle.Regular)
+        Fontsz = 8 : myFont.Dispose() : myFont = New Font(InsatuFont, Fontsz, FontStyle.Regular)
         ' The date and the Komoku(0) line sit above PTop, 10 mm and 7 mm up, outside the frame.
         CenterL = CSng(PLeft) : FStrL = CSng(PTop - 10)
         g.DrawString(W, myFont, Brushes.Black, CenterL, FStrL)
@@ -29,7 +29,7 @@ Partial Public Class insatu
         g.DrawString(W, myFont, Brushes.Black, CenterL, FStrL)
 
         '頁数
-        Fontsz = 10.5 : myFont = New Font(InsatuFont, Fontsz, FontStyle.Regular)
+        Fontsz = 10.5 : myFont.Dispose() : myFont = New Font(InsatuFont, Fontsz, FontStyle.Regular)
         ' The counter is read and then advanced here, so every call to this method uses up one
         ' page number, even when the same page is drawn again.
         W = "- " & PrintMaisu : PrintMaisu += 1
@@ -40,7 +40,7 @@ Partial Public Class insatu
 
         If YukoKigenChk2 = False Then
             '体験版
-            Fontsz = 72 : myFont = New Font("ＭＳ ゴシック", Fontsz, FontStyle.Bold)
+            Fontsz = 72 : myFont.Dispose() : myFont = New Font("ＭＳ ゴシック", Fontsz, FontStyle.Bold)
             W = "体験版" : sz = g.MeasureString(W, myFont, 5000, sf)
             ' The watermark is drawn before the body, so the black text lands on top of the
             ' silver. Its x is a fixed 105 mm and does not use PLeft, so moving PLeft shifts the
@@ -63,7 +63,7 @@ Partial Public Class insatu
             g.DrawString(W, myFont, Brushes.Silver, CenterL, FStrL)
         End If
 
-        Fontsz = 9 : myFont = New Font(InsatuFont, Fontsz, FontStyle.Regular)
+        Fontsz = 9 : myFont.Dispose() : myFont = New Font(InsatuFont, Fontsz, FontStyle.Regular)
         ' "*" is measured only to get a line height, and each line is centred vertically on
         ' InjiTop by subtracting half of it. The table loops measure sz again, so from the rules
         ' section on, the height comes from the last table cell in the same font.
@@ -113,8 +113,8 @@ Partial Public Class insatu
         InjiTop += CSng(3.5)
 
         '英文字
-        If InsatuFont = "ＭＳ ゴシック" Then myFont = New Font("ＭＳ Ｐゴシック", Fontsz, FontStyle.Regular)
-        If InsatuFont = "ＭＳ 明朝" Then myFont = New Font("ＭＳ Ｐ明朝", Fontsz, FontStyle.Regular)
+        If InsatuFont = "ＭＳ ゴシック" Then myFont.Dispose() : myFont = New Font("ＭＳ Ｐゴシック", Fontsz, FontStyle.Regular)
+        If InsatuFont = "ＭＳ 明朝" Then myFont.Dispose() : myFont = New Font("ＭＳ Ｐ明朝", Fontsz, FontStyle.Regular)
         Dim i As Integer
         For i = 0 To 5
             If i = 0 Then W = "Ⅰ"
@@ -132,7 +132,7 @@ Partial Public Class insatu
         Next i
         '調整
 
-        myFont = New Font(InsatuFont, Fontsz, FontStyle.Regular)
+        myFont.Dispose() : myFont = New Font(InsatuFont, Fontsz, FontStyle.Regular)
         InjiTop += CSng(3.5)
         g.DrawLine(myPen, CSng(PLeft + 17), CSng(InjiTop), CSng(PLeft + 157), CSng(InjiTop))
         InjiTop += CSng(3.5)
@@ -405,6 +405,9 @@ Partial Public Class insatu
         ' The sides start at the rule under the title, so the title stays above the frame.
         g.DrawLine(myPen, CSng(PLeft), CSng(InjiWW1), CSng(PLeft), CSng(InjiTop))
         g.DrawLine(myPen, CSng(PLeft + 180), CSng(InjiWW1), CSng(PLeft + 180), CSng(InjiTop))
+        myFont.Dispose()
+        myPen.Dispose()
+        sf.Dispose()
 
     End Sub
 
