@@ -22,6 +22,7 @@ Partial Public Class insatu
 
         W = (DATEprint)
         FS = 8 '文字サイズ
+        f1.Dispose()
         f1 = New Font(InsatuFont, FS, FontStyle.Regular)
         Posi1 = PLeft : Posi2 = PTop - 10 '左位置
         g.DrawString(W, f1, Brushes.Black, Posi1, Posi2)
@@ -32,6 +33,7 @@ Partial Public Class insatu
 
 
         FS = 10.5
+        f1.Dispose()
         f1 = New Font(InsatuFont, FS, FontStyle.Regular)
         W = "- " & PrintMaisu 'ページ数
         ' The counter advances after its value is drawn, so the next page printed gets the next
@@ -47,6 +49,7 @@ Partial Public Class insatu
         ' + 40, 90, 140, 190 and 240.
         If YukoKigenChk2 = False Then
             FS = 72
+            f1.Dispose()
             f1 = New Font("ＭＳ ゴシック", FS, FontStyle.Bold)
             W = "体験版"
             ' The 5000 mm layout width keeps the 72 pt text on one line, so the measured width is
@@ -68,6 +71,7 @@ Partial Public Class insatu
         End If
 
         FS = 9
+        f1.Dispose()
         f1 = New Font(InsatuFont, FS, FontStyle.Regular)
         W = "*"
         ' The height of "*" in the 9 pt font serves as the line height for centring rows. Later
@@ -361,6 +365,8 @@ Partial Public Class insatu
             Posi1 = PLeft + 26 : Posi2 = InjiTop - txtsize.Height / 2  '左位置
             g.DrawString(W, f1, Brushes.Black, Posi1, Posi2)
             W = "・低放射複層(空気層6mm)"
+            Posi1 = PLeft + 137 : Posi2 = InjiTop - txtsize.Height / 2  '左位置
+            g.DrawString(W, f1, Brushes.Black, Posi1, Posi2)
             InjiTop = InjiTop + 3.5
             W = "　　(断熱材充填フラッシュ構造で辺縁部を熱遮断"
             Posi1 = PLeft + 26 : Posi2 = InjiTop - txtsize.Height / 2  '左位置
@@ -401,6 +407,8 @@ Partial Public Class insatu
             Posi1 = PLeft + 124 - txtsize.Width / 2 : Posi2 = InjiTop - txtsize.Height / 2 '中央 
             g.DrawString(W, f1, Brushes.Black, Posi1, Posi2)
             W = "・単板２枚使用"
+            Posi1 = PLeft + 137 : Posi2 = InjiTop - txtsize.Height / 2  '左位置
+            g.DrawString(W, f1, Brushes.Black, Posi1, Posi2)
             InjiTop = InjiTop + 3.5
             W = "又は框ドア"
             Posi1 = PLeft + 2 : Posi2 = InjiTop - txtsize.Height / 2  '左位置
@@ -424,6 +432,8 @@ Partial Public Class insatu
             g.DrawString(W, f1, Brushes.Black, Posi1, Posi2)
             InjiTop = InjiTop + 3.5
             W = "ロ　扉が木製※"
+            Posi1 = PLeft + 26 : Posi2 = InjiTop - txtsize.Height / 2  '左位置
+            g.DrawString(W, f1, Brushes.Black, Posi1, Posi2)
             InjiTop = InjiTop + 3.5
             W = "ハ　扉が金属製熱遮断構造パネル※"
             Posi1 = PLeft + 26 : Posi2 = InjiTop - txtsize.Height / 2  '左位置
@@ -477,6 +487,9 @@ Partial Public Class insatu
         txtsize = g.MeasureString(W, f1, 5000, sf)  '文字列の幅・高さ取得
         Posi1 = PLeft + 180 - txtsize.Width : Posi2 = InjiTop - txtsize.Height / 2  '右位置 
         g.DrawString(W, f1, Brushes.Black, Posi1, Posi2)
+        f1.Dispose()
+        sf.Dispose()
+        myPen.Dispose()
 
     End Sub
 End Class
