@@ -42,6 +42,7 @@ Partial Public Class insatu
             ' pt.
             W = DATEprint
             FontSize = 8
+            font.Dispose()
             font = New System.Drawing.Font(InsatuFont, FontSize, System.Drawing.FontStyle.Regular)
             PosX = PLeft
             PosY = PTop - 10
@@ -54,6 +55,7 @@ Partial Public Class insatu
             g.DrawString(W, font, System.Drawing.Brushes.Black, PosX, PosY)
 
             FontSize = 10.5
+            font.Dispose()
             font = New System.Drawing.Font(InsatuFont, FontSize, System.Drawing.FontStyle.Regular)
             ' The number printed is the value before the increment. PrintMaisu only advances on
             ' region-3 pages, so other pages do not consume a page number.
@@ -72,6 +74,7 @@ Partial Public Class insatu
                 '文字サイズ設定
                 FontSize = 72
                 ' The watermark always uses this font, whatever InsatuFont is.
+                font.Dispose()
                 font = New System.Drawing.Font("ＭＳ ゴシック", FontSize, System.Drawing.FontStyle.Bold)
                 W = "体験版"
                 Wsize = g.MeasureString(W, font, 5000, stf)
@@ -111,6 +114,7 @@ Partial Public Class insatu
 
         '文字サイズ設定
         FontSize = 9
+        font.Dispose()
         font = New System.Drawing.Font(InsatuFont, FontSize, System.Drawing.FontStyle.Regular)
 
         '見出し（インデックス）
@@ -1058,9 +1062,11 @@ Partial Public Class insatu
         ' variants at the same 9 pt size. Any other InsatuFont is used unchanged. Vertical
         ' placement still uses the height measured with the original font.
         If InsatuFont = "ＭＳ ゴシック" Then
+            font.Dispose()
             font = New System.Drawing.Font("ＭＳ Ｐゴシック", FontSize, System.Drawing.FontStyle.Regular)
         End If
         If InsatuFont = "ＭＳ 明朝" Then
+            font.Dispose()
             font = New System.Drawing.Font("ＭＳ Ｐ明朝", FontSize, System.Drawing.FontStyle.Regular)
         End If
 
@@ -1080,6 +1086,7 @@ Partial Public Class insatu
             g.DrawString(W, font, Brushes.Black, PosX, PosY)
         End If
 
+        font.Dispose()
         font = New System.Drawing.Font(InsatuFont, FontSize, System.Drawing.FontStyle.Regular)
 
         ' The second box is a single text row, 3.5 mm above and below its centre. InjiTop is left
@@ -1089,6 +1096,9 @@ Partial Public Class insatu
         '縦線
         g.DrawLine(cPen, PLeft, InjiWW1, PLeft, InjiTop)
         g.DrawLine(cPen, PLeft + 180, InjiWW1, PLeft + 180, InjiTop)
+        font.Dispose()
+        cPen.Dispose()
+        stf.Dispose()
     End Sub
 
 End Class
