@@ -40,6 +40,7 @@ Partial Public Class insatu
         '日付
         W = DATEprint
         FontSize = 8
+        myFont.Dispose()
         myFont = New Font(InsatuFont, FontSize, FontStyle.Regular)
         WW1 = PLeft
         WW2 = PTop - 10
@@ -54,6 +55,7 @@ Partial Public Class insatu
 
         'ドローイング番号
         FontSize = 10.5
+        myFont.Dispose()
         myFont = New Font(InsatuFont, FontSize, FontStyle.Regular)
         W = "- " & CStr(PrintMaisu)
         ' The counter advances after the number is built, so each call prints the current value
@@ -69,6 +71,7 @@ Partial Public Class insatu
         '期限チェック
         If YukoKigenChk2 = False Then
             FontSize = 72
+            myFont.Dispose()
             myFont = New Font("ＭＳ ゴシック", FontSize, FontStyle.Bold)
             W = "体験版"
             sizeF = g.MeasureString(W, myFont, 5000, fmt)
@@ -95,6 +98,7 @@ Partial Public Class insatu
 
         'タイトル
         FontSize = 12
+        myFont.Dispose()
         myFont = New Font(InsatuFont, FontSize, FontStyle.Regular)
         W = "温 熱 環 境 表"
         sizeF = g.MeasureString(W, myFont, 5000, fmt)
@@ -105,6 +109,7 @@ Partial Public Class insatu
 
         'タイトルカッコ
         FontSize = 9
+        myFont.Dispose()
         myFont = New Font(InsatuFont, FontSize, FontStyle.Regular)
         W = "*"
         ' The height of "*" at 9 pt is measured so that each label can be vertically centred on
@@ -131,9 +136,11 @@ Partial Public Class insatu
         g.DrawString(W, myFont, Brushes.Black, WW1, WW2)
 
         If InsatuFont = "ＭＳ ゴシック" Then
+            myFont.Dispose()
             myFont = New Font("ＭＳ Ｐゴシック", FontSize, FontStyle.Regular)
         End If
         If InsatuFont = "ＭＳ 明朝" Then
+            myFont.Dispose()
             myFont = New Font("ＭＳ Ｐ明朝", FontSize, FontStyle.Regular)
         End If
 
@@ -164,6 +171,7 @@ Partial Public Class insatu
         g.DrawString(W, myFont, Brushes.Black, WW1, WW2)
 
 
+        myFont.Dispose()
         myFont = New Font(InsatuFont, FontSize, FontStyle.Regular)
         ' Each row is 7 mm tall, with 3.5 mm above and below its text centre.
         InjiTop = InjiTop + 3.5
@@ -307,6 +315,9 @@ Partial Public Class insatu
         WW2 = InjiTop - (sizeF.Height / 2)
         g.DrawString(W, myFont, Brushes.Black, WW1, WW2)
 
+        myFont.Dispose()
+        fmt.Dispose()
+        pen.Dispose()
     End Sub
 
 End Class
