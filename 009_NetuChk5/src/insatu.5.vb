@@ -37,6 +37,7 @@ Partial Public Class insatu
         '印刷した日付と枚数
         W = DATEprint
         S5 = 8
+        Font.Dispose()
         Font = New Drawing.Font(InsatuFont, S5, FontStyle.Regular)
         ' The date and Komoku(0) sit 10 mm and 7 mm above PTop, inside the top margin.
         jl = PLeft
@@ -49,6 +50,7 @@ Partial Public Class insatu
         g.DrawString(W, Font, Brushes.Black, jl, jt)
 
         S5 = 10.5
+        Font.Dispose()
         Font = New Drawing.Font(InsatuFont, S5, FontStyle.Regular)
         ' The page number is right-aligned to PLeft + 175. The counter advances on every call, so
         ' drawing the same page twice numbers it twice.
@@ -65,6 +67,7 @@ Partial Public Class insatu
         ' copies sit 50 mm apart, from PTop + 40 to PTop + 240.
         If YukoKigenChk2 = False Then
             S5 = 72
+            Font.Dispose()
             Font = New Drawing.Font("ＭＳ ゴシック", S5, FontStyle.Bold)
             W = "体験版"
             sizef = g.MeasureString(W, Font, 5000, sf)
@@ -87,6 +90,7 @@ Partial Public Class insatu
 
 
         S5 = 9
+        Font.Dispose()
         Font = New Drawing.Font(InsatuFont, S5, FontStyle.Regular)
         ' "*" is measured only to get the 9 pt line height. Many rows reuse sizef.Height without
         ' measuring again, so sizef must always come from the font currently in use.
@@ -189,6 +193,7 @@ Partial Public Class insatu
             ' The long sub-label uses 7 pt, and "*" is measured again so the centring uses the
             ' smaller height.
             S5 = 7
+            Font.Dispose()
             Font = New Drawing.Font(InsatuFont, S5, FontStyle.Regular)
             W = "*"
             sizef = g.MeasureString(W, Font, 5000, sf)
@@ -204,8 +209,9 @@ Partial Public Class insatu
             ' The font goes back to 9 pt, and sizef is measured again before the next centred
             ' value, so the 7 pt height is not reused.
             S5 = 9
+            Font.Dispose()
             Font = New Drawing.Font(InsatuFont, S5, FontStyle.Regular)
-            W = DannetuT(0, 2)
+            W = DannetuT(0, 1)
             sizef = g.MeasureString(W, Font, 5000, sf)
             jl = PLeft + 80 - sizef.Width / 2
             jt = InjiTop - sizef.Height / 2
@@ -220,7 +226,7 @@ Partial Public Class insatu
             jl = PLeft + 120 - sizef.Width / 2
             jt = InjiTop - sizef.Height / 2
             g.DrawString(W, Font, Brushes.Black, jl, jt)
-            W = DannetuT(Yane, 0)
+            W = DannetuT(Yane, 1)
             sizef = g.MeasureString(W, Font, 5000, sf)
             jl = PLeft + 163 - sizef.Width
             jt = InjiTop - sizef.Height / 2
@@ -246,6 +252,7 @@ Partial Public Class insatu
                 ' is drawn at 9 pt, then the 大壁 line is drawn at 7 pt by the shared DrawString
                 ' below, which shifts all later rows down by 7 mm.
                 S5 = 7
+                Font.Dispose()
                 Font = New Drawing.Font(InsatuFont, S5, FontStyle.Regular)
                 W = "*"
                 sizef = g.MeasureString(W, Font, 5000, sf)
@@ -270,6 +277,7 @@ Partial Public Class insatu
         ' This restores 9 pt after the possible 7 pt line. sizef is refreshed at the next
         ' MeasureString, before any 9 pt value is centred.
         S5 = 9
+        Font.Dispose()
         Font = New Drawing.Font(InsatuFont, S5, FontStyle.Regular)
         ' For Chiiki = 1 the wall and floor columns of DannetuT sit one index further right than
         ' for other regions: walls 2 and 3, floors 4 and 5, against 1 and 2, and 3 and 4. The
@@ -438,11 +446,11 @@ Partial Public Class insatu
         g.DrawLine(PenK, PLeft + 20, InjiWW2, PLeft + 20, InjiTop)
         If Chiiki = 1 And KabeSyurui = 1 Then
             g.DrawLine(PenK, PLeft + 60, InjiWW1, PLeft + 60, InjiWW2 + 7)
-            g.DrawLine(PenK, PLeft + 60, InjiWW2, PLeft + 60, InjiTop)
+            g.DrawLine(PenK, PLeft + 60, InjiWW2 + 14, PLeft + 60, InjiTop)
             g.DrawLine(PenK, PLeft + 100, InjiWW1, PLeft + 100, InjiWW2 + 7)
-            g.DrawLine(PenK, PLeft + 100, InjiWW2, PLeft + 100, InjiTop)
+            g.DrawLine(PenK, PLeft + 100, InjiWW2 + 14, PLeft + 100, InjiTop)
             g.DrawLine(PenK, PLeft + 140, InjiWW1, PLeft + 140, InjiWW2 + 7)
-            g.DrawLine(PenK, PLeft + 140, InjiWW2, PLeft + 140, InjiTop)
+            g.DrawLine(PenK, PLeft + 140, InjiWW2 + 14, PLeft + 140, InjiTop)
         Else
             g.DrawLine(PenK, PLeft + 60, InjiWW1, PLeft + 60, InjiTop)
             g.DrawLine(PenK, PLeft + 100, InjiWW1, PLeft + 100, InjiTop)
@@ -846,6 +854,9 @@ Partial Public Class insatu
         jl = PLeft + 180 - sizef.Width
         jt = InjiTop - sizef.Height / 2
         g.DrawString(W, Font, Brushes.Black, jl, jt)
+        Font.Dispose()
+        PenK.Dispose()
+        sf.Dispose()
 
     End Sub
 
