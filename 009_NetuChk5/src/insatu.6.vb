@@ -45,6 +45,7 @@ Partial Class insatu
         W = DATEprint
 
         FontSize = 8
+        font.Dispose()
         font = New Font(Module1.InsatuFont, FontSize, System.Drawing.FontStyle.Regular)
 
         x = PLeft
@@ -78,6 +79,7 @@ Partial Class insatu
         ' silver text.
         If YukoKigenChk2 = False Then
             FontSize = 72
+            font8.Dispose()
             font8 = New Font("ＭＳ ゴシック", FontSize, System.Drawing.FontStyle.Bold)
             W = "体験版"
             size = g.MeasureString(W, font8, 5000, sf)
@@ -106,6 +108,7 @@ Partial Class insatu
         End If
 
         FontSize = 12
+        font8.Dispose()
         font8 = New Font(Module1.InsatuFont, FontSize, System.Drawing.FontStyle.Regular)
         W = "温熱環境表"
         size = g.MeasureString(W, font8, 5000, sf)
@@ -115,6 +118,7 @@ Partial Class insatu
         g.DrawString(W, font8, System.Drawing.Brushes.Black, x, y)
 
         FontSize = 9
+        font8.Dispose()
         font8 = New Font(Module1.InsatuFont, FontSize, System.Drawing.FontStyle.Regular)
         W = "*"
         size = g.MeasureString(W, font8, 5000, sf)
@@ -143,9 +147,11 @@ Partial Class insatu
         ' Only the region value uses the proportional variant; the font is set back right after it
         ' is drawn.
         If Module1.InsatuFont = "ＭＳ ゴシック" Then
+            font8.Dispose()
             font8 = New Font("ＭＳ Ｐゴシック", FontSize, System.Drawing.FontStyle.Regular)
         End If
         If Module1.InsatuFont = "ＭＳ 明朝" Then
+            font8.Dispose()
             font8 = New Font("ＭＳ Ｐ明朝", FontSize, System.Drawing.FontStyle.Regular)
         End If
 
@@ -175,6 +181,7 @@ Partial Class insatu
         x = PLeft + 50
         y = InjiTop - (size.Height / 2)
         g.DrawString(W, font8, System.Drawing.Brushes.Black, x, y)
+        font8.Dispose()
         font8 = New Font(Module1.InsatuFont, FontSize, System.Drawing.FontStyle.Regular)
 
 
@@ -328,6 +335,11 @@ Partial Class insatu
         x = PLeft + 10
         y = InjiTop - (size.Height / 2)
         g.DrawString(W, font8, System.Drawing.Brushes.Black, x, y)
+
+        font.Dispose()
+        font8.Dispose()
+        sf.Dispose()
+        p.Dispose()
 
     End Sub
 
