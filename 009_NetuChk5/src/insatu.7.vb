@@ -29,6 +29,7 @@ Partial Public Class insatu
         W = DATEprint
 
         drawSize = 8
+        drawFont.Dispose()
         drawFont = New Font(InsatuFont, drawSize, FontStyle.Regular)
 
         Dim px As Single, py As Single
@@ -42,6 +43,7 @@ Partial Public Class insatu
         g.DrawString(W, drawFont, Brushes.Black, px, py)
 
         drawSize = 10.5
+        drawFont.Dispose()
         drawFont = New Font(InsatuFont, drawSize, FontStyle.Regular)
         ' The current page number is printed first and then incremented, so the next page printed
         ' gets the following number.
@@ -58,6 +60,7 @@ Partial Public Class insatu
         If YukoKigenChk2 = False Then
             '体験版と表示
             drawSize = 72
+            drawFont.Dispose()
             ' This uses a fixed font name rather than InsatuFont, so the watermark looks the same
             ' whichever report font is chosen.
             drawFont = New Font("ＭＳ ゴシック", drawSize, FontStyle.Bold)
@@ -88,6 +91,7 @@ Partial Public Class insatu
         ' The pen is set after PageUnit, so this width is 0.1 mm.
         flLine.Width = 0.1
         drawSize = 9
+        drawFont.Dispose()
 
         drawFont = New Font(InsatuFont, drawSize, FontStyle.Regular)
         W = "*"
@@ -659,6 +663,9 @@ Partial Public Class insatu
         g.DrawLine(flLine, PLeft, InjiWW1, PLeft, InjiTop)
         g.DrawLine(flLine, PLeft + 180, InjiWW1, PLeft + 180, InjiTop)
 
+        drawFont.Dispose()
+        flLine.Dispose()
+        drawFormat.Dispose()
 
     End Sub
 End Class
