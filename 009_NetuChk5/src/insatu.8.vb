@@ -30,6 +30,7 @@ Partial Public Class insatu
 
         W = DATEprint
         Fsize = 8
+        ft.Dispose()
         ft = New System.Drawing.Font(InsatuFont, Fsize, FontStyle.Regular)         '印刷フォント
         ' The date and building name sit in the 10 mm strip above PTop, outside the bordered area.
         X = PLeft : Y = PTop - 10
@@ -42,6 +43,7 @@ Partial Public Class insatu
 
         'ページ印刷
         Fsize = 10.5
+        ft.Dispose()
         ft = New System.Drawing.Font(InsatuFont, Fsize, FontStyle.Regular)
         W = "- " & PrintMaisu
         ' The counter advances every time this page is drawn, so the next call prints the next
@@ -59,6 +61,7 @@ Partial Public Class insatu
             '印刷文字１
             Fsize = 72
             ' The watermark always uses this fixed font, whatever InsatuFont is.
+            ft.Dispose()
             ft = New System.Drawing.Font("ＭＳ ゴシック", Fsize, FontStyle.Bold)
             W = "体験版"
             sizef = g.MeasureString(W, ft, 5000, strfmt)
@@ -81,6 +84,7 @@ Partial Public Class insatu
         ' DrawLine, or the rules would be 1 mm thick.
         p1.Width = 0.1
         Fsize = 9
+        ft.Dispose()
         ft = New System.Drawing.Font(InsatuFont, Fsize, FontStyle.Regular)
         W = "*"
         ' "*" is measured only for its height, which centres every body row. For single-line text
@@ -135,9 +139,11 @@ Partial Public Class insatu
         ' InsatuFont keeps the 9 pt font from above. The regular font is restored once the loop
         ' ends.
         If InsatuFont = "ＭＳ ゴシック" Then
+            ft.Dispose()
             ft = New System.Drawing.Font("ＭＳ Ｐゴシック", Fsize, FontStyle.Regular)
         End If
         If InsatuFont = "ＭＳ 明朝" Then
+            ft.Dispose()
             ft = New System.Drawing.Font("ＭＳ Ｐ明朝", Fsize, FontStyle.Regular)
         End If
 
@@ -152,6 +158,7 @@ Partial Public Class insatu
             X = PLeft + 47 + (20 * I) - sizef.Width / 2 : Y = InjiTop - sizef.Height / 2
             g.DrawString(W, ft, Brushes.Black, X, Y)
         Next
+        ft.Dispose()
         ft = New System.Drawing.Font(InsatuFont, Fsize, FontStyle.Regular)
 
         InjiTop = InjiTop + 3.5
@@ -378,6 +385,10 @@ Partial Public Class insatu
 
         g.DrawLine(p1, PLeft, InjiWW1, PLeft, InjiTop)
         g.DrawLine(p1, PLeft + 180, InjiWW1, PLeft + 180, InjiTop)
+
+        ft.Dispose()
+        p1.Dispose()
+        strfmt.Dispose()
 
     End Sub
 
