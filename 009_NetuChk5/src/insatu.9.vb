@@ -36,6 +36,7 @@ Partial Public Class insatu
         W = DATEprint
 
         aa = 8
+        f.Dispose()
         f = New Font(InsatuFont, aa, FontStyle.Regular)
 
         Ax = PLeft
@@ -53,6 +54,7 @@ Partial Public Class insatu
         g.DrawString(W, f, Brushes.Black, Ax, Ay)
 
         aa = 10.5
+        f.Dispose()
         f = New Font(InsatuFont, aa, FontStyle.Regular)
 
         ' The number is read before the increment, so this page shows the current count and the
@@ -72,6 +74,7 @@ Partial Public Class insatu
             ' The watermark uses a fixed font name instead of InsatuFont. It is measured once,
             ' because all five copies are the same text.
             aa = 72
+            f.Dispose()
             f = New Font("ＭＳ ゴシック", aa, FontStyle.Bold)
             W = "体験版"
             s = g.MeasureString(W, f, 5000, sf)
@@ -102,6 +105,7 @@ Partial Public Class insatu
         ' on InjiTop. Later calls overwrite s, but single-line text in this same font keeps the
         ' same height, so the centring still holds.
         aa = 9
+        f.Dispose()
         f = New Font(InsatuFont, aa, FontStyle.Regular)
         W = "*"
         s = g.MeasureString(W, f, 5000, sf)
@@ -869,6 +873,10 @@ Partial Public Class insatu
 
         g.DrawLine(pn3, PLeft, InjiWW1, PLeft, InjiTop)
         g.DrawLine(pn3, PLeft + 180, InjiWW1, PLeft + 180, InjiTop)
+
+        f.Dispose()
+        sf.Dispose()
+        pn3.Dispose()
 
     End Sub
 
