@@ -37,6 +37,7 @@ Partial Public Class insatu
         InjiTop += 5
         FntSize = 9
 
+        fnt.Dispose()
         fnt = New Font(InsatuFont, FntSize, FontStyle.Regular)
         strWork = "*"
         ' Only the height of "*" is used, to centre the title vertically on InjiTop; its width is
@@ -757,6 +758,10 @@ Partial Public Class insatu
         ' Same as at 156: it divides only the earthen-floor sub-columns and leaves the heading
         ' centred at 172 intact.
         g.DrawLine(myPen, PLeft + 172, InjiWW1 + 7, PLeft + 172, InjiTop)
+
+        fnt.Dispose()
+        strFmt.Dispose()
+        myPen.Dispose()
 
 
     End Sub
