@@ -153,7 +153,7 @@ Partial Public Class zokuseihensyu
             FileOpen(FNo, KihonFolder & "\室名一覧.DAT", OpenMode.Output)
             ' Every entry equal to the deleted name is skipped, so duplicates are all removed.
             For i = 0 To 100
-                If aaa(i) = "" Then Exit For
+                If i >= n Then Exit For
                 If 削除名 <> aaa(i) Then
                     PrintLine(FNo, aaa(i))
                     Combo部屋名.Items.Add(aaa(i))
