@@ -373,4 +373,53 @@ Public Class ZokuseihensyuTests
         Assert.Equal(100, SankakuDataCount)
     End Sub
 
+    <Fact>
+    Public Sub RoomList_AddAndDelete_KeepTheNamesAfterABlankLine()
+        Dim path = KihonFolder & "\室名一覧.DAT", kept = IO.File.ReadAllBytes(path)
+        IO.File.WriteAllLines(path, {"OH", "", "Bal"})
+        Lines(2, 1)
+        Dim z = Open(0)
+        Try
+            z.Combo部屋名.Text = "LDK"
+            Dialogs.Answer(DialogResult.Yes)
+            z.Button部屋名追加.PerformClick()
+            Assert.Equal({"OH", "", "Bal", "LDK"}, IO.File.ReadAllLines(path))
+            z.Combo部屋名.Text = "OH"
+            Dialogs.Answer(DialogResult.Yes)
+            z.Button部屋名削除.PerformClick()
+            Assert.Equal({"", "Bal", "LDK"}, IO.File.ReadAllLines(path))
+        Finally
+            IO.File.WriteAllBytes(path, kept)       ' the list the other tests start from
+            z.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub FloorZoneLine_SidesOfTwoLines_ShowTheirWholeLength()
+        Lines(14, 1, 1, 1, 1)
+        Dim c = {0, 0, 1820, 0, 1820, 0, 3640, 0, 0, 2730, 1820, 2730, 1820, 2730, 3640, 2730}
+        For i = 1 To 4
+            For j = 1 To 4
+                CadData(i, j) = c((i - 1) * 4 + j - 1)
+            Next
+            CadData(i, 5) = "A" : CadData(i, 6) = 1 : CadData(i, 9) = 1 : CadData(i, 12) = "0" : CadData(i, 13) = "0" : CadData(i, 14) = "" : CadData(i, 15) = ""
+        Next
+        Dim z = Open(8)
+        Assert.Equal({"2730", "3640"}, {z.Label区画線間距離.Text, z.Text壁線方向距離変更.Text})
+        z.Close()
+    End Sub
+
+    <Fact>
+    Public Sub NumericEntry_PartListsNameTheChosenParts()
+        LineCount = 0 : WWorkLine = 0
+        SutiNyurokuData(5) = 13 : KabeYoso(2, 6) = "2.0" : KabeYoso(2, 2) = "片筋かい 30*90"
+        Dim z = Open(1, 35)
+        Assert.True(z.Group筋かい方向.Enabled)
+        z.Close()
+        SutiNyurokuData(6) = 5 : MenZaiSeino(5, 0) = "15" : MenZaiSeino(3, 0) = "石膏ボード" : MenZaiSeino(4, 0) = "構造用合板"
+        z = Open(9, 35)
+        Assert.EndsWith("構造用合板", CStr(z.ListBox8.Items(2)))
+        z.Close()
+    End Sub
+
 End Class
