@@ -191,6 +191,7 @@ Partial Public Class insatu
 
         W = DATEprint
         PITCH = 8
+        PFONT.Dispose()
         PFONT = New Font(InsatuFont, PITCH, FontStyle.Regular)
         X = PLeft
         ' The date stamp sits 10 mm above the top margin.
@@ -222,6 +223,7 @@ Partial Public Class insatu
         g.DrawRectangle(myPen, RECT)
 
         PITCH = 20
+        PFONT.Dispose()
         PFONT = New Font(InsatuFont, PITCH, FontStyle.Regular)
         W = "空　気　環　境"
 
@@ -232,6 +234,7 @@ Partial Public Class insatu
         g.DrawString(W, PFONT, Brushes.Black, X, Y)
 
         PITCH = 10.5
+        PFONT.Dispose()
         PFONT = New Font(InsatuFont, PITCH, FontStyle.Regular)
         W = "空気Ｃｈｅｃｋ５　ver" & VERSION
 
@@ -241,6 +244,7 @@ Partial Public Class insatu
         g.DrawString(W, PFONT, Brushes.Black, X, Y)
 
         PITCH = 15
+        PFONT.Dispose()
         PFONT = New Font(InsatuFont, PITCH, FontStyle.Regular)
         W = Komoku(0)
 
@@ -292,6 +296,7 @@ Partial Public Class insatu
         InjiTop = InjiTop + 20
 
         PITCH = 10.5
+        PFONT.Dispose()
         PFONT = New Font(InsatuFont, PITCH, FontStyle.Regular)
 
         If Komoku(9) <> "" Then
@@ -489,6 +494,9 @@ Partial Public Class insatu
 
         End If
 
+        PFONT.Dispose()
+        sf.Dispose()
+        myPen.Dispose()
     End Sub
 
 End Class
