@@ -369,8 +369,6 @@ Partial Public Class KukiMain
             If KimituJutakuKanki = 0 And YukoKaiko = 0 Then
                 MessageBox.Show("自然給排気口の有効開口面積が、計算してありません。",
                    "確認", MessageBoxButtons.OK, MessageBoxIcon.Information)
-
-                MsgBox("自然給排気口の有効開口面積が、計算してありません。", vbInformation, "確認")
             ElseIf KimituJutakuKanki = 1 And KikaiKankiHosiki = 0 And YukoKaiko = 0 Then
                 MessageBox.Show("自然排気口の有効開口面積が、計算してありません。",
                                "確認", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -454,7 +452,7 @@ Partial Public Class KukiMain
 
             ' Each pass moves one folder plus its "\" from r into DATADRIVE, e.g. "C:\data\a.ukbn"
             ' gives DATADRIVE "C:\data\" and r "a.ukbn".
-            For i = 0 To 10
+            For i = 0 To Len(r)
 
                 If InStr(r, "\", CompareMethod.Binary) > 0 Then
 
