@@ -368,10 +368,9 @@ Partial Public Class KukiMain
         '------------------------------------------------------
         DATADRIVE = ""
         ' The path is split at each backslash. For example, "C:\a\b\x.dat" collects "C:\a\b\",
-        ' which is trimmed to "C:\a\b" in DATADRIVE, and FileName becomes "x.dat". The loop splits
-        ' at most 11 separators, so anything deeper stays in msg and FileName.
+        ' which is trimmed to "C:\a\b" in DATADRIVE, and FileName becomes "x.dat".
         msg = Replace(SaveFileDialog1.FileName, "/", Chr(92))
-        For j = 0 To 10
+        For j = 0 To Len(msg)
             If InStr(msg, Chr(92)) > 0 Then
                 DATADRIVE = DATADRIVE & Strings.Left(msg, InStr(msg, Chr(92)))
                 msg = Mid(msg, InStr(msg, Chr(92)) + 1)
