@@ -275,4 +275,25 @@ Public Class KukiMainTests
         Assert.False(File.Exists(templates & "/SeinoWORKCHK.DAT"))
     End Sub
 
+    <Fact>
+    Public Sub Print_NaturalVentilationStandardsPrintTheirFirstPoint()
+        YukoKigenChk2 = True
+        Dialogs.Answer()
+        Main.ToolStrip印刷.PerformClick()
+        Dim p = KukiChk5.My.MyProject.Forms.insatu
+        p.Comboプリンター.SelectedIndex = p.Comboプリンター.Items.IndexOf("PDF")
+        p.Combo給紙.SelectedIndex = 0
+        Dialogs.Answer()
+        p.Buttonプレビュー.PerformClick()
+        ' Printed as from the preview's print button, but to a file, whose text Ghostscript reads.
+        Dim ps = Environment.GetEnvironmentVariable("HOME") & "/空気.ps"
+        p.PrintDocument1.PrintController = New Printing.StandardPrintController
+        p.PrintDocument1.PrinterSettings.PrintToFile = True
+        p.PrintDocument1.PrinterSettings.PrintFileName = ps
+        p.PrintDocument1.Print()
+        p.Buttonキャンセル.PerformClick()
+        Dim gs = Process.Start(New ProcessStartInfo("gs", "-q -dNOPAUSE -dBATCH -sDEVICE=txtwrite -sOutputFile=- """ & ps & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Assert.Contains("・空気の温度差を利用して換気を行う", gs.StandardOutput.ReadToEnd())
+    End Sub
+
 End Class
