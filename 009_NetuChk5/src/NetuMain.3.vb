@@ -275,16 +275,12 @@ Partial Public Class NetuMain
             SUPPL = Replace(OpenFileDialog1.FileName, "/", "\")
             Dim D As Integer = 0
             ' Splits the chosen path at each backslash into folder and file name. Example:
-            ' "C:\data\a.nkbn" gives DATADRIVE "C:\data" and FileName "a.nkbn". At most 11
-            ' separators are stripped, and anything deeper stays in FileName.
+            ' "C:\data\a.nkbn" gives DATADRIVE "C:\data" and FileName "a.nkbn", at any depth.
             Do
                 If InStr(SUPPL, "\") > 0 Then
                     DATADRIVE += Strings.Left(SUPPL, InStr(SUPPL, "\"))
                     SUPPL = Mid(SUPPL, InStr(SUPPL, "\") + 1)
                 Else
-                    Exit Do
-                End If
-                If D = 10 Then
                     Exit Do
                 End If
                 D = D + 1
