@@ -170,6 +170,7 @@ Partial Public Class insatu
         W = DATEprint
 
         fontSize = 8
+        myFont.Dispose()
         myFont = New Font(InsatuFont, fontSize, FontStyle.Regular)
         fX = PLeft
         ' The date stamp sits 10 mm above PTop, outside the title frame.
@@ -206,6 +207,7 @@ Partial Public Class insatu
 
         '"温熱環境"を出力
         fontSize = 20
+        myFont.Dispose()
         myFont = New Font(InsatuFont, fontSize, FontStyle.Regular)
 
         W = "温　熱　環　境"
@@ -224,6 +226,7 @@ Partial Public Class insatu
 
         'サブタイトルを出力
         fontSize = 10.5
+        myFont.Dispose()
         myFont = New Font(InsatuFont, fontSize, FontStyle.Regular)
 
         W = "温熱Ｃｈｅｃｋ５　ver" + VERSION
@@ -238,6 +241,7 @@ Partial Public Class insatu
 
         '工事名称を出力
         fontSize = 15
+        myFont.Dispose()
         myFont = New Font(InsatuFont, fontSize, FontStyle.Regular)
 
         W = Komoku(0)
@@ -285,6 +289,7 @@ Partial Public Class insatu
 
         '用途情報を出力
         fontSize = 10.5
+        myFont.Dispose()
         myFont = New Font(InsatuFont, fontSize, FontStyle.Regular)
 
         If Komoku(9) <> "" Then
@@ -466,6 +471,9 @@ Partial Public Class insatu
             g.DrawString(W, myFont, Brushes.Black, fX, fY)
 
         End If
+        myFont.Dispose()
+        sf.Dispose()
+        p.Dispose()
 
     End Sub
 
