@@ -217,13 +217,13 @@ Public Class NetuMainTests
     <InlineData("TokyuKubun3", 1, 3, "1.2,0.9,1.8,1.0,0.1,-,")>
     <InlineData("TokyuKubun3", 1, 4, "1.2,0.8,1.0,0.5,-,-,")>
     <InlineData("TokyuKubun3", 1, 5, "1.2,0.5,0.7,0.3,-,-,")>
-    <InlineData("TokyuKubun3", 1, 6, "1.2,-,-,-,-,,")>
+    <InlineData("TokyuKubun3", 1, 6, "1.2,-,-,-,-,-,")>
     <InlineData("TokyuKubun3", 2, 1, ",,,,,,")>
     <InlineData("TokyuKubun3", 2, 2, "2.8,1.8,3.2,1.8,1.4,0.3,")>
     <InlineData("TokyuKubun3", 2, 3, "1.8,1.8,3.2,1.8,1.4,0.3,")>
     <InlineData("TokyuKubun3", 2, 4, "1.8,1.2,1.6,0.9,-,-,")>
     <InlineData("TokyuKubun3", 2, 5, "1.8,0.7,1.1,0.5,-,-,")>
-    <InlineData("TokyuKubun3", 2, 6, "1.8,-,-,-,-,,")>
+    <InlineData("TokyuKubun3", 2, 6, "1.8,-,-,-,-,-,")>
     <InlineData("TokyuKubun4", 1, 1, "6.6,5.7,3.3,5.2,3.3,3.5,1.2")>
     <InlineData("TokyuKubun4", 1, 2, "4.6,4.0,2.2,5.2,3.3,3.5,1.2")>
     <InlineData("TokyuKubun4", 1, 5, "4.6,4.0,2.2,3.3,2.2,1.7,0.5")>
