@@ -195,6 +195,22 @@ Public Class NetuMainTests
         Assert.True(Main.Radio壁５.Checked)
     End Sub
 
+    ' A file saved and read back more than eleven folders deep: the whole folder is remembered and
+    ' FileName is the bare name.
+    <Fact>
+    Public Sub SaveThenRead_MoreThanElevenFoldersDeep()
+        YukoKigenChk2 = True
+        Dim folder = Directory.CreateDirectory(Environment.GetEnvironmentVariable("HOME") & "/1/2/3/4/5/6/7/8/9/10/11/12").FullName
+        Dim shown As String = Nothing
+        Dialogs.Pick(Main.SaveFileDialog1, folder & "/深い.nkbn")
+        Main.ToolStrip保存.PerformClick()
+        Dialogs.Pick(Main.OpenFileDialog1, folder & "/深い.nkbn", Sub() shown = Main.OpenFileDialog1.InitialDirectory)
+        Main.ToolStrip読込.PerformClick()
+        Assert.Equal(folder, shown.Replace("\", "/"))
+        Assert.Equal("深い.nkbn", FileName)
+        Assert.Equal(folder, DATADRIVE.Replace("\", "/"))
+    End Sub
+
     <Fact>
     Public Sub Save_AfterCancelledDialogKeepsTheBaseName()
         FileName = "house.nkbn"
