@@ -211,6 +211,31 @@ Public Class NetuMainTests
         Assert.Equal(folder, DATADRIVE.Replace("\", "/"))
     End Sub
 
+    ' Grade 2, region 1: the ceiling sub-row prints the ceiling's column (1), which no other row uses.
+    <Fact>
+    Public Sub Print_Grade2Region1PrintsTheCeilingColumn()
+        Main.Radio地域区分１.Checked = True
+        Main.Radio等級３.Checked = True
+        Main.Radio等級２.Checked = True
+        Dim p = OpenPrintWindow()
+        p.Check表紙.Checked = False
+        Dialogs.Answer()
+        p.Buttonプレビュー.PerformClick()
+        Dim page = Function()
+                       p.PrintDocument1.PrintController = New Printing.PreviewPrintController
+                       p.PrintDocument1.Print()
+                       Dim ms As New MemoryStream
+                       CType(p.PrintDocument1.PrintController, Printing.PreviewPrintController).GetPreviewPageInfo()(1).Image.Save(ms, Imaging.ImageFormat.Png)
+                       Return ms.ToArray()
+                   End Function
+        Dim before = page()
+        For i = 0 To 6
+            DannetuT(i, 1) = ""
+        Next
+        Assert.NotEqual(before, page())
+        p.Close()
+    End Sub
+
     <Fact>
     Public Sub Save_AfterCancelledDialogKeepsTheBaseName()
         FileName = "house.nkbn"
