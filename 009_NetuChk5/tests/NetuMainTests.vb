@@ -24,6 +24,27 @@ Public Class NetuMainTests
         Application.DoEvents()
     End Sub
 
+    ''' <summary>Previews the tables without the cover and asserts that the first table changes when column c of DannetuT is blanked.</summary>
+    Private Sub PrintsColumn(ByVal c As Integer)
+        Dim p = OpenPrintWindow()
+        p.Check表紙.Checked = False
+        Dialogs.Answer()
+        p.Buttonプレビュー.PerformClick()
+        Dim page = Function()
+                       p.PrintDocument1.PrintController = New Printing.PreviewPrintController
+                       p.PrintDocument1.Print()
+                       Dim ms As New MemoryStream
+                       CType(p.PrintDocument1.PrintController, Printing.PreviewPrintController).GetPreviewPageInfo()(1).Image.Save(ms, Imaging.ImageFormat.Png)
+                       Return ms.ToArray()
+                   End Function
+        Dim before = page()
+        For i = 0 To 6
+            DannetuT(i, c) = ""
+        Next
+        Assert.NotEqual(before, page())
+        p.Close()
+    End Sub
+
     Private Function OpenPrintWindow() As insatu
         Dialogs.Answer(DialogResult.OK)
         Main.ToolStrip印刷.PerformClick()
@@ -84,23 +105,7 @@ Public Class NetuMainTests
     Public Sub Print_Grade4FilledInsulationPrintsTheWallColumn()
         Main.Radio地域区分１.Checked = True
         Main.Radio等級４.Checked = True
-        Dim p = OpenPrintWindow()
-        p.Check表紙.Checked = False
-        Dialogs.Answer()
-        p.Buttonプレビュー.PerformClick()
-        Dim page = Function()
-                       p.PrintDocument1.PrintController = New Printing.PreviewPrintController
-                       p.PrintDocument1.Print()
-                       Dim ms As New MemoryStream
-                       CType(p.PrintDocument1.PrintController, Printing.PreviewPrintController).GetPreviewPageInfo()(1).Image.Save(ms, Imaging.ImageFormat.Png)
-                       Return ms.ToArray()
-                   End Function
-        Dim before = page()
-        For i = 0 To 6
-            DannetuT(i, 2) = ""
-        Next
-        Assert.NotEqual(before, page())
-        p.Close()
+        PrintsColumn(2)
     End Sub
 
     <Fact>
@@ -217,23 +222,7 @@ Public Class NetuMainTests
         Main.Radio地域区分１.Checked = True
         Main.Radio等級３.Checked = True
         Main.Radio等級２.Checked = True
-        Dim p = OpenPrintWindow()
-        p.Check表紙.Checked = False
-        Dialogs.Answer()
-        p.Buttonプレビュー.PerformClick()
-        Dim page = Function()
-                       p.PrintDocument1.PrintController = New Printing.PreviewPrintController
-                       p.PrintDocument1.Print()
-                       Dim ms As New MemoryStream
-                       CType(p.PrintDocument1.PrintController, Printing.PreviewPrintController).GetPreviewPageInfo()(1).Image.Save(ms, Imaging.ImageFormat.Png)
-                       Return ms.ToArray()
-                   End Function
-        Dim before = page()
-        For i = 0 To 6
-            DannetuT(i, 1) = ""
-        Next
-        Assert.NotEqual(before, page())
-        p.Close()
+        PrintsColumn(1)
     End Sub
 
     <Fact>
