@@ -27,6 +27,7 @@ Partial Public Class maincad
         ' Only slots 1 to 6 are used; 1 to 4 hold the endpoints, and 5 and 6 hold the outline
         ' offsets.
         ReDim KabeZahyo(0 To 6)
+        Try
         ' Floor 1 has no floor below to compare with.
         If Kaisu = 1 Then Exit Sub
         If LineCount = 0 Then Exit Sub
@@ -149,6 +150,7 @@ Partial Public Class maincad
                         HanteiFlg = False
                     End If
                     If HanteiFlg Then TyokkaKabeHantei()
+                    yp.Dispose()
                     If TyokkaZahyo(0) = 0 Then
                         ' A new pen starts at width 1, so the width of 40 set above does not carry
                         ' over and these outlines are drawn one unit wide. TyokkaZahyo(0) still 0
@@ -224,6 +226,7 @@ Partial Public Class maincad
                         HanteiFlg = False
                     End If
                     If HanteiFlg Then TyokkaKabeHantei()
+                    yp.Dispose()
                     If TyokkaZahyo(0) = 0 Then
                         yp = New Drawing.Pen(Brushes.Red)
                     Else
@@ -254,6 +257,7 @@ Partial Public Class maincad
                 TyokkaZahyo(4) = 0
                 TyokkaHasiraHantei()
 
+                yb.Dispose()
                 If TyokkaZahyo(0) = 0 Then
                     yb = New Drawing.SolidBrush(Color.Red)
                 Else
@@ -274,6 +278,7 @@ Partial Public Class maincad
                 TyokkaZahyo(4) = 0
                 TyokkaHasiraHantei()
 
+                yb.Dispose()
                 If TyokkaZahyo(0) = 0 Then
                     yb = New Drawing.SolidBrush(Color.Red)
                 Else
@@ -287,5 +292,9 @@ Partial Public Class maincad
             End If
 
         Next i
+        Finally
+            yp.Dispose()
+            yb.Dispose()
+        End Try
     End Sub
 End Class
