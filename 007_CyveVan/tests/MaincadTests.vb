@@ -351,4 +351,18 @@ Public Class MaincadTests
         Assert.Equal("", Main.Text面積採用重.Text)
     End Sub
 
+    ' 新しい図面の１階にバルコニー (種別 21) だけ、続けて床を１枚：床は番号 2 を取り、バルコニーの 1 と混ざらない
+    <Fact>
+    Public Sub BalconyThenFloor_TheFloorTakesTheNextNumber()
+        Floor1(Main)
+        Main.RadioButtonバルコニー.Checked = True
+        Main.RadioButton四角床.Checked = True
+        Klik(Main, 0, 0) : Klik(Main, 1820, 1820)
+        Main.RadioButton床入力.Checked = True
+        Main.RadioButton四角床.Checked = True
+        Klik(Main, 3640, 0) : Klik(Main, 5460, 1820)
+        Assert.Equal(2, Kaku4Count)
+        Assert.Equal({1.0, 2.0}, {21, 2}.Select(Function(k) Enumerable.Range(1, LineCount).Where(Function(i) CadData(i, 0) = k).Select(Function(i) CDbl(CadData(i, 9))).Distinct().Single()))
+    End Sub
+
 End Class
