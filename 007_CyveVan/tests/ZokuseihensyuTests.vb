@@ -28,6 +28,18 @@ Public Class ZokuseihensyuTests
         Next
     End Sub
 
+    ' Four floor-zone lines (type 14) of zone A on floor 1, each given as x1, y1, x2, y2, opened in the editor.
+    Private Function FloorZone(ByVal ParamArray c() As Integer) As zokuseihensyu
+        Lines(14, 1, 1, 1, 1)
+        For i = 1 To 4
+            For j = 1 To 4
+                CadData(i, j) = c((i - 1) * 4 + j - 1)
+            Next
+            CadData(i, 5) = "A" : CadData(i, 6) = 1 : CadData(i, 9) = 1 : CadData(i, 12) = "0" : CadData(i, 13) = "0" : CadData(i, 14) = "" : CadData(i, 15) = ""
+        Next
+        Return Open(8)
+    End Function
+
     Private Sub Bord(ByVal handler As String, ByVal x As Double, ByVal y As Double)
         Dialogs.CallRoutine(Main, handler, Main.main_bord, Cad.BordArgs(Main, x, y, MouseButtons.Left))
     End Sub
@@ -201,15 +213,7 @@ Public Class ZokuseihensyuTests
 
     <Fact>
     Public Sub FloorZoneLine_MovesTheSideAwayFromTheBasePoint()
-        Lines(14, 1, 1, 1, 1)
-        Dim c = {0, 0, 3640, 0, 3640, 0, 3640, 2730, 3640, 2730, 0, 2730, 0, 2730, 0, 0}
-        For i = 1 To 4
-            For j = 1 To 4
-                CadData(i, j) = c((i - 1) * 4 + j - 1)
-            Next
-            CadData(i, 5) = "A" : CadData(i, 6) = 1 : CadData(i, 9) = 1 : CadData(i, 12) = "0" : CadData(i, 13) = "0" : CadData(i, 14) = "" : CadData(i, 15) = ""
-        Next
-        Dim z = Open(8)
+        Dim z = FloorZone(0, 0, 3640, 0, 3640, 0, 3640, 2730, 3640, 2730, 0, 2730, 0, 2730, 0, 0)
         z.Button呼出2.PerformClick()
         Assert.True(z.Button床区画線変更.Enabled)
         z.Text壁線方向距離変更.Text = "2730"
@@ -396,15 +400,7 @@ Public Class ZokuseihensyuTests
 
     <Fact>
     Public Sub FloorZoneLine_SidesOfTwoLines_ShowTheirWholeLength()
-        Lines(14, 1, 1, 1, 1)
-        Dim c = {0, 0, 1820, 0, 1820, 0, 3640, 0, 0, 2730, 1820, 2730, 1820, 2730, 3640, 2730}
-        For i = 1 To 4
-            For j = 1 To 4
-                CadData(i, j) = c((i - 1) * 4 + j - 1)
-            Next
-            CadData(i, 5) = "A" : CadData(i, 6) = 1 : CadData(i, 9) = 1 : CadData(i, 12) = "0" : CadData(i, 13) = "0" : CadData(i, 14) = "" : CadData(i, 15) = ""
-        Next
-        Dim z = Open(8)
+        Dim z = FloorZone(0, 0, 1820, 0, 1820, 0, 3640, 0, 0, 2730, 1820, 2730, 1820, 2730, 3640, 2730)
         Assert.Equal({"2730", "3640"}, {z.Label区画線間距離.Text, z.Text壁線方向距離変更.Text})
         z.Close()
     End Sub
