@@ -285,15 +285,9 @@ Public Class KukiMainTests
         p.Combo給紙.SelectedIndex = 0
         Dialogs.Answer()
         p.Buttonプレビュー.PerformClick()
-        ' Printed as from the preview's print button, but to a file, whose text Ghostscript reads.
-        Dim ps = Environment.GetEnvironmentVariable("HOME") & "/空気.ps"
-        p.PrintDocument1.PrintController = New Printing.StandardPrintController
-        p.PrintDocument1.PrinterSettings.PrintToFile = True
-        p.PrintDocument1.PrinterSettings.PrintFileName = ps
-        p.PrintDocument1.Print()
+        Dim text = Dialogs.PrintedText(p.PrintDocument1)
         p.Buttonキャンセル.PerformClick()
-        Dim gs = Process.Start(New ProcessStartInfo("gs", "-q -dNOPAUSE -dBATCH -sDEVICE=txtwrite -sOutputFile=- """ & ps & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
-        Assert.Contains("・空気の温度差を利用して換気を行う", gs.StandardOutput.ReadToEnd())
+        Assert.Contains("・空気の温度差を利用して換気を行う", text)
     End Sub
 
 End Class

@@ -1,6 +1,6 @@
 ' Test helper shared by every test project: answers the programs' modal message boxes
 ' (MsgBox), answers or cancels their file dialogs and closes their print previews once drawn, so that a test run never waits for a
-' person, and keeps what they showed for the test.
+' person, and keeps what they showed for the test. PrintedText reads back the text of a printed document.
 Imports System.Reflection
 
 Public Module Dialogs
@@ -34,6 +34,17 @@ Public Module Dialogs
     ''' <summary>Calls a routine of the program that its handlers call but that is Private.</summary>
     Public Function CallRoutine(ByVal target As Object, ByVal name As String, ByVal ParamArray args() As Object) As Object
         Return target.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(target, args)
+    End Function
+
+    ''' <summary>Prints doc as its print button does, but to a PostScript file, and gives the text on its pages as Ghostscript reads it.</summary>
+    Public Function PrintedText(ByVal doc As Printing.PrintDocument) As String
+        Dim ps = Environment.GetEnvironmentVariable("HOME") & "/printed.ps"
+        doc.PrintController = New Printing.StandardPrintController
+        doc.PrinterSettings.PrintToFile = True
+        doc.PrinterSettings.PrintFileName = ps
+        doc.Print()
+        Dim gs = Process.Start(New ProcessStartInfo("gs", "-q -dNOPAUSE -dBATCH -sDEVICE=txtwrite -sOutputFile=- """ & ps & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Return gs.StandardOutput.ReadToEnd()
     End Function
 
     Private Sub Watch_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Watch.Tick
