@@ -24,12 +24,18 @@ Public Class NetuMainTests
         Application.DoEvents()
     End Sub
 
-    ''' <summary>Previews the tables without the cover and asserts that the first table changes when column c of DannetuT is blanked.</summary>
-    Private Sub PrintsColumn(ByVal c As Integer)
+    ''' <summary>Previews the tables without the cover, in the print window that it returns.</summary>
+    Private Function PreviewTables() As insatu
         Dim p = OpenPrintWindow()
         p.Check表紙.Checked = False
         Dialogs.Answer()
         p.Buttonプレビュー.PerformClick()
+        Return p
+    End Function
+
+    ''' <summary>Previews the tables without the cover and asserts that the first table changes when column c of DannetuT is blanked.</summary>
+    Private Sub PrintsColumn(ByVal c As Integer)
+        Dim p = PreviewTables()
         Dim page = Function()
                        p.PrintDocument1.PrintController = New Printing.PreviewPrintController
                        p.PrintDocument1.Print()
@@ -214,6 +220,18 @@ Public Class NetuMainTests
         Assert.Equal(folder, shown.Replace("\", "/"))
         Assert.Equal("深い.nkbn", FileName)
         Assert.Equal(folder, DATADRIVE.Replace("\", "/"))
+    End Sub
+
+    ' Grade 4, region 4: the door table prints the first line of the framed-door example and the label of row ロ.
+    <Fact>
+    Public Sub Print_Grade4Region4PrintsEveryDoorRow()
+        Main.Radio地域区分４.Checked = True
+        Main.Radio等級４.Checked = True
+        Dim p = PreviewTables()
+        Dim text = Dialogs.PrintedText(p.PrintDocument1)
+        p.Close()
+        Assert.Contains("単板２枚使用", text)
+        Assert.Contains("ロ　扉が木製※", text)
     End Sub
 
     ' Grade 2, region 1: the ceiling sub-row prints the ceiling's column (1), which no other row uses.
