@@ -273,7 +273,6 @@ Partial Public Class NetuMain
             Call data_read()
             DATADRIVE = ""
             SUPPL = Replace(OpenFileDialog1.FileName, "/", "\")
-            Dim D As Integer = 0
             ' Splits the chosen path at each backslash into folder and file name. Example:
             ' "C:\data\a.nkbn" gives DATADRIVE "C:\data" and FileName "a.nkbn", at any depth.
             Do
@@ -283,7 +282,6 @@ Partial Public Class NetuMain
                 Else
                     Exit Do
                 End If
-                D = D + 1
             Loop
             ' Drops the trailing backslash left by the loop.
             DATADRIVE = Strings.Left(DATADRIVE, Len(DATADRIVE) - 1)
