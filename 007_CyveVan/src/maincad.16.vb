@@ -338,20 +338,7 @@ Partial Public Class maincad
                 ElseIf WorkStyle = 35 Then '全画面
                     ' Second half of the scaling at the top of the handler: the points scaled down
                     ' by the old factor are scaled up by the new one.
-                    ptSakuzu(0).X = ptSakuzu(0).X * scaleFactor
-                    ptSakuzu(0).Y = ptSakuzu(0).Y * scaleFactor
-                    ptSakuzu(1).X = ptSakuzu(1).X * scaleFactor
-                    ptSakuzu(1).Y = ptSakuzu(1).Y * scaleFactor
-                    If SutiNyurokuDataCount = 2 Then '鉄線
-                    Else
-                        ptSakuzu(2).X = ptSakuzu(2).X * scaleFactor
-                        ptSakuzu(2).Y = ptSakuzu(2).Y * scaleFactor
-                        If SutiNyurokuDataCount = 3 Then '筋交い
-                        Else
-                            ptSakuzu(3).X = ptSakuzu(3).X * scaleFactor
-                            ptSakuzu(3).Y = ptSakuzu(3).Y * scaleFactor
-                        End If
-                    End If
+                    ZentaiGamenModosu()
                 Else
                     ptStart.X = (GyakuX - WidthPx1Int) * scaleFactor
                     ptStart.Y = (WidthPy1Int - GyakuY) * scaleFactor
@@ -454,20 +441,7 @@ Partial Public Class maincad
                     ptStart.Y = (WidthPy1Int - TakakuY(TakakuCount - 1)) * scaleFactor
 
                 ElseIf WorkStyle = 35 Then '全画面
-                    ptSakuzu(0).X = ptSakuzu(0).X * scaleFactor
-                    ptSakuzu(0).Y = ptSakuzu(0).Y * scaleFactor
-                    ptSakuzu(1).X = ptSakuzu(1).X * scaleFactor
-                    ptSakuzu(1).Y = ptSakuzu(1).Y * scaleFactor
-                    If SutiNyurokuDataCount = 2 Then '鉄線
-                    Else
-                        ptSakuzu(2).X = ptSakuzu(2).X * scaleFactor
-                        ptSakuzu(2).Y = ptSakuzu(2).Y * scaleFactor
-                        If SutiNyurokuDataCount = 3 Then '筋交い
-                        Else
-                            ptSakuzu(3).X = ptSakuzu(3).X * scaleFactor
-                            ptSakuzu(3).Y = ptSakuzu(3).Y * scaleFactor
-                        End If
-                    End If
+                    ZentaiGamenModosu()
                 Else
                     ptStart.X = (GyakuX - WidthPx1Int) * scaleFactor
                     ptStart.Y = (WidthPy1Int - GyakuY) * scaleFactor
@@ -562,20 +536,7 @@ Partial Public Class maincad
                     ptStart.X = (TakakuX(TakakuCount - 1) - WidthPx1Int) * scaleFactor
                     ptStart.Y = (WidthPy1Int - TakakuY(TakakuCount - 1)) * scaleFactor
                 ElseIf WorkStyle = 35 Then '全画面
-                    ptSakuzu(0).X = ptSakuzu(0).X * scaleFactor
-                    ptSakuzu(0).Y = ptSakuzu(0).Y * scaleFactor
-                    ptSakuzu(1).X = ptSakuzu(1).X * scaleFactor
-                    ptSakuzu(1).Y = ptSakuzu(1).Y * scaleFactor
-                    If SutiNyurokuDataCount = 2 Then '鉄線
-                    Else
-                        ptSakuzu(2).X = ptSakuzu(2).X * scaleFactor
-                        ptSakuzu(2).Y = ptSakuzu(2).Y * scaleFactor
-                        If SutiNyurokuDataCount = 3 Then '筋交い
-                        Else
-                            ptSakuzu(3).X = ptSakuzu(3).X * scaleFactor
-                            ptSakuzu(3).Y = ptSakuzu(3).Y * scaleFactor
-                        End If
-                    End If
+                    ZentaiGamenModosu()
                 Else
                     ptStart.X = (GyakuX - WidthPx1Int) * scaleFactor
                     ptStart.Y = (WidthPy1Int - GyakuY) * scaleFactor
