@@ -140,16 +140,16 @@ Partial Public Class maincad
 		' checked, SinGenten keeps its previous value.
 		If Radio原点左下.Checked = True Then
 			SinGenten = 0
-			Radio原点左下.BackColor = System.Drawing.Color.FromARGB(CInt(192),CInt(255),CInt(255))
+			Radio原点左下.BackColor = System.Drawing.Color.FromARGB(192, 255, 255)
 		ElseIf Radio原点左上.Checked = True Then 
 			SinGenten = 1
-			Radio原点左上.BackColor = System.Drawing.Color.FromARGB(CInt(192),CInt(255),CInt(255))
+			Radio原点左上.BackColor = System.Drawing.Color.FromARGB(192, 255, 255)
 		ElseIf Radio原点右上.Checked = True Then 
 			SinGenten = 2
-			Radio原点右上.BackColor = System.Drawing.Color.FromARGB(CInt(192),CInt(255),CInt(255))
+			Radio原点右上.BackColor = System.Drawing.Color.FromARGB(192, 255, 255)
 		ElseIf Radio原点右下.Checked = True Then 
 			SinGenten = 3
-			Radio原点右下.BackColor = System.Drawing.Color.FromARGB(CInt(192),CInt(255),CInt(255))
+			Radio原点右下.BackColor = System.Drawing.Color.FromARGB(192, 255, 255)
 		End If
 		
 		
@@ -309,7 +309,7 @@ Partial Public Class maincad
             ' Column 9 equal to 1 turns on the N-value multipliers. Any other value clears and
             ' disables all three.
             CheckＮ値用倍率.Checked = True
-            CheckＮ値用倍率.BackColor = System.Drawing.Color.FromARGB(CInt(192), CInt(255), CInt(255))
+            CheckＮ値用倍率.BackColor = System.Drawing.Color.FromARGB(192, 255, 255)
             TextＮ値倍率１.Enabled = True
             TextＮ値倍率２.Enabled = True
             TextＮ値倍率３.Enabled = True
@@ -338,7 +338,7 @@ Partial Public Class maincad
 
             ' Val turns a blank or non-numeric column 7 into 0, which means no brace.
             Check筋かい切替.Checked = True
-            Check筋かい切替.BackColor = System.Drawing.Color.FromARGB(CInt(192), CInt(255), CInt(255))
+            Check筋かい切替.BackColor = System.Drawing.Color.FromARGB(192, 255, 255)
             GroupBox55.Enabled = True
             Label壁仕倍率４.Enabled = True
             Label壁仕倍率４.BackColor = System.Drawing.Color.White
