@@ -173,7 +173,7 @@ Partial Module Module1
             ElseIf NanameSinData(NTori, 0) = 4 And YWidth2(0) = YWidth2(1) Then
                 If LHead = "有" Then
                     If SumiKakuChk Then
-                        For r7 = 1 To CType(LineCount, Integer)
+                        For r7 = 1 To LineCount
                             If CadData(r7, 0) = 9 And CadData(r7, 8) = 1 Then
                                 If KenkokuSetugo1(i, 1) >= (CadData(r7, 1) - SakuzuGosa) And KenkokuSetugo1(i, 1) <= (CadData(r7, 1) + SakuzuGosa) And _
                                     KenkokuSetugo1(i, 16) >= (CadData(r7, 2) - SakuzuGosa) And KenkokuSetugo1(i, 16) <= (CadData(r7, 2) + SakuzuGosa) Then
