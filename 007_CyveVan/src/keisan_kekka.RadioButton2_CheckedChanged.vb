@@ -7,7 +7,7 @@ Partial Class keisan_kekka
     ''' JusokuHyoji. The damper path (SeinoCHK) fills a reduced set and merges damper walls into the
     ''' wall lists.
     ''' </summary>
-    Private Sub RadioButton2_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Radio３階.CheckedChanged, Radio２階.CheckedChanged, Radio１階.CheckedChanged
+    Private Sub Radio階選択_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Radio３階.CheckedChanged, Radio２階.CheckedChanged, Radio１階.CheckedChanged
         Dim i As Integer
         Dim WWW1 As String
         ' STD has slots 0 to 20. The tables use indices up to 18, and the clearing loops cover all
