@@ -1,4 +1,4 @@
-' 第一コミットに無かった主画面。兄弟 001 の KoreiMain と同じ形で、劣化軽減等級は３段階。
+' 主画面。001 の KoreiMain と同じ形で、劣化軽減等級は３段階。
 Public Class RekkaMain
     Private Sub RekkaMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim Mycode As String = ""
