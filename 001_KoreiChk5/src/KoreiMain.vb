@@ -1,5 +1,5 @@
 Public Class KoreiMain
-    Private Sub HikariMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub KoreiMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim Mycode As String = ""
         Dim FilePath As String = ""                                                 '書込んだファイル場所
         Dim FILENAME As String = ""
@@ -84,7 +84,7 @@ Public Class KoreiMain
 
     End Sub
 
-    Private Sub HikariMain_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub KoreiMain_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         Dim rc As DialogResult
 
         ' The default button is No, so pressing Enter does not close the form.
@@ -112,7 +112,7 @@ Public Class KoreiMain
     ''' <summary>
     ''' While a child form is open, activating the main form brings that child to the front instead.
     ''' </summary>
-    Private Sub HikariMain_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
+    Private Sub KoreiMain_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
         If SekeiFormChk Then
             sekeisya.BringToFront()
         ElseIf InsatuFormChk Then

@@ -2,7 +2,7 @@ Imports System.IO
 
 Public Class OtoMain
 
-    Private Sub HikariMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub OtoMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Dim DB1 As String = ""
         Dim DB11 As String = ""
@@ -87,7 +87,7 @@ Public Class OtoMain
 
     End Sub
 
-    Private Sub HikariMain_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub OtoMain_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
 
         Dim Answer As Integer
 
@@ -122,7 +122,7 @@ Public Class OtoMain
     ''' <summary>
     ''' If both flags are set, sekeisya is brought forward in preference to insatu.
     ''' </summary>
-    Private Sub HikariMain_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+    Private Sub OtoMain_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         If SekeiFormChk = True Then
             sekeisya.BringToFront()
         ElseIf InsatuFormChk Then
