@@ -162,17 +162,17 @@ Public Class insatu
         ' Combo給紙 holds the names in the same order as the PaperSource objects in 給紙SUBList; the
         ' objects are what get assigned to the printer.
         For i = 0 To (給紙SUBList.Items.Count - 1) Step 1
-            Dim strPrinter As String
-            strPrinter = 給紙SUBList.Items(i).ToString
+            Dim strKyuushi As String
+            strKyuushi = 給紙SUBList.Items(i).ToString
             ' PaperSource text has the form "[PaperSource <name> Kind=<kind>]". This keeps the
             ' part after the first space and before "Kind=", so "[PaperSource Tray 1 Kind=Upper]"
             ' gives "Tray 1".
-            strPrinter = Mid(strPrinter, InStr(strPrinter, " ") + 1)
+            strKyuushi = Mid(strKyuushi, InStr(strKyuushi, " ") + 1)
             ' Each entry must contain "Kind="; without it the length passed to Left is -1 and Left
             ' throws.
-            strPrinter = Strings.Left(strPrinter, InStr(strPrinter, "Kind=") - 1)
-            strPrinter = Trim(strPrinter)
-            Combo給紙.Items.Add(strPrinter)
+            strKyuushi = Strings.Left(strKyuushi, InStr(strKyuushi, "Kind=") - 1)
+            strKyuushi = Trim(strKyuushi)
+            Combo給紙.Items.Add(strKyuushi)
         Next
     End Sub
 
@@ -988,7 +988,7 @@ Public Class insatu
 
         Dim myPen As New Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim L(4) As Single
-        Dim i, Shippei As Integer
+        Dim i, InjiZumi As Integer
         Dim FontSize As Single = 20
         Dim myFont As New Font(InsatuFont, FontSize, FontStyle.Regular)
         Dim myStringFormat As New StringFormat()
@@ -1047,24 +1047,24 @@ Public Class insatu
 
             InjiTop = InjiTop + 3.5
 
-            Shippei = 0
+            InjiZumi = 0
             ' Only rooms whose Yuka(i, 4) is exactly "１階" are listed here, and "２階" in the next
             ' loop; other values are not listed.
             For i = 1 To YukaCount Step 1
                 If Yuka(i, 4) = "１階" Then
-                    ' Shippei marks that the floor label has been printed. Only the first room of
+                    ' InjiZumi marks that the floor label has been printed. Only the first room of
                     ' a floor gets the label, and only later rooms move down.
-                    If Shippei > 0 Then
+                    If InjiZumi > 0 Then
                         InjiTop = InjiTop + 3.5
                     End If
-                    If Shippei = 0 Then
+                    If InjiZumi = 0 Then
                         W = Yuka(i, 4)
                         stringSize = g.MeasureString(W, myFont, 5000, myStringFormat)
                         myX = PLeft + 10 - (stringSize.Width / 2)
                         myY = InjiTop - (stringSize.Height / 2)
                         g.DrawString(W, myFont, Brushes.Black, myX, myY)
                     End If
-                    Shippei = 1
+                    InjiZumi = 1
                     W = Yuka(i, 0)
                     stringSize = g.MeasureString(W, myFont, 5000, myStringFormat)
                     myX = PLeft + 24
@@ -1097,20 +1097,20 @@ Public Class insatu
 
             InjiTop = InjiTop + 3.5
 
-            Shippei = 0
+            InjiZumi = 0
             For i = 1 To YukaCount Step 1
                 If Yuka(i, 4) = "２階" Then
-                    If Shippei > 0 Then
+                    If InjiZumi > 0 Then
                         InjiTop = InjiTop + 3.5
                     End If
-                    If Shippei = 0 Then
+                    If InjiZumi = 0 Then
                         W = Yuka(i, 4)
                         stringSize = g.MeasureString(W, myFont, 5000, myStringFormat)
                         myX = PLeft + 10 - (stringSize.Width / 2)
                         myY = InjiTop - (stringSize.Height / 2)
                         g.DrawString(W, myFont, Brushes.Black, myX, myY)
                     End If
-                    Shippei = 1
+                    InjiZumi = 1
                     W = Yuka(i, 0)
                     stringSize = g.MeasureString(W, myFont, 5000, myStringFormat)
                     myX = PLeft + 24
@@ -1185,8 +1185,8 @@ Public Class insatu
     Private Sub KeisanBordHyo2(ByVal g As Graphics)
         Dim myPen As New Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim L(4) As Single
-        Dim i, Shippei As Integer
-        Dim Nylon
+        Dim i, InjiZumi As Integer
+        Dim MadoMenseki
         Dim FontSize As Single = 20
         Dim myFont As New Font(InsatuFont, FontSize, FontStyle.Regular)
         Dim myStringFormat As New StringFormat()
@@ -1260,15 +1260,15 @@ Public Class insatu
         myY = InjiTop - (stringSize.Height / 2)
         g.DrawString(W, myFont, Brushes.Black, myX, myY)
 
-        Shippei = 0
+        InjiZumi = 0
         ' Windows are matched on the exact text in Mado(i, 0); each direction loop scans all
         ' MadoCount entries.
         For i = 1 To MadoCount Step 1
             If Mado(i, 0) = "東側" Then
-                If Shippei > 0 Then
+                If InjiZumi > 0 Then
                     InjiTop = InjiTop + 3.5
                 End If
-                Shippei = 1
+                InjiZumi = 1
                 W = Mado(i, 4)
                 stringSize = g.MeasureString(W, myFont, 5000, myStringFormat)
                 myX = PLeft + 24
@@ -1296,8 +1296,8 @@ Public Class insatu
                 ' Area is width × height × count, truncated rather than rounded to two decimals.
                 ' Example: 0.75 × 0.9 × 1 = 0.675 → 67.5 → 67 → 0.67, where rounding would give
                 ' 0.68.
-                Nylon = Fix(Mado(i, 1) * Mado(i, 2) * Mado(i, 3) * 100) / 100
-                W = Format(Nylon, "##0.00")
+                MadoMenseki = Fix(Mado(i, 1) * Mado(i, 2) * Mado(i, 3) * 100) / 100
+                W = Format(MadoMenseki, "##0.00")
                 stringSize = g.MeasureString(W, myFont, 5000, myStringFormat)
                 myX = PLeft + 170 - stringSize.Width
                 myY = InjiTop - (stringSize.Height / 2)
@@ -1332,13 +1332,13 @@ Public Class insatu
         myY = InjiTop - (stringSize.Height / 2)
         g.DrawString(W, myFont, Brushes.Black, myX, myY)
 
-        Shippei = 0
+        InjiZumi = 0
         For i = 1 To MadoCount Step 1
             If Mado(i, 0) = "南側" Then
-                If Shippei > 0 Then
+                If InjiZumi > 0 Then
                     InjiTop = InjiTop + 3.5
                 End If
-                Shippei = 1
+                InjiZumi = 1
                 W = Mado(i, 4)
                 stringSize = g.MeasureString(W, myFont, 5000, myStringFormat)
                 myX = PLeft + 24
@@ -1363,8 +1363,8 @@ Public Class insatu
                 myY = InjiTop - (stringSize.Height / 2)
                 g.DrawString(W, myFont, Brushes.Black, myX, myY)
 
-                Nylon = Fix(Mado(i, 1) * Mado(i, 2) * Mado(i, 3) * 100) / 100
-                W = Format(Nylon, "##0.00")
+                MadoMenseki = Fix(Mado(i, 1) * Mado(i, 2) * Mado(i, 3) * 100) / 100
+                W = Format(MadoMenseki, "##0.00")
                 stringSize = g.MeasureString(W, myFont, 5000, myStringFormat)
                 myX = PLeft + 170 - stringSize.Width
                 myY = InjiTop - (stringSize.Height / 2)
@@ -1398,13 +1398,13 @@ Public Class insatu
         myY = InjiTop - (stringSize.Height / 2)
         g.DrawString(W, myFont, Brushes.Black, myX, myY)
 
-        Shippei = 0
+        InjiZumi = 0
         For i = 1 To MadoCount Step 1
             If Mado(i, 0) = "西側" Then
-                If Shippei > 0 Then
+                If InjiZumi > 0 Then
                     InjiTop = InjiTop + 3.5
                 End If
-                Shippei = 1
+                InjiZumi = 1
                 W = Mado(i, 4)
                 stringSize = g.MeasureString(W, myFont, 5000, myStringFormat)
                 myX = PLeft + 24
@@ -1429,8 +1429,8 @@ Public Class insatu
                 myY = InjiTop - (stringSize.Height / 2)
                 g.DrawString(W, myFont, Brushes.Black, myX, myY)
 
-                Nylon = Fix(Mado(i, 1) * Mado(i, 2) * Mado(i, 3) * 100) / 100
-                W = Format(Nylon, "##0.00")
+                MadoMenseki = Fix(Mado(i, 1) * Mado(i, 2) * Mado(i, 3) * 100) / 100
+                W = Format(MadoMenseki, "##0.00")
                 stringSize = g.MeasureString(W, myFont, 5000, myStringFormat)
                 myX = PLeft + 170 - stringSize.Width
                 myY = InjiTop - (stringSize.Height / 2)
@@ -1464,13 +1464,13 @@ Public Class insatu
         myY = InjiTop - (stringSize.Height / 2)
         g.DrawString(W, myFont, Brushes.Black, myX, myY)
 
-        Shippei = 0
+        InjiZumi = 0
         For i = 1 To MadoCount Step 1
             If Mado(i, 0) = "北側" Then
-                If Shippei > 0 Then
+                If InjiZumi > 0 Then
                     InjiTop = InjiTop + 3.5
                 End If
-                Shippei = 1
+                InjiZumi = 1
                 W = Mado(i, 4)
                 stringSize = g.MeasureString(W, myFont, 5000, myStringFormat)
                 myX = PLeft + 24
@@ -1495,8 +1495,8 @@ Public Class insatu
                 myY = InjiTop - (stringSize.Height / 2)
                 g.DrawString(W, myFont, Brushes.Black, myX, myY)
 
-                Nylon = Fix(Mado(i, 1) * Mado(i, 2) * Mado(i, 3) * 100) / 100
-                W = Format(Nylon, "##0.00")
+                MadoMenseki = Fix(Mado(i, 1) * Mado(i, 2) * Mado(i, 3) * 100) / 100
+                W = Format(MadoMenseki, "##0.00")
                 stringSize = g.MeasureString(W, myFont, 5000, myStringFormat)
                 myX = PLeft + 170 - stringSize.Width
                 myY = InjiTop - (stringSize.Height / 2)
@@ -1530,13 +1530,13 @@ Public Class insatu
         myY = InjiTop - (stringSize.Height / 2)
         g.DrawString(W, myFont, Brushes.Black, myX, myY)
 
-        Shippei = 0
+        InjiZumi = 0
         For i = 1 To MadoCount Step 1
             If Mado(i, 0) = "真上" Then
-                If Shippei > 0 Then
+                If InjiZumi > 0 Then
                     InjiTop = InjiTop + 3.5
                 End If
-                Shippei = 1
+                InjiZumi = 1
                 W = Mado(i, 4)
                 stringSize = g.MeasureString(W, myFont, 5000, myStringFormat)
                 myX = PLeft + 24
@@ -1561,8 +1561,8 @@ Public Class insatu
                 myY = InjiTop - (stringSize.Height / 2)
                 g.DrawString(W, myFont, Brushes.Black, myX, myY)
 
-                Nylon = Fix(Mado(i, 1) * Mado(i, 2) * Mado(i, 3) * 100) / 100
-                W = Format(Nylon, "##0.00")
+                MadoMenseki = Fix(Mado(i, 1) * Mado(i, 2) * Mado(i, 3) * 100) / 100
+                W = Format(MadoMenseki, "##0.00")
                 stringSize = g.MeasureString(W, myFont, 5000, myStringFormat)
                 myX = PLeft + 170 - stringSize.Width
                 myY = InjiTop - (stringSize.Height / 2)
