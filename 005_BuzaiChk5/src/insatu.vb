@@ -94,10 +94,10 @@ Partial Public Class insatu
         ' The warning comes after the controls are filled, so the window still opens with its
         ' lists set.
         If Pinsatu = "" Then
-            Dim MAG As String
-            MAG = "プリンターが設定されていません。" & vbCr & vbCr & _
+            Dim MSG As String
+            MSG = "プリンターが設定されていません。" & vbCr & vbCr & _
                   "プレビューする場合でも、プリンターの設定が必要です。"
-            MessageBox.Show(MAG, _
+            MessageBox.Show(MSG, _
                             "情報", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
         End If
@@ -128,8 +128,8 @@ Partial Public Class insatu
         ' chosen printer.
         PrintDocument1.PrinterSettings.PrinterName = Comboプリンター.Text
 
-        Dim KamiSize As PaperSource
-        Dim KamiSizes As String
+        Dim 給紙 As PaperSource
+        Dim 給紙名 As String
         Dim カウント As Integer
 
         ' ComboBox に用紙リストをセット
@@ -137,20 +137,20 @@ Partial Public Class insatu
         Combo給紙.Items.Clear()
         Combo給紙.Text = ""
 
-        For Each KamiSize In PrintDocument1.PrinterSettings.PaperSources   ' 取得
-            給紙SUBList.Items.Add(KamiSize)
+        For Each 給紙 In PrintDocument1.PrinterSettings.PaperSources   ' 取得
+            給紙SUBList.Items.Add(給紙)
         Next
 
         ' Combo給紙 gets one name per entry of 給紙SUBList in the same order, and 給紙選択 relies on that
         ' pairing.
         For カウント = 0 To 給紙SUBList.Items.Count - 1
-            KamiSizes = 給紙SUBList.Items(カウント).ToString
+            給紙名 = 給紙SUBList.Items(カウント).ToString
             ' Keeps only the text between the first space and "Kind=": "[PaperSource Tray 1
             ' Kind=Upper]" gives "Tray 1".
-            KamiSizes = Mid(KamiSizes, InStr(KamiSizes, " ") + 1) '前
-            KamiSizes = Strings.Left(KamiSizes, InStr(KamiSizes, "Kind=") - 1) '後
-            KamiSizes = Trim(KamiSizes) '空白
-            Combo給紙.Items.Add((KamiSizes))
+            給紙名 = Mid(給紙名, InStr(給紙名, " ") + 1) '前
+            給紙名 = Strings.Left(給紙名, InStr(給紙名, "Kind=") - 1) '後
+            給紙名 = Trim(給紙名) '空白
+            Combo給紙.Items.Add((給紙名))
         Next
 
     End Sub
@@ -174,8 +174,8 @@ Partial Public Class insatu
     '----------表紙作成------------
     Private Sub 表紙作成(ByVal g As Graphics)
         Dim Pen As New Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))
-        Dim Width As Single = 20
-        Dim FONT = New Font(InsatuFont, Width, FontStyle.Regular)
+        Dim FontSize As Single = 20
+        Dim FONT = New Font(InsatuFont, FontSize, FontStyle.Regular)
         Dim Rectan As Rectangle
         Dim X, Y As Single
         Dim sf As New StringFormat
@@ -199,9 +199,9 @@ Partial Public Class insatu
         End If
 
         W = DATEprint '日付
-        Width = 8
+        FontSize = 8
         FONT.Dispose()
-        FONT = New Font(InsatuFont, Width, FontStyle.Regular)
+        FONT = New Font(InsatuFont, FontSize, FontStyle.Regular)
         X = PLeft
         ' The date sits 10 mm above the top margin: PTop 15 puts it at 5.
         Y = PTop - 10
@@ -240,9 +240,9 @@ Partial Public Class insatu
         Pen.Width = 0.1
         g.DrawRectangle(Pen, Rectan)
 
-        Width = 20
+        FontSize = 20
         FONT.Dispose()
-        FONT = New Font(InsatuFont, Width, FontStyle.Regular)
+        FONT = New Font(InsatuFont, FontSize, FontStyle.Regular)
         W = "横架材及び基礎のスパン表"
         Dim sz As SizeF = g.MeasureString(W, FONT, 5000, sf)
         ' Centres text across a 180 mm wide area: a 120 mm wide title starts at PLeft + 30.
@@ -252,9 +252,9 @@ Partial Public Class insatu
         '描画
         g.DrawString(W, FONT, Brushes.Black, X, Y)
 
-        Width = 10.5
+        FontSize = 10.5
         FONT.Dispose()
-        FONT = New Font(InsatuFont, Width, FontStyle.Regular)
+        FONT = New Font(InsatuFont, FontSize, FontStyle.Regular)
         W = "部材Ｃｈｅｃｋ５　ver" & VERSION
         sz = g.MeasureString(W, FONT, 5000, sf)
         X = PLeft + ((180 - sz.Width) / 2)
@@ -264,9 +264,9 @@ Partial Public Class insatu
         g.DrawString(W, FONT, Brushes.Black, X, Y)
 
         'タイトル
-        Width = 15
+        FontSize = 15
         FONT.Dispose()
-        FONT = New Font(InsatuFont, Width, FontStyle.Regular)
+        FONT = New Font(InsatuFont, FontSize, FontStyle.Regular)
         W = Komoku(0)
         sz = g.MeasureString(W, FONT, 5000, sf)
         X = PLeft + ((180 - sz.Width) / 2)
@@ -311,9 +311,9 @@ Partial Public Class insatu
         InjiTop = PTop + 90
         InjiTop = InjiTop + 20
 
-        Width = 10.5
+        FontSize = 10.5
         FONT.Dispose()
-        FONT = New Font(InsatuFont, Width, FontStyle.Regular)
+        FONT = New Font(InsatuFont, FontSize, FontStyle.Regular)
 
         'タイトル2
         If Komoku(9) <> "" Then
