@@ -483,7 +483,7 @@ Public Class insatu
         Dim Kami As String = ""
 
         Dim PrinterN As String = Comboプリンター.Text
-        Dim KamiSize As String = Combo給紙.Text
+        Dim 給紙名 As String = Combo給紙.Text
 
         If Check表紙.Checked = False And Check火災安全.Checked = False Then
             MessageBox.Show("印刷する項目が、選択されていません。", "確認", _
@@ -508,7 +508,7 @@ Public Class insatu
 
 
         PrinterN = Comboプリンター.Text
-        KamiSize = Combo給紙.Text
+        給紙名 = Combo給紙.Text
         ' An empty printer name is rejected first. InStr with an empty search string would match
         ' the first item.
         If PrinterN = "" Then
@@ -525,7 +525,7 @@ Public Class insatu
         End If
 
         For I = 0 To Combo給紙.Items.Count - 1
-            If InStr(Combo給紙.Items(I).ToString, KamiSize) > 0 Then Exit For
+            If InStr(Combo給紙.Items(I).ToString, 給紙名) > 0 Then Exit For
         Next
         If I > Combo給紙.Items.Count - 1 Then
             MessageBox.Show("選択されている給紙が出来ません。", "注意", MessageBoxButtons.OK, MessageBoxIcon.Warning)
