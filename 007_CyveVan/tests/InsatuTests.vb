@@ -289,7 +289,7 @@ Public Class InsatuTests
         Assert.Contains(Dialogs.Texts, Function(t) t.Contains("体験版"))
 
         ' Behind the check: the routine the export runs for the file chosen.
-        Dim file = Path.Combine(Path.GetTempPath(), "w16_one_wall.dxf")
+        Dim file = Path.Combine(Path.GetTempPath(), "one_wall.dxf")
         If IO.File.Exists(file) Then IO.File.Delete(file)
         Main.SaveFileDialog1.FileName = file
         CadData(1, 0) = 4 : CadData(1, 1) = 0 : CadData(1, 2) = 0 : CadData(1, 3) = 1820 : CadData(1, 4) = 0
