@@ -173,7 +173,7 @@ Public Class OtherFormsTests
     End Sub
 
     <Fact>
-    Public Sub Undo_HelperLineUndoFileUnreadable_OffersToCloseAndTheFileIsDeleted()
+    Public Sub Undo_GuideLineUndoFileUnreadable_OffersToCloseAndTheFileIsDeleted()
         Dim field = Function(n As String) GetType(maincad).GetField(n, BindingFlags.Instance Or BindingFlags.NonPublic)
         Dim undo = CStr(field("TempPath").GetValue(Main)) & "KCadDataUndo1.DAT"
         field("KidoPCdaiTotalNo").SetValue(Main, 1)
