@@ -204,7 +204,7 @@ Public Class DataReadTests
         Main.AUTO開くToolStripMenuItem.PerformClick()
         Assert.Equal("自動保存邸", Main.Text工事名称.Text)
         Assert.Equal("AUTOSAVE.kkbn", FileName)
-        Assert.Equal(CDbl(115), CDbl(CadData(1, 15)))
+        Assert.Equal(115.0, CDbl(CadData(1, 15)))
     End Sub
 
     <Fact>

@@ -132,7 +132,7 @@ Public Class ZokuseihensyuTests
         z.Button呼出2.PerformClick()
         z.Button数値計算変更.PerformClick()
         Dim c = CyveVan.My.MyProject.Forms.zokuseihensyu1
-        Assert.Equal(5, CInt(FromZokuseiHensyu1))
+        Assert.Equal(5, FromZokuseiHensyu1)
         Assert.True(c.Group火打ち計算.Visible)
         c.Close()
         z.Close()
@@ -172,7 +172,7 @@ Public Class ZokuseihensyuTests
         LineCount = 0 : WWorkLine = 0
         Dim z = Open(1, 35)
         z.Radio基準ＬＭ.Checked = True
-        Assert.Equal(3, CInt(Kijunten))
+        Assert.Equal(3, Kijunten)
         Assert.Equal(Color.FromArgb(192, 255, 255).ToArgb(), z.Radio基準ＬＭ.BackColor.ToArgb())
         z.CheckBox1.Checked = True
         z.TextＸ座標基準.Text = "1000"
@@ -203,7 +203,7 @@ Public Class ZokuseihensyuTests
         z.Button計算.PerformClick()
         Dim c = CyveVan.My.MyProject.Forms.zokuseihensyu1
         Assert.True(c.Visible)
-        Assert.Equal(3, CInt(FromZokuseiHensyu1))
+        Assert.Equal(3, FromZokuseiHensyu1)
         Assert.True(c.Group計算.Visible)
         z.Left += 40
         Assert.Equal(z.Left + z.Width + 10, c.Left)
