@@ -115,8 +115,7 @@ Public Class KoreiMainTests
             p.Buttonプレビュー.PerformClick()
             RemoveHandler p.PrintDocument1.PrintPage, counter
             sheets.Add(pages)
-            Dim bar = Dialogs.Previews.Single().Controls.OfType(Of ToolBar)().Single()
-            Assert.False(bar.Buttons(0).Enabled)
+            Assert.False(Dialogs.Previews.Single().Controls.OfType(Of ToolBar)().Single().Buttons(0).Enabled)
             p.Buttonキャンセル.PerformClick()
             Assert.True(Main.GroupBox3.Enabled)
             Assert.True(Main.ToolStrip1.Enabled)

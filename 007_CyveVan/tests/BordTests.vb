@@ -294,8 +294,7 @@ Public Class BordTests
         Klik(2730, 910)
         Assert.Empty(Rows(8))
         Klik(910, 910)
-        Dim r = Rows(8).Single()
-        Assert.Equal(910.0, CDbl(CadData(r, 1)))
+        Assert.Equal(910.0, CDbl(CadData(Rows(8).Single(), 1)))
     End Sub
 
     <Fact>

@@ -238,8 +238,7 @@ Public Class SetugoKeisanTests
         z.Close()
         Main.RadioButton床入力.Checked = True
         Dim b = DirectCast(Main.main_bord.Image, Bitmap)
-        Dim P = b.GetPixel(CInt(b.Width / 2 + b.Width * GentenX + 400 * scaleFactor), CInt(b.Height / 2 + b.Height * GentenY - 400 * scaleFactor))
-        Assert.Equal(Color.FromArgb(215, 215, 255).ToArgb(), P.ToArgb())
+        Assert.Equal(Color.FromArgb(215, 215, 255).ToArgb(), b.GetPixel(CInt(b.Width / 2 + b.Width * GentenX + 400 * scaleFactor), CInt(b.Height / 2 + b.Height * GentenY - 400 * scaleFactor)).ToArgb())
     End Sub
 
     Private Sub Line(ByVal syurui As Integer, ByVal x1 As Double, ByVal y1 As Double, ByVal x2 As Double, ByVal y2 As Double)

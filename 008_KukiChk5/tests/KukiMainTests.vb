@@ -36,8 +36,7 @@ Public Class KukiMainTests
         Restart()
         Assert.Contains(Dialogs.Texts, Function(t) t.Contains("体験版"))
         Assert.False(YukoKigenChk2)
-        Dim tabs = KukiChk5.My.MyProject.Forms.KukiMain.TabControl1.TabPages.Cast(Of TabPage).Select(Function(t) t.Text)
-        Assert.Equal({"概要", "ホルムアルデヒド対策", "住宅全体の換気", "局所換気"}, tabs.ToArray())
+        Assert.Equal({"概要", "ホルムアルデヒド対策", "住宅全体の換気", "局所換気"}, KukiChk5.My.MyProject.Forms.KukiMain.TabControl1.TabPages.Cast(Of TabPage).Select(Function(t) t.Text).ToArray())
     End Sub
 
     <Fact>
@@ -210,8 +209,7 @@ Public Class KukiMainTests
         p.Buttonプレビュー.PerformClick()
         RemoveHandler p.PrintDocument1.PrintPage, counter
         Assert.Equal(3, pages)
-        Dim bar = Dialogs.Previews.Single().Controls.OfType(Of ToolBar)().Single()
-        Assert.False(bar.Buttons(0).Enabled)
+        Assert.False(Dialogs.Previews.Single().Controls.OfType(Of ToolBar)().Single().Buttons(0).Enabled)
         p.Buttonキャンセル.PerformClick()
         Assert.True(Main.TabControl1.Enabled)
         Assert.True(Main.ToolStrip1.Enabled)
