@@ -1,4 +1,0 @@
-Partial Class BuzaiMain
-    Inherits System.Windows.Forms.Form
-
-End Class

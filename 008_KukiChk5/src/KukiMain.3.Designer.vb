@@ -1,4 +1,0 @@
-Partial Class KukiMain
-    Inherits System.Windows.Forms.Form
-
-End Class

@@ -1,4 +1,0 @@
-Partial Class NetuMain
-    Inherits System.Windows.Forms.Form
-
-End Class
