@@ -143,7 +143,7 @@ Partial Public Class insatu
 
         Dim i As Integer
 
-        For i = 0 To CInt(Me.給紙SUBList.Items.Count - 1)
+        For i = 0 To Me.給紙SUBList.Items.Count - 1
             ' Both lists hold the trays in the same order, so the entry at the combo's index is
             ' the chosen tray; with no selection none is matched.
             If i = Me.Combo給紙.SelectedIndex Then
@@ -255,7 +255,7 @@ Partial Public Class insatu
 
         ' The underline is at least 100 mm long, from PLeft + 40 to PLeft + 140, which is centred
         ' since (180 - 100) / 2 = 40. Longer names get their width plus 10 mm.
-        If (sz.Width + 10) < CInt(100) Then
+        If (sz.Width + 10) < 100 Then
 
             RECT.X = PLeft + 40
             RECT.Y = PTop + 98
