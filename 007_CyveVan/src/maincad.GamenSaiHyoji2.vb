@@ -452,7 +452,7 @@ Partial Public Class maincad
             '
             ' 【上部に表示　ＣＡＤ左下　ＸＹＺ】（毎回書く）
             '
-            font_size = CInt(Int(10 * 20))
+            font_size = Int(10 * 20)
 
             ' Same rule, giving 8 on screen.
             If scaleFactor > 0.04 Then
