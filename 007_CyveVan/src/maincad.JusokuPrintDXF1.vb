@@ -1319,7 +1319,7 @@ Partial Public Class maincad
                 IC1 = Val(KabeJusokuData2LY(IC, 5))
                 If IC1 >= 1 And IC1 <= 20 Then
                     IC1 = IC1 - 1
-                    ' Same precedence as the left-side test at 1235: the KabeYoso comparison alone
+                    ' Same precedence as the MM = 1 left-side test above: the KabeYoso comparison alone
                     ' can mark the wall.
                     If TokusyuKabeJkeisanChk And Val(KabeJusokuData2LY(IC, 1)) > 5 Or Val(KabeYoso(IC1, 13)) > Val(KabeYoso(IC1, 6)) Then
                         KType = Val(KabeJusokuData2LY(IC, 5))
@@ -1331,7 +1331,7 @@ Partial Public Class maincad
                 IC1 = Val(KabeJusokuData3LY(IC, 5))
                 If IC1 >= 1 And IC1 <= 20 Then
                     IC1 = IC1 - 1
-                    ' Same precedence as the left-side test at 1235: the KabeYoso comparison alone
+                    ' Same precedence as the MM = 1 left-side test above: the KabeYoso comparison alone
                     ' can mark the wall.
                     If TokusyuKabeJkeisanChk And Val(KabeJusokuData3LY(IC, 1)) > 5 Or Val(KabeYoso(IC1, 13)) > Val(KabeYoso(IC1, 6)) Then
                         KType = Val(KabeJusokuData3LY(IC, 5))
@@ -1479,7 +1479,7 @@ Partial Public Class maincad
                 IC1 = Val(KabeJusokuData1RY(IC, 5))
                 If IC1 >= 1 And IC1 <= 20 Then
                     IC1 = IC1 - 1
-                    ' Same precedence as the left-side test at 1235: the KabeYoso comparison alone
+                    ' Same precedence as the MM = 1 left-side test above: the KabeYoso comparison alone
                     ' can mark the wall.
                     If TokusyuKabeJkeisanChk And Val(KabeJusokuData1RY(IC, 1)) > 5 Or Val(KabeYoso(IC1, 13)) > Val(KabeYoso(IC1, 6)) Then
                         KType = Val(KabeJusokuData1RY(IC, 5))
@@ -1491,7 +1491,7 @@ Partial Public Class maincad
                 IC1 = Val(KabeJusokuData2RY(IC, 5))
                 If IC1 >= 1 And IC1 <= 20 Then
                     IC1 = IC1 - 1
-                    ' Same precedence as the left-side test at 1235: the KabeYoso comparison alone
+                    ' Same precedence as the MM = 1 left-side test above: the KabeYoso comparison alone
                     ' can mark the wall.
                     If TokusyuKabeJkeisanChk And Val(KabeJusokuData2RY(IC, 1)) > 5 Or Val(KabeYoso(IC1, 13)) > Val(KabeYoso(IC1, 6)) Then
                         KType = Val(KabeJusokuData2RY(IC, 5))
@@ -1503,7 +1503,7 @@ Partial Public Class maincad
                 IC1 = Val(KabeJusokuData3RY(IC, 5))
                 If IC1 >= 1 And IC1 <= 20 Then
                     IC1 = IC1 - 1
-                    ' Same precedence as the left-side test at 1235: the KabeYoso comparison alone
+                    ' Same precedence as the MM = 1 left-side test above: the KabeYoso comparison alone
                     ' can mark the wall.
                     If TokusyuKabeJkeisanChk And Val(KabeJusokuData3RY(IC, 1)) > 5 Or Val(KabeYoso(IC1, 13)) > Val(KabeYoso(IC1, 6)) Then
                         KType = Val(KabeJusokuData3RY(IC, 5))
