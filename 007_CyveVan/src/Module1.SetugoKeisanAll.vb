@@ -3,7 +3,7 @@ Option Explicit On
 
 Partial Module Module1
 
-    '告示表三（insatuPの印刷と同じ）：Ｎ値の上限と接合耐力(kN)。5.6超は KanaITIRAN(0, 10)、耐力はＮ×5.3
+    '告示表三（印刷の 告示表三 と同じ）：Ｎ値の上限と接合耐力(kN)。5.6超は KanaITIRAN(0, 10)、耐力はＮ×5.3
     Private ReadOnly SetugoNJogen() As Double = {0, 0.65, 1.0, 1.4, 1.6, 1.8, 2.8, 3.7, 4.7, 5.6}
     Private ReadOnly SetugoTairyoku() As Double = {0, 3.4, 5.1, 7.5, 8.5, 10, 15, 20, 25, 30}
 
