@@ -235,8 +235,8 @@ Partial Module Module1
     ''' it is first set.
     ''' </summary>
     Public ToriSinHen As String = ""
-    Public FozonHenkoChk As Boolean
-    Public FozonHenkoChk2 As Boolean
+    Public HozonHenkoChk As Boolean
+    Public HozonHenkoChk2 As Boolean
     Public KaikokabeKeisanChk As Boolean
     Public JunTairyokukabe1XChk As Boolean
     Public JunTairyokukabe2XChk As Boolean

@@ -423,11 +423,11 @@ Partial Public Class kankyo
         If Check日時印刷.Checked = True Then KankyoSettei(61) = 1 Else KankyoSettei(61) = 0
         DATEinsatuCHK = Val(KankyoSettei(61))
 
-        If Check保存方法変更.Checked = True Then FozonHenkoChk = True Else FozonHenkoChk = False
-        KankyoSettei(95) = FozonHenkoChk
+        If Check保存方法変更.Checked = True Then HozonHenkoChk = True Else HozonHenkoChk = False
+        KankyoSettei(95) = HozonHenkoChk
 
-        If Check保存方式変更.Checked = True Then FozonHenkoChk2 = True Else FozonHenkoChk2 = False
-        KankyoSettei(96) = FozonHenkoChk2
+        If Check保存方式変更.Checked = True Then HozonHenkoChk2 = True Else HozonHenkoChk2 = False
+        KankyoSettei(96) = HozonHenkoChk2
 
         If RadioＭＳゴシック.Checked = True Then KankyoSettei(67) = "ＭＳ ゴシック"
         If RadioＭＳ明朝.Checked = True Then KankyoSettei(67) = "ＭＳ 明朝"
@@ -1322,8 +1322,8 @@ JUMP1:
         ' matches.
         KankyoSetteiMei = Dir(FALLNAME, FileAttribute.Normal)  'ファイルの有無確認
         If KankyoSetteiMei <> "" Then '　ファイル名が有る時、ファイルを削除する。
-            ' Both branches delete the same path; which one runs depends only on FozonHenkoChk2.
-            If FozonHenkoChk2 = True Then
+            ' Both branches delete the same path; which one runs depends only on HozonHenkoChk2.
+            If HozonHenkoChk2 = True Then
                 IO.File.Delete(FALLNAME)
             Else
                 Kill(FALLNAME)

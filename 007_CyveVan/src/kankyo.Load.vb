@@ -545,16 +545,16 @@ Partial Public Class kankyo
                 Radio日付印刷.BackColor = Color.FromKnownColor(KnownColor.Control)
             End If
 
-            ' FozonHenkoChk2 takes precedence. When it is set, Check保存方法変更 is forced off and
-            ' disabled whatever FozonHenkoChk holds.
-            If FozonHenkoChk2 = True Then
+            ' HozonHenkoChk2 takes precedence. When it is set, Check保存方法変更 is forced off and
+            ' disabled whatever HozonHenkoChk holds.
+            If HozonHenkoChk2 = True Then
                 Check保存方式変更.Checked = True
                 Check保存方法変更.Enabled = False
                 Check保存方法変更.Checked = False
                 Label23.Enabled = False
             Else
                 Check保存方式変更.Checked = False
-                If FozonHenkoChk = True Then
+                If HozonHenkoChk = True Then
                     Check保存方法変更.Checked = True
                     Label23.Enabled = True
                 Else

@@ -78,7 +78,7 @@ Partial Public Class maincad
         ' The old file must be deleted first because Binary mode opens an existing file without
         ' truncating it. A shorter write would otherwise leave stale trailing bytes.
         If W_chk <> "" Then
-            If FozonHenkoChk2 = True Then
+            If HozonHenkoChk2 = True Then
                 System.IO.File.Delete(filename)
             Else
                 Kill(filename)
@@ -185,7 +185,7 @@ Partial Public Class maincad
         W_chk = Dir(filename)
 
         If W_chk <> "" Then
-            If FozonHenkoChk2 = True Then
+            If HozonHenkoChk2 = True Then
                 System.IO.File.Delete(filename)
             Else
                 Kill(filename)
@@ -225,7 +225,7 @@ Partial Public Class maincad
         W_chk = Dir(filename)
 
         If W_chk <> "" Then
-            If FozonHenkoChk2 = True Then
+            If HozonHenkoChk2 = True Then
                 System.IO.File.Delete(filename)
             Else
                 Kill(filename)
@@ -309,7 +309,7 @@ Partial Public Class maincad
         W_chk = Dir(filename)
 
         If W_chk <> "" Then
-            If FozonHenkoChk2 = True Then
+            If HozonHenkoChk2 = True Then
                 System.IO.File.Delete(filename)
             Else
                 Kill(filename)
@@ -373,7 +373,7 @@ Partial Public Class maincad
         W_chk = Dir(filename)
 
         If W_chk <> "" Then
-            If FozonHenkoChk2 = True Then
+            If HozonHenkoChk2 = True Then
                 System.IO.File.Delete(filename)
             Else
                 Kill(filename)
@@ -441,7 +441,7 @@ Partial Public Class maincad
         W_chk = Dir(filename)
 
         If W_chk <> "" Then
-            If FozonHenkoChk2 = True Then
+            If HozonHenkoChk2 = True Then
                 System.IO.File.Delete(filename)
             Else
                 Kill(filename)
@@ -481,7 +481,7 @@ Partial Public Class maincad
         W_chk = Dir(filename)
 
         If W_chk <> "" Then
-            If FozonHenkoChk2 = True Then
+            If HozonHenkoChk2 = True Then
                 System.IO.File.Delete(filename)
             Else
                 Kill(filename)
@@ -528,7 +528,7 @@ Partial Public Class maincad
         W_chk = Dir(filename)
 
         If W_chk <> "" Then
-            If FozonHenkoChk2 = True Then
+            If HozonHenkoChk2 = True Then
                 System.IO.File.Delete(filename)
             Else
                 Kill(filename)
@@ -573,7 +573,7 @@ Partial Public Class maincad
         W_chk = Dir(filename)
 
         If W_chk <> "" Then
-            If FozonHenkoChk2 = True Then
+            If HozonHenkoChk2 = True Then
                 System.IO.File.Delete(filename)
             Else
                 Kill(filename)

@@ -47,7 +47,7 @@ Partial Public Class maincad
             ' save settings. Every other copy skips straight to closing its sub-windows.
             If KidoPCdai = 1 Then                      '自分自身が最後の起動 ?
                 If Dir(TempPath & "ka5KidoPCdai.DAT") <> "" Then
-                    If FozonHenkoChk2 Then
+                    If HozonHenkoChk2 Then
                         System.IO.File.Delete(TempPath & "ka5KidoPCdai.DAT")
 
                     Else
@@ -76,7 +76,7 @@ Partial Public Class maincad
             If (Dir(Application.StartupPath & "\Ka5HspCk2.exe") <> "") Then            '平行複写を使ったか？
 
                 If Dir(TempPath & "ka5work.DAT") <> "" Then                                 'ka5work.DATがある？
-                    If FozonHenkoChk2 Then
+                    If HozonHenkoChk2 Then
                         System.IO.File.Delete(TempPath & "ka5work.DAT")
 
                     Else
@@ -95,7 +95,7 @@ Partial Public Class maincad
             End If
             If (Dir(Application.StartupPath & "\Ka5HspCk3.exe") <> "") Then
                 If Dir(TempPath & "ka5work.DAT") <> "" Then                     '作業中のka5work.DATがある？
-                    If FozonHenkoChk2 Then
+                    If HozonHenkoChk2 Then
                         System.IO.File.Delete(TempPath & "ka5work.DAT")
                     Else
                         Kill(TempPath & "ka5work.DAT")
@@ -112,7 +112,7 @@ Partial Public Class maincad
 
             If (Dir(Application.StartupPath & "\Ka5HspCk1.exe") <> "") Then
                 If Dir(TempPath & "ka5work.DAT") <> "" Then                     '作業中のka5work.DATがある？
-                    If FozonHenkoChk2 Then
+                    If HozonHenkoChk2 Then
                         System.IO.File.Delete(TempPath & "ka5work.DAT")
                     Else
                         Kill(TempPath & "ka5work.DAT")
@@ -193,7 +193,7 @@ M2F3:
                 fname = KihonFolder & "\壁環境設定.dat"
                 fgroup = Dir(fname)
                 If fgroup <> "" Then
-                    If FozonHenkoChk2 Then
+                    If HozonHenkoChk2 Then
                         System.IO.File.Delete(fname)
                     Else
                         Kill(fname)
@@ -211,7 +211,7 @@ M2F3:
             ' The autosave file is removed only by the last running copy on a confirmed exit.
             fgroup = Dir(fname)
             If fgroup <> "" Then
-                If FozonHenkoChk2 Then
+                If HozonHenkoChk2 Then
                     System.IO.File.Delete(fname)
                 Else
                     Kill(fname)

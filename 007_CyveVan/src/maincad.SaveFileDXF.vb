@@ -126,12 +126,12 @@ Partial Public Class maincad
             DXFDRIVE = Strings.Left(DXFDRIVE, Len(DXFDRIVE) - 1)
         End If
 
-        ' When the Templates folder exists and FozonHenkoChk is False, the file is written there
+        ' When the Templates folder exists and HozonHenkoChk is False, the file is written there
         ' under the same name and copied to the chosen path at the end. Otherwise it is written to
         ' the chosen path directly, and ORGfileName stays the folder path, so the copy step below
         ' does not run. And evaluates both operands.
         ORGfileName = System.Environment.GetFolderPath(System.Environment.SpecialFolder.Templates)
-        If System.IO.Directory.Exists(ORGfileName) And (FozonHenkoChk = False) Then
+        If System.IO.Directory.Exists(ORGfileName) And (HozonHenkoChk = False) Then
             ORGfileName = System.Environment.GetFolderPath(System.Environment.SpecialFolder.Templates) & "\" & aDir
             DestFname = ORGfileName
         Else
@@ -1269,7 +1269,7 @@ pass4:
 
             End If
             ' Both branches leave the file at DestFnameBASE and remove the Templates copy.
-            If FozonHenkoChk2 = True Then
+            If HozonHenkoChk2 = True Then
                 System.IO.File.Copy(ORGfileName, DestFnameBASE, True)
                 System.IO.File.Delete(ORGfileName)
 

@@ -15,9 +15,9 @@ Partial Public Class maincad
             ' rather than deleted. Kill raises an error for a missing file, so this check must
             ' stay in front of it.
             If Dir(TempPath & "KMensekiDataUndo1.DAT") <> "" Then
-                ' FozonHenkoChk2 picks the delete method: File.Delete when True, Kill when False.
+                ' HozonHenkoChk2 picks the delete method: File.Delete when True, Kill when False.
                 ' Both branches must name the same file.
-                If FozonHenkoChk2 Then
+                If HozonHenkoChk2 Then
                     System.IO.File.Delete(TempPath & "KMensekiDataUndo1.DAT")
                 Else
                     Kill(TempPath & "KMensekiDataUndo1.DAT")
@@ -25,7 +25,7 @@ Partial Public Class maincad
             End If
         ElseIf KidoPCdaiTotalNo = 2 Then
             If Dir(TempPath & "KMensekiDataUndo2.DAT") <> "" Then
-                If FozonHenkoChk2 Then
+                If HozonHenkoChk2 Then
                     System.IO.File.Delete(TempPath & "KMensekiDataUndo2.DAT")
                 Else
                     Kill(TempPath & "KMensekiDataUndo2.DAT")
@@ -33,7 +33,7 @@ Partial Public Class maincad
             End If
         ElseIf KidoPCdaiTotalNo = 3 Then
             If Dir(TempPath & "KMensekiDataUndo3.DAT") <> "" Then
-                If FozonHenkoChk2 Then
+                If HozonHenkoChk2 Then
                     System.IO.File.Delete(TempPath & "KMensekiDataUndo3.DAT")
                 Else
                     Kill(TempPath & "KMensekiDataUndo3.DAT")
@@ -41,7 +41,7 @@ Partial Public Class maincad
             End If
         ElseIf KidoPCdaiTotalNo = 4 Then
             If Dir(TempPath & "KMensekiDataUndo4.DAT") <> "" Then
-                If FozonHenkoChk2 Then
+                If HozonHenkoChk2 Then
                     System.IO.File.Delete(TempPath & "KMensekiDataUndo4.DAT")
                 Else
                     Kill(TempPath & "KMensekiDataUndo4.DAT")
@@ -49,7 +49,7 @@ Partial Public Class maincad
             End If
         ElseIf KidoPCdaiTotalNo = 5 Then
             If Dir(TempPath & "KMensekiDataUndo5.DAT") <> "" Then
-                If FozonHenkoChk2 Then
+                If HozonHenkoChk2 Then
                     System.IO.File.Delete(TempPath & "KMensekiDataUndo5.DAT")
                 Else
                     Kill(TempPath & "KMensekiDataUndo5.DAT")
@@ -57,7 +57,7 @@ Partial Public Class maincad
             End If
         ElseIf KidoPCdaiTotalNo = 6 Then
             If Dir(TempPath & "KMensekiDataUndo6.DAT") <> "" Then
-                If FozonHenkoChk2 Then
+                If HozonHenkoChk2 Then
                     System.IO.File.Delete(TempPath & "KMensekiDataUndo6.DAT")
                 Else
                     Kill(TempPath & "KMensekiDataUndo6.DAT")
@@ -65,7 +65,7 @@ Partial Public Class maincad
             End If
         ElseIf KidoPCdaiTotalNo = 7 Then
             If Dir(TempPath & "KMensekiDataUndo7.DAT") <> "" Then
-                If FozonHenkoChk2 Then
+                If HozonHenkoChk2 Then
                     System.IO.File.Delete(TempPath & "KMensekiDataUndo7.DAT")
                 Else
                     Kill(TempPath & "KMensekiDataUndo7.DAT")
@@ -73,7 +73,7 @@ Partial Public Class maincad
             End If
         ElseIf KidoPCdaiTotalNo = 8 Then
             If Dir(TempPath & "KMensekiDataUndo8.DAT") <> "" Then
-                If FozonHenkoChk2 Then
+                If HozonHenkoChk2 Then
                     System.IO.File.Delete(TempPath & "KMensekiDataUndo8.DAT")
                 Else
                     Kill(TempPath & "KMensekiDataUndo8.DAT")
@@ -81,7 +81,7 @@ Partial Public Class maincad
             End If
         ElseIf KidoPCdaiTotalNo = 9 Then
             If Dir(TempPath & "KMensekiDataUndo9.DAT") <> "" Then
-                If FozonHenkoChk2 Then
+                If HozonHenkoChk2 Then
                     System.IO.File.Delete(TempPath & "KMensekiDataUndo9.DAT")
                 Else
                     Kill(TempPath & "KMensekiDataUndo9.DAT")
@@ -89,7 +89,7 @@ Partial Public Class maincad
             End If
         ElseIf KidoPCdaiTotalNo = 10 Then
             If Dir(TempPath & "KMensekiDataUndo10.DAT") <> "" Then
-                If FozonHenkoChk2 Then
+                If HozonHenkoChk2 Then
                     System.IO.File.Delete(TempPath & "KMensekiDataUndo10.DAT")
                 Else
                     Kill(TempPath & "KMensekiDataUndo10.DAT")
@@ -103,7 +103,7 @@ Partial Public Class maincad
             ' The same existence check guards this delete, so a slot with no drawing-data undo
             ' file passes through without error.
             If Dir(TempPath & "KCadDataUndo1.DAT") <> "" Then
-                If FozonHenkoChk2 Then
+                If HozonHenkoChk2 Then
                     System.IO.File.Delete(TempPath & "KCadDataUndo1.DAT")
                 Else
                     Kill(TempPath & "KCadDataUndo1.DAT")
@@ -111,7 +111,7 @@ Partial Public Class maincad
             End If
         ElseIf KidoPCdaiTotalNo = 2 Then
             If Dir(TempPath & "KCadDataUndo2.DAT") <> "" Then
-                If FozonHenkoChk2 Then
+                If HozonHenkoChk2 Then
                     System.IO.File.Delete(TempPath & "KCadDataUndo2.DAT")
                 Else
                     Kill(TempPath & "KCadDataUndo2.DAT")
@@ -119,7 +119,7 @@ Partial Public Class maincad
             End If
         ElseIf KidoPCdaiTotalNo = 3 Then
             If Dir(TempPath & "KCadDataUndo3.DAT") <> "" Then
-                If FozonHenkoChk2 Then
+                If HozonHenkoChk2 Then
                     System.IO.File.Delete(TempPath & "KCadDataUndo3.DAT")
                 Else
                     Kill(TempPath & "KCadDataUndo3.DAT")
@@ -127,7 +127,7 @@ Partial Public Class maincad
             End If
         ElseIf KidoPCdaiTotalNo = 4 Then
             If Dir(TempPath & "KCadDataUndo4.DAT") <> "" Then
-                If FozonHenkoChk2 Then
+                If HozonHenkoChk2 Then
                     System.IO.File.Delete(TempPath & "KCadDataUndo4.DAT")
                 Else
                     Kill(TempPath & "KCadDataUndo4.DAT")
@@ -135,7 +135,7 @@ Partial Public Class maincad
             End If
         ElseIf KidoPCdaiTotalNo = 5 Then
             If Dir(TempPath & "KCadDataUndo5.DAT") <> "" Then
-                If FozonHenkoChk2 Then
+                If HozonHenkoChk2 Then
                     System.IO.File.Delete(TempPath & "KCadDataUndo5.DAT")
                 Else
                     Kill(TempPath & "KCadDataUndo5.DAT")
@@ -143,7 +143,7 @@ Partial Public Class maincad
             End If
         ElseIf KidoPCdaiTotalNo = 6 Then
             If Dir(TempPath & "KCadDataUndo6.DAT") <> "" Then
-                If FozonHenkoChk2 Then
+                If HozonHenkoChk2 Then
                     System.IO.File.Delete(TempPath & "KCadDataUndo6.DAT")
                 Else
                     Kill(TempPath & "KCadDataUndo6.DAT")
@@ -151,7 +151,7 @@ Partial Public Class maincad
             End If
         ElseIf KidoPCdaiTotalNo = 7 Then
             If Dir(TempPath & "KCadDataUndo7.DAT") <> "" Then
-                If FozonHenkoChk2 Then
+                If HozonHenkoChk2 Then
                     System.IO.File.Delete(TempPath & "KCadDataUndo7.DAT")
                 Else
                     Kill(TempPath & "KCadDataUndo7.DAT")
@@ -159,7 +159,7 @@ Partial Public Class maincad
             End If
         ElseIf KidoPCdaiTotalNo = 8 Then
             If Dir(TempPath & "KCadDataUndo8.DAT") <> "" Then
-                If FozonHenkoChk2 Then
+                If HozonHenkoChk2 Then
                     System.IO.File.Delete(TempPath & "KCadDataUndo8.DAT")
                 Else
                     Kill(TempPath & "KCadDataUndo8.DAT")
@@ -167,7 +167,7 @@ Partial Public Class maincad
             End If
         ElseIf KidoPCdaiTotalNo = 9 Then
             If Dir(TempPath & "KCadDataUndo9.DAT") <> "" Then
-                If FozonHenkoChk2 Then
+                If HozonHenkoChk2 Then
                     System.IO.File.Delete(TempPath & "KCadDataUndo9.DAT")
                 Else
                     Kill(TempPath & "KCadDataUndo9.DAT")
@@ -175,7 +175,7 @@ Partial Public Class maincad
             End If
         ElseIf KidoPCdaiTotalNo = 10 Then
             If Dir(TempPath & "KCadDataUndo10.DAT") <> "" Then
-                If FozonHenkoChk2 Then
+                If HozonHenkoChk2 Then
                     System.IO.File.Delete(TempPath & "KCadDataUndo10.DAT")
                 Else
                     Kill(TempPath & "KCadDataUndo10.DAT")

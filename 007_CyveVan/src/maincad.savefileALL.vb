@@ -1366,7 +1366,7 @@ aakuninss3:
         ' When the Templates folder exists and the flags allow it, the file is first written to
         ' Templates\FileName and then copied to the target. Otherwise it is written to the target
         ' directly.
-        If System.IO.Directory.Exists(D1STR) And (FozonHenkoChk2 = True Or FozonHenkoChk = False) Then
+        If System.IO.Directory.Exists(D1STR) And (HozonHenkoChk2 = True Or HozonHenkoChk = False) Then
 
             ' The third licence check, the same pattern as the second but setting PDSTR to
             ' "フォルダーの確認" and calling PasswordCHK17.
@@ -1518,7 +1518,7 @@ ftakunin3:
 
             ' Both paths copy and then remove the temporary file. File.Copy is told to overwrite,
             ' while FileCopy relies on the target having just been deleted.
-            If FozonHenkoChk2 = True Then
+            If HozonHenkoChk2 = True Then
                 System.IO.File.Copy(D1STR, shkc, True)
                 System.IO.File.Delete(D1STR)
             Else

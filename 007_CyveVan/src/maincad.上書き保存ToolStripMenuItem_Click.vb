@@ -183,7 +183,7 @@ Partial Public Class maincad
         ' Either branch removes the old file before writing. A Binary open does not truncate an
         ' existing file, so old bytes past the new data would otherwise remain.
         If DxfDataFileName <> "" Then
-            If FozonHenkoChk2 = True Then
+            If HozonHenkoChk2 = True Then
                 Call System.IO.File.Delete(DxfDataFilePath)
             Else
                 Call Kill(DxfDataFilePath)

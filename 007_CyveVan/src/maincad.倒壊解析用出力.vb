@@ -1571,7 +1571,7 @@ PROCOK6:
             ' When the Templates folder exists and the flags allow it, the file is first built
             ' there and then copied to the chosen path. Otherwise the branch after BBB writes it
             ' straight to the chosen path.
-            If Directory.Exists(stPath) And (FozonHenkoChk2 = True Or FozonHenkoChk = False) Then
+            If Directory.Exists(stPath) And (HozonHenkoChk2 = True Or HozonHenkoChk = False) Then
 
 AAA:
 
@@ -1787,7 +1787,7 @@ PROCOK9:
 
                 ' Both routes leave exactly one copy, at ltmp11, and remove the staging file
                 ' afterwards.
-                If FozonHenkoChk2 = True Then
+                If HozonHenkoChk2 = True Then
 
                     System.IO.File.Copy(stPath, ltmp11, True)
                     System.IO.File.Delete(stPath)

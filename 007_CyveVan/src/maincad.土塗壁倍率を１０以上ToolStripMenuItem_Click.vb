@@ -61,9 +61,9 @@ chk1:   '「室名一覧.DAT」ファイルが壊れている
 
             ans1 = Dir(A_File)
             If ans1 <> "" Then
-                ' An existing file is deleted before it is written. FozonHenkoChk2 chooses
+                ' An existing file is deleted before it is written. HozonHenkoChk2 chooses
                 ' File.Delete or Kill for this.
-                If FozonHenkoChk2 Then
+                If HozonHenkoChk2 Then
                     System.IO.File.Delete(A_File)
                 Else
                     Kill(A_File)

@@ -121,7 +121,7 @@ Partial Public Class maincad
         ' Dir returns an empty string when the file does not exist, so deletion is attempted only
         ' for an existing file.
         If buf <> "" Then
-            If FozonHenkoChk2 = True Then
+            If HozonHenkoChk2 = True Then
                 System.IO.File.Delete(KihonFolder & "\読込記録.dat")
             Else
                 Kill(KihonFolder & "\読込記録.dat")
@@ -295,7 +295,7 @@ ErrorFinish:
         Filenm = KihonFolder & "\読込記録.dat"
         buf = Dir(Filenm)
         If buf <> "" Then
-            If FozonHenkoChk2 = True Then
+            If HozonHenkoChk2 = True Then
                 System.IO.File.Delete(Filenm)
             Else
                 Kill(Filenm)
@@ -325,7 +325,7 @@ ErrorFinish:
 
         buf = Dir(Filenm)
         If buf <> "" Then
-            If FozonHenkoChk2 = True Then
+            If HozonHenkoChk2 = True Then
                 System.IO.File.Delete(Filenm)
             Else
                 Kill(Filenm)

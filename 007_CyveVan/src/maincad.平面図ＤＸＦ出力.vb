@@ -168,7 +168,7 @@ SEKKEI_JIKANCHK9999:
             ' Dir returns "" when the file is absent. In that case nothing is deleted, the form
             ' stays open and Timer2 is restored below.
             If Dir(KihonFolder & "\壁環境設定.dat") <> "" Then
-                If FozonHenkoChk2 = True Then
+                If HozonHenkoChk2 = True Then
                     File.Delete(KihonFolder & "\壁環境設定.dat")      '通常ファイル    
                 Else
                     Kill(KihonFolder & "\壁環境設定.dat")     '通常ファイル
@@ -203,7 +203,7 @@ SEKKEI_JIKANCHK9999:
                           MessageBoxDefaultButton.Button2)
         If ret = DialogResult.Yes Then
             If Dir(KihonFolder & "\地耐力環境設定.dat") <> "" Then
-                If FozonHenkoChk2 = True Then
+                If HozonHenkoChk2 = True Then
                     File.Delete(KihonFolder & "\地耐力環境設定.dat")      '通常ファイル    
                 Else
                     Kill(KihonFolder & "\地耐力環境設定.dat")     '通常ファイル
@@ -253,14 +253,14 @@ SEKKEI_JIKANCHK9999:
         If ret = DialogResult.Yes Then
             ' The path is built by plain concatenation, so TempPath must already end with "\".
             If Dir(TempPath & "ka5KidoPCdai.DAT", FileAttribute.Normal) <> "" Then
-                If FozonHenkoChk2 = True Then
+                If HozonHenkoChk2 = True Then
                     File.Delete(TempPath & "ka5KidoPCdai.DAT")      '通常ファイル    
                 Else
                     Kill(TempPath & "ka5KidoPCdai.DAT")     '通常ファイル
                 End If
             End If
             If Dir(TempPath & "ka5work.DAT", FileAttribute.Normal) <> "" Then
-                If FozonHenkoChk2 = True Then
+                If HozonHenkoChk2 = True Then
                     File.Delete(TempPath & "ka5work.DAT")      '通常ファイル    
                 Else
                     Kill(TempPath & "ka5work.DAT")     '通常ファイル

@@ -506,7 +506,7 @@ Partial Public Class maincad
         ' Delete before writing for the same reason as the soil file: Binary mode does not
         ' truncate. Both branches remove the file.
         If Buff <> "" Then
-            If FozonHenkoChk2 Then
+            If HozonHenkoChk2 Then
                 System.IO.File.Delete(File)
             Else
                 Kill(File)
@@ -562,7 +562,7 @@ Partial Public Class maincad
         File = KihonFolder + "\壁環境設定.dat"
         Buff = Dir(File, FileAttribute.Normal)
         If Buff <> "" Then
-            If FozonHenkoChk2 Then
+            If HozonHenkoChk2 Then
                 System.IO.File.Delete(File)
             Else
                 Kill(File)

@@ -229,18 +229,18 @@ Partial Public Class maincad
         HuatuRyoku = KankyoSettei(90)
 
         If KankyoSettei(95) = "True" Then
-            FozonHenkoChk = True
+            HozonHenkoChk = True
         Else
-            FozonHenkoChk = False
+            HozonHenkoChk = False
         End If
 
         If KankyoSettei(96) = "False" Then
-            FozonHenkoChk2 = False
+            HozonHenkoChk2 = False
         Else
-            FozonHenkoChk2 = True
+            HozonHenkoChk2 = True
         End If
-        If FozonHenkoChk2 = True Then
-            FozonHenkoChk = False
+        If HozonHenkoChk2 = True Then
+            HozonHenkoChk = False
             KankyoSettei(95) = "False"
         End If
 

@@ -60,9 +60,9 @@ Partial Public Class maincad
                     If m2 = 0 Then
                         kanriname = Dir(KihonFolder & "\読込記録.dat")
                         If kanriname <> "" Then
-                            ' Both branches delete the same file. FozonHenkoChk2 only selects
+                            ' Both branches delete the same file. HozonHenkoChk2 only selects
                             ' which call is used.
-                            If FozonHenkoChk2 = True Then
+                            If HozonHenkoChk2 = True Then
                                 System.IO.File.Delete(KihonFolder & "\読込記録.dat")
                             Else
                                 Kill(KihonFolder & "\読込記録.dat")

@@ -179,7 +179,7 @@ Public Class OtherFormsTests
         field("KidoPCdaiTotalNo").SetValue(Main, 1)
         field("HojoHensyu").SetValue(Main, 1)
         IO.File.WriteAllBytes(undo, {255, 255, 255, 255, 1, 2, 3})
-        FozonHenkoChk2 = False
+        HozonHenkoChk2 = False
         Dialogs.Answer(DialogResult.No)
         Main.戻るToolStripMenuItem.Enabled = True
         Main.戻るToolStripMenuItem.PerformClick()
