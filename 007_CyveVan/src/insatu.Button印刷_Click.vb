@@ -446,7 +446,7 @@ Lable_kari_3:
         ' TTmdk and TTkaas so the lines chosen above survive the reset.
         YTori = TTmdk
         XTori = TTkaas
-        HoulDownChk = False
+        HoldDownChk = False
         GoTo Label_Print_3
 Lavel1:
 

@@ -2219,7 +2219,7 @@ BJ25:
         'グリッドを戻す
         グリッド作図取止(e.Graphics)
         ' Cleared after every hardware plan page so the next page starts with it False.
-        HoulDownChk = False
+        HoldDownChk = False
 
 
         If MMkai = Kaidate + 1 Then

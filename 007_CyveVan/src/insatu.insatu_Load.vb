@@ -40,7 +40,7 @@ Partial Public Class insatu
         KoyauraChk = False
         TaiyoPChk = False
         GridBairituChk = False
-        HoulDownChk = False
+        HoldDownChk = False
 
         PrintMaisu = 1
         KaidakaChk = False

@@ -125,7 +125,7 @@ Partial Public Class insatu
     Dim PageKento As Integer '頁設定した時は全部印刷しない
 
     Dim KabeBairituHyojiChk As Boolean '壁倍率表示印刷チェック　４月専用
-    Dim HoulDownChk As Boolean 'ｈｄプリント
+    Dim HoldDownChk As Boolean 'ｈｄプリント
 
     Dim GridBairituChk As Boolean
 

@@ -1320,7 +1320,7 @@ Ippn_Kai9:
         If HDprint = 2 Then insatuF.Dispose() : Exit Sub
 
         '-----アンカー作図
-        If maincad.Check枠組壁工法.Checked = True Or HoulDownChk = False Then insatuF.Dispose() : Exit Sub
+        If maincad.Check枠組壁工法.Checked = True Or HoldDownChk = False Then insatuF.Dispose() : Exit Sub
 
         Gpn = New Pen(Brushes.Black)
         Sbrush = New SolidBrush(ColorTranslator.FromOle(RGB(208, 208, 208)))

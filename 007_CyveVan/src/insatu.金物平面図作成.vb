@@ -303,8 +303,8 @@ Partial Public Class insatu
             KabeBairituHyojiChk = False
         End If
 
-        ' HoulDownChk is always True once this Sub has run.
-        HoulDownChk = True
+        ' HoldDownChk is always True once this Sub has run.
+        HoldDownChk = True
 
         myFont.Dispose()
         myBrush.Dispose()
