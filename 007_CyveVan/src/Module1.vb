@@ -265,7 +265,7 @@ Partial Module Module1
     ''' <summary>
     ''' A bound of (2) gives three flags, indices 0 to 2, all False at start.
     ''' </summary>
-    Public Bairiitu50upChk(2) As Boolean
+    Public Bairitu50upChk(2) As Boolean
     Public Jusoku50upChk(2) As Boolean
     Public TaikenbanChk As Boolean
     Public KataSujiHonsu(3)

@@ -490,13 +490,13 @@ end1:
                     InjiFontSize = 6.0#
                     fnt1.Dispose()
                     fnt1 = New Font(InsatuFont, InjiFontSize, FontStyle.Regular)
-                    If TokusyuKabeHkeisanChk = True And TokusyuKabeJkeisanChk = True And Check偏心率.Checked = True And Check壁率比.Checked = True And (Bairiitu50upChk(0) = True Or Bairiitu50upChk(1) = True Or Bairiitu50upChk(2) = True) And (Jusoku50upChk(0) = True Or Jusoku50upChk(1) = True Or Jusoku50upChk(2) = True) Then
+                    If TokusyuKabeHkeisanChk = True And TokusyuKabeJkeisanChk = True And Check偏心率.Checked = True And Check壁率比.Checked = True And (Bairitu50upChk(0) = True Or Bairitu50upChk(1) = True Or Bairitu50upChk(2) = True) And (Jusoku50upChk(0) = True Or Jusoku50upChk(1) = True Or Jusoku50upChk(2) = True) Then
                         W = "N値・偏心・充足用 "
                         size1 = g.MeasureString(W, fnt1, 5000, strFormat)
                         aX = PLeft + 55 / 2 - size1.Width / 2
                         aY = InjiTop + 3 - size1.Height / 2
                         g.DrawString(W, fnt1, Brushes.Black, aX, aY)
-                    ElseIf TokusyuKabeHkeisanChk = True And Check偏心率.Checked = True And (Bairiitu50upChk(0) = True Or Bairiitu50upChk(1) = True Or Bairiitu50upChk(2) = True) Then
+                    ElseIf TokusyuKabeHkeisanChk = True And Check偏心率.Checked = True And (Bairitu50upChk(0) = True Or Bairitu50upChk(1) = True Or Bairitu50upChk(2) = True) Then
                         W = "N値・偏心計算用 "
                         size1 = g.MeasureString(W, fnt1, 5000, strFormat)
                         aX = PLeft + 55 / 2 - size1.Width / 2
@@ -539,13 +539,13 @@ end1:
                     InjiFontSize = 6.0#
                     fnt1.Dispose()
                     fnt1 = New Font(InsatuFont, InjiFontSize, FontStyle.Regular)
-                    If TokusyuKabeHkeisanChk = True And TokusyuKabeJkeisanChk = True And Check偏心率.Checked = True And Check壁率比.Checked = True And (Bairiitu50upChk(0) = True Or Bairiitu50upChk(1) = True Or Bairiitu50upChk(2) = True) And (Jusoku50upChk(0) = True Or Jusoku50upChk(1) = True Or Jusoku50upChk(2) = True) Then
+                    If TokusyuKabeHkeisanChk = True And TokusyuKabeJkeisanChk = True And Check偏心率.Checked = True And Check壁率比.Checked = True And (Bairitu50upChk(0) = True Or Bairitu50upChk(1) = True Or Bairitu50upChk(2) = True) And (Jusoku50upChk(0) = True Or Jusoku50upChk(1) = True Or Jusoku50upChk(2) = True) Then
                         W = "N値・偏心・充足用 "
                         size1 = g.MeasureString(W, fnt1, 5000, strFormat)
                         aX = PLeft + 55 / 2 - size1.Width / 2
                         aY = InjiTop + 3 - size1.Height / 2
                         g.DrawString(W, fnt1, Brushes.Black, aX, aY)
-                    ElseIf TokusyuKabeHkeisanChk = True And Check偏心率.Checked = True And (Bairiitu50upChk(0) = True Or Bairiitu50upChk(1) = True Or Bairiitu50upChk(2) = True) Then
+                    ElseIf TokusyuKabeHkeisanChk = True And Check偏心率.Checked = True And (Bairitu50upChk(0) = True Or Bairitu50upChk(1) = True Or Bairitu50upChk(2) = True) Then
                         W = "N値・偏心計算用 "
                         size1 = g.MeasureString(W, fnt1, 5000, strFormat)
                         aX = PLeft + 55 / 2 - size1.Width / 2
@@ -670,11 +670,11 @@ end1:
         g.DrawLine(dpn, PLeft + 160, InjiWW1, PLeft + 160, InjiTop)
         g.DrawLine(dpn, PLeft + 180, InjiWW1, PLeft + 180, InjiTop)
 
-        ' MMkai selects the floor 1 to 3 whose Bairiitu50upChk flag (index MMkai - 1) controls the
+        ' MMkai selects the floor 1 to 3 whose Bairitu50upChk flag (index MMkai - 1) controls the
         ' footnote.
-        If (MMkai = 1 And TokusyuKabeHkeisanChk = True And Bairiitu50upChk(0) = True) _
-            OrElse (MMkai = 2 And TokusyuKabeHkeisanChk = True And Bairiitu50upChk(1) = True) _
-            OrElse (MMkai = 3 And TokusyuKabeHkeisanChk = True And Bairiitu50upChk(2) = True) Then
+        If (MMkai = 1 And TokusyuKabeHkeisanChk = True And Bairitu50upChk(0) = True) _
+            OrElse (MMkai = 2 And TokusyuKabeHkeisanChk = True And Bairitu50upChk(1) = True) _
+            OrElse (MMkai = 3 And TokusyuKabeHkeisanChk = True And Bairitu50upChk(2) = True) Then
 
             InjiTop = InjiTop + 3
 

@@ -658,11 +658,11 @@ Partial Public Class insatu
             End If
 
         End If
-        ' Bairiitu50upChk is indexed MMkai - 1. The bracketed totals and the closing note print
+        ' Bairitu50upChk is indexed MMkai - 1. The bracketed totals and the closing note print
         ' only when TokusyuKabeHkeisanChk is set as well.
-        If MMkai = 1 And TokusyuKabeHkeisanChk = True And Bairiitu50upChk(0) = True Then GoTo TENBO_KOTO
-        If MMkai = 2 And TokusyuKabeHkeisanChk = True And Bairiitu50upChk(1) = True Then GoTo TENBO_KOTO
-        If MMkai = 3 And TokusyuKabeHkeisanChk = True And Bairiitu50upChk(2) = True Then GoTo TENBO_KOTO
+        If MMkai = 1 And TokusyuKabeHkeisanChk = True And Bairitu50upChk(0) = True Then GoTo TENBO_KOTO
+        If MMkai = 2 And TokusyuKabeHkeisanChk = True And Bairitu50upChk(1) = True Then GoTo TENBO_KOTO
+        If MMkai = 3 And TokusyuKabeHkeisanChk = True And Bairitu50upChk(2) = True Then GoTo TENBO_KOTO
         GoTo TENBO_NAKUTEMO
 TENBO_KOTO:
         InjiTop = InjiTop + 4
@@ -714,9 +714,9 @@ TENBO_NAKUTEMO:
         LineUtiA(3) = Int(PLeft + 182)
         LineUtiA(4) = Int(InjiWW3)
         g.DrawLine(myPen, LineUtiA(1), LineUtiA(2), LineUtiA(3), LineUtiA(4))
-        If MMkai = 1 And TokusyuKabeHkeisanChk = True And Bairiitu50upChk(0) = True Then GoTo TENBO_KOTO2
-        If MMkai = 2 And TokusyuKabeHkeisanChk = True And Bairiitu50upChk(1) = True Then GoTo TENBO_KOTO2
-        If MMkai = 3 And TokusyuKabeHkeisanChk = True And Bairiitu50upChk(2) = True Then GoTo TENBO_KOTO2
+        If MMkai = 1 And TokusyuKabeHkeisanChk = True And Bairitu50upChk(0) = True Then GoTo TENBO_KOTO2
+        If MMkai = 2 And TokusyuKabeHkeisanChk = True And Bairitu50upChk(1) = True Then GoTo TENBO_KOTO2
+        If MMkai = 3 And TokusyuKabeHkeisanChk = True And Bairitu50upChk(2) = True Then GoTo TENBO_KOTO2
         GoTo TENBO_NAKUTEMO2
 TENBO_KOTO2:
         InjiTop = InjiTop + 3

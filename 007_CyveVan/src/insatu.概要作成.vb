@@ -483,10 +483,10 @@ ProcChk2End:
             ' fill-ratio options, their checkboxes, and a flagged floor in each group. Next comes
             ' eccentricity alone, then fill ratio alone, and finally the N-value sentence.
             If TokusyuKabeHkeisanChk And TokusyuKabeJkeisanChk And Check偏心率.Checked And Check壁率比.Checked And _
-                (Bairiitu50upChk(0) Or Bairiitu50upChk(1) Or Bairiitu50upChk(2)) And _
+                (Bairitu50upChk(0) Or Bairitu50upChk(1) Or Bairitu50upChk(2)) And _
                 (Jusoku50upChk(0) Or Jusoku50upChk(1) Or Jusoku50upChk(2)) Then
                 W = "・Ｎ値・偏心率・充足率を計算する場合は、壁倍率を５超の値で計算する。"
-            ElseIf TokusyuKabeHkeisanChk And Check偏心率.Checked And (Bairiitu50upChk(0) Or Bairiitu50upChk(1) Or Bairiitu50upChk(2)) Then
+            ElseIf TokusyuKabeHkeisanChk And Check偏心率.Checked And (Bairitu50upChk(0) Or Bairitu50upChk(1) Or Bairitu50upChk(2)) Then
                 W = "・Ｎ値・偏心率を計算する場合は、壁倍率を５超の値で計算する。"
             ElseIf TokusyuKabeJkeisanChk And Check壁率比.Checked And (Jusoku50upChk(0) Or Jusoku50upChk(1) Or Jusoku50upChk(2)) Then
                 W = "・Ｎ値・充足率を計算する場合は、壁倍率を５超の値で計算する。 "

@@ -199,7 +199,7 @@ Partial Public Class insatu
                         TokusyuKabeJkeisanChk = True And _
                         Check偏心率.Checked = True And _
                         Check壁率比.Checked = True And _
-                        (Bairiitu50upChk(0) = True Or Bairiitu50upChk(1) = True Or Bairiitu50upChk(2) = True) And _
+                        (Bairitu50upChk(0) = True Or Bairitu50upChk(1) = True Or Bairitu50upChk(2) = True) And _
                         (Jusoku50upChk(0) = True Or Jusoku50upChk(1) = True Or Jusoku50upChk(2) = True) Then
                         W = "N値・偏心・充足用 "
                         s = g.MeasureString(W, PrintFont, 5000, sf)
@@ -207,7 +207,7 @@ Partial Public Class insatu
                         iy = InjiTop + 3 - s.Height / 2
                         g.DrawString(W, PrintFont, Brushes.Black, ix, iy)
                     ElseIf TokusyuKabeHkeisanChk = True And _
-                        Check偏心率.Checked = True And (Bairiitu50upChk(0) = True Or Bairiitu50upChk(1) = True Or Bairiitu50upChk(2) = True) Then
+                        Check偏心率.Checked = True And (Bairitu50upChk(0) = True Or Bairitu50upChk(1) = True Or Bairitu50upChk(2) = True) Then
                         W = "N値・偏心計算用 "
                         s = g.MeasureString(W, PrintFont, 5000, sf)
                         ix = (PLeft + 27.5) - s.Width / 2
@@ -250,7 +250,7 @@ Partial Public Class insatu
                         TokusyuKabeJkeisanChk = True And _
                         Check偏心率.Checked = True And _
                         Check壁率比.Checked = True And _
-                        (Bairiitu50upChk(0) = True Or Bairiitu50upChk(1) = True Or Bairiitu50upChk(2) = True) And _
+                        (Bairitu50upChk(0) = True Or Bairitu50upChk(1) = True Or Bairitu50upChk(2) = True) And _
                         (Jusoku50upChk(0) = True Or Jusoku50upChk(1) = True Or Jusoku50upChk(2) = True) Then
                         W = "N値・偏心・充足用 "
                         s = g.MeasureString(W, PrintFont, 5000, sf)
@@ -258,7 +258,7 @@ Partial Public Class insatu
                         iy = InjiTop + 3 - s.Height / 2
                         g.DrawString(W, PrintFont, Brushes.Black, ix, iy)
                     ElseIf TokusyuKabeHkeisanChk = True And _
-                        Check偏心率.Checked = True And (Bairiitu50upChk(0) = True Or Bairiitu50upChk(1) = True Or Bairiitu50upChk(2) = True) Then
+                        Check偏心率.Checked = True And (Bairitu50upChk(0) = True Or Bairitu50upChk(1) = True Or Bairitu50upChk(2) = True) Then
                         W = "N値・偏心計算用 "
                         s = g.MeasureString(W, PrintFont, 5000, sf)
                         ix = (PLeft + 27.5) - s.Width / 2
@@ -369,11 +369,11 @@ Partial Public Class insatu
         PSL.Dispose()
         SB.Dispose()
         ' The footnote prints only when the current floor MMkai has its flag set in
-        ' Bairiitu50upChk along with TokusyuKabeHkeisanChk. The empty branches fall through to it,
+        ' Bairitu50upChk along with TokusyuKabeHkeisanChk. The empty branches fall through to it,
         ' and every other case jumps past it.
-        If MMkai = 1 And TokusyuKabeHkeisanChk = True And Bairiitu50upChk(0) = True Then
-        ElseIf MMkai = 2 And TokusyuKabeHkeisanChk = True And Bairiitu50upChk(1) = True Then
-        ElseIf MMkai = 3 And TokusyuKabeHkeisanChk = True And Bairiitu50upChk(2) = True Then
+        If MMkai = 1 And TokusyuKabeHkeisanChk = True And Bairitu50upChk(0) = True Then
+        ElseIf MMkai = 2 And TokusyuKabeHkeisanChk = True And Bairitu50upChk(1) = True Then
+        ElseIf MMkai = 3 And TokusyuKabeHkeisanChk = True And Bairitu50upChk(2) = True Then
         Else
             GoTo TokusyuKabeShiyou2
         End If

@@ -25,7 +25,7 @@ Partial Public Class maincad
             HensinKyoriX(i) = 0 : HensinKyoriY(i) = 0
             HensinRituX(i) = 0 : HensinRituY(i) = 0
         Next i
-        ReDim Bairiitu50upChk(2)
+        ReDim Bairitu50upChk(2)
         For i = 0 To 100
             For ii = 0 To 15
                 KabeSyuturyokuData1X(i, ii) = 0 : KabeSyuturyokuData1Y(i, ii) = 0
@@ -109,7 +109,7 @@ Partial Public Class maincad
         Ryo1 = Fix(Math.Min(Bairitu, 5) * L * 10) / 100
         Ryo50 = Fix(Bairitu2 * L * 10) / 100
         If TokusyuKabeHkeisanChk = True Then Ryo = Ryo50 Else Ryo = Ryo1
-        If TokusyuKabeHkeisanChk = True And Bairitu2 > Math.Min(Bairitu, 5) Then Bairiitu50upChk(kai - 1) = True
+        If TokusyuKabeHkeisanChk = True And Bairitu2 > Math.Min(Bairitu, 5) Then Bairitu50upChk(kai - 1) = True
 
         If Hoko = 1 Then
             SumKabeRyoX1(kai) = SumKabeRyoX1(kai) + Ryo1

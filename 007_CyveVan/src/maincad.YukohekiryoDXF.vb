@@ -1006,9 +1006,9 @@ Partial Public Class maincad
         DXF_Hakidasi2()
 
         '50%以上の壁量計算
-        If (MMKai = 1 And TokusyuKabeHkeisanChk = True And Bairiitu50upChk(0) = True) Or
-                    (MMKai = 2 And TokusyuKabeHkeisanChk = True And Bairiitu50upChk(1) = True) Or
-                    (MMKai = 3 And TokusyuKabeHkeisanChk = True And Bairiitu50upChk(2) = True) Then
+        If (MMKai = 1 And TokusyuKabeHkeisanChk = True And Bairitu50upChk(0) = True) Or
+                    (MMKai = 2 And TokusyuKabeHkeisanChk = True And Bairitu50upChk(1) = True) Or
+                    (MMKai = 3 And TokusyuKabeHkeisanChk = True And Bairitu50upChk(2) = True) Then
             dMojiH = 200
             dInjiTop = dInjiTop - 300
             ' The bracketed total is printed only when it exceeds the plain total. An equal or
@@ -1053,9 +1053,9 @@ Partial Public Class maincad
 
         ' The note explaining the [] and A–T marks is written only under the same storey condition
         ' as the bracketed totals. Otherwise the code jumps past it.
-        If Not ((MM = 1 And TokusyuKabeHkeisanChk = True And Bairiitu50upChk(0) = True) Or
-                        (MM = 2 And TokusyuKabeHkeisanChk = True And Bairiitu50upChk(1) = True) Or
-                        (MM = 3 And TokusyuKabeHkeisanChk = True And Bairiitu50upChk(2) = True)) Then GoTo L1
+        If Not ((MM = 1 And TokusyuKabeHkeisanChk = True And Bairitu50upChk(0) = True) Or
+                        (MM = 2 And TokusyuKabeHkeisanChk = True And Bairitu50upChk(1) = True) Or
+                        (MM = 3 And TokusyuKabeHkeisanChk = True And Bairitu50upChk(2) = True)) Then GoTo L1
         dMojiH = 200
         dInjiTop = dInjiTop - 300
         ' PTypeChk only selects which multiplier wording the note uses; the position and height

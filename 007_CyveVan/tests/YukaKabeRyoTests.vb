@@ -304,7 +304,7 @@ Public Class YukaKabeRyoTests
             ' with 特殊壁 偏心率/充足率 on: the row marked A, rigidity centre 4200 x 8000 / 5400; the right side part 7 x 600
             Assert.Equal(tokusyu, migi.SubItems(5).Text.StartsWith("A"))
             Assert.Equal(If(tokusyu, 6222, 5714), CInt(GosinX(1)))
-            Assert.Equal({tokusyu, tokusyu}, {Bairiitu50upChk(0), Jusoku50upChk(0)})
+            Assert.Equal({tokusyu, tokusyu}, {Bairitu50upChk(0), Jusoku50upChk(0)})
             Assert.Equal({If(tokusyu, 7.0, 5.0), 1.0, If(tokusyu, 4200.0, 3000.0)}, {CDbl(KabeJusokuData1RY(1, 1)), CDbl(KabeJusokuData1RY(1, 5)), CDbl(SumKabe1P4Y(1, 1))})
             k.Close()
         Next
