@@ -27,7 +27,7 @@ Partial Public Class insatu
     ''' </summary>
     Private Sub 性能表示床倍率作図(ByVal g As Graphics, ByVal kai As Integer, ByVal DX(,) As Object, ByVal CountX As Object, ByVal DY(,) As Object, ByVal CountY As Object)
         Dim pn As New Pen(Color.Black)
-        Dim WKfond As Font
+        Dim WKfont As Font
         Dim SFormat As New StringFormat()
         Dim WWID As SizeF
         Dim hoko, d, i, n As Integer
@@ -40,22 +40,22 @@ Partial Public Class insatu
         On Error GoTo PrintErr
 
         pn.Width = 0.1
-        WKfond = New Font(InsatuFont, 12 * Pbairitu, FontStyle.Regular)
+        WKfont = New Font(InsatuFont, 12 * Pbairitu, FontStyle.Regular)
         W = Mid("１２３", kai, 1) & " 階　床 倍 率 の 確 認"
-        WWID = g.MeasureString(W, WKfond, 3000, SFormat)
-        g.DrawString(W, WKfond, Brushes.Black, PLeft + (床倍率欄左(10) * Pbairitu - WWID.Width) / 2, PTop + 2)
+        WWID = g.MeasureString(W, WKfont, 3000, SFormat)
+        g.DrawString(W, WKfont, Brushes.Black, PLeft + (床倍率欄左(10) * Pbairitu - WWID.Width) / 2, PTop + 2)
 
-        WKfond = New Font(InsatuFont, 9 * Pbairitu, FontStyle.Regular)
+        WKfont = New Font(InsatuFont, 9 * Pbairitu, FontStyle.Regular)
         InjiTop = PTop + 10 * Pbairitu
         InjiWW1 = InjiTop
         g.DrawLine(pn, PLeft, InjiTop, PLeft + 床倍率欄左(10) * Pbairitu, InjiTop)
         For d = 0 To 9
             W = "(" & (d + 1) & ")"
-            WWID = g.MeasureString(W, WKfond, 3000, SFormat)
-            g.DrawString(W, WKfond, Brushes.Black, PLeft + ((床倍率欄左(d) + 床倍率欄左(d + 1)) * Pbairitu - WWID.Width) / 2, InjiTop + 1 * Pbairitu)
+            WWID = g.MeasureString(W, WKfont, 3000, SFormat)
+            g.DrawString(W, WKfont, Brushes.Black, PLeft + ((床倍率欄左(d) + 床倍率欄左(d + 1)) * Pbairitu - WWID.Width) / 2, InjiTop + 1 * Pbairitu)
             W = Midasi(d)
-            WWID = g.MeasureString(W, WKfond, 3000, SFormat)
-            g.DrawString(W, WKfond, Brushes.Black, PLeft + ((床倍率欄左(d) + 床倍率欄左(d + 1)) * Pbairitu - WWID.Width) / 2, InjiTop + 5 * Pbairitu)
+            WWID = g.MeasureString(W, WKfont, 3000, SFormat)
+            g.DrawString(W, WKfont, Brushes.Black, PLeft + ((床倍率欄左(d) + 床倍率欄左(d + 1)) * Pbairitu - WWID.Width) / 2, InjiTop + 5 * Pbairitu)
         Next
         InjiTop += 10 * Pbairitu
         g.DrawLine(pn, PLeft, InjiTop, PLeft + 床倍率欄左(10) * Pbairitu, InjiTop)
@@ -70,8 +70,8 @@ Partial Public Class insatu
             End If
             Y0 = InjiTop
             W = If(hoko = 1, "Ｘ", "Ｙ")
-            WWID = g.MeasureString(W, WKfond, 3000, SFormat)
-            g.DrawString(W, WKfond, Brushes.Black, PLeft + (床倍率欄左(1) * Pbairitu - WWID.Width) / 2, InjiTop + 4 * Pbairitu - WWID.Height / 2)
+            WWID = g.MeasureString(W, WKfont, 3000, SFormat)
+            g.DrawString(W, WKfont, Brushes.Black, PLeft + (床倍率欄左(1) * Pbairitu - WWID.Width) / 2, InjiTop + 4 * Pbairitu - WWID.Height / 2)
 
             ' X lines are walked from the largest position down, Y lines from the smallest up.
             ReDim Ichi(Math.Max(n - 1, 0)), Gyo(Math.Max(n - 1, 0))
@@ -84,20 +84,20 @@ Partial Public Class insatu
             For d = 0 To n - 1
                 InjiTop = Y0 + (d * 8 + 4) * Pbairitu
                 W = 耐力壁線名(hoko, KD(Gyo(d), 0))
-                g.DrawString(W, WKfond, Brushes.Black, PLeft + (床倍率欄左(1) + 2) * Pbairitu, InjiTop - WWID.Height / 2)
+                g.DrawString(W, WKfont, Brushes.Black, PLeft + (床倍率欄左(1) + 2) * Pbairitu, InjiTop - WWID.Height / 2)
             Next
             ' The zone up to the next line sits half a row lower; the last line has none.
             For d = 0 To n - 2
                 i = Gyo(d)
                 InjiTop = Y0 + (d * 8 + 8) * Pbairitu
-                性能表示床倍率欄(g, WKfond, 2, KD(i, 3))
-                性能表示床倍率欄(g, WKfond, 3, Format(Val(KD(i, 9)) / 1000, "0.00"))
-                性能表示床倍率欄(g, WKfond, 4, KD(i, 16) & If(KD(i, 20) & "" = "", "", " / " & KD(i, 20)))
-                性能表示床倍率欄(g, WKfond, 5, If(Val(KD(i, 8)) > 0, Format(Val(KD(i, 8)), "0.00"), ""))
-                性能表示床倍率欄(g, WKfond, 6, Format(Val(KD(i, 24)), "0.00"))
-                性能表示床倍率欄(g, WKfond, 7, Format(Val(KD(i, 25)), "0.00"))
-                性能表示床倍率欄(g, WKfond, 8, If(Val(KD(i, 24)) >= Val(KD(i, 25)), "OK", "NG"))
-                性能表示床倍率欄(g, WKfond, 9, Format(Val(KD(i, 27)), "0.00"))
+                性能表示床倍率欄(g, WKfont, 2, KD(i, 3))
+                性能表示床倍率欄(g, WKfont, 3, Format(Val(KD(i, 9)) / 1000, "0.00"))
+                性能表示床倍率欄(g, WKfont, 4, KD(i, 16) & If(KD(i, 20) & "" = "", "", " / " & KD(i, 20)))
+                性能表示床倍率欄(g, WKfont, 5, If(Val(KD(i, 8)) > 0, Format(Val(KD(i, 8)), "0.00"), ""))
+                性能表示床倍率欄(g, WKfont, 6, Format(Val(KD(i, 24)), "0.00"))
+                性能表示床倍率欄(g, WKfont, 7, Format(Val(KD(i, 25)), "0.00"))
+                性能表示床倍率欄(g, WKfont, 8, If(Val(KD(i, 24)) >= Val(KD(i, 25)), "OK", "NG"))
+                性能表示床倍率欄(g, WKfont, 9, Format(Val(KD(i, 27)), "0.00"))
             Next
             InjiTop = Y0 + Math.Max(n, 1) * 8 * Pbairitu
             g.DrawLine(pn, PLeft, InjiTop, PLeft + 床倍率欄左(10) * Pbairitu, InjiTop)
@@ -109,10 +109,10 @@ Partial Public Class insatu
         Exit Sub
 
 PrintErr:
-        WKfond = New Font("ＭＳ ゴシック", 72, FontStyle.Bold)
+        WKfont = New Font("ＭＳ ゴシック", 72, FontStyle.Bold)
         W = "Print Error"
-        WWID = g.MeasureString(W, WKfond, 5000, SFormat)
-        g.DrawString(W, WKfond, Brushes.Silver, 150 - WWID.Width / 2, PTop + 100 - WWID.Height / 2)
+        WWID = g.MeasureString(W, WKfont, 5000, SFormat)
+        g.DrawString(W, WKfont, Brushes.Silver, 150 - WWID.Width / 2, PTop + 100 - WWID.Height / 2)
     End Sub
 
     ''' <summary>Writes text centred in column c (0 to 9) on the line InjiTop; W keeps the text.</summary>

@@ -16,14 +16,14 @@ Partial Public Class insatu
         Dim zzz2 As Integer
         Dim kx As Integer
         Dim FontSise As Single
-        Dim WKfond As Font
+        Dim WKfont As Font
         Dim SoftName As String
         Dim ChkDate As Date
         Dim ProFind As Boolean
         Dim KyoyoMen As Double
 
         FontSise = 9
-        WKfond = New Font(InsatuFont, FontSise, FontStyle.Regular)
+        WKfont = New Font(InsatuFont, FontSise, FontStyle.Regular)
         Dim WPX As Single
         Dim WPY As Single
         Dim SFormat As New StringFormat
@@ -281,13 +281,13 @@ Partial Public Class insatu
                 g.DrawLine(pn, CSng(PLeft), InjiTop, CSng(PLeft + 180), InjiTop)
             Else
                 FontSise = 12
-                WKfond.Dispose()
-                WKfond = New Font(InsatuFont, FontSise, FontStyle.Regular)
+                WKfont.Dispose()
+                WKfont = New Font(InsatuFont, FontSise, FontStyle.Regular)
                 W = "火 打 構 面"
-                WWID = g.MeasureString(W, WKfond, 5000, SFormat)
+                WWID = g.MeasureString(W, WKfont, 5000, SFormat)
                 WPX = PLeft + (180 - WWID.Width) / 2
                 WPY = PTop + 2
-                g.DrawString(W, WKfond, Brushes.Black, WPX, WPY)
+                g.DrawString(W, WKfont, Brushes.Black, WPX, WPY)
                 InjiTop = PTop + 10
                 InjiWW1 = InjiTop
                 g.DrawLine(pn, CSng(PLeft), InjiTop, CSng(PLeft + 180), InjiTop)
@@ -295,13 +295,13 @@ Partial Public Class insatu
 
             InjiTop += 3.5
             FontSise = 9
-            WKfond.Dispose()
-            WKfond = New Font(InsatuFont, FontSise, FontStyle.Regular)
+            WKfont.Dispose()
+            WKfont = New Font(InsatuFont, FontSise, FontStyle.Regular)
             W = "１　階"
-            WWID = g.MeasureString(W, WKfond, 3000, SFormat)
+            WWID = g.MeasureString(W, WKfont, 3000, SFormat)
             WPX = PLeft + 10
             WPY = InjiTop - (WWID.Height / 2)
-            g.DrawString(W, WKfond, Brushes.Black, WPX, WPY)
+            g.DrawString(W, WKfont, Brushes.Black, WPX, WPY)
 
             InjiTop += 3.5
             ' InjiWW2 marks where the inner column lines start. The floor-label row above it
@@ -311,10 +311,10 @@ Partial Public Class insatu
 
             InjiTop += 3.5
             W = "(1)"
-            WWID = g.MeasureString(W, WKfond, 3000, SFormat)
+            WWID = g.MeasureString(W, WKfont, 3000, SFormat)
             WPX = (PLeft + 4.5) - (WWID.Width / 2)
             WPY = InjiTop - (WWID.Height / 2)
-            g.DrawString(W, WKfond, Brushes.Black, WPX, WPY)
+            g.DrawString(W, WKfont, Brushes.Black, WPX, WPY)
             ' The nine data columns are 19 units wide, and their centres sit at PLeft + 18.5 +
             ' 19·d. For example, d = 2 is centred at PLeft + 56.5. The column dividers drawn later
             ' are at PLeft + 28 + 19·d.
@@ -346,30 +346,30 @@ Partial Public Class insatu
                 If d = 8 Then
                     W = "(10)"
                 End If
-                WWID = g.MeasureString(W, WKfond, 3000, SFormat)
+                WWID = g.MeasureString(W, WKfont, 3000, SFormat)
                 ' The header cells are centred by subtracting half the measured width from the
                 ' column centre.
                 WPX = (PLeft + 18.5 + (d * 19)) - (WWID.Width / 2)
                 WPY = InjiTop - (WWID.Height / 2)
-                g.DrawString(W, WKfond, Brushes.Black, WPX, WPY)
+                g.DrawString(W, WKfont, Brushes.Black, WPX, WPY)
             Next d
 
             InjiTop += 3.5
             W = "方"
-            WWID = g.MeasureString(W, WKfond, 3000, SFormat)
+            WWID = g.MeasureString(W, WKfont, 3000, SFormat)
             WPX = (PLeft + 4.5) - (WWID.Width / 2)
             WPY = InjiTop - (WWID.Height / 2)
-            g.DrawString(W, WKfond, Brushes.Black, WPX, WPY)
+            g.DrawString(W, WKfont, Brushes.Black, WPX, WPY)
 
             W = "向"
-            WWID = g.MeasureString(W, WKfond, 3000, SFormat)
+            WWID = g.MeasureString(W, WKfont, 3000, SFormat)
             WPX = (PLeft + 4.5) - (WWID.Width / 2)
             WPY = (InjiTop + 3.5) - (WWID.Height / 2)
-            g.DrawString(W, WKfond, Brushes.Black, WPX, WPY)
+            g.DrawString(W, WKfont, Brushes.Black, WPX, WPY)
 
             FontSise = 8
-            WKfond.Dispose()
-            WKfond = New Font(InsatuFont, FontSise, FontStyle.Regular)
+            WKfont.Dispose()
+            WKfont = New Font(InsatuFont, FontSise, FontStyle.Regular)
             For d = 0 To 8
                 If d = 0 Then
                     W = "耐力壁線"
@@ -398,10 +398,10 @@ Partial Public Class insatu
                 If d = 8 Then
                     W = "判　　定"
                 End If
-                WWID = g.MeasureString(W, WKfond, 3000, SFormat)
+                WWID = g.MeasureString(W, WKfont, 3000, SFormat)
                 WPX = (PLeft + 18.5 + (d * 19)) - (WWID.Width / 2)
                 WPY = InjiTop - (WWID.Height / 2)
-                g.DrawString(W, WKfond, Brushes.Black, WPX, WPY)
+                g.DrawString(W, WKfont, Brushes.Black, WPX, WPY)
             Next d
 
             InjiTop += 3.5
@@ -433,10 +433,10 @@ Partial Public Class insatu
                 If d = 8 Then
                     W = "(8)>=(6)"
                 End If
-                WWID = g.MeasureString(W, WKfond, 3000, SFormat)
+                WWID = g.MeasureString(W, WKfont, 3000, SFormat)
                 WPX = (PLeft + 18.5 + (d * 19)) - (WWID.Width / 2)
                 WPY = InjiTop - (WWID.Height / 2)
-                g.DrawString(W, WKfond, Brushes.Black, WPX, WPY)
+                g.DrawString(W, WKfont, Brushes.Black, WPX, WPY)
             Next d
 
             InjiTop += 3.5
@@ -469,7 +469,7 @@ Partial Public Class insatu
                 If d = 8 Then
                     W = "なら　OK"
                 End If
-                WWID = g.MeasureString(W, WKfond, 3000, SFormat)
+                WWID = g.MeasureString(W, WKfont, 3000, SFormat)
                 WPX = (PLeft + 18.5 + (d * 19)) - (WWID.Width / 2)
                 WPY = InjiTop - (WWID.Height / 2)
 
@@ -478,12 +478,12 @@ Partial Public Class insatu
                 If InStr(W, "*") > 0 Then
                     W = Strings.Left(W, InStr(W, "*") - 1)
                 End If
-                g.DrawString(W, WKfond, Brushes.Black, WPX, WPY)
+                g.DrawString(W, WKfont, Brushes.Black, WPX, WPY)
             Next d
 
             FontSise = 9
-            WKfond.Dispose()
-            WKfond = New Font(InsatuFont, FontSise, FontStyle.Regular)
+            WKfont.Dispose()
+            WKfont = New Font(InsatuFont, FontSise, FontStyle.Regular)
 
             InjiTop += 3.5
             g.DrawLine(pn, CSng(PLeft), InjiTop, CSng(PLeft + 180), InjiTop)
@@ -491,10 +491,10 @@ Partial Public Class insatu
             InjiTop += 4
 
             W = "Ｘ"
-            WWID = g.MeasureString(W, WKfond, 3000, SFormat)
+            WWID = g.MeasureString(W, WKfont, 3000, SFormat)
             WPX = (PLeft + 4.5) - (WWID.Width / 2)
             WPY = InjiTop - (WWID.Height / 2)
-            g.DrawString(W, WKfond, Brushes.Black, WPX, WPY)
+            g.DrawString(W, WKfont, Brushes.Black, WPX, WPY)
 
             ' ListBox1 is only a scratch list of keys here. It is cleared for each direction, so
             ' its earlier contents are lost.
@@ -548,27 +548,27 @@ Partial Public Class insatu
                                 End If
                             End If
                         End If
-                        WWID = g.MeasureString(W, WKfond, 3000, SFormat)
+                        WWID = g.MeasureString(W, WKfont, 3000, SFormat)
                         WPX = (PLeft + 11)
                         ' Axis names sit on the line positions at InjiTop + 8·kx.
                         WPY = (InjiTop + (kx * 8)) - (WWID.Height / 2)
-                        g.DrawString(W, WKfond, Brushes.Black, WPX, WPY)
+                        g.DrawString(W, WKfont, Brushes.Black, WPX, WPY)
                         W = "◆"
-                        WWID = g.MeasureString(W, WKfond, 3000, SFormat)
+                        WWID = g.MeasureString(W, WKfont, 3000, SFormat)
                         WPX = (PLeft + 26 - WWID.Width)
                         WPY = (InjiTop + (kx * 8)) - (WWID.Height / 2)
-                        g.DrawString(W, WKfond, Brushes.Black, WPX, WPY)
+                        g.DrawString(W, WKfont, Brushes.Black, WPX, WPY)
                         ' The key processed last (d = 0 here) gets only its axis name. Its zone
                         ' values would fall below the table frame, so the row stops there.
                         If d <> 0 Then
                             W = YukaBairituKeisan1X(i, 3)
-                            WWID = g.MeasureString(W, WKfond, 3000, SFormat)
+                            WWID = g.MeasureString(W, WKfont, 3000, SFormat)
                             WPX = ((PLeft + 37.5) - (WWID.Width / 2))
                             ' The zone values sit half a row (4 units) below the axis name, which
                             ' places them between two lines.
                             WPY = ((InjiTop + 4) + (kx * 8)) - (WWID.Height / 2)
 
-                            g.DrawString(W, WKfond, Brushes.Black, WPX, WPY)
+                            g.DrawString(W, WKfont, Brushes.Black, WPX, WPY)
 
                             For zzz2 = 0 To 3
                                 If zzz2 = 0 Then
@@ -589,9 +589,9 @@ Partial Public Class insatu
                                 W = Space(10 - Len(W)) & W
                                 ' The right edges are at PLeft + 64, 83, 102 and 121, which hold
                                 ' area, brace count, area per brace and spec number in that order.
-                                WPX = (PLeft + 64 + (zzz2 * 19)) - (g.MeasureString(W, WKfond, 3000, SFormat)).Width
-                                WPY = ((InjiTop + 4) + (kx * 8)) - (g.MeasureString(W, WKfond, 3000, SFormat)).Height / 2
-                                g.DrawString(W, WKfond, Brushes.Black, WPX, WPY)
+                                WPX = (PLeft + 64 + (zzz2 * 19)) - (g.MeasureString(W, WKfont, 3000, SFormat)).Width
+                                WPY = ((InjiTop + 4) + (kx * 8)) - (g.MeasureString(W, WKfont, 3000, SFormat)).Height / 2
+                                g.DrawString(W, WKfont, Brushes.Black, WPX, WPY)
                             Next zzz2
 
                             If YukaBairituChk = False Then
@@ -629,17 +629,17 @@ Partial Public Class insatu
 
                             KyoyoMen = Val(W)
                             W = Space(10 - Len(W)) & W
-                            WPX = (PLeft + 140) - (g.MeasureString(W, WKfond, 3000, SFormat)).Width
-                            WPY = ((InjiTop + 4) + (kx * 8)) - (g.MeasureString(W, WKfond, 3000, SFormat)).Height / 2
-                            g.DrawString(W, WKfond, Brushes.Black, WPX, WPY)
+                            WPX = (PLeft + 140) - (g.MeasureString(W, WKfont, 3000, SFormat)).Width
+                            WPY = ((InjiTop + 4) + (kx * 8)) - (g.MeasureString(W, WKfont, 3000, SFormat)).Height / 2
+                            g.DrawString(W, WKfont, Brushes.Black, WPX, WPY)
                             ' The floor ratio is printed only when the area per brace is at most
                             ' 5.
                             If Val(YukaBairituKeisan1X(i, 6)) <= 5 Then
                                 W = Format(YukaBairituKeisan1X(i, 8), "0.00")
                                 W = Space(10 - Len(W)) & W
-                                WPX = (PLeft + 159) - (g.MeasureString(W, WKfond, 3000, SFormat)).Width
-                                WPY = ((InjiTop + 4) + (kx * 8)) - (g.MeasureString(W, WKfond, 3000, SFormat)).Height / 2
-                                g.DrawString(W, WKfond, Brushes.Black, WPX, WPY)
+                                WPX = (PLeft + 159) - (g.MeasureString(W, WKfont, 3000, SFormat)).Width
+                                WPY = ((InjiTop + 4) + (kx * 8)) - (g.MeasureString(W, WKfont, 3000, SFormat)).Height / 2
+                                g.DrawString(W, WKfont, Brushes.Black, WPX, WPY)
                             End If
 
                             ' "OK" appears only when the brace count is nonzero, the spec
@@ -653,10 +653,10 @@ Partial Public Class insatu
                                     W = ""
                                 End If
                             End If
-                            WWID = g.MeasureString(W, WKfond, 3000, SFormat)
+                            WWID = g.MeasureString(W, WKfont, 3000, SFormat)
                             WPX = ((PLeft + 170.5) - (WWID.Width / 2))
                             WPY = ((InjiTop + 4) + (kx * 8)) - (WWID.Height / 2)
-                            g.DrawString(W, WKfond, Brushes.Black, WPX, WPY)
+                            g.DrawString(W, WKfont, Brushes.Black, WPX, WPY)
                         Else
                             Exit For
                         End If
@@ -691,10 +691,10 @@ Partial Public Class insatu
             InjiTop += 4
 
             W = "Ｙ"
-            WWID = g.MeasureString(W, WKfond, 3000, SFormat)
+            WWID = g.MeasureString(W, WKfont, 3000, SFormat)
             WPX = (PLeft + 4.5) - (WWID.Width / 2)
             WPY = InjiTop - (WWID.Height / 2)
-            g.DrawString(W, WKfond, Brushes.Black, WPX, WPY)
+            g.DrawString(W, WKfont, Brushes.Black, WPX, WPY)
 
             ListBox1.Items.Clear()
             For d = 0 To YukaBairituCount1Y - 1
@@ -739,24 +739,24 @@ Partial Public Class insatu
                                 End If
                             End If
                         End If
-                        WWID = g.MeasureString(W, WKfond, 3000, SFormat)
+                        WWID = g.MeasureString(W, WKfont, 3000, SFormat)
                         WPX = (PLeft + 11)
                         WPY = (InjiTop + (kx * 8)) - (WWID.Height / 2)
-                        g.DrawString(W, WKfond, Brushes.Black, WPX, WPY)
+                        g.DrawString(W, WKfont, Brushes.Black, WPX, WPY)
                         W = "◆"
-                        WWID = g.MeasureString(W, WKfond, 3000, SFormat)
+                        WWID = g.MeasureString(W, WKfont, 3000, SFormat)
                         WPX = (PLeft + 26 - WWID.Width)
                         WPY = (InjiTop + (kx * 8)) - (WWID.Height / 2)
-                        g.DrawString(W, WKfond, Brushes.Black, WPX, WPY)
+                        g.DrawString(W, WKfont, Brushes.Black, WPX, WPY)
                         ' This is the last key of the ascending walk, and it prints only the axis
                         ' name, for the same reason as in the X block.
                         If d <> ListBox1.Items.Count - 1 Then
                             W = YukaBairituKeisan1Y(i, 3)
-                            WWID = g.MeasureString(W, WKfond, 3000, SFormat)
+                            WWID = g.MeasureString(W, WKfont, 3000, SFormat)
                             WPX = ((PLeft + 37.5) - (WWID.Width / 2))
                             WPY = ((InjiTop + 4) + (kx * 8)) - (WWID.Height / 2)
 
-                            g.DrawString(W, WKfond, Brushes.Black, WPX, WPY)
+                            g.DrawString(W, WKfont, Brushes.Black, WPX, WPY)
 
                             For zzz2 = 0 To 3
                                 If zzz2 = 0 Then
@@ -772,9 +772,9 @@ Partial Public Class insatu
                                     W = YukaBairituKeisan1Y(i, 7)
                                 End If
                                 W = Space(10 - Len(W)) & W
-                                WPX = (PLeft + 64 + (zzz2 * 19)) - (g.MeasureString(W, WKfond, 3000, SFormat)).Width
-                                WPY = ((InjiTop + 4) + (kx * 8)) - (g.MeasureString(W, WKfond, 3000, SFormat)).Height / 2
-                                g.DrawString(W, WKfond, Brushes.Black, WPX, WPY)
+                                WPX = (PLeft + 64 + (zzz2 * 19)) - (g.MeasureString(W, WKfont, 3000, SFormat)).Width
+                                WPY = ((InjiTop + 4) + (kx * 8)) - (g.MeasureString(W, WKfont, 3000, SFormat)).Height / 2
+                                g.DrawString(W, WKfont, Brushes.Black, WPX, WPY)
                             Next zzz2
                             If YukaBairituChk = False Then
 
@@ -805,15 +805,15 @@ Partial Public Class insatu
 
                             KyoyoMen = Val(W)
                             W = Space(10 - Len(W)) & W
-                            WPX = (PLeft + 140) - (g.MeasureString(W, WKfond, 3000, SFormat)).Width
-                            WPY = ((InjiTop + 4) + (kx * 8)) - (g.MeasureString(W, WKfond, 3000, SFormat)).Height / 2
-                            g.DrawString(W, WKfond, Brushes.Black, WPX, WPY)
+                            WPX = (PLeft + 140) - (g.MeasureString(W, WKfont, 3000, SFormat)).Width
+                            WPY = ((InjiTop + 4) + (kx * 8)) - (g.MeasureString(W, WKfont, 3000, SFormat)).Height / 2
+                            g.DrawString(W, WKfont, Brushes.Black, WPX, WPY)
                             If Val(YukaBairituKeisan1Y(i, 6)) <= 5 Then
                                 W = Format(YukaBairituKeisan1Y(i, 8), "0.00")
                                 W = Space(10 - Len(W)) & W
-                                WPX = (PLeft + 159) - (g.MeasureString(W, WKfond, 3000, SFormat)).Width
-                                WPY = ((InjiTop + 4) + (kx * 8)) - (g.MeasureString(W, WKfond, 3000, SFormat)).Height / 2
-                                g.DrawString(W, WKfond, Brushes.Black, WPX, WPY)
+                                WPX = (PLeft + 159) - (g.MeasureString(W, WKfont, 3000, SFormat)).Width
+                                WPY = ((InjiTop + 4) + (kx * 8)) - (g.MeasureString(W, WKfont, 3000, SFormat)).Height / 2
+                                g.DrawString(W, WKfont, Brushes.Black, WPX, WPY)
                             End If
 
                             If YukaBairituKeisan1Y(i, 5) = 0 Then
@@ -825,10 +825,10 @@ Partial Public Class insatu
                                     W = ""
                                 End If
                             End If
-                            WWID = g.MeasureString(W, WKfond, 3000, SFormat)
+                            WWID = g.MeasureString(W, WKfont, 3000, SFormat)
                             WPX = ((PLeft + 170.5) - (WWID.Width / 2))
                             WPY = ((InjiTop + 4) + (kx * 8)) - (WWID.Height / 2)
-                            g.DrawString(W, WKfond, Brushes.Black, WPX, WPY)
+                            g.DrawString(W, WKfont, Brushes.Black, WPX, WPY)
                         Else
                             Exit For
                         End If
@@ -865,27 +865,27 @@ Partial Public Class insatu
             Next d
             g.DrawLine(pn, CSng(PLeft + 180), InjiWW1, CSng(PLeft + 180), InjiTop)
 
-            WKfond.Dispose()
-            WKfond = New Font(InsatuFont, 8, FontStyle.Regular)
+            WKfont.Dispose()
+            WKfont = New Font(InsatuFont, 8, FontStyle.Regular)
             W = "＊"
             ' Only the height of "＊" is used, to centre the notes 3 and 6 units below the table.
-            WWID = g.MeasureString(W, WKfond, 5000, SFormat)
+            WWID = g.MeasureString(W, WKfont, 5000, SFormat)
 
             W = "・同一区画内に複数の火打仕様がある場合は、不利な条件で算定する。"
             WPX = PLeft
             WPY = (InjiTop + 3) - WWID.Height / 2
-            g.DrawString(W, WKfond, Brushes.Black, WPX, WPY)
+            g.DrawString(W, WKfont, Brushes.Black, WPX, WPY)
             ' The second note appears only when HiutiMensekiChk is 1.
             If HiutiMensekiChk = 1 Then
                 W = "・負担面積は、小数点第２位以下を切捨（木造住宅のための住宅性能表示 平成21年7月 構造編99頁参照）"
                 WPX = PLeft
                 WPY = (InjiTop + 6) - WWID.Height / 2
-                g.DrawString(W, WKfond, Brushes.Black, WPX, WPY)
+                g.DrawString(W, WKfont, Brushes.Black, WPX, WPY)
             End If
         End If
         pn.Dispose()
         br1.Dispose()
-        WKfond.Dispose()
+        WKfont.Dispose()
 
         ' After drawing, the method returns quietly only when the check still passes. In every
         ' other case the form is closed.
