@@ -12,7 +12,7 @@ Partial Public Class maincad
         Dim fSizeMax As Integer
         Dim myPen As Pen
         Dim myBrush As SolidBrush
-        Dim Myfunc() As Point
+        Dim myPoints() As Point
         Dim SizeSt As SizeF
         Dim X, Y As Single
         Dim Moji As String
@@ -33,9 +33,9 @@ Partial Public Class maincad
             n = YukaTen(Re, px, py)
             If n < 3 Then Continue For
 
-            ReDim Myfunc(n - 1)
+            ReDim myPoints(n - 1)
             For i As Integer = 0 To n - 1
-                Myfunc(i) = New Point(Int(px(i)), Int(py(i)))
+                myPoints(i) = New Point(Int(px(i)), Int(py(i)))
             Next i
 
             If 床入力時塗床表示ToolStripMenuItem.Checked = True Then
@@ -46,9 +46,9 @@ Partial Public Class maincad
                 Else
                     myBrush = New SolidBrush(ColorTranslator.FromOle(RGB(245, 255, 255)))
                 End If
-                g.FillPolygon(myBrush, Myfunc, System.Drawing.Drawing2D.FillMode.Winding) '塗
+                g.FillPolygon(myBrush, myPoints, System.Drawing.Drawing2D.FillMode.Winding) '塗
             End If
-            g.DrawPolygon(myPen, Myfunc) '枠
+            g.DrawPolygon(myPen, myPoints) '枠
 
             Heyamei = CadData(Re, 5)
             SitumeiHyoji = CadData(Re, 14)

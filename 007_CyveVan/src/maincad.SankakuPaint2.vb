@@ -26,7 +26,7 @@ Partial Public Class maincad
         Dim myFont As New Font("ＭＳ ゴシック", fSizeMax, FontStyle.Regular)
 
         Dim xq() As Point
-        Dim Myfunc() As Point
+        Dim myPoints() As Point
 
         Dim myPen As Pen
         Dim myBrush As SolidBrush
@@ -41,7 +41,7 @@ Partial Public Class maincad
         xq(0) = New System.Drawing.Point(-3000, -3000)
         xq(1) = New System.Drawing.Point(-1000, -3000)
         xq(2) = New System.Drawing.Point(-2500, -500)
-        Myfunc = xq
+        myPoints = xq
 
         myPen = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))   '色=青
         myBrush = New SolidBrush(ColorTranslator.FromOle(RGB(245, 255, 255))) '色=うす水色
@@ -114,7 +114,7 @@ Partial Public Class maincad
                         xq(1) = New System.Drawing.Point(W_X(1), W_Y(1))
                         xq(2) = New System.Drawing.Point(W_X(2), W_Y(2))
 
-                        Myfunc = xq
+                        myPoints = xq
 
                         '塗床色指定
                         If 床入力時塗床表示ToolStripMenuItem.Checked = False Then
@@ -134,9 +134,9 @@ Partial Public Class maincad
 
                             ' The fill comes before the outline so the outline stays visible on
                             ' top.
-                            Call g.FillPolygon(myBrush, Myfunc, System.Drawing.Drawing2D.FillMode.Winding) '塗
+                            Call g.FillPolygon(myBrush, myPoints, System.Drawing.Drawing2D.FillMode.Winding) '塗
                         End If
-                        Call g.DrawPolygon(myPen, Myfunc) '枠
+                        Call g.DrawPolygon(myPen, myPoints) '枠
 
                         '室名取得
                         Heyamei = CadData(Re, 5)
@@ -214,7 +214,7 @@ Partial Public Class maincad
         Dim myFont As New Font("ＭＳ ゴシック", fSizeMax, FontStyle.Regular)
 
         Dim xq() As Point
-        Dim Myfunc() As Point
+        Dim myPoints() As Point
 
         Dim myPen As Pen
         Dim myBrush As SolidBrush
@@ -227,7 +227,7 @@ Partial Public Class maincad
         xq(0) = New System.Drawing.Point(-3000, -3000)
         xq(1) = New System.Drawing.Point(-1000, -3000)
         xq(2) = New System.Drawing.Point(-2500, -500)
-        Myfunc = xq
+        myPoints = xq
 
         myPen = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))   '色=青
         myBrush = New SolidBrush(ColorTranslator.FromOle(RGB(245, 255, 255))) '色=うす水色
@@ -304,7 +304,7 @@ Partial Public Class maincad
                         xq(2) = New System.Drawing.Point(W_X(2), W_Y(2))
                         xq(3) = New System.Drawing.Point(W_X(3), W_Y(3))
 
-                        Myfunc = xq
+                        myPoints = xq
                         '塗床色指定
                         If 床入力時塗床表示ToolStripMenuItem.Checked = False Then
                         Else
@@ -319,9 +319,9 @@ Partial Public Class maincad
                                 myBrush = New SolidBrush(ColorTranslator.FromOle(RGB(245, 255, 255)))
                             End If
 
-                            Call g.FillPolygon(myBrush, Myfunc, System.Drawing.Drawing2D.FillMode.Winding) '塗
+                            Call g.FillPolygon(myBrush, myPoints, System.Drawing.Drawing2D.FillMode.Winding) '塗
                         End If
-                        Call g.DrawPolygon(myPen, Myfunc) '枠
+                        Call g.DrawPolygon(myPen, myPoints) '枠
 
                         '室名取得
                         Heyamei = CadData(Re, 5)
@@ -389,7 +389,7 @@ Partial Public Class maincad
         Dim myFont As New Font("ＭＳ ゴシック", fSizeMax, FontStyle.Regular)
 
         Dim xq() As Point
-        Dim Myfunc() As Point
+        Dim myPoints() As Point
 
         Dim myPen As Pen
         Dim myBrush As SolidBrush
@@ -402,7 +402,7 @@ Partial Public Class maincad
         xq(0) = New System.Drawing.Point(-3000, -3000)
         xq(1) = New System.Drawing.Point(-1000, -3000)
         xq(2) = New System.Drawing.Point(-2500, -500)
-        Myfunc = xq
+        myPoints = xq
 
         myPen = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))   '色=青
         myBrush = New SolidBrush(ColorTranslator.FromOle(RGB(245, 255, 255))) '色=うす水色
@@ -485,14 +485,14 @@ Partial Public Class maincad
                         xq(2) = New System.Drawing.Point(W_X(2), W_Y(2))
                         xq(3) = New System.Drawing.Point(W_X(3), W_Y(3))
 
-                        Myfunc = xq
+                        myPoints = xq
                         ' With fills on, the shape gets a light fill. With fills off, it gets two
                         ' dashed red diagonals, 0 to 2 and 1 to 3. Either way, the solid red
                         ' outline is drawn afterwards.
                         If 床入力時塗床表示ToolStripMenuItem.Checked = True Then
                             myBrush.Dispose()
                             myBrush = New SolidBrush(ColorTranslator.FromOle(RGB(245, 255, 255)))
-                            Call g.FillPolygon(myBrush, Myfunc, System.Drawing.Drawing2D.FillMode.Winding) '塗
+                            Call g.FillPolygon(myBrush, myPoints, System.Drawing.Drawing2D.FillMode.Winding) '塗
                         Else
                             myPen.Dispose()
                             myPen = New Pen(ColorTranslator.FromOle(RGB(255, 0, 0)))
@@ -509,7 +509,7 @@ Partial Public Class maincad
                         myPen = New Pen(ColorTranslator.FromOle(RGB(255, 0, 0)))
                         MyPen.DashStyle = DashStyle.Solid '実線 2017.1.30'
                         MyPen.Width = 30 '2017.1.30'
-                        Call g.DrawPolygon(myPen, Myfunc) '枠
+                        Call g.DrawPolygon(myPen, myPoints) '枠
 
                         '文字描画'
                         g.ScaleTransform(1, -1) 'Y軸反転
