@@ -296,6 +296,11 @@ Public Class KasaiMain
         Radio耐火開口無等級３.Checked = ff(82)
         Radio耐火開口無等級４.Checked = ff(83)
 
+        ' A radio left checked by FileSinki raises no CheckedChanged, so the grades are set here.
+        Radio感知等級_CheckedChanged(Nothing, Nothing)
+        Radio耐火開口等級_CheckedChanged(Nothing, Nothing)
+        Radio耐火開口無等級１_CheckedChanged(Nothing, Nothing)
+
     End Sub
 
     Private Sub 初期環境設定()

@@ -103,6 +103,30 @@ Public Class KasaiMainTests
         Assert.Empty(Dialogs.Texts)
     End Sub
 
+    ' A file as the first version saved it, which stored the radios but no grades (ff(21) to ff(23)).
+    <Fact>
+    Public Sub Read_FileWithoutStoredGradesTakesTheGradesOfItsRadios()
+        Dim path = Directory.CreateDirectory(Environment.GetEnvironmentVariable("HOME") & "/物件").FullName & "/旧版.ikbn"
+        Dim ff(2100) As Object
+        ff(0) = "火災Ｃｈｅｃｋ５"
+        ff(1) = VERSION
+        For i = 8 To 19
+            ff(i) = ""
+        Next
+        For Each i In {60, 61, 62, 63, 70, 71, 72, 80, 81, 82, 83}
+            ff(i) = (i = 60 OrElse i = 72 OrElse i = 80)
+        Next
+        FileOpen(1, path, OpenMode.Binary, OpenAccess.Write)
+        FilePut(1, ff)
+        FileClose(1)
+        Main.Radio感知等級２.Checked = True
+        Dialogs.Answer()
+        Dialogs.Pick(Main.OpenFileDialog1, path)
+        Main.ToolStrip読込.PerformClick()
+        Assert.True(Main.Radio感知等級１.Checked AndAlso Main.Radio耐火開口等級３.Checked AndAlso Main.Radio耐火開口無等級１.Checked)
+        Assert.Equal({1, 3, 1}, Grades())
+    End Sub
+
     <Fact>
     Public Sub Print_PreviewsCoverAndContentWithEachGradesBlock_PrintingBlocked()
         Dialogs.Answer(DialogResult.OK)
