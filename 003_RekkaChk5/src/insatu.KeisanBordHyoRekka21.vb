@@ -42,7 +42,7 @@ Partial Class insatu
         ' each 9 pt line on InjiTop, so InjiTop marks the middle of the text line rather than its
         ' top.
         Dim SizeF1 As SizeF = g.MeasureString(W, InjiFont1, 5000, strf)
-        W = "ト．床下の防湿・換気の基準"
+        W = "ト．小屋裏換気の基準"
         ' Headings are indented 10 mm and sit above the box. Body rows are indented 2 mm inside
         ' it.
         x1 = PLeft + 10

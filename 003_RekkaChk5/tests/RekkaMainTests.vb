@@ -132,6 +132,18 @@ Public Class RekkaMainTests
     End Sub
 
     <Fact>
+    Public Sub Print_Grade2HeadsTheRoofSpaceVentilationSectionAsSuch()
+        YukoKigenChk2 = True
+        Main.Radio劣化軽減等級２.Checked = True
+        Dim p = OpenPrintWindow()
+        Dialogs.Answer()
+        p.Buttonプレビュー.PerformClick()
+        Dim text = Dialogs.PrintedText(p.PrintDocument1)
+        p.Buttonキャンセル.PerformClick()
+        Assert.Contains("ト．小屋裏換気の基準", text)
+    End Sub
+
+    <Fact>
     Public Sub Print_TrialWatermarkOnTheBodyPage_CoverUnderlinesTheDateAndTheSiteCentredLikeTheName()
         Main.Text提出年月日.Text = "令和6年4月1日"
         Main.Text工事場所.Text = "東京都新宿区"
