@@ -217,11 +217,12 @@ Partial Public Class BuzaiMain
             End If
         Else
             'Sekisetu = "1.5"
+            ' The deeper-snow tables have no case for bearing capacity 30, so with 30 the width
+            ' stays "-", the table's mark for no width.
+            NunokisoHaba = "-"
             If Tokyu = "等級１" Then
                 If Kaisu = "平家建" Then
                     TatemonoJuryo2 = "9.15"
-                    ' The deeper-snow tables have no case for bearing capacity 30, so with 30 the
-                    ' width is not set here.
                     If Chitairyoku = 50 Then
                         'Chitairyoku = 50
                         If KisoKankaku = "2.73m" Then
@@ -245,7 +246,7 @@ Partial Public Class BuzaiMain
                     '2階建
                     TatemonoJuryo2 = "12.48"
                     ' For two storeys under deeper snow, bearing capacity must be 50 or 70; any
-                    ' other value leaves both the weight's dependent width and the bars unchanged.
+                    ' other value keeps the "-" width set above.
                     If Chitairyoku = 50 Then
                         'Chitairyoku = 50
                         If KisoKankaku = "2.73m" Then

@@ -82,6 +82,16 @@ Public Class BuzaiMainTests
         Assert.Equal("7.50", Module1.TatemonoJuryo2) : Assert.Equal("D13@200D", Module1.SurabuHyo(2, 1))
     End Sub
 
+    <Fact>
+    Public Sub Calculation_DeeperSnowWithBearing30GivesNoWidth()
+        Dim m = Fresh()
+        Dialogs.CallRoutine(m, "KeisanKekka")
+        Assert.Equal("30 *", Module1.NunokisoHaba)
+        m.Radio建物立地多雪.Checked = True : m.Radio建物立地雪２０.Checked = True
+        Dialogs.CallRoutine(m, "KeisanKekka")
+        Assert.Equal("9.15", Module1.TatemonoJuryo2) : Assert.Equal("-", Module1.NunokisoHaba)
+    End Sub
+
     Private Shared Function Inputs(ByVal c As Control) As String
         Dim s = ""
         For Each x As Control In c.Controls
