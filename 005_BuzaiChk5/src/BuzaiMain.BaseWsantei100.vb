@@ -196,12 +196,13 @@ Partial Public Class BuzaiMain
 				End If
 			End If
 		Else
+			' These deeper-snow tables have no soil 30 case, so a soil value of 30 keeps this "-"
+			' width.
+			NunokisoHaba = "-"
 			If Tokyu = "等級１" Then
 				If Kaisu = "平家建" Then
 					'建物重量9.15kN/㎡
 					TatemonoJuryo2 = "9.15"
-					' This branch has no soil 30 case, so a soil value of 30 keeps the previous
-					' width.
 					If Chitairyoku = 50 Then
 						If KisoKankaku = "3.00m" Then
 							NunokisoHaba = "35"

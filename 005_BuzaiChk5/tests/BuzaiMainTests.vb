@@ -90,6 +90,12 @@ Public Class BuzaiMainTests
         m.Radio建物立地多雪.Checked = True : m.Radio建物立地雪２０.Checked = True
         Dialogs.CallRoutine(m, "KeisanKekka")
         Assert.Equal("9.15", Module1.TatemonoJuryo2) : Assert.Equal("-", Module1.NunokisoHaba)
+        m.RadioＭ１００.Checked = True : m.Radio地耐力５０.Checked = True
+        Dialogs.CallRoutine(m, "KeisanKekka")
+        Assert.Equal("35", Module1.NunokisoHaba)
+        m.Radio地耐力３０.Checked = True
+        Dialogs.CallRoutine(m, "KeisanKekka")
+        Assert.Equal("-", Module1.NunokisoHaba)
     End Sub
 
     Private Shared Function Inputs(ByVal c As Control) As String
