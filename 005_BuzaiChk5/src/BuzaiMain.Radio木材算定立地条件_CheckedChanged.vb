@@ -93,7 +93,8 @@ Partial Public Class BuzaiMain
             ' This must stay after the heavy-building check at 154, whose handler re-enables ベタ基礎.
             ' In multi-snow areas, mat foundation ends up disabled.
             Radioベタ基礎.Enabled = False
-            Radio基礎根入４５.Enabled = True
+            ' Single storey is set below, and in multi-snow areas it takes 24 embedment only.
+            Radio基礎根入４５.Enabled = False
             Radio地耐力７０.Enabled = True
             Group建物立地等級.Enabled = True
             Group建物立地最深積雪.Enabled = True

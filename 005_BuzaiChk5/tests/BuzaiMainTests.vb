@@ -47,6 +47,15 @@ Public Class BuzaiMainTests
     End Sub
 
     <Fact>
+    Public Sub Inputs_MultiSnowAfterTwoStoreysFollowsTheMultiSnowStoreyRules()
+        Dim m = Fresh()
+        m.Radio建物立地２階.Checked = True
+        m.Radio建物立地多雪.Checked = True
+        Assert.Equal("平家建", Module1.Kaisu)
+        Assert.True(m.Radio地耐力７０.Enabled) : Assert.False(m.Radio基礎根入４５.Enabled)
+    End Sub
+
+    <Fact>
     Public Sub Calculation_FoundationTypePicksFootingOrSlab()
         Dim m = Fresh()
         Dialogs.CallRoutine(m, "KeisanKekka")
