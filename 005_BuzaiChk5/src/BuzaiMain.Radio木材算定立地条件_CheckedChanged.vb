@@ -97,6 +97,7 @@ Partial Public Class BuzaiMain
             Radio基礎根入４５.Enabled = False
             Radio地耐力７０.Enabled = True
             Group建物立地等級.Enabled = True
+            Radio建物立地等級１.Checked = True
             Group建物立地最深積雪.Enabled = True
             Radio建物立地雪１０.Checked = True
             Radio建物立地平家.Checked = True

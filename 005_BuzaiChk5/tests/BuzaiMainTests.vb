@@ -56,6 +56,15 @@ Public Class BuzaiMainTests
     End Sub
 
     <Fact>
+    Public Sub Inputs_MultiSnowAgainShowsTheGradeItUses()
+        Dim m = Fresh()
+        m.Radio建物立地多雪.Checked = True : m.Radio建物立地等級２.Checked = True
+        m.Radio建物立地一般.Checked = True : m.Radio建物立地多雪.Checked = True
+        Assert.Equal("等級１", Module1.Tokyu)
+        Assert.True(m.Radio建物立地等級１.Checked) : Assert.True(m.Radio地耐力３０.Enabled)
+    End Sub
+
+    <Fact>
     Public Sub Calculation_FoundationTypePicksFootingOrSlab()
         Dim m = Fresh()
         Dialogs.CallRoutine(m, "KeisanKekka")
