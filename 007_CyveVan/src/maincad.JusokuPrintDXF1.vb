@@ -206,23 +206,23 @@ Partial Public Class maincad
 
         ' The first storey row (平家建, ２階建２階 or ３階建３階) is printed per side. It appears on a side
         ' only where JusikuKaiMenseki(0, side) is 0. If both sides are non-zero, the row and its
-        ' line advance are skipped. If only the left side is non-zero, the code jumps straight to
-        ' the right half at 9050.
+        ' line advance are skipped. If only the left side is non-zero, the code works out both
+        ' areas and then jumps to the right half at 9050.
         If MM = 1 Then
             If JusikuKaiMenseki1(0, 0) > 0 And JusikuKaiMenseki1(0, 1) > 0 Then GoTo 9150
-            If JusikuKaiMenseki1(0, 0) > 0 Then GoTo 9050
             ' The row's floor area is the largest area less the parts shown on the 小屋裏等 row,
             ' rounded half up to 2 places: 12.345 → Fix(1234.5 + 0.5) / 100 = 12.35. Fix truncates
             ' toward zero, so this rounding holds for values of 0 or more.
             DDT(0) = Fix(((MaxTakakuMenseki(1, 0) - JusikuKoyaMenseki(1, 0) - JusikuKoyaMensekiTA1(2, 0) - JusikuKoyaMensekiTA1(3, 0)) * 100 + 0.5)) / 100
             DDT(1) = Fix(((MaxTakakuMenseki(1, 1) - JusikuKoyaMenseki(1, 1) - JusikuKoyaMensekiTA1(2, 1) - JusikuKoyaMensekiTA1(3, 1)) * 100 + 0.5)) / 100
+            If JusikuKaiMenseki1(0, 0) > 0 Then GoTo 9050
         ElseIf MM = 2 Then
             If JusikuKaiMenseki2(0, 0) > 0 And JusikuKaiMenseki2(0, 1) > 0 Then GoTo 9150
-            If JusikuKaiMenseki2(0, 0) > 0 Then GoTo 9050
             ' The two-storey case subtracts only JusikuKoyaMensekiTA2(3, side) besides
             ' JusikuKoyaMenseki. The same terms are added back on the 小屋裏等 row.
             DDT(0) = Fix(((MaxTakakuMenseki(2, 0) - JusikuKoyaMenseki(2, 0) - JusikuKoyaMensekiTA2(3, 0)) * 100 + 0.5)) / 100
             DDT(1) = Fix(((MaxTakakuMenseki(2, 1) - JusikuKoyaMenseki(2, 1) - JusikuKoyaMensekiTA2(3, 1)) * 100 + 0.5)) / 100
+            If JusikuKaiMenseki2(0, 0) > 0 Then GoTo 9050
         ElseIf MM = 3 Then
             ' The three-storey top row subtracts only JusikuKoyaMenseki(3, side).
             DDT(0) = Fix(((MaxTakakuMenseki(3, 0) - JusikuKoyaMenseki(3, 0)) * 100 + 0.5)) / 100

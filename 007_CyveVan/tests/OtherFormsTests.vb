@@ -207,4 +207,20 @@ Public Class OtherFormsTests
         s.Button戻る.PerformClick()
     End Sub
 
+    <Fact>
+    Public Sub DxfExport_YTable_LeftSideOnlyUnderTheUpperStorey_FirstRowRightHalfPrintsItsWallLength()
+        ' Behind the trial check, as the export runs it: floor 1 of two storeys, Y table's left side under floor 2, right side not.
+        Dim file = IO.Path.Combine(IO.Path.GetTempPath(), "y_first_row.dxf")
+        Main.SaveFileDialog1.FileName = file
+        CadData(1, 0) = 2 : CadData(1, 1) = 0 : CadData(1, 2) = 0 : CadData(1, 3) = 1820 : CadData(1, 4) = 0 : CadData(1, 8) = 1
+        LineCount = 1 : Kaidate = 1
+        GetType(maincad).GetField("MMKai", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(Main, 1)
+        GetType(maincad).GetField("JusokuDxfChk", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(Main, True)
+        JusikuKaiMenseki1(0, 0) = 1 : JusikuKaiMenseki1(0, 1) = 0
+        MaxTakakuMenseki(1, 1) = 27.31 : SonotaJisinRyoku(1, 0) = 15
+        Dialogs.CallRoutine(Main, "SaveFileDXF")
+        ' 平家建 right half: 15 x 27.31
+        Assert.Contains(" 409.65", IO.File.ReadAllLines(file))
+    End Sub
+
 End Class
