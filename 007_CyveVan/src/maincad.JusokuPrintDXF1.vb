@@ -585,9 +585,9 @@ Partial Public Class maincad
         If MM <> 2 Then
             If MM = 1 Then
                 If JusikuKaiMenseki1(1, 0) = 0 And JusikuKaiMenseki1(1, 1) = 0 Then GoTo 9300
-                If JusikuKaiMenseki1(1, 0) = 0 Then GoTo 9250
                 DDT(0) = Fix(((MaxTakakuMenseki(1, 0) - JusikuKoyaMenseki(1, 0)) * 100 + 0.5)) / 100
                 DDT(1) = Fix(((MaxTakakuMenseki(1, 1) - JusikuKoyaMenseki(1, 1)) * 100 + 0.5)) / 100
+                If JusikuKaiMenseki1(1, 0) = 0 Then GoTo 9250
             End If
             ' This rechecks the rounded areas. A left side that rounds to 0.00 is not printed, and
             ' when both are zero the row advance is skipped too.

@@ -223,4 +223,20 @@ Public Class OtherFormsTests
         Assert.Contains(" 409.65", IO.File.ReadAllLines(file))
     End Sub
 
+    <Fact>
+    Public Sub DxfExport_YTable_RightSideOnlyUnderTheThirdStorey_ThirdRowRightHalfPrintsItsOwnArea()
+        ' Floor 1 of three storeys: the first row's right area less floor 2's attic part, the third row's right area without it.
+        Dim file = IO.Path.Combine(IO.Path.GetTempPath(), "y_third_row.dxf")
+        Main.SaveFileDialog1.FileName = file
+        CadData(1, 0) = 2 : CadData(1, 1) = 0 : CadData(1, 2) = 0 : CadData(1, 3) = 1820 : CadData(1, 4) = 0 : CadData(1, 8) = 1
+        LineCount = 1 : Kaidate = 2
+        GetType(maincad).GetField("MMKai", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(Main, 1)
+        GetType(maincad).GetField("JusokuDxfChk", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(Main, True)
+        JusikuKaiMenseki1(1, 0) = 0 : JusikuKaiMenseki1(1, 1) = 1
+        MaxTakakuMenseki(1, 1) = 27.31 : JusikuKoyaMensekiTA1(2, 1) = 2 : SonotaJisinRyoku(1, 2) = 20
+        Dialogs.CallRoutine(Main, "SaveFileDXF")
+        ' ３階建１階 right half: 20 x 27.31, not 20 x 25.31
+        Assert.Contains(" 546.20", IO.File.ReadAllLines(file))
+    End Sub
+
 End Class
