@@ -133,11 +133,10 @@ Partial Public Class insatu
         If KukiMain.Check内装材イ.Checked = False And KukiMain.Check内装材ロ.Checked = False And KukiMain.Check内装材ハ.Checked = False Then
             GoTo JumpNext01
         End If
-        ' The whole interior-material table is printed only when at least one category and at
-        ' least one specific wood product are ticked. If no product is ticked, the table is
-        ' skipped even when イ or ハ is ticked. Because of this check, the ロ label below always has
-        ' at least one product row beside it.
-        If KukiMain.Checkパーティクル使用.Checked = False And KukiMain.CheckＭＤＦ使用.Checked = False And KukiMain.Check合板使用.Checked = False And KukiMain.Check構造用パネル使用.Checked = False And KukiMain.Checkフローリング使用.Checked = False And KukiMain.Check集成材使用.Checked = False And KukiMain.Check単板使用.Checked = False Then
+        ' When ロ is ticked, the whole interior-material table is printed only if at least one
+        ' specific wood product is ticked too. イ and ハ need no product. Because of this check, the
+        ' ロ label below always has at least one product row beside it.
+        If KukiMain.Check内装材ロ.Checked = True And KukiMain.Checkパーティクル使用.Checked = False And KukiMain.CheckＭＤＦ使用.Checked = False And KukiMain.Check合板使用.Checked = False And KukiMain.Check構造用パネル使用.Checked = False And KukiMain.Checkフローリング使用.Checked = False And KukiMain.Check集成材使用.Checked = False And KukiMain.Check単板使用.Checked = False Then
             GoTo JumpNext01
         End If
         '-----------------------------------------------

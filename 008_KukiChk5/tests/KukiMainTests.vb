@@ -215,6 +215,24 @@ Public Class KukiMainTests
         Assert.True(Main.ToolStrip1.Enabled)
     End Sub
 
+    ' Only the categories イ and ハ ticked, no specific wood product: the interior-material table prints their rows.
+    <Fact>
+    Public Sub Print_InteriorTablePrintsTickedCategoriesWithoutProducts()
+        Main.Check内装材イ.Checked = True
+        Main.Check内装材ハ.Checked = True
+        Dialogs.Answer()
+        Main.ToolStrip印刷.PerformClick()
+        Dim p = KukiChk5.My.MyProject.Forms.insatu
+        p.Comboプリンター.SelectedIndex = p.Comboプリンター.Items.IndexOf("PDF")
+        p.Combo給紙.SelectedIndex = 0
+        Dialogs.Answer()
+        p.Buttonプレビュー.PerformClick()
+        Dim text = Dialogs.PrintedText(p.PrintDocument1)
+        p.Buttonキャンセル.PerformClick()
+        Assert.Contains("イ．製材等", text)
+        Assert.Contains("ハ．その他の建材", text)
+    End Sub
+
     <Fact>
     Public Sub PrintWindow_KeepsTheStoredDateOnlyChoice()
         DATEinsatuCHK = 1
