@@ -224,7 +224,7 @@ Partial Public Class insatu
             Posi1 = PLeft + 137 : Posi2 = InjiTop + 3.5 - txtsize.Height / 2  '左位置
             g.DrawString(W, f1, Brushes.Black, Posi1, Posi2)
             InjiTop = InjiTop + 3.5
-            g.DrawLine(myPen, PLeft + 24, InjiTop, PLeft + 180, InjiTop)
+            g.DrawLine(myPen, PLeft + 24, InjiTop, PLeft + 112, InjiTop)
             InjiTop = InjiTop + 3.5
             W = "又は框ドア"
             Posi1 = PLeft + 2 : Posi2 = InjiTop - txtsize.Height / 2  '左位置

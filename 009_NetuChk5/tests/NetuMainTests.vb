@@ -234,6 +234,32 @@ Public Class NetuMainTests
         Assert.Contains("ロ　扉が木製※", text)
     End Sub
 
+    ' Grade 4, region 1: the value 2.08以下 of 窓、引戸 イ holds for the framed-door and door rows below it too, so
+    ' of the rules from the category column to the right edge (156 of the table's 180 mm) only the
+    ' two inside 窓又は引戸 cross the value column.
+    <Fact>
+    Public Sub Print_Grade4Region1ValueCellRunsDownToTheDoors()
+        Main.Radio地域区分１.Checked = True
+        Main.Radio等級４.Checked = True
+        Dim p = PreviewTables()
+        p.PrintDocument1.PrintController = New Printing.PreviewPrintController
+        p.PrintDocument1.Print()
+        Dim page = CType(CType(p.PrintDocument1.PrintController, Printing.PreviewPrintController).GetPreviewPageInfo()(3).Image, Bitmap)
+        p.Close()
+        ' the longest dark run of each row of pixels; the longest of all is a 180 mm rule
+        Dim runs = Enumerable.Range(0, page.Height).Select(Function(y)
+                                                               Dim best = 0, run = 0
+                                                               For x = 0 To page.Width - 1
+                                                                   run = If(page.GetPixel(x, y).GetBrightness() < 0.5, run + 1, 0)
+                                                                   best = Math.Max(best, run)
+                                                               Next
+                                                               Return best
+                                                           End Function).ToArray()
+        Dim full = runs.Max()
+        Dim isRule = Function(y As Integer) Math.Abs(runs(y) / full - 156 / 180) < 0.02
+        Assert.Equal(2, Enumerable.Range(1, page.Height - 1).Count(Function(y) isRule(y) AndAlso Not isRule(y - 1)))
+    End Sub
+
     ' Grade 2, region 1: the ceiling sub-row prints the ceiling's column (1), which no other row uses.
     <Fact>
     Public Sub Print_Grade2Region1PrintsTheCeilingColumn()
