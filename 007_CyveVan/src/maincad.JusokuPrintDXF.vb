@@ -768,6 +768,7 @@ L5:
                     GoTo L7
                 Else
                     If JusikuKaiMenseki1(1, 3) = 0 Then
+                        s(1) = Fix((MaxTakakuMenseki(1, 2) - JusikuKoyaMenseki(1, 2)) * 100 + 0.5) / 100
                         GoTo L6
                     Else
                         ' Unlike the first two rows, only floor 1's own attic area is subtracted

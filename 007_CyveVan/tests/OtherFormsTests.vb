@@ -224,7 +224,7 @@ Public Class OtherFormsTests
     End Sub
 
     <Fact>
-    Public Sub DxfExport_YTable_RightSideOnlyUnderTheThirdStorey_ThirdRowRightHalfPrintsItsOwnArea()
+    Public Sub DxfExport_RightSideOnlyUnderTheThirdStorey_ThirdRowRightHalfPrintsItsOwnArea()
         ' Floor 1 of three storeys: the first row's right area less floor 2's attic part, the third row's right area without it.
         Dim file = IO.Path.Combine(IO.Path.GetTempPath(), "y_third_row.dxf")
         Main.SaveFileDialog1.FileName = file
@@ -234,9 +234,12 @@ Public Class OtherFormsTests
         GetType(maincad).GetField("JusokuDxfChk", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(Main, True)
         JusikuKaiMenseki1(1, 0) = 0 : JusikuKaiMenseki1(1, 1) = 1
         MaxTakakuMenseki(1, 1) = 27.31 : JusikuKoyaMensekiTA1(2, 1) = 2 : SonotaJisinRyoku(1, 2) = 20
+        ' the same on the X table's sides (3 left, 2 right)
+        JusikuKaiMenseki1(1, 3) = 0 : JusikuKaiMenseki1(1, 2) = 1
+        MaxTakakuMenseki(1, 2) = 27.31 : JusikuKoyaMensekiTA1(2, 2) = 2
         Dialogs.CallRoutine(Main, "SaveFileDXF")
-        ' ３階建１階 right half: 20 x 27.31, not 20 x 25.31
-        Assert.Contains(" 546.20", IO.File.ReadAllLines(file))
+        ' ３階建１階 right half of both tables: 20 x 27.31, not 20 x 25.31
+        Assert.Equal(2, IO.File.ReadAllLines(file).Count(Function(l) l = " 546.20"))
     End Sub
 
 End Class
