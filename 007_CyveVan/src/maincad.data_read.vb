@@ -118,12 +118,15 @@ Partial Public Class maincad
         Miman900Chk = DataA(50)
 
         ' savefileALL puts TakakuYukaCount and Kaku3Count into slots 71 and 72 after KakuSunpo(2, 0)
-        ' and (2, 1), so those two keep the values FileNew gave them.
+        ' and (2, 1), and keeps those two in 75 and 76; a file saved before holds nothing there,
+        ' and they keep the values FileNew gave them.
         For io = 0 To 2
             For IIU = 0 To 3
                 If io < 2 Or IIU > 1 Then KakuSunpo(io, IIU) = DataA(51 + io * 10 + IIU)
             Next
         Next
+        If Not IsNothing(DataA(75)) Then KakuSunpo(2, 0) = DataA(75)
+        If Not IsNothing(DataA(76)) Then KakuSunpo(2, 1) = DataA(76)
         KaiTakasa(0) = DataA(57)
         KaiTakasa(1) = DataA(58)
         KaiTakasa(2) = DataA(59)

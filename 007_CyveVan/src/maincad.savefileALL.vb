@@ -435,7 +435,9 @@ kakuninss3:
         Else
             Me.Close()
         End If
-        ' Row io starts at 51 + io * 10. For example, io = 1 with IIU = 3 goes to slot 64.
+        ' Row io starts at 51 + io * 10. For example, io = 1 with IIU = 3 goes to slot 64. Slots 71
+        ' and 72 of the third row are taken by the two counts below, so KakuSunpo(2, 0) and (2, 1)
+        ' are kept in 75 and 76.
         For io = 0 To 2
             For IIU = 0 To 3
                 DataA(51 + io * 10 + IIU) = KakuSunpo(io, IIU)
@@ -472,6 +474,8 @@ kakuninss3:
         DataA(70) = Tekkin9Chk
         DataA(71) = TakakuYukaCount
         DataA(72) = Kaku3Count
+        DataA(75) = KakuSunpo(2, 0)
+        DataA(76) = KakuSunpo(2, 1)
 
         ' Indexes 1..3 of each array map to slots 81..83 and 91..93. Index 0 is not saved.
         For io = 0 To 2

@@ -27,7 +27,7 @@ Public Class DataReadTests
     End Function
 
     ''' <summary>A plan in the layout savefileALL writes (its licence check lets no test reach the writing), put by FilePut as it does.</summary>
-    Private Function Plan(ByVal name As String, Optional ByVal kabu As String = "試験邸") As String
+    Private Function Plan(ByVal name As String, Optional ByVal kabu As String = "試験邸", Optional ByVal sunpo3() As Object = Nothing) As String
         Dim A(36000) As Object, B(36000) As Object
         A(0) = "壁Ｃｈｅｃｋ５" : A(1) = VERSION
         A(8) = "住所２" : A(9) = "事務所２" : A(10) = kabu : A(18) = "静岡市"
@@ -38,6 +38,7 @@ Public Class DataReadTests
         A(43) = "2900;2800;2700" : A(44) = "2400;2400;2300;2000;1800;1200;900"
         A(45) = "材1;1;材2;2;材3;3;材4;4;材5;5;24;6" : A(47) = 4 : A(50) = True
         A(51) = 455 : A(57) = 2950 : A(67) = " ;1;2;3;4;5;6;7;8;9;10" : A(71) = 3 : A(72) = 4
+        If sunpo3 IsNot Nothing Then A(75) = sunpo3(0) : A(76) = sunpo3(1)
         For Each bl In Blocks()
             For Each rc In Cells(bl)
                 If bl(0) Then A(bl(1) + rc(0) * bl(2) + rc(1)) = rc(0) * 100 + rc(1) Else B(bl(1) + rc(0) * bl(2) + rc(1)) = rc(0) * 100 + rc(1)
@@ -343,6 +344,18 @@ Public Class DataReadTests
         Dialogs.CallRoutine(Main, "保存ＤＡＴＡ読込ToolStripMenuItem_Click", Nothing, EventArgs.Empty)
         Assert.Equal(3, DxfData1count)
         Assert.Equal(4000.0, CDbl(DxfData1(1, 3)))
+    End Sub
+
+    <Fact>
+    Public Sub Open_TheSizeTablesThirdRowComesBack_AnOlderFileKeepsTheDefaults()
+        ' slots 71 and 72 hold the two counts, so KakuSunpo(2, 0) and (2, 1) are kept in 75 and 76
+        Dim defaults = {Main.Text300.Text, Main.Text301.Text}
+        Drop(Plan("sunpo.kkbn", , {2650.0, 1200.0}))
+        Assert.Equal({"2650", "1200"}, {Main.Text300.Text, Main.Text301.Text})
+        Assert.Equal({3, 4}, {TakakuYukaCount, Kaku3Count})
+        ' a file saved before holds nothing there
+        Drop(Plan("sunpo0.kkbn"))
+        Assert.Equal(defaults, {Main.Text300.Text, Main.Text301.Text})
     End Sub
 
 End Class
